@@ -1,0 +1,64 @@
+Imports System.Windows.Forms
+Partial Class frm_MainMDI
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents MenuItem_05010201 As System.Windows.Forms.MenuItem
+    Public WithEvents MenuItem_05010202 As System.Windows.Forms.MenuItem
+    Public WithEvents MenuItem_05010203 As System.Windows.Forms.MenuItem
+    Public WithEvents MenuItem_05010204 As System.Windows.Forms.MenuItem
+    Public WithEvents MenuItem_0601 As System.Windows.Forms.MenuItem
+    Public WithEvents TabCon_Main01 As System.Windows.Forms.TabControl
+    Public WithEvents Tab11 As System.Windows.Forms.TabPage
+    Public WithEvents Tab12 As System.Windows.Forms.TabPage
+    Public WithEvents Panel_Tab11 As System.Windows.Forms.Panel
+    Public WithEvents Panel_Tab12 As System.Windows.Forms.Panel
+    Public WithEvents MainMDI_Panel2 As System.Windows.Forms.Panel
+    Public WithEvents btn_MainMenu0102 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0101 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0207 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0205 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0204 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0203 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0202 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0201 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0106 As System.Windows.Forms.Button
+    Public WithEvents btn_MainMenu0104 As System.Windows.Forms.Button
+    Public WithEvents MainMDI_Panel3 As System.Windows.Forms.Panel
+    Public WithEvents MenuItem_0100_A As System.Windows.Forms.MenuItem
+    Public WithEvents MenuItem_0200_A As System.Windows.Forms.MenuItem
+    Public WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Public WithEvents btn_MainMenu9901 As System.Windows.Forms.Button
+    Public WithEvents lab_MELLENIA_Logo As System.Windows.Forms.Label
+    Public WithEvents lab_MELLENIA_foot2 As System.Windows.Forms.Label
+    Public WithEvents lab_MELLENIA_foot1 As System.Windows.Forms.Label
+    Public WithEvents imgList_ButtonsMELLENIA As System.Windows.Forms.ImageList
+    Public WithEvents imgList_TreeViewVM_MELLENIA As System.Windows.Forms.ImageList
+    Public WithEvents MenuItem_0402 As System.Windows.Forms.MenuItem
+    Friend WithEvents Country_00 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Country_01 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Country_02 As System.Windows.Forms.ToolBarButton
+    Public WithEvents imgList_Buttons As System.Windows.Forms.ImageList
+    Friend WithEvents MenuItem_05020303 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_05020304 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_05020305 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_05020306 As System.Windows.Forms.MenuItem
+    Public WithEvents lab_CYNEZA_Logo As System.Windows.Forms.Label
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_05010105 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_0503 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_050301 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_050302 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_050303 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_050304 As System.Windows.Forms.MenuItem
+    Friend WithEvents LEER3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarBtn_Industrie As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarBtn_Construction As System.Windows.Forms.ToolBarButton
+    Friend WithEvents MenuItem_05020307 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_05020308 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_05020309 As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolBarBtn_Reset As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarBtn_Print As System.Windows.Forms.ToolBarButton
+    Friend WithEvents lab_CurCode As System.Windows.Forms.Label
+    Public WithEvents lab_ElbetiaMerk As System.Windows.Forms.Label
+    Friend WithEvents MenuItem_0700 As System.Windows.Forms.MenuItem
+End Class

@@ -1,0 +1,49 @@
+Partial Class frm_Modul15
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lab_t35index As System.Windows.Forms.Label
+    Friend WithEvents lab_t35unit As System.Windows.Forms.Label
+    Friend WithEvents lab_t35symbol As System.Windows.Forms.Label
+    Friend WithEvents lab_t35head As System.Windows.Forms.Label
+    Friend WithEvents txt_Vd As MyControls.MyTextBox
+    Friend WithEvents lab_t34index As System.Windows.Forms.Label
+    Friend WithEvents lab_t34unit As System.Windows.Forms.Label
+    Friend WithEvents lab_t34symbol As System.Windows.Forms.Label
+    Friend WithEvents lab_t34head As System.Windows.Forms.Label
+    Friend WithEvents grp_NKL As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_NKL As MyControls.MyTextBox
+    Friend WithEvents opt_NKL3 As System.Windows.Forms.RadioButton
+    Friend WithEvents opt_NKL2 As System.Windows.Forms.RadioButton
+    Friend WithEvents opt_NKL1 As System.Windows.Forms.RadioButton
+    Friend WithEvents P04 As System.Windows.Forms.Panel
+    Friend WithEvents txt_lSr As MyControls.MyTextBox
+    Friend WithEvents txt_dSr As MyControls.MyTextBox
+    Friend WithEvents txt_Kopfform As MyControls.MyTextBox
+    Friend WithEvents txt_SrTyp As MyControls.MyTextBox
+    Friend WithEvents lab_t44head As System.Windows.Forms.Label
+    Friend WithEvents lab_t43head As System.Windows.Forms.Label
+    Friend WithEvents lab_t42head As System.Windows.Forms.Label
+    Friend WithEvents lab_t41head As System.Windows.Forms.Label
+    Friend WithEvents Tree_VM As System.Windows.Forms.TreeView
+    Friend WithEvents P05 As System.Windows.Forms.Panel
+    Friend WithEvents PicErgebnis As System.Windows.Forms.PictureBox
+    Friend WithEvents btn_P06 As System.Windows.Forms.RadioButton
+    Friend WithEvents btn_P05 As System.Windows.Forms.RadioButton
+    Friend WithEvents btn_P04 As System.Windows.Forms.RadioButton
+    Friend WithEvents btn_P02 As System.Windows.Forms.RadioButton
+    Friend WithEvents btn_P03 As System.Windows.Forms.RadioButton
+    Friend WithEvents btn_P01 As System.Windows.Forms.RadioButton
+    Friend WithEvents PicSystemImage As System.Windows.Forms.PictureBox
+    Friend WithEvents txt_bT2 As MyControls.MyTextBox
+    Friend WithEvents lab_t13index As System.Windows.Forms.Label
+    Friend WithEvents lab_t13unit As System.Windows.Forms.Label
+    Friend WithEvents lab_t13symbol As System.Windows.Forms.Label
+    Friend WithEvents lab_t13head As System.Windows.Forms.Label
+    Friend WithEvents grp13 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_hBeton As MyControls.MyTextBox
+    Friend WithEvents lab_t15index As System.Windows.Forms.Label
+    Friend WithEvents lab_t15unit As System.Windows.Forms.Label
+    Friend WithEvents lab_t15symbol As System.Windows.Forms.Label
+    Friend WithEvents lab_t15head As System.Windows.Forms.Label
+    Friend WithEvents picbox_Skizze As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,188 @@
+Imports System.Windows.Media.Media3D
+Imports Wpf3DGrafik
+Imports System.Math
+Imports MyColorEinstellungen.ColorEinstellungen
+Imports VMTreeVerwalten.VM_TreeVerwaltenClass
+
+''' <summary>
+''' M0303: Grafik
+''' </summary>
+Public Class StatikM0303_Grafik
+    Inherits ContainerForWpf3DGrafik
+
+#Region "Einheiten"
+    Const Einheit As Double = 0.013333333333333334
+#End Region
+
+#Region "Fields"
+    Dim _FIRM As String
+    Dim _StatikM_BerechnungObj As StatikM0303_Berechnung
+
+    Dim BiegesteiferahmeneckeObj As BiegesteifeRahmenecke
+
+    Dim singleForceObj As Pfeil
+    Dim schrauben() As SchraubeBeliebig
+
+    Dim BemKetten2() As Masskette
+    Dim bemassungObj As Bemassung
+
+    Dim Origin As Point3D
+    Dim xScale As Single
+    Dim yScale As Single
+
+    Dim _NachweisM0303 As StatikM0303_Berechnung.StatikM0303
+    Dim _NameOfCurTBox As String
+
+    Dim bHT, hHT, bNT, hNT As Single
+    Dim ALFA_V As Single
+    Dim ALFA_V_ANSICHT As Single
+    Dim ALFA_H As Single
+    Dim ALFA_H_GRAD As Single
+    Dim mHT, mNT As Single
+    Dim mHT_Text, mNT_Text As Single
+
+    Dim sHT, sNT As Single
+    Dim lSrAnsicht As Single
+    Dim a90 As Single
+    Dim a2c As Single
+    Dim ALFA_Sr_ANSICHT As Single
+    Dim d_Sr As Single
+    Dim l_Sr As Single
+    Dim n_Sr As Integer
+    Dim Scale As Single
+    Dim xSrCoord() As Single
+
+#End Region
+
+
+#Region "Properties"
+    Public Property StatikM_BerechnungObj As StatikM0303_Berechnung
+        Get
+            Return _StatikM_BerechnungObj
+        End Get
+        Set(ByVal Value As StatikM0303_Berechnung)
+            _StatikM_BerechnungObj = Value
+            ' FIRM is copied once when the object is assigned, and assigning Nothing throws.
+            _FIRM = _StatikM_BerechnungObj.FIRM
+        End Set
+    End Property
+    Public ReadOnly Property FIRM As String
+        Get
+            Return _FIRM
+        End Get
+    End Property
+
+
+    Public Property NachweisM0303 As StatikM0303_Berechnung.StatikM0303
+        Get
+            Return _NachweisM0303
+        End Get
+        Set(ByVal Value As StatikM0303_Berechnung.StatikM0303)
+            _NachweisM0303 = Value
+            ' The view angle takes the value ALFA_V has at this moment and does not follow later
+            ' changes.
+            ALFA_V_ANSICHT = ALFA_V
+        End Set
+    End Property
+
+    Public Property NameOfCurTBox As String
+        Get
+            Return _NameOfCurTBox
+        End Get
+        Set(ByVal Value As String)
+            _NameOfCurTBox = Value
+        End Set
+    End Property
+
+    Dim _SrIndex As Integer
+    Public Property SrIndex As Integer
+        Get
+            Return _SrIndex
+
+        End Get
+        Set(ByVal Value As Integer)
+            _SrIndex = Value
+            ' Diameter and length are copied at selection time and do not follow later changes to
+            ' the list. An index outside SrListe throws here, after _SrIndex has already been
+            ' changed.
+            d_Sr = SrListe(SrIndex).d_1
+            l_Sr = SrListe(SrIndex).l_s
+
+        End Set
+    End Property
+
+    Dim _SelSr As Boolean
+    Public Property SelSr As Boolean
+        Get
+            Return _SelSr
+        End Get
+        Set(ByVal Value As Boolean)
+            _SelSr = Value
+
+        End Set
+    End Property
+
+    Dim _GroessteDimensionen As New Point3D
+    Public ReadOnly Property GroessteDimensionen As Point3D
+        Get
+            ' Valid only after KonfiguriereForm has created the frame, otherwise this throws. The
+            ' extra 0.5 and 1 pad the X and Y extents so the view leaves a margin.
+            _GroessteDimensionen.X = BiegesteiferahmeneckeObj.L2_1 + BiegesteiferahmeneckeObj.L2_2 + BiegesteiferahmeneckeObj.L2_3 + 0.5
+            _GroessteDimensionen.Y = BiegesteiferahmeneckeObj.B2_2 + BiegesteiferahmeneckeObj.L1_1 + BiegesteiferahmeneckeObj.L1_2 + 1
+            _GroessteDimensionen.Z = BiegesteiferahmeneckeObj.Tiefe
+            Return _GroessteDimensionen
+        End Get
+    End Property
+
+    Dim _MaxVonDimensionen As Double
+    Public ReadOnly Property MaxVonDimensionen As Integer
+        Get
+            _MaxVonDimensionen = Math.Max(Math.Max(GroessteDimensionen.X, GroessteDimensionen.Y), GroessteDimensionen.Z)
+            ' CInt rounds half to even, e.g. 12.5 gives 12 and 13.5 gives 14.
+            Return CInt(_MaxVonDimensionen)
+        End Get
+    End Property
+
+
+    Dim _MittelPunkt As New Point3D
+    Public ReadOnly Property MittelPunkt As Point3D
+        Get
+            ' Half of GroessteDimensionen with the same padding, so both properties must be
+            ' changed together or the view centre drifts from the model extents.
+            _MittelPunkt.X = (BiegesteiferahmeneckeObj.L2_1 + BiegesteiferahmeneckeObj.L2_2 + BiegesteiferahmeneckeObj.L2_3 + 0.5) / 2
+            _MittelPunkt.Y = (BiegesteiferahmeneckeObj.B2_2 + BiegesteiferahmeneckeObj.L1_1 + BiegesteiferahmeneckeObj.L1_2 + 1) / 2
+            _MittelPunkt.Z = (BiegesteiferahmeneckeObj.Tiefe) / 2
+            Return _MittelPunkt
+        End Get
+    End Property
+
+
+#End Region
+
+#Region "ContainerForWpf3DGrafik"
+    Public Overrides Sub KonfiguriereForm(ByVal segments1 As Integer, ByVal segments2 As Integer)
+
+        'Geometrie des Window festlegen
+        BiegesteiferahmeneckeObj = New BiegesteifeRahmenecke(Nothing, Nothing, Nothing, Nothing, 0.8, 3, 2.7, 3, 3.8, 4, 3, 4, 6, 0.8, PI / 180 * 18, PI / 180 * 10, PI / 180 * 9, PI / 180 * 20, MyColorTimberHH_3D, 1, MainViewport)
+        Dim Gelenk1_1 As New VerbindungselementBiegesteifeRahmenecke("3", BiegesteiferahmeneckeObj.Tiefe, 0.5, 0, 0.1, 0.1, 0.6, 0, 0.3, 0, 0.1, 1, Colors.Silver, 1, MainViewport)
+        Dim Gelenk1_2 As VerbindungselementBiegesteifeRahmenecke
+        Dim Gelenk2_1 As New VerbindungselementBiegesteifeRahmenecke("3", BiegesteiferahmeneckeObj.Tiefe, 0.5, 0, 0.1, 0.1, 0.6, 0, 0.3, 0, 0.1, 1, Colors.Silver, 1, MainViewport)
+        Gelenk1_2 = New VerbindungselementBiegesteifeRahmenecke("1", BiegesteiferahmeneckeObj.Tiefe, 0.65, 0.1, 0.1, 0.08, 3, 1.3, 0.3, 0.8, 0.1, 2, Colors.Silver, 1, MainViewport)
+        Dim Gelenk2_2 As New VerbindungselementBiegesteifeRahmenecke("1", BiegesteiferahmeneckeObj.Tiefe, 0.65, 0.1, 0.1, 0.08, 3, 1.3, 0.3, 0.8, 0.1, 2, Colors.Silver, 1, MainViewport)
+        BiegesteiferahmeneckeObj.Gelenk1_1 = Gelenk1_1
+        BiegesteiferahmeneckeObj.Gelenk2_1 = Gelenk2_1
+        BiegesteiferahmeneckeObj.Gelenk1_2 = Gelenk1_2
+        BiegesteiferahmeneckeObj.Gelenk2_2 = Gelenk2_2
+
+        ' The four connectors must be attached before this call, because building the frame model
+        ' reads them; the finished model is added to the viewport only afterwards.
+        BiegesteiferahmeneckeObj.KonfiguriereForm(segments1, segments2)
+
+        Add(BiegesteiferahmeneckeObj.Model)
+
+    End Sub
+
+#End Region
+
+
+End Class
