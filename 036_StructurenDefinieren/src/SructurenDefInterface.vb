@@ -1,9 +1,9 @@
 Imports System.Windows.Forms
 ''' <summary>
-''' The interface declares no members and only groups the shared record types, so they are
+''' The class declares no members and only groups the shared record types, so they are
 ''' referenced as SructurenDefInterface.Satz and so on.
 ''' </summary>
-Public Interface SructurenDefInterface
+Public Class SructurenDefInterface
 
     Structure Satz
         Public Name As String
@@ -89,4 +89,4 @@ Public Interface SructurenDefInterface
         Public Bezeichnung As String
     End Structure
 
-End Interface
+End Class

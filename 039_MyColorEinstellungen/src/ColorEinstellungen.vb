@@ -1,8 +1,8 @@
 Imports System.Windows.Media
 
 ''' <summary>
-''' Shared writable fields, so any change is seen by every reader. 2D colours are System.Drawing and
-''' 3D colours are WPF Media; the two types don't convert implicitly.
+''' 2D colours are System.Drawing Shared writable fields, so any change is seen by every reader;
+''' 3D colours are WPF Media, read-only Shared properties, so the class loads where WPF is missing.
 ''' </summary>
 Public Class ColorEinstellungen
     Public Shared MyColorConcrete As System.Drawing.Color = System.Drawing.Color.Gray
@@ -26,10 +26,30 @@ Public Class ColorEinstellungen
     Public Shared ActivatedButtonColor As System.Drawing.Color
     Public Shared MovingButtonColor As System.Drawing.Color
 
-    Public Shared MyColorTimberSH_3D As System.Windows.Media.Color = System.Windows.Media.Colors.Chocolate
-    Public Shared MyColorTimberHH_3D As System.Windows.Media.Color = System.Windows.Media.Colors.Chocolate
-    Public Shared MyColorBlack_3D As System.Windows.Media.Color = System.Windows.Media.Colors.Black
-    Public Shared MyColorHighlight_3D As System.Windows.Media.Color = System.Windows.Media.Colors.Red
-    Public Shared MyColorSilber_3D As System.Windows.Media.Color = System.Windows.Media.Colors.Silver
+    Public Shared ReadOnly Property MyColorTimberSH_3D As System.Windows.Media.Color
+        Get
+            Return System.Windows.Media.Colors.Chocolate
+        End Get
+    End Property
+    Public Shared ReadOnly Property MyColorTimberHH_3D As System.Windows.Media.Color
+        Get
+            Return System.Windows.Media.Colors.Chocolate
+        End Get
+    End Property
+    Public Shared ReadOnly Property MyColorBlack_3D As System.Windows.Media.Color
+        Get
+            Return System.Windows.Media.Colors.Black
+        End Get
+    End Property
+    Public Shared ReadOnly Property MyColorHighlight_3D As System.Windows.Media.Color
+        Get
+            Return System.Windows.Media.Colors.Red
+        End Get
+    End Property
+    Public Shared ReadOnly Property MyColorSilber_3D As System.Windows.Media.Color
+        Get
+            Return System.Windows.Media.Colors.Silver
+        End Get
+    End Property
 
 End Class

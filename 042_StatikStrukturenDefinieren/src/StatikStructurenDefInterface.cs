@@ -6,7 +6,7 @@ namespace StatikStrukturenDefinieren
     /// <summary>
     /// Structurformat für die Berechnung von Tragwerkstrukturen mit der Methode der virtuellen Verformung
     /// </summary>
-    public interface StatikStructurenDefInterface
+    public class StatikStructurenDefInterface
     {
         #region Matrizen
         /// <summary>
