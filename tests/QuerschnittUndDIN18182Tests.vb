@@ -2,6 +2,8 @@ Imports StatikDIN18182
 Imports StandardQuerschnittswerte
 Imports StatikStrukturenDefinieren.StatikStructurenDefInterface
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class QuerschnittUndDIN18182Tests
 
     <Fact>

@@ -186,7 +186,7 @@ Public Class AusgabeFormel
                 CurText = Mid(TextCode, cntLoop + 5, EndTag - (cntLoop + 5))
                 ' The shared tab settings apply to all following [LINE] cells until the next
                 ' [TAB].
-                AusgabeTabulator.SeitenTabs = CurText
+                AusgabeTabulator.set_SeitenTabs(CurText)
                 cntLoop = EndTag + 5
             ElseIf Mid(TextCode, cntLoop, 11) = "[BLOCK_VAR]" Then
                 EndTag = InStr(cntLoop, TextCode, "[/BLOCK_VAR]")
@@ -443,7 +443,7 @@ Public Class AusgabeFormel
                 Content = Strings.Left(Content, EndLoop - 1)
                 cntLoop = cntLoop + 5 + EndLoop + 6
 
-                CurText = AusgabeKonstruktorObj.FormulaCodeFromDB(Content)
+                CurText = AusgabeKonstruktorObj.get_FormulaCodeFromDB(Content)
 
                 If Strings.Left(CurText, 5) = "[VAR]" Then
                     ' Strips the 5-character [VAR] and the 6-character [/VAR]. E.g.
@@ -465,7 +465,7 @@ Public Class AusgabeFormel
                 Content = Strings.Left(Content, EndLoop - 1)
                 cntLoop = cntLoop + 6 + EndLoop + 7
 
-                TmpText = AusgabeKonstruktorObj.TextElement(Content)
+                TmpText = AusgabeKonstruktorObj.get_TextElement(Content)
                 TopLeftPnt = CurPnt
                 DirektausgabeFormel(Display, TmpText, CurPnt, OutPut, Box, BMPCollection, LogoBMP)
                 CurPnt.Y = TopLeftPnt.Y

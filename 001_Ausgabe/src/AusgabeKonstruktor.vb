@@ -67,13 +67,13 @@ Public Class AusgabeKonstruktor
 
 #Region "Funktionen zum Abgriff auf die Datenbank"
 
-	Public Shared Function get_VariableValueForOutput(ByVal CurVarName As String) As String
-
+	Public Shared ReadOnly Property VariableValueForOutput(ByVal CurVarName As String) As String
+		Get
 		' StringDictionary matches keys case-insensitively and returns Nothing for an unknown
 		' name.
 		Return _OutputVariables.Item(CurVarName)
-
-	End Function
+		End Get
+	End Property
 
 	''' <summary>
 	''' Zugriff auf die Formeln innerhalb der OP Formeltabelle

@@ -2,7 +2,7 @@ Imports System.Collections.Specialized
 Imports System.Drawing
 Imports MyDBCom
 Imports LastfallKombination
-Imports TextDarstellungMitTXTextControl
+Imports TextDarstellungMitTXTextControlMitDBManagement
 Imports StructurenDefinieren
 Imports AllgemeineRoutinen
 Imports TXTextControl
@@ -363,7 +363,10 @@ Public Class frm_DruckVorschauMitTXTextControl
     Private Shared Sub SpeichereBildDateien(ByVal BMPCollection As ArrayList, ByVal MyPath As String)
         For i As Integer = 0 To BMPCollection.Count - 1
             Dim bmp As Bitmap = CType(BMPCollection.Item(i), Bitmap)
-            bmp.Save(MyPath & "pic" & i & ".bmp")
+            ' Saved through a file stream, so that the backslash path also holds under Mono.
+            Using datei As New IO.FileStream(MyPath & "pic" & i & ".bmp", IO.FileMode.Create)
+                bmp.Save(datei, Imaging.ImageFormat.Bmp)
+            End Using
         Next i
     End Sub
 

@@ -2,7 +2,7 @@
 ''' Holds input-check settings only; nothing in this class reads them, so the text is never checked
 ''' or changed here.
 ''' </summary>
-Public Class MyTextBox
+Partial Public Class MyTextBox
     Inherits TextBox
     Private _DiplayText As String
     Private _GrpIndex As Integer

@@ -277,7 +277,8 @@ Public Class Statik_DIN18800_Abs7_5
     End Sub
 
     ''' <summary>
-    ''' Only stores the element and the two buckling lengths, which default to 0.
+    ''' Stores the element and the two buckling lengths, which default to 0, and computes the
+    ''' stresses and utilisations from Loads.
     ''' </summary>
     Public Sub StressAnalysis(ByVal SteelElement As StatikElemente.SteelELement,
                               Optional ByVal ly_knick As Single = 0,
@@ -285,6 +286,7 @@ Public Class Statik_DIN18800_Abs7_5
         MySteelELement = SteelElement
         My_ly_knick = ly_knick
         My_lz_knick = lz_knick
+        StartStressAnalysis()
     End Sub
 
     ''' <summary>

@@ -1,5 +1,5 @@
 Imports System.Windows.Forms
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Drawing.SystemColors
 Imports System.Drawing.Color
 Imports AllgemeineRoutinen.AllgemeineRoutinenClass

@@ -1,5 +1,5 @@
 Option Explicit On
-Imports System.Data.OleDb
+Imports OleDb
 
 Public Class DB_Befehle
     Public Shared ConProgrDB As OleDbConnection
@@ -32,7 +32,7 @@ Public Class DB_Befehle
                 ConProgrDB = New OleDbConnection("Data Source=" & MainClasse.MyPath & "struc_dbh" & DateiEndungProgrammDB & ";" & DB_PROVIDER & _
                 ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER")
             Case "MELLENIA"
-                ConProgrDB = New OleDbConnection("Data Source=" & MainClasse.MyPath & "struc_db" & DateiEndungProgrammDB & ";" & DB_PROVIDER & _
+                ConProgrDB = New OleDbConnection("Data Source=" & MainClasse.MyPath & "struc_dbb" & DateiEndungProgrammDB & ";" & DB_PROVIDER & _
                 ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER")
             Case "ELBETIA"
                 ConProgrDB = New OleDbConnection("Data Source=" & MainClasse.MyPath & "struc_ffm" & DateiEndungProgrammDB & ";" & DB_PROVIDER & _

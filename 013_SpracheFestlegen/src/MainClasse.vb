@@ -1,5 +1,5 @@
 Option Explicit On
-Imports System.Data.OleDb
+Imports OleDb
 Imports system.IO
 Imports System.Reflection
 Public Class MainClasse

@@ -1,5 +1,5 @@
 Option Explicit On
-Imports System.Data.OleDb
+Imports OleDb
 Imports system.IO
 Public Class Spracheinstellung
     Public Shared LandesKennungInput As String

@@ -70,7 +70,7 @@ Public Class VersionsKonverterClass
     End Function
 
     Public Sub ProjektInAktuelleVersionKonvertieren(ByRef CurProject As PrivateProjectProperties)
-        Dim _OleDbCommand As New System.Data.OleDb.OleDbCommand
+        Dim _OleDbCommand As New OleDb.OleDbCommand
         Dim _StringItemNames, _StringItemValues As String
         Dim Projektversion As String
         Dim Konvertierversion As String
@@ -101,7 +101,7 @@ Public Class VersionsKonverterClass
         '********************************************************************************************************
         _OleDbCommand.Connection = DBCom.ConProjectDB
         ' Source connection to the backup for all reads of old rows.
-        Dim _olConn As New System.Data.OleDb.OleDbConnection("Data Source=" + CurProject.FileDirectory + "\" + CurProject.ProjectName + ".bak;" + DBCom.DB_PROVIDER)
+        Dim _olConn As New OleDb.OleDbConnection("Data Source=" + CurProject.FileDirectory + "\" + CurProject.ProjectName + ".bak;" + DBCom.DB_PROVIDER)
 
         'Spezielle Felder bearbeiten:
         If Projektversion = "V-SOLLAVO-30-07-2007" Or Projektversion = "V-TORDETRO-30-07-2007" Or Projektversion = "V-PRIROTO-30-07-2007" Then

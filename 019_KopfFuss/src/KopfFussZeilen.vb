@@ -106,7 +106,7 @@ Public Class KopfFussZeilen
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
         ' The three column widths add up to 100. The cells below address the columns by
         ' SpaltenIndex 0 to 2.
-        SeitenTabs = "[COL]40/L,20/C,40/R[/COL]"
+        set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         ' Set on every call because the field still holds 1 if the last layout ended in the
@@ -149,7 +149,7 @@ Public Class KopfFussZeilen
         '----------------------------------------------
 
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
-        SeitenTabs = "[COL]40/L,20/C,40/R[/COL]"
+        set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         DeltaLineFaktor = -1
@@ -185,7 +185,7 @@ Public Class KopfFussZeilen
         '----------------------------------------------
 
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
-        SeitenTabs = "[COL]40/L,20/C,40/R[/COL]"
+        set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         DeltaLineFaktor = -1
@@ -239,7 +239,7 @@ Public Class KopfFussZeilen
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
         ' This layout has a wider middle column and a narrower last column than the others. The
         ' widths still add up to 100.
-        SeitenTabs = "[COL]40/L,40/C,20/R[/COL]"
+        set_SeitenTabs("[COL]40/L,40/C,20/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         DeltaLineFaktor = -1
@@ -290,7 +290,7 @@ Public Class KopfFussZeilen
         '----------------------------------------------
 
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
-        SeitenTabs = "[COL]35/L,55/L,10/R[/COL]"
+        set_SeitenTabs("[COL]35/L,55/L,10/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         DeltaLineFaktor = -1
@@ -428,7 +428,7 @@ Public Class KopfFussZeilen
         '----------------------------------------------
 
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
-        SeitenTabs = "[COL]40/L,20/C,40/R[/COL]"
+        set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         DeltaLineFaktor = -1
@@ -466,7 +466,7 @@ Public Class KopfFussZeilen
         '----------------------------------------------
 
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
-        SeitenTabs = "[COL]40/L,20/C,40/R[/COL]"
+        set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         DeltaLineFaktor = -1
@@ -499,7 +499,7 @@ Public Class KopfFussZeilen
         '----------------------------------------------
 
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
-        SeitenTabs = "[COL]40/L,20/C,40/R[/COL]"
+        set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         DeltaLineFaktor = -1
@@ -545,7 +545,7 @@ Public Class KopfFussZeilen
         '----------------------------------------------
 
         CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
-        SeitenTabs = "[COL]40/L,40/C,20/R[/COL]"
+        set_SeitenTabs("[COL]40/L,40/C,20/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
         DeltaLineFaktor = -1

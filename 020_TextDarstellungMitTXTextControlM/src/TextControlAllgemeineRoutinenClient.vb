@@ -1178,7 +1178,7 @@ Public Class TextControlAllgemeineRoutinenClient
 		Dim anzahl As Integer
 		'____________________________________________   Textarrays   __________________________________________________
 
-		text_string = CurDBConnect.TextByTextID(textElement, CurDBConnect.KennungSpracheOutput)
+		text_string = CurDBConnect.TextByTextID(textElement, Sprache.LandesKennungOutput)
 		' A Nothing result from TextByTextID throws here at .Length.
 		anzahl = text_string.Length
 
@@ -1465,7 +1465,7 @@ Public Class TextControlAllgemeineRoutinenClient
 		Dim pos_variable As Integer
 		Dim anzahl As Integer
 		'____________________________________________   Textarrays   __________________________________________________
-		text_string = CurDBConnect.TextByTextID(textElement, CurDBConnect.KennungSpracheOutput)
+		text_string = CurDBConnect.TextByTextID(textElement, Sprache.LandesKennungOutput)
 		anzahl = text_string.Length
 
 		pos_symbol = FindenSymbolPosition(text_string)
@@ -1794,7 +1794,7 @@ Public Class TextControlAllgemeineRoutinenClient
 
 		' The marker flags below are taken from this unreplaced code. Formatting later uses the
 		' counts the searches return.
-		formel = FormulaCodeFromDB(formelNr)
+		formel = get_FormulaCodeFromDB(formelNr)
 
 		Dim pos_tiefgesetzt, pos_hochgesetzt, pos_symbol, pos_klam, pos_bruch, pos_wurzel As Integer
 
@@ -2030,7 +2030,7 @@ pos_wurzel = -1 Then
 		Dim anzahl As Integer
 		Dim formel As String
 
-		formel = FormulaCodeFromDB(formelNr)
+		formel = get_FormulaCodeFromDB(formelNr)
 
 		Dim pos_tiefgesetzt, pos_hochgesetzt, pos_symbol, pos_klam, pos_bruch, pos_wurzel As Integer
 

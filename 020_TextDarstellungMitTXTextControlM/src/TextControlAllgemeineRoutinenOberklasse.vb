@@ -10,7 +10,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
     ''' Per-instance connection, used for text elements and formula codes. Shared members cannot
     ''' reach it.
     ''' </summary>
-    Dim _CurDBConnect As MyDBCom.DBManagement
+    Dim _CurDBConnect As MyDBCom.DBCommands
     ''' <summary>
     ''' Shared by every instance. It must be assigned before any [VAR] tag is resolved.
     ''' </summary>
@@ -680,7 +680,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
             ' A name missing from OutputVariables gives Nothing, which concatenates as an empty
             ' string, so the tag disappears. StringDictionary compares keys without regard to
             ' case.
-            Neu = get_VariableValueForOutput(variablenName)
+            Neu = VariableValueForOutput(variablenName)
             Berechnungstextende = textCode.Substring(Arg1Start + 6, textCode.Length - Arg1Start - 6)
 
             textCode = Berechnungstextanfang + Neu + Berechnungstextende
@@ -722,7 +722,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
 
             Arg1Start = textCode.IndexOf("[/VAR]")
             variablenName = textCode.Substring(StartVarParenthesis + 5, Arg1Start - StartVarParenthesis - 5)
-            Neu = get_VariableValueForOutput(variablenName)
+            Neu = VariableValueForOutput(variablenName)
             Berechnungstextende = textCode.Substring(Arg1Start + 6, textCode.Length - Arg1Start - 6)
 
             textCode = Berechnungstextanfang + Neu + Berechnungstextende
@@ -763,7 +763,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
             Arg1Start = textCode.IndexOf("[/TXTID]")
             ' The opening tag is 7 characters and the closing tag 8. The id between them is passed
             ' through unchanged.
-            Neu = CurDBConnect.get_TextByTextID(textCode.Substring(StartVarParenthesis + 7, Arg1Start - StartVarParenthesis - 7), CurDBConnect.KennungSpracheOutput)
+            Neu = CurDBConnect.get_TextByTextID(textCode.Substring(StartVarParenthesis + 7, Arg1Start - StartVarParenthesis - 7), Sprache.LandesKennungOutput)
             Berechnungstextende = textCode.Substring(Arg1Start + 8, textCode.Length - Arg1Start - 8)
             '
             textCode = Berechnungstextanfang + Neu + Berechnungstextende
@@ -1127,9 +1127,9 @@ Public Class TextControlAllgemeineRoutinenOberklasse
     '
     '{#########################################################################################}
     '{#########################################################################################}
-    Public Shared Function get_VariableValueForOutput(CurVarName As String) As String
+    Public Shared Function VariableValueForOutput(CurVarName As String) As String
         '        
-        get_VariableValueForOutput = OutputVariables.Item(CurVarName)
+        VariableValueForOutput = OutputVariables.Item(CurVarName)
         '
     End Function
     '
@@ -1143,7 +1143,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
         SQLbefehl = "SELECT * FROM Tab_Formeln WHERE FormelNr='" + Replace(CurFormulaNr, "'", "''") + "';"
         ' Only the first matching row is used. An unknown formula number leaves no row, and
         ' Rows(0) throws.
-        newRow = getDataTableFromDB(SQLbefehl, CurDBConnect.DB_HolzbauNorm).Rows(0)
+        newRow = getDataTableFromDB(SQLbefehl, CurDBConnect.ConNormDB).Rows(0)
         '
         get_FormulaCodeFromDB = newRow.Item("FormelCode")
 
@@ -1154,11 +1154,13 @@ Public Class TextControlAllgemeineRoutinenOberklasse
     '####################################################################################
     '####################################################################################
     '####################################################################################
-    Property CurDBConnect() As MyDBCom.DBManagement
+    Property Sprache As MyDBCom.Spracheinstellungen
+
+    Property CurDBConnect() As MyDBCom.DBCommands
         Get
             Return _CurDBConnect
         End Get
-        Set(value As MyDBCom.DBManagement)
+        Set(value As MyDBCom.DBCommands)
             _CurDBConnect = value
         End Set
     End Property

@@ -904,7 +904,7 @@ Public Class TextControlAllgemeineRoutinenServer
         Dim tcEs As String
         Dim posText, posVar As Integer
 
-        tcEs = get_VariableValueForOutput(var)
+        tcEs = VariableValueForOutput(var)
 
         If tcEs Is Nothing Then
             tcEs = ""
@@ -949,7 +949,7 @@ Public Class TextControlAllgemeineRoutinenServer
         Dim tcEs As String
         Dim posText, posVar As Integer
 
-        tcEs = get_VariableValueForOutput(var)
+        tcEs = VariableValueForOutput(var)
 
         If tcEs Is Nothing Then
             tcEs = ""
@@ -990,7 +990,7 @@ Public Class TextControlAllgemeineRoutinenServer
         Dim laenge As Integer
         Dim posSym, posTief, posHoch, posVar As Integer
 
-        tcEs = curDBConnect.get_TextByTextID(textElement, curDBConnect.KennungSpracheOutput)
+        tcEs = curDBConnect.get_TextByTextID(textElement, Sprache.LandesKennungOutput)
         ' Len, unlike .Length, yields 0 for a Nothing string.
         laenge = Len(tcEs)
 
@@ -1204,7 +1204,7 @@ Public Class TextControlAllgemeineRoutinenServer
         Dim laenge As Integer
         Dim posSym, posTief, posHoch, posVar As Integer
 
-        tcEs = curDBConnect.get_TextByTextID(textElement, curDBConnect.KennungSpracheOutput)
+        tcEs = curDBConnect.get_TextByTextID(textElement, Sprache.LandesKennungOutput)
         laenge = Len(tcEs)
 
         posSym = FindenSymbolPosition(tcEs)

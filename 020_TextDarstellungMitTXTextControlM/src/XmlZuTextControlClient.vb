@@ -15,13 +15,14 @@ Public Class XmlZuTextControlClient
     ''' </summary>
     ''' <param name="tc">TextControl, in den der Text geschrieben werden soll</param>
     ''' <param name="path">Pfad, an dem die XML-Datei liegt</param>
-    Public Sub New(ByVal tc As TextControl, ByVal path As String, ByVal CurDBConnect As DBManagement)
+    Public Sub New(ByVal tc As TextControl, ByVal path As String, ByVal CurDBConnect As DBCommands, ByVal Sprache As Spracheinstellungen)
         ' Both constructors give the helper the same database connection as the base class, so
         ' text and variable lookups during rendering use one connection.
         MyBase.New(path, CurDBConnect)
         _textControl = tc
         _textControlAllgemeineRoutinenObj = New TextControlAllgemeineRoutinenClient
         _textControlAllgemeineRoutinenObj.CurDBConnect = CurDBConnect
+        _textControlAllgemeineRoutinenObj.Sprache = Sprache
     End Sub
 
 
@@ -30,12 +31,13 @@ Public Class XmlZuTextControlClient
     ''' </summary>
     ''' <param name="tc">TextControl, in den der Text geschrieben werden soll</param>
     ''' <param name="text">Dokument als String, das behandelt werden soll</param>
-    Sub New(ByVal tc As TextControl, ByVal text As String, ByVal beliebig As Integer, ByVal CurDBConnect As DBManagement)
+    Sub New(ByVal tc As TextControl, ByVal text As String, ByVal beliebig As Integer, ByVal CurDBConnect As DBCommands, ByVal Sprache As Spracheinstellungen)
         ' Same setup as the path constructor, but the document is given directly as a string.
         MyBase.New(text, beliebig, CurDBConnect)
         _textControl = tc
         _textControlAllgemeineRoutinenObj = New TextControlAllgemeineRoutinenClient
         _textControlAllgemeineRoutinenObj.CurDBConnect = CurDBConnect
+        _textControlAllgemeineRoutinenObj.Sprache = Sprache
     End Sub
 
 

@@ -10,7 +10,7 @@ Public MustInherit Class XmlZuTextControlOberklasse
     Protected Friend _xmlDoc As XmlDocument
     Protected _tabID As Integer = 11
 
-    Protected _CurDBConnect As MyDBCom.DBManagement
+    Protected _CurDBConnect As MyDBCom.DBCommands
 
     Protected _seitenBreite As Single
     Protected _MyPath As String
@@ -26,7 +26,7 @@ Public MustInherit Class XmlZuTextControlOberklasse
 
 #Region "Konstruktoren"
 
-    Public Sub New(ByVal path As String, ByVal CurDBConnect As MyDBCom.DBManagement)
+    Public Sub New(ByVal path As String, ByVal CurDBConnect As MyDBCom.DBCommands)
         _xmlDoc = New XmlDocument
         ' path is loaded as a file. Invalid XML throws here, so no instance is created.
         Me.XmlDoc.Load(path)
@@ -37,7 +37,7 @@ Public MustInherit Class XmlZuTextControlOberklasse
     ''' Takes the XML as text instead of a file path. The two overloads are told apart by the extra
     ''' Integer argument.
     ''' </summary>
-    Public Sub New(ByVal text As String, ByVal beliebig As Integer, ByVal CurDBConnect As MyDBCom.DBManagement)
+    Public Sub New(ByVal text As String, ByVal beliebig As Integer, ByVal CurDBConnect As MyDBCom.DBCommands)
         _xmlDoc = New XmlDocument
         Me.XmlDoc.LoadXml(text)
         Me._CurDBConnect = CurDBConnect
@@ -51,11 +51,11 @@ Public MustInherit Class XmlZuTextControlOberklasse
     ''setzt die Klasse, wo alle Datenbankbindungen und gesonderte abgelegt sind
     ''WICHTIG: wird beim Klassenkonstruktor gesetzt
     '''+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-    Public Property CurDBConnect() As MyDBCom.DBManagement
+    Public Property CurDBConnect() As MyDBCom.DBCommands
         Get
             Return _CurDBConnect
         End Get
-        Set(ByVal Value As MyDBCom.DBManagement)
+        Set(ByVal Value As MyDBCom.DBCommands)
             _CurDBConnect = Value
         End Set
     End Property

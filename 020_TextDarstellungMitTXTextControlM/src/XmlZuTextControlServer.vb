@@ -52,22 +52,24 @@ Public Class XmlZuTextControlServer
     ''' The routines object handles text elements, variables and formulas, while all other
     ''' formatting goes through the shared static routines.
     ''' </summary>
-    Public Sub New(ByVal tc As ServerTextControl, ByVal path As String, ByVal CurDBConnect As DBManagement)
+    Public Sub New(ByVal tc As ServerTextControl, ByVal path As String, ByVal CurDBConnect As DBCommands, ByVal Sprache As Spracheinstellungen)
         MyBase.New(path, CurDBConnect)
         _textControl = tc
         _textControlAllgemeineRoutinenObj = New TextControlAllgemeineRoutinenServer
         _textControlAllgemeineRoutinenObj.CurDBConnect = CurDBConnect
+        _textControlAllgemeineRoutinenObj.Sprache = Sprache
     End Sub
 
     ''' <summary>
     ''' Same as the first constructor, but passes text and beliebig to the base constructor
     ''' instead of a path.
     ''' </summary>
-    Public Sub New(ByVal tc As ServerTextControl, ByVal text As String, ByVal beliebig As Integer, ByVal CurDBConnect As DBManagement)
+    Public Sub New(ByVal tc As ServerTextControl, ByVal text As String, ByVal beliebig As Integer, ByVal CurDBConnect As DBCommands, ByVal Sprache As Spracheinstellungen)
         MyBase.New(text, beliebig, CurDBConnect)
         _textControl = tc
         _textControlAllgemeineRoutinenObj = New TextControlAllgemeineRoutinenServer
         _textControlAllgemeineRoutinenObj.CurDBConnect = CurDBConnect
+        _textControlAllgemeineRoutinenObj.Sprache = Sprache
     End Sub
 
     Public Sub behandleRoot()

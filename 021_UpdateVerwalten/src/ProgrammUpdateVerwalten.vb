@@ -6,7 +6,7 @@ Imports System.IO
 Imports System.Security.Cryptography
 Imports MyMsgBox
 Imports MyDBCom
-Imports System.Data.OleDb
+Imports OleDb
 
 Partial Public Class ProgrammUpdateVerwalten
 

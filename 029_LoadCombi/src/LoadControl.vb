@@ -542,6 +542,19 @@ Partial Public Class LoadControl
         RaiseEvent MyCeckBoxValueChanged(Me)
     End Sub
 
+    ''' <summary>
+    ''' In multi-edit, copies the driving cell (tc_1 for flag "1", else tc_2) into every other open
+    ''' cell of tc_1 to tc_6, so all positions carry the same value.
+    ''' </summary>
+    Private Sub ZellenInhaltAbgleich()
+        If _SingleEdit Then Exit Sub
+        Dim Zellen() As TabCell.TabCell = {tc_1, tc_2, tc_3, tc_4, tc_5, tc_6}
+        Dim Quelle As TabCell.TabCell = IIf(Mid(_MySystemTabCell, 1, 1) = "1", tc_1, tc_2)
+        For i As Integer = 0 To 5
+            If Zellen(i) IsNot Quelle And Mid(_MySystemTabCell, i + 1, 1) <> "0" Then Zellen(i).MyText = Quelle.MyText
+        Next
+    End Sub
+
     Private Sub txtLabEnter(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub

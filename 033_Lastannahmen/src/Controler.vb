@@ -15,7 +15,7 @@ Public Class Controler
         ' first registered observer is notified.
         notifyObserver(observer(0))
     End Sub
-    Public Sub addObserver(ByRef po As IObserver, ByRef para As System.Collections.Generic.Dictionary(Of String, Lastannahmen.Parameter_Strukt)) Implements IObservable.addObserver
+    Public Sub addObserver(ByRef po As IObserver, ByRef para As System.Collections.Generic.Dictionary(Of String, Parameter_Strukt)) Implements IObservable.addObserver
         Console.WriteLine("addObserver")
         observer.Add(po)
         ' Keeps the observer's own dictionary, so setPara writes straight into the values the

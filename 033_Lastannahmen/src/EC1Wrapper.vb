@@ -49,22 +49,26 @@ Public Class EC1Wrapper
     End Function
 
     ' muss nach getInstance aufgerufen werden
-    Public Sub set_DBCOM(ByVal DBCom As MyDBCom.DBCommands)
+    Public WriteOnly Property DBCOM As MyDBCom.DBCommands
+        Set(ByVal DBCom As MyDBCom.DBCommands)
 
         If Me.debug = True Then Console.WriteLine("Public Sub set_DBCOM(ByVal DBCom As MyDBCom.DBCommands)")
 
         Me.ec1Objekt.DBCom = DBCom
 
-    End Sub
+        End Set
+    End Property
 
     ' v_b0 setzen
-    Public Sub set_Basiswindgeschwindigkeit(ByVal v_b0 As Single)
+    Public WriteOnly Property Basiswindgeschwindigkeit As Single
+        Set(ByVal v_b0 As Single)
         If Me.debug = True Then Console.WriteLine("Public Sub set_Basiswindgeschwindigkeit(ByVal v_b0 As Single); EC1Wrapper")
 
 
         Me.ec1Objekt.set_Basiswindgeschwindigkeit(v_b0)
 
-    End Sub
+        End Set
+    End Property
 
     ' typ setzen
     Public Sub set_Typ(ByVal typ As Integer)

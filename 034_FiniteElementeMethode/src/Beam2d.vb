@@ -358,7 +358,7 @@ Public Class InternalForce
     Public Sub FillValueByStructOut(ByVal CurStructOut As StructOut, ByVal LoadCaseCombination As Integer, ByVal LeftNode As Boolean)
         ID = CurStructOut.ID
         If LeftNode Then
-            N_x = CurStructOut(LoadCaseCombination)
+            N_x = CurStructOut.iN_x(LoadCaseCombination)
             V_z = CurStructOut.iV_z(LoadCaseCombination)
             M_y = CurStructOut.iM_y(LoadCaseCombination)
             w_z = CurStructOut.iw_z(LoadCaseCombination)

@@ -22,7 +22,7 @@ Public Class Node
     Private _nodalloads As List(Of NodalLoad) = New List(Of NodalLoad)()
 
     ' ----- >>> Konstruktoren <<< -----
-    Public Sub New(ByVal ind As Integer, ByVal x As Single, ByVal y As Single)
+    Public Sub New(ByVal ind As Integer, ByVal x As Single, Optional ByVal y As Single = 0)
         debug = True
         _ind = ind
         _x = x

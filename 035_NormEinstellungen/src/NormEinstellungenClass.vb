@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 
 Public Class NormEinstellungenClass
     Public Structure NormEinstellungen

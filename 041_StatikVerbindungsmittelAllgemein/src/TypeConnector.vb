@@ -456,7 +456,8 @@ Public Class TypeConnector
     ''' </summary>
     ''' <param name="MatTimber"></param>
     ''' <remarks></remarks>
-    Public Sub set_Rax_Head(ByVal MatTimber As Boolean)
+    Public WriteOnly Property Rax_Head() As Boolean
+        Set(ByVal MatTimber As Boolean)
         If MatTimber Then
             set_LoadCapicityThread(Me.HeadElement, Me.AxialLoadCapacityHead, True)
         Else
@@ -490,7 +491,8 @@ Public Class TypeConnector
             Me.AxialLoadCapacityHead.R_ax_ck = 0
             Me.AxialLoadCapacityHead.R_ax_cd = 0
         End If
-    End Sub
+        End Set
+    End Property
     ''' <summary>
     ''' Checks wether the thread passes trough a steel plate
     ''' </summary>
@@ -505,7 +507,7 @@ Public Class TypeConnector
             Me.AxialLoadCapacityBody.R_threat_td = 0
             Me.AxialLoadCapacityBody.R_threat_cd = 0
         End If
-        ' These lines write the head parameters, not the body ones. get_R_ax calls set_Rax_Head
+        ' These lines write the head parameters, not the body ones. get_R_ax sets Rax_Head
         ' first, so R_headk is already folded into the head's R_ax values; that call order has to
         ' be kept.
         Me.AxialLoadCapacityHead.R_headk = -1
@@ -523,7 +525,8 @@ Public Class TypeConnector
     ''' </summary>
     ''' <param name="MatTimber"></param>
     ''' <remarks></remarks>
-    Public Sub set_Rax_Point(ByVal MatTimber As Boolean)
+    Public WriteOnly Property Rax_Point() As Boolean
+        Set(ByVal MatTimber As Boolean)
         If MatTimber Then
             Me.set_LoadCapicityThread(Me.PointElement, Me.AxialLoadCapacityPoint)
         Else
@@ -542,7 +545,8 @@ Public Class TypeConnector
         Me.AxialLoadCapacityPoint.R_ax_td = Math.Min(Me.AxialLoadCapacityPoint.R_threat_td, Me.AxialLoadCapacityPoint.R_tensd)
         Me.AxialLoadCapacityPoint.R_ax_ck = Math.Min(Me.AxialLoadCapacityPoint.R_bucklingk, Me.AxialLoadCapacityPoint.R_ax_tk)
         Me.AxialLoadCapacityPoint.R_ax_cd = Math.Min(Me.AxialLoadCapacityPoint.R_bucklingd, Me.AxialLoadCapacityPoint.R_ax_td)
-    End Sub
+        End Set
+    End Property
     ''' <summary>
     ''' Ermittelt die Beanspruchbarkeit im Gewinde bzw. Gewindeteil des eingedrehten Elementes= ElementPosition (Spitze/Schaft/Kopf). Gibt sowohl k- als auch d-Werte aus (der Parameter zu roh, vmGrp) wird immer als k-Wert ermittelt, alle weiteren Angaben in d-Werten.
     ''' </summary>
@@ -743,8 +747,8 @@ Public Class TypeConnector
 
         Select Case ShearConnection.ConnectionTyp
             Case "HH"
-                Me.set_Rax_Head(True)
-                Me.set_Rax_Point(True)
+                Me.Rax_Head = True
+                Me.Rax_Point = True
                 If Me.LengthCheckError = "LEER" Then
                     ' If the length check fails, the combined axial capacity is 0.
                     Me.AxialLoadCapacity.R_ax_td = Math.Min(Me.AxialLoadCapacityHead.R_ax_td, Me.AxialLoadCapacityPoint.R_ax_td)
@@ -754,8 +758,8 @@ Public Class TypeConnector
                     Me.AxialLoadCapacity.R_ax_cd = 0
                 End If
             Case "SH"
-                Me.set_Rax_Head(False)
-                Me.set_Rax_Point(True)
+                Me.Rax_Head = False
+                Me.Rax_Point = True
                 If Me.LengthCheckError = "LEER" Then
                     ' With a steel plate at the head, no compression passes through the fastener.
                     Me.AxialLoadCapacity.R_ax_td = Me.AxialLoadCapacityPoint.R_ax_td
@@ -766,9 +770,9 @@ Public Class TypeConnector
                 End If
 
             Case "HHH"
-                Me.set_Rax_Head(True)
+                Me.Rax_Head = True
                 Me.set_Rax_Body(True)
-                Me.set_Rax_Point(True)
+                Me.Rax_Point = True
                 If Me.LengthCheckError = "LEER" Then
                     Me.AxialLoadCapacity.R_ax_td = Math.Min(Me.AxialLoadCapacityHead.R_ax_td, Me.AxialLoadCapacityPoint.R_ax_td)
                     Me.AxialLoadCapacity.R_ax_cd = Math.Min(Me.AxialLoadCapacityHead.R_ax_cd, Me.AxialLoadCapacityPoint.R_ax_cd)
@@ -782,9 +786,9 @@ Public Class TypeConnector
                 End If
             Case "SHS"
             Case "HSH"
-                Me.set_Rax_Head(True)
+                Me.Rax_Head = True
                 Me.set_Rax_Body(False)
-                Me.set_Rax_Point(True)
+                Me.Rax_Point = True
                 If Me.LengthCheckError = "LEER" Then
                     Me.AxialLoadCapacity.R_ax_td = Math.Min(Me.AxialLoadCapacityHead.R_ax_td, Me.AxialLoadCapacityPoint.R_ax_td)
                 Else
@@ -794,7 +798,7 @@ Public Class TypeConnector
                 ' The angle is written into PointElement itself and remains after this call.
                 ' 0.5235988 rad is pi/6.
                 Me.PointElement.ALFA_RAD_FastenerGrain = 0.5235988
-                Me.set_Rax_Point(True)
+                Me.Rax_Point = True
                 Me.AxialLoadCapacity.R_ax_td = Me.AxialLoadCapacityPoint.R_ax_td 'DIN 1995-1-1 9.6.2.2->Wert berücksichtigt bereits Zugkraft in Verbindungsmittelachse (Bogenkonstruktion, Hubwagen,...)
                 ' The factor is cos α + α·sin α with α in radians. At 30° it is 0.866 + 0.262 ≈
                 ' 1.128 times R_ax_td; at 45° it is about 1.263.
@@ -803,7 +807,7 @@ Public Class TypeConnector
             Case "HBV45"
                 ' 0.7853982 rad is pi/4, and it is also written into PointElement.
                 Me.PointElement.ALFA_RAD_FastenerGrain = 0.7853982
-                Me.set_Rax_Point(True)
+                Me.Rax_Point = True
                 Me.AxialLoadCapacity.R_ax_td = Me.AxialLoadCapacityPoint.R_ax_td 'DIN 1995-1-1 9.6.2.2 -> Wert berücksichtigt bereits Zugkraft in Verbindungsmittelachse (Bogenkonstruktion, Hubwagen,...)
                 ShearLoadCapacity.R_l_0 = (Math.Cos(PointElement.ALFA_RAD_FastenerGrain) + PointElement.ALFA_RAD_FastenerGrain * Math.Sin(PointElement.ALFA_RAD_FastenerGrain)) * AxialLoadCapacity.R_ax_td
             Case "HBV90"

@@ -1,5 +1,5 @@
 Imports System.Data
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.IO
 
 ''' <summary>
@@ -509,7 +509,7 @@ Public Class DBManagement
     ''' without rows returns an empty table, not Nothing, so callers that read Rows(0) get an
     ''' exception.
     ''' </summary>
-    Public Function getDataTableFromDB(ByVal SelStr As String, ByVal DB_Con As OleDbConnection) As DataTable
+    Public Shared Function getDataTableFromDB(ByVal SelStr As String, ByVal DB_Con As OleDbConnection) As DataTable
         Dim DA As OleDbDataAdapter
         Dim DS As DataSet
         Dim MyCommand As OleDbCommand
@@ -537,11 +537,19 @@ Public Class DBManagement
     ''' text gives "", and a missing TextID raises an exception.
     ''' </summary>
     Public Function get_TextByTextID(ByVal TextID As String, ByVal LandesKennung As String) As String
+        Return get_TextByTextID(TextID, LandesKennung, DB_MainSystem)
+    End Function
+
+    Public Function TextByTextID(ByVal TextID As String, ByVal LandesKennung As String) As String
+        Return get_TextByTextID(TextID, LandesKennung, DB_MainSystem)
+    End Function
+
+    Public Shared Function get_TextByTextID(ByVal TextID As String, ByVal LandesKennung As String, ByVal DB_Con As OleDbConnection) As String
         Dim SelStr As String
         Dim DT As DataTable
 
         SelStr = "SELECT [" & Replace(LandesKennung, "]", "]]") & "] FROM Tab_Language WHERE TextIndex='" & Replace(TextID, "'", "''") & "';"
-        DT = getDataTableFromDB(SelStr, DB_MainSystem)
+        DT = getDataTableFromDB(SelStr, DB_Con)
         If IsDBNull(DT.Rows(0).Item(LandesKennung)) Then
             get_TextByTextID = ""
         Else

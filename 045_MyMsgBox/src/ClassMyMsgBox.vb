@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 
 ''' <summary>
 ''' Builds a message box from Tab_MessageBox and Tab_Language. DBCon and LandesKennungInput must be

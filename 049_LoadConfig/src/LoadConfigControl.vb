@@ -177,7 +177,7 @@ Public Class LoadConfigControl
         End Set
     End Property
 
-    Public ReadOnly Property MyValueString() As String
+    Public Property MyValueString() As String
         Get
             Dim MyVar As String
             Dim MyC As Integer
@@ -197,6 +197,22 @@ Public Class LoadConfigControl
             Next
             Return MyVar
         End Get
+        Set(ByVal Value As String)
+            ' Rebuilds the table from the text form: one row per "§§"-separated row string. An
+            ' empty text keeps the rows as they are.
+            If Not InitialisationDone Or Value = "" Then Exit Property
+            Dim Zeilen() As String = Split(Value, "§§")
+            For CurIndex As Integer = 1 To UBound(MyTabLoadRows)
+                ScrollPanel.Controls.Remove(MyTabLoadRows(CurIndex))
+            Next
+            ReDim MyTabLoadRows(0)
+            For CurIndex As Integer = 1 To Zeilen.Length
+                AddNewLine(CurIndex, Zeilen(CurIndex - 1))
+            Next
+            _MyCurRow = 1
+            MyTabLoadRows(_MyCurRow).SetMarked(True)
+            SetMyValueString()
+        End Set
     End Property
 
     Dim _AllowSourceSelect As Boolean = False
@@ -428,6 +444,42 @@ Public Class LoadConfigControl
         End If
         _MyCurRow = CurLoadConrol.ID
         MyTabLoadRows(_MyCurRow).SetMarked(True)
+    End Sub
+
+    ''' <summary>
+    ''' Inserts a new row at LineNr (1-based); rows from LineNr on move down one index and 25 px.
+    ''' An empty RowString gives the default row of the current load type.
+    ''' </summary>
+    Private Sub AddNewLine(ByVal LineNr As Integer, ByVal RowString As String)
+        Dim MyLoadControl As New LoadControl
+        Dim M1 As Integer = UBound(MyTabLoadRows) + 1
+
+        ReDim Preserve MyTabLoadRows(M1)
+        For CurIndex As Integer = M1 To LineNr + 1 Step -1
+            MyTabLoadRows(CurIndex) = MyTabLoadRows(CurIndex - 1)
+            MyTabLoadRows(CurIndex).ID = CurIndex
+            MyTabLoadRows(CurIndex).Top = (CurIndex - 1) * 25
+            MyTabLoadRows(CurIndex).Highlight = IsZahlGerade(CurIndex)
+        Next
+        MyTabLoadRows(LineNr) = MyLoadControl
+        With MyLoadControl
+            .ID = LineNr
+            .Top = (LineNr - 1) * 25
+            .Left = 0
+            .Highlight = IsZahlGerade(LineNr)
+            .MyErrList = MyErrorList
+            .MyMaxL = _MyMaxL
+            .MySystemTabCell = _MyStaticSystem
+        End With
+        AddHandler MyLoadControl.MyBtnKLED, AddressOf BtnKLED
+        AddHandler MyLoadControl.MyBtnGrp, AddressOf BtnGrp
+        AddHandler MyLoadControl.MyCeckBoxValueChanged, AddressOf CheckBoxValueChanged
+        AddHandler MyLoadControl.MyCellValueChanged, Sub(CurCell) SetMyValueString()
+        AddHandler MyLoadControl.MyLoadControlGotFocus, AddressOf LineSelect
+        ScrollPanel.Controls.Add(MyLoadControl)
+        ScrollPanel.Height = M1 * 25
+        V_Scroll.Maximum = Math.Max(1, M1 - 3)
+        MyRowString(LineNr) = IIf(RowString = "", MyDefaultRowString, RowString)
     End Sub
 
     Private Sub DelCurLine(ByVal LineNr As Integer)

@@ -13,6 +13,15 @@ Public Class GrafikGrundelementeBauteileTeil2
                                             Optional ByVal AnteilSichtbar As Single = 1, _
                                             Optional ByVal VM_Index As Integer = -1, _
                                             Optional ByVal CurScale As Single = 1)
+        draw_Schraube(Graph, InsPnt, GradAngle, L, d, FIRM, AnteilSichtbar, If(VM_Index = -1, Nothing, CObj(SrListe(VM_Index))), CurScale)
+    End Sub
+
+    ''' <summary>
+    ''' VM is the fastener's definition (an SrListe entry or a TypeConnector), or Nothing.
+    ''' </summary>
+    Friend Shared Sub draw_Schraube(ByRef Graph As Graphics, ByVal InsPnt As System.Drawing.PointF, _
+                                    ByVal GradAngle As Double, ByVal L As Double, ByVal d As Double, ByVal FIRM As String, _
+                                    ByVal AnteilSichtbar As Single, ByVal VM As Object, ByVal CurScale As Single)
 
         ' Draws one screw side view: the head outline, the shank with a pointed or cut end, and
         ' slanted thread marks. All sizes scale with d and L in the units of the graphics surface.
@@ -32,7 +41,7 @@ Public Class GrafikGrundelementeBauteileTeil2
         ' Without a table entry, the maker name alone sets the head. For any other FIRM all flags
         ' stay False and both factors stay 0, so the head collapses to a point at InsPnt, the
         ' shank starts there and no marks are drawn.
-        If VM_Index = -1 Then
+        If VM Is Nothing Then
             If FIRM = "TORDETRO" Or FIRM = "MELLENIA" Or FIRM = "BERNER" Or FIRM = "FINNFOREST" Or FIRM = "FINNFORESTMERK" Or FIRM = "UNIFIX" Then
                 isZeichneKopf = True
                 isZeichneGewinde = False
@@ -56,10 +65,10 @@ Public Class GrafikGrundelementeBauteileTeil2
                 ShankFactor2 = 1
             End If
         Else
-            'VM_Index > -1
+            'VM IsNot Nothing
 
             'Kopfform
-            Select Case SrListe(VM_Index).KopfformID
+            Select Case VM.KopfformID
                 ' Head names outside this list are drawn as countersunk heads.
                 Case "Zylinderkopf"
                     Side = 0
@@ -76,7 +85,7 @@ Public Class GrafikGrundelementeBauteileTeil2
             End Select
 
             'spezielle Anpassung nach Priroto
-            If FIRM = "PRIROTO" And ((SrListe(VM_Index).VM_Grp <> 5) Or SrListe(VM_Index).k = 0) Then
+            If FIRM = "PRIROTO" And ((VM.VM_Grp <> 5) Or VM.k = 0) Then
                 Side = 1
                 ShankFactor1 = 0.75
                 ShankFactor2 = 1
@@ -84,18 +93,18 @@ Public Class GrafikGrundelementeBauteileTeil2
                 ' Head length and half head height come from the table relative to d_1 and are
                 ' later multiplied by the drawn d. Example: k=8, d_1=10, d_k=20 with d=10 gives a
                 ' head 8 long and 20 high.
-                ShankFactor1 = SrListe(VM_Index).k / SrListe(VM_Index).d_1
-                ShankFactor2 = 0.5 * SrListe(VM_Index).d_k / SrListe(VM_Index).d_1
+                ShankFactor1 = VM.k / VM.d_1
+                ShankFactor2 = 0.5 * VM.d_k / VM.d_1
             End If
 
 
             ' bKopf selects the mark pattern: 0 skips marks over the unthreaded share, a value
             ' equal to l_s draws marks up to the shank start, and any other value leaves out 40 to
             ' 60% of L.
-            If SrListe(VM_Index).bKopf = 0 Then
+            If VM.bKopf = 0 Then
                 isZeichneGewinde = True
                 bFreigeschnitten = False
-            ElseIf SrListe(VM_Index).bKopf = SrListe(VM_Index).l_s Then
+            ElseIf VM.bKopf = VM.l_s Then
                 bFreigeschnitten = False
                 isZeichneGewinde = False
             Else
@@ -106,7 +115,7 @@ Public Class GrafikGrundelementeBauteileTeil2
             'Gewinde
             isZeichneKopf = True
             ' b = 0 overrides the choice above, and no thread marks are drawn at all.
-            If SrListe(VM_Index).b = 0 Then
+            If VM.b = 0 Then
                 isZeichneKopf = False
                 isZeichneGewinde = False
                 bFreigeschnitten = False
@@ -265,11 +274,11 @@ Public Class GrafikGrundelementeBauteileTeil2
                         'Schraube hat wohl einen Sechskantkopf
 
                         'Mitte zwischen xForth und xBack
-                        If VM_Index <> -1 Then
+                        If VM IsNot Nothing Then
                             ' The unthreaded share (l_s - b) / l_s is scaled onto the drawn length
                             ' L, and marks whose midpoint lies inside it are skipped. Example:
                             ' l_s=120, b=80, L=100 keeps only marks with a midpoint beyond 33.3.
-                            If 0.5 * (xForth + xBack) <= (SrListe(VM_Index).l_s - SrListe(VM_Index).b) / SrListe(VM_Index).l_s * L Then
+                            If 0.5 * (xForth + xBack) <= (VM.l_s - VM.b) / VM.l_s * L Then
                                 'kein Linie; hier ist der Sechskantkopf
                             Else
                                 If xForth > AnteilSichtbar * L Or xBack > AnteilSichtbar * L Then

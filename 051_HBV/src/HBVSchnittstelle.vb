@@ -484,7 +484,7 @@ Public Class HBVSchnittstelle : Implements HBVIface
     For Each sl As Single() In slasten
       Dim ll As New List(Of Load)
       Dim kysd As List(Of Single) = kpud.Keys.ToList
-      For k As Integer = 0 To kysd.Count - 2
+      For k As Integer = 0 To kysd.Count - 1
         If kysd(k) > sl(1) - dx And kysd(k) < sl(2) + dx Then
           If ds.Contains(kysd(k)) Then
             Dim nl As New NodalLoad(loads.Count, 1 * dx, 1, kpud.Item(kysd(k)).node)
@@ -715,7 +715,7 @@ Public Class HBVSchnittstelle : Implements HBVIface
     For Each sl As Single() In slasten
       Dim ll As New List(Of Load)
       Dim kysd As List(Of Single) = kpod.Keys.ToList
-      For k As Integer = 0 To kysd.Count - 2
+      For k As Integer = 0 To kysd.Count - 1
         ' Only strut positions get a share, −dx each, including those up to dx beyond the ends.
         ' For example, a load from 10 to 20 with struts every 5 loads 10, 15 and 20, giving −15 in
         ' total.
@@ -749,7 +749,7 @@ Public Class HBVSchnittstelle : Implements HBVIface
     For Each sl As Single() In slasten
       Dim ll As New List(Of Load)
       Dim kysd As List(Of Single) = kpud.Keys.ToList
-      For k As Integer = 0 To kysd.Count - 2
+      For k As Integer = 0 To kysd.Count - 1
         If kysd(k) > sl(1) - dx And kysd(k) < sl(2) + dx Then
           If ds.Contains(kysd(k)) Then
             Dim nl As New NodalLoad(loads.Count, -1 * dx, 1, kpud.Item(kysd(k)).node)

@@ -447,10 +447,10 @@ Partial Public Class frm_Modul01
         Me.txt_optHNN.Text = "opt26"
 
         'Neues Unterprogramm einfügen 23.02.2013
-        ListeStandortSituation(0) = ComboBoxVerwaltenObj.get_ItemListForComboBox("01cbox-0") 'ComboBoxinfos
-        ListeStandortSituation(1) = ComboBoxVerwaltenObj.get_ItemListForComboBox("01cbox-1") 'ComboBoxinfos
-        ListeStandortSituation(2) = ComboBoxVerwaltenObj.get_ItemListForComboBox("01cbox-2") 'ComboBoxinfos
-        ListeStandortSituation(3) = ComboBoxVerwaltenObj.get_ItemListForComboBox("01cbox-3") 'ComboBoxinfos 
+        ListeStandortSituation(0) = ComboBoxVerwaltenObj.ItemListForComboBox("01cbox-0") 'ComboBoxinfos
+        ListeStandortSituation(1) = ComboBoxVerwaltenObj.ItemListForComboBox("01cbox-1") 'ComboBoxinfos
+        ListeStandortSituation(2) = ComboBoxVerwaltenObj.ItemListForComboBox("01cbox-2") 'ComboBoxinfos
+        ListeStandortSituation(3) = ComboBoxVerwaltenObj.ItemListForComboBox("01cbox-3") 'ComboBoxinfos 
 
         ' Wind and snow share one handler. Load runs once per form instance, so each button gets
         ' it once.

@@ -301,7 +301,7 @@ Partial Public Class frm_Modul01
                         If NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
                             ' Only DIN1052:2008-12 offers site choices. Under other standards the
                             ' list is emptied, so get_EingabeParameter stores StandortID 0.
-                            ComboBoxVerwalten.ListContent(Me.dd_Standort) = ListeStandortSituation(CInt(opt.Tag) - 1) & "0"
+                            ComboBoxVerwalten.set_ListContent(Me.dd_Standort, ListeStandortSituation(CInt(opt.Tag) - 1) & "0")
                         Else
                             Me.dd_Standort.Items.Clear()
                             Me.dd_Standort.Enabled = False
@@ -495,7 +495,7 @@ Partial Public Class frm_Modul01
                 Me.opt_GL21.Checked = True
                 Me.P_GL_NH.Enabled = True
                 If Me.opt_GL11.Checked Then
-                    RadioButtonsVerwalten.FontSelectedControl(Me.opt_GL11) = True
+                    RadioButtonsVerwalten.set_FontSelectedControl(Me.opt_GL11, True)
                 Else
                     Me.opt_GL11.Checked = True
                 End If
@@ -504,7 +504,7 @@ Partial Public Class frm_Modul01
                 Me.opt_GL11.Checked = True
                 Me.P_GL_OSB.Enabled = True
                 If Me.opt_GL21.Checked Then
-                    RadioButtonsVerwalten.FontSelectedControl(Me.opt_GL21) = True
+                    RadioButtonsVerwalten.set_FontSelectedControl(Me.opt_GL21, True)
                 Else
                     Me.opt_GL21.Checked = True
                 End If

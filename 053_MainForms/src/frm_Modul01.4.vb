@@ -161,13 +161,13 @@ Partial Public Class frm_Modul01
                     If CurTB.Text = "" And opt_GL15.Checked = False Then
                         ' An empty width is filled from the first three characters of the selected
                         ' glulam button's Tag, the height below from characters five to seven.
-                        CurTB.Text = CType(Val(Mid(CType(get_SelectedRadioButton(P_GL_NH).Tag, String), 1, 3)), String)
+                        CurTB.Text = CType(Val(Mid(CType(SelectedRadioButton(P_GL_NH).Tag, String), 1, 3)), String)
                     End If
                 End If
 
                 If CurTB.Name = txt_hGL.Name Then
                     If CurTB.Text = "" And opt_GL15.Checked = False Then
-                        CurTB.Text = CType(Val(Mid(CType(get_SelectedRadioButton(P_GL_NH).Tag, String), 5, 3)), String)
+                        CurTB.Text = CType(Val(Mid(CType(SelectedRadioButton(P_GL_NH).Tag, String), 5, 3)), String)
                     End If
                 End If
 

@@ -496,7 +496,7 @@ Partial Public Class frm_Modul01_GALDETRA
                     DontChange = False
                 End If
 
-                SteuerelementeVerwalten.RadioButtonsVerwalten.FontSelectedControl(CurButton) = DontChange
+                SteuerelementeVerwalten.RadioButtonsVerwalten.set_FontSelectedControl(CurButton, DontChange)
             Next j
 
             ' The panel number is taken from the last two characters of the button name, so

@@ -294,7 +294,7 @@ Partial Public Class frm_Modul01_GALDETRA
 
                 ' If it is already checked, no-check-change-event is fired, so you have to call the event yourself
                 If opt_GL11.Checked Then
-                    RadioButtonsVerwalten.FontSelectedControl(opt_GL11) = True
+                    RadioButtonsVerwalten.set_FontSelectedControl(opt_GL11, True)
                 Else
                     opt_GL11.Checked = True
                 End If
@@ -307,7 +307,7 @@ Partial Public Class frm_Modul01_GALDETRA
 
                 ' If it is already checked, no-check-change-event is fired, so you have to call the event yourself
                 If opt_GL21.Checked Then
-                    RadioButtonsVerwalten.FontSelectedControl(opt_GL21) = True
+                    RadioButtonsVerwalten.set_FontSelectedControl(opt_GL21, True)
                 Else
                     opt_GL21.Checked = True
                 End If

@@ -83,10 +83,10 @@ Partial Public Class frm_Modul01_GALDETRA
         If chk_31.Checked = True Then
             ' txt_chk mirrors the checkbox as "1" or "0".
             Me.txt_chk.Text = "1"
-            SteuerelementeVerwalten.RadioButtonsVerwalten.FontSelectedControl(chk_31) = True
+            SteuerelementeVerwalten.RadioButtonsVerwalten.set_FontSelectedControl(chk_31, True)
         Else
             Me.txt_chk.Text = "0"
-            SteuerelementeVerwalten.RadioButtonsVerwalten.FontSelectedControl(chk_31) = False
+            SteuerelementeVerwalten.RadioButtonsVerwalten.set_FontSelectedControl(chk_31, False)
         End If
         ' Any toggle of chk_31 discards the supplementary text, including toggles made from the
         ' button handler.

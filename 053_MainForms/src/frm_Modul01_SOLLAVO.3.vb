@@ -412,7 +412,7 @@ Partial Public Class frm_Modul01_SOLLAVO
                     aktiv = False                   'Nein
                 End If
 
-                SteuerelementeVerwalten.RadioButtonsVerwalten.FontSelectedControl(Btn) = aktiv
+                SteuerelementeVerwalten.RadioButtonsVerwalten.set_FontSelectedControl(Btn, aktiv)
             Next
             ' The panel number comes from the last two characters of the button name, e.g.
             ' "btn_P03" gives 3. Every panel button name must end in two digits.

@@ -18,7 +18,7 @@ Partial Public Class frm_Modul01_SOLLAVO
 
         SchneeLastPara.A = Val(txt_HueNN.Text)
         ' The snow zone is the Tag of the checked button in grp32.
-        SchneeLastPara.Zone = RadioButtonsVerwalten.get_SelectedRadioButton(Me.grp32).Tag
+        SchneeLastPara.Zone = RadioButtonsVerwalten.SelectedRadioButton(Me.grp32).Tag
 
         ' This must run after angle, altitude and zone are set, since it computes sk from them.
         M01_Object.SchneeLastParameter.Schneelast_DIN1055T5_2005()

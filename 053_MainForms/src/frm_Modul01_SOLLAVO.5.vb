@@ -102,13 +102,13 @@ Partial Public Class frm_Modul01_SOLLAVO
         Else
             Zone = 3
         End If
-        Dim Geschiebeklasse As Integer = CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.get_SelectedRadioButton(Me.grp24).Tag))
+        Dim Geschiebeklasse As Integer = CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(Me.grp24).Tag))
 
         If NormEinstellungen.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
             ' The dropdown index is 0-based, so get_q gets it 1-based. CInt rounds the height to
             ' the nearest integer. KommaInPunkt keeps a dot decimal separator whatever the
             ' culture. Under SIA265, txt_qWind is left unchanged.
-            Me.txt_qWind.Text = AllgemeineRoutinen.KommaInPunkt(M01_Object.WindLastParameter.get_q(CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.get_SelectedRadioButton(Me.grp24).Tag)), Me.dd_Standort.SelectedIndex + 1, CInt(Val(Me.txt_optHoehe.Text))).ToString("0.00")) 'kN/m^2
+            Me.txt_qWind.Text = AllgemeineRoutinen.KommaInPunkt(M01_Object.WindLastParameter.get_q(CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(Me.grp24).Tag)), Me.dd_Standort.SelectedIndex + 1, CInt(Val(Me.txt_optHoehe.Text))).ToString("0.00")) 'kN/m^2
         ElseIf NormEinstellungen.CurrentNorm.NormKennung_TIMBER = "SIA265" Then
 
         End If

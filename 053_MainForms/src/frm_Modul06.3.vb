@@ -76,10 +76,10 @@ Partial Public Class frm_Modul06
             If MyDropDown.Name = "dd_MatBauteil1" Then
                 ' The selected material name is mapped to its list index to refill the
                 ' strength-class list. The hidden text box keeps the drop-down index as text.
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.MaterialListIndex(CType(MyDropDown.SelectedItem, String)), 1)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.get_MaterialListIndex(CType(MyDropDown.SelectedItem, String)), 1)
                 txt_MatBauteil1.Text = MyDropDown.SelectedIndex
             Else 'Zweites Bauteil
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.MaterialListIndex(CType(MyDropDown.SelectedItem, String)), 2)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.get_MaterialListIndex(CType(MyDropDown.SelectedItem, String)), 2)
                 txt_MatBauteil2.Text = MyDropDown.SelectedIndex
             End If
 

@@ -409,11 +409,11 @@ Partial Public Class frm_Modul06_SOLLAVO
         ' The material key is looked up by the displayed item text, but the strength class by
         ' position. Liste1FKL and Liste2FKL must therefore stay in the same order as their
         ' combo boxes.
-        M06_Object.MatKeyTimberElementHT = CStr(MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Index)
+        M06_Object.MatKeyTimberElementHT = CStr(MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Index)
         M06_Object.FKLKeyTimberElementHT = CStr(MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index)
         M06_Object.TimberElementHT.Predrilled = False
 
-        M06_Object.MatKeyTimberElementNT = CStr(MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Index)
+        M06_Object.MatKeyTimberElementNT = CStr(MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Index)
         M06_Object.FKLKeyTimberElementNT = CStr(MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index)
         M06_Object.TimberElementNT.Predrilled = False
 
@@ -620,10 +620,10 @@ Partial Public Class frm_Modul06_SOLLAVO
                 ' Choosing a material refills the strength-class list of the same member, and
                 ' the index is mirrored into the matching text box. Any combo not named
                 ' dd_MatBauteil1 is treated as member 2.
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.MaterialListIndex(CStr(cbo.SelectedItem)), 1)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.get_MaterialListIndex(CStr(cbo.SelectedItem)), 1)
                 txt_MatBauteil1.Text = CStr(cbo.SelectedIndex)
             Else
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.MaterialListIndex(CStr(cbo.SelectedItem)), 2)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.get_MaterialListIndex(CStr(cbo.SelectedItem)), 2)
                 txt_MatBauteil2.Text = CStr(cbo.SelectedIndex)
             End If
         End If

@@ -160,7 +160,7 @@ Partial Public Class frm_Modul10
         ListeAnschlussVM(0) = ComboBoxVerwaltenObj.ItemListForComboBox("10cbox21-0")
         ListeAnschlussVM(1) = ComboBoxVerwaltenObj.ItemListForComboBox("10cbox21-1")
 
-        ComboBoxVerwalten.ListContent(dd_VM) = ListeAnschlussVM(0) & "0"
+        ComboBoxVerwalten.set_ListContent(dd_VM, ListeAnschlussVM(0) & "0")
 
         'Einseitiger / Doppelseitiger Anschluss
         For Each c In grp_AnzahlBauteil.Controls
@@ -395,7 +395,7 @@ Partial Public Class frm_Modul10
             Eingabe.TypNrAnschluss = CInt(txt_AnschlussTyp.Text)
             Eingabe.AnschlussID = dd_VM.SelectedIndex
 
-            Eingabe.MatGrpIndex = MaterialVerwObj.MaterialListIndex(CStr(dd_MatTraeger.SelectedItem)).Index
+            Eingabe.MatGrpIndex = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatTraeger.SelectedItem)).Index
             Eingabe.MatIndex = MaterialVerwObj.Liste1FKL(dd_FKLTraeger.SelectedIndex).Index
 
             'Id der LED ermitteln
@@ -430,7 +430,7 @@ Partial Public Class frm_Modul10
 
             Eingabe.F_90d = ValSng(txt_V_d.Text)
 
-            Eingabe.TabM1Grp = MaterialVerwObj.MaterialListIndex(CStr(dd_MatTraeger.SelectedItem)).IndexTabM1
+            Eingabe.TabM1Grp = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatTraeger.SelectedItem)).IndexTabM1
 
             Return Eingabe
         End Get

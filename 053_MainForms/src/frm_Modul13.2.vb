@@ -360,12 +360,12 @@ Partial Public Class frm_Modul13
 
         NachweisM13.QuerschnittsWerte_t0.TQS(qs).VM.VM_ParaM03.von1zu2 = True
         '####################################
-        NachweisM13.Eingabe.Var_sVM = ValSng(RadioButtonsVerwalten.get_SelectedRadioButton(grp21).Tag)
-        NachweisM13.Eingabe.Var_AlfaVM = ValSng(RadioButtonsVerwalten.get_SelectedRadioButton(grp22).Tag)
-        NachweisM13.Eingabe.Var_eVM = Val(RadioButtonsVerwalten.get_SelectedRadioButton(grp23).Tag)
+        NachweisM13.Eingabe.Var_sVM = ValSng(RadioButtonsVerwalten.SelectedRadioButton(grp21).Tag)
+        NachweisM13.Eingabe.Var_AlfaVM = ValSng(RadioButtonsVerwalten.SelectedRadioButton(grp22).Tag)
+        NachweisM13.Eingabe.Var_eVM = Val(RadioButtonsVerwalten.SelectedRadioButton(grp23).Tag)
         NachweisM13.Eingabe.e0_VM = ValSng(txt_eSr.Text)
 
-        NachweisM13.Eingabe.Var_Bem = Val(RadioButtonsVerwalten.get_SelectedRadioButton(grp31).Tag)
+        NachweisM13.Eingabe.Var_Bem = Val(RadioButtonsVerwalten.SelectedRadioButton(grp31).Tag)
 
         ' Top-to-bottom is True only for opt24A. Any other grp24 choice means the opposite
         ' direction.

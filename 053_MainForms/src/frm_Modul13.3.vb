@@ -236,13 +236,13 @@ Partial Public Class frm_Modul13
             ' Any combo box not named dd_MatBauteil1 is treated as member 2.
             If CurComoBox.Name = "dd_MatBauteil1" Then
                 ' Festlegung MatBauteil1
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.MaterialListIndex(CurComoBox.SelectedItem), 1)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.get_MaterialListIndex(CurComoBox.SelectedItem), 1)
                 ' The selected index is stored as text so that the material choice passes through
                 ' the same text-box checks as typed input.
                 txt_MatBauteil1.Text = CurComoBox.SelectedIndex
             Else
                 ' Festlegen MatBauteil2
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.MaterialListIndex(CurComoBox.SelectedItem), 2)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.get_MaterialListIndex(CurComoBox.SelectedItem), 2)
                 txt_MatBauteil2.Text = CurComoBox.SelectedIndex
             End If
         End If

@@ -191,7 +191,7 @@ Partial Public Class frm_Modul14
 
         ' Val yields 0 for a non-numeric Tag, which falls into the VM_Grp of 3 or less branch
         ' further down.
-        NachweisM14.Para.VM.VM_Grp = CInt(Val(RadioButtonsVerwalten.get_SelectedRadioButton(grp31).Tag))
+        NachweisM14.Para.VM.VM_Grp = CInt(Val(RadioButtonsVerwalten.SelectedRadioButton(grp31).Tag))
         'VM vorgebohrt
         If cbox_31.Checked Then
             NachweisM14.Para.VM.Vorgebohrt = True

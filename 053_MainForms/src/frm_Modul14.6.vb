@@ -16,11 +16,11 @@ Partial Public Class frm_Modul14
     Private Sub chk_GTN_changed(sender As Object, e As EventArgs)
         If chk_GTN.Checked = True Then
             txt_chkGTN.Text = 1
-            RadioButtonsVerwalten.FontSelectedControl(chk_GTN) = True
+            RadioButtonsVerwalten.set_FontSelectedControl(chk_GTN, True)
             chk_Eigenfrequenz.Enabled = True
         Else
             txt_chkGTN.Text = 0
-            RadioButtonsVerwalten.FontSelectedControl(chk_GTN) = False
+            RadioButtonsVerwalten.set_FontSelectedControl(chk_GTN, False)
             ' Unchecking GTN also clears and disables Eigenfrequenz.
             chk_Eigenfrequenz.Enabled = False
             chk_Eigenfrequenz.Checked = False
@@ -29,10 +29,10 @@ Partial Public Class frm_Modul14
     Private Sub chk_Eigenfrequenz_changed(sender As Object, e As EventArgs)
         If chk_Eigenfrequenz.Checked = True Then
             txt_chkEigenfrequenz.Text = 1
-            RadioButtonsVerwalten.FontSelectedControl(chk_Eigenfrequenz) = True
+            RadioButtonsVerwalten.set_FontSelectedControl(chk_Eigenfrequenz, True)
         Else
             txt_chkEigenfrequenz.Text = 0
-            RadioButtonsVerwalten.FontSelectedControl(chk_Eigenfrequenz) = False
+            RadioButtonsVerwalten.set_FontSelectedControl(chk_Eigenfrequenz, False)
         End If
     End Sub
 
@@ -64,10 +64,10 @@ Partial Public Class frm_Modul14
             If MyCurCombobox.Name = "dd_MatBauteil1" Then
                 ' Refills the strength-class list for this component. Any combobox not named
                 ' dd_MatBauteil1 is treated as component 2.
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.MaterialListIndex(CStr(MyCurCombobox.SelectedItem)), 1)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.get_MaterialListIndex(CStr(MyCurCombobox.SelectedItem)), 1)
                 txt_MatBauteil1.Text = MyCurCombobox.SelectedIndex
             Else
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.MaterialListIndex(CStr(MyCurCombobox.SelectedItem)), 2)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.get_MaterialListIndex(CStr(MyCurCombobox.SelectedItem)), 2)
                 txt_MatBauteil2.Text = MyCurCombobox.SelectedIndex
             End If
         End If

@@ -268,11 +268,11 @@ Partial Public Class frm_Modul14_SOLLAVO
 
         ' The material key is found by the item text, but the strength class key is found by list
         ' position. The strength class list must stay in step with the combo box order.
-        M14_Object.MatKeyTimberElementReI = CStr(MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Index)
+        M14_Object.MatKeyTimberElementReI = CStr(MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Index)
         M14_Object.FKLKeyTimberElementReI = CStr(MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index)
         M14_Object.TimberElementReI.Predrilled = False
 
-        M14_Object.MatKeyTimberElementOld = CStr(MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Index)
+        M14_Object.MatKeyTimberElementOld = CStr(MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Index)
         M14_Object.FKLKeyTimberElementOld = CStr(MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index)
         M14_Object.TimberElementOld.Predrilled = False
 
@@ -461,10 +461,10 @@ Partial Public Class frm_Modul14_SOLLAVO
             ' Any combo box other than dd_MatBauteil1 is treated as member 2. The text box keeps
             ' the selected position as text.
             If CurListBox.Name = "dd_MatBauteil1" Then
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.MaterialListIndex(CStr(CurListBox.SelectedItem)), 1)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.get_MaterialListIndex(CStr(CurListBox.SelectedItem)), 1)
                 txt_MatBauteil1.Text = CStr(CurListBox.SelectedIndex)
             Else
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.MaterialListIndex(CStr(CurListBox.SelectedItem)), 2)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.get_MaterialListIndex(CStr(CurListBox.SelectedItem)), 2)
                 txt_MatBauteil2.Text = CStr(CurListBox.SelectedIndex)
             End If
 

@@ -45,20 +45,20 @@ Partial Public Class frm_Modul14_a
             Else
                 NachweisM14a.Para.Holz1.MatProp.Material.Name = CStr(dd_MatBauteil2.SelectedItem)
             End If
-            NachweisM14a.Para.Holz1.MatProp.Material.IndexTabM1 = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).IndexTabM1
-            NachweisM14a.Para.Holz1.MatProp.Material.IndexTabM2 = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).IndexTabM2
-            NachweisM14a.Para.Holz1.MatProp.Material.HWS = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).HWS
+            NachweisM14a.Para.Holz1.MatProp.Material.IndexTabM1 = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).IndexTabM1
+            NachweisM14a.Para.Holz1.MatProp.Material.IndexTabM2 = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).IndexTabM2
+            NachweisM14a.Para.Holz1.MatProp.Material.HWS = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).HWS
             NachweisM14a.Para.Holz1.MatProp.FKL.Index = MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index
             If dd_FKLBauteil2.SelectedIndex = -1 Then
                 NachweisM14a.Para.Holz1.MatProp.FKL.Name = ""
             Else
                 NachweisM14a.Para.Holz1.MatProp.FKL.Name = CStr(dd_FKLBauteil2.SelectedItem)
             End If
-            NachweisM14a.Para.Holz1.MatProp.Material.Index = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Index 'Empfehlung 02.05.2010
+            NachweisM14a.Para.Holz1.MatProp.Material.Index = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Index 'Empfehlung 02.05.2010
             NachweisM14a.Para.Holz1.t = CSng(Val(txt_b2.Text))
             NachweisM14a.Para.Holz1.h = CSng(Val(txt_h2.Text))
             NachweisM14a.Para.Holz1.Querschnittswerte.QuerschnittsID = 1
-            NachweisM14a.Para.Holz1.HolzSpalten.SpaltGefahr = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Spaltgefahr
+            NachweisM14a.Para.Holz1.HolzSpalten.SpaltGefahr = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Spaltgefahr
             NachweisM14a.Para.Holz1.VM_Schaft = False
             ' π/2 is 90 degrees.
             NachweisM14a.Para.Holz1.KF_Winkel = Math.PI / 2
@@ -116,20 +116,20 @@ Partial Public Class frm_Modul14_a
         Else
             NachweisM14a.Para.Holz2.MatProp.Material.Name = CStr(dd_MatBauteil1.SelectedItem)
         End If
-        NachweisM14a.Para.Holz2.MatProp.Material.IndexTabM1 = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).IndexTabM1
-        NachweisM14a.Para.Holz2.MatProp.Material.IndexTabM2 = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).IndexTabM2
-        NachweisM14a.Para.Holz2.MatProp.Material.HWS = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).HWS
+        NachweisM14a.Para.Holz2.MatProp.Material.IndexTabM1 = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).IndexTabM1
+        NachweisM14a.Para.Holz2.MatProp.Material.IndexTabM2 = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).IndexTabM2
+        NachweisM14a.Para.Holz2.MatProp.Material.HWS = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).HWS
         NachweisM14a.Para.Holz2.MatProp.FKL.Index = MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index
         If dd_FKLBauteil1.SelectedIndex = -1 Then
             NachweisM14a.Para.Holz2.MatProp.FKL.Name = ""
         Else
             NachweisM14a.Para.Holz2.MatProp.FKL.Name = CStr(dd_FKLBauteil1.SelectedItem)
         End If
-        NachweisM14a.Para.Holz2.MatProp.Material.Index = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Index   'Empfehlung 02.05.2010
+        NachweisM14a.Para.Holz2.MatProp.Material.Index = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Index   'Empfehlung 02.05.2010
         NachweisM14a.Para.Holz2.t = CSng(Val(txt_b1.Text))
         NachweisM14a.Para.Holz2.h = CSng(Val(txt_h1.Text))
         NachweisM14a.Para.Holz2.Querschnittswerte.QuerschnittsID = 1
-        NachweisM14a.Para.Holz2.HolzSpalten.SpaltGefahr = MaterialVerwObj.MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Spaltgefahr
+        NachweisM14a.Para.Holz2.HolzSpalten.SpaltGefahr = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Spaltgefahr
         ' Only the main member, Holz2, is marked as holding the fastener shank.
         NachweisM14a.Para.Holz2.VM_Schaft = True
         NachweisM14a.Para.Holz2.KF_Winkel = Math.PI / 2
@@ -459,10 +459,10 @@ Partial Public Class frm_Modul14_a
         If TypeOf sender Is ComboBox Then
             Dim curComboBox As ComboBox = CType(sender, ComboBox)
             If curComboBox.Name = "dd_MatBauteil1" Then
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.MaterialListIndex(CStr(curComboBox.SelectedItem)), 1)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil1, MaterialVerwObj.get_MaterialListIndex(CStr(curComboBox.SelectedItem)), 1)
                 txt_MatBauteil1.Text = CStr(curComboBox.SelectedIndex)
             Else
-                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.MaterialListIndex(CStr(curComboBox.SelectedItem)), 2)
+                MaterialVerwObj.listeFKLInitialisieren(dd_FKLBauteil2, MaterialVerwObj.get_MaterialListIndex(CStr(curComboBox.SelectedItem)), 2)
                 txt_MatBauteil2.Text = CStr(curComboBox.SelectedIndex)
             End If
         End If

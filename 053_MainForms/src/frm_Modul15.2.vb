@@ -523,7 +523,7 @@ Partial Public Class frm_Modul15
 
             .Eingabe.Var_sVM = 2
             ' One radio button in grp22 must be checked, and its Tag must be numeric.
-            .Eingabe.Var_AlfaVM = ValSng(SteuerelementeVerwalten.RadioButtonsVerwalten.get_SelectedRadioButton(grp22).Tag)
+            .Eingabe.Var_AlfaVM = ValSng(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(grp22).Tag)
             .Eingabe.Var_eVM = 0
             .Eingabe.e0_VM = 0
 

@@ -125,10 +125,10 @@ Partial Public Class frm_Modul_St01
         txt_optsAdd.Text = "opt31a"
 
         'Windzone-Standort
-        ListeStandortSituation(0) = Me.ComboBoxVerwaltenObj.get_ItemListForComboBox("01cbox-0")
-        ListeStandortSituation(1) = Me.ComboBoxVerwaltenObj.get_ItemListForComboBox("01cbox-1")
-        ListeStandortSituation(2) = Me.ComboBoxVerwaltenObj.get_ItemListForComboBox("01cbox-2")
-        ListeStandortSituation(3) = Me.ComboBoxVerwaltenObj.get_ItemListForComboBox("01cbox-3")
+        ListeStandortSituation(0) = Me.ComboBoxVerwaltenObj.ItemListForComboBox("01cbox-0")
+        ListeStandortSituation(1) = Me.ComboBoxVerwaltenObj.ItemListForComboBox("01cbox-1")
+        ListeStandortSituation(2) = Me.ComboBoxVerwaltenObj.ItemListForComboBox("01cbox-2")
+        ListeStandortSituation(3) = Me.ComboBoxVerwaltenObj.ItemListForComboBox("01cbox-3")
 
         For Each contrl In grp22.Controls
             If TypeOf contrl Is RadioButton Then
@@ -584,7 +584,7 @@ Partial Public Class frm_Modul_St01
             ' ToString uses the current culture and may write a comma. It is turned into a point
             ' because Val only reads "." as the decimal separator. The wind zone comes from the
             ' checked button in grp22, not from the sender.
-            txt_qWind.Text = AllgemeineRoutinen.AllgemeineRoutinenClass.KommaInPunkt(StatikDIN1055.Statik_DIN1055_T4.get_Geschwindigkeitsdruck(CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.get_SelectedRadioButton(grp22).Tag)), dd_Standort.SelectedIndex + 1, HoehenZone).ToString("0.00"))
+            txt_qWind.Text = AllgemeineRoutinen.AllgemeineRoutinenClass.KommaInPunkt(StatikDIN1055.Statik_DIN1055_T4.get_Geschwindigkeitsdruck(CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(grp22).Tag)), dd_Standort.SelectedIndex + 1, HoehenZone).ToString("0.00"))
         End If
     End Sub
 

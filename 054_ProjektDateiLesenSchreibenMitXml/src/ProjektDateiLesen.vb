@@ -66,7 +66,7 @@ Public Class ProjektDateiLesen
     ''' project details and all positions are copied once here, and later changes made through
     ''' XmlDoc are not seen. With False, nothing is copied and each getter reads XmlDoc.
     ''' </summary>
-    Sub New(ByVal path As String, ByVal speichereDaten As Boolean)
+    Sub New(ByVal path As String, Optional ByVal speichereDaten As Boolean = True)
         Me._path = path
         Me._xmlDoc = New XmlDocument
         Me.XmlDoc.Load(path)
@@ -126,7 +126,7 @@ Public Class ProjektDateiLesen
 
         ' FileName keeps the path exactly as it was passed to the constructor.
         Me.ProjektProperties.FileName = Me.Path
-        Me.ProjektProperties.FileDirectory = AllgemeineRoutinen.DateiHandling.FileDirectory(Me.Path)
+        Me.ProjektProperties.FileDirectory = AllgemeineRoutinen.DateiHandling.get_FileDirectoryByVal(Me.Path)
     End Sub
 
     ''' <summary>
@@ -237,7 +237,7 @@ Public Class ProjektDateiLesen
         If Me.SpeichereDaten Then
             Return Me.ProjektProperties.FileDirectory
         Else
-            Return AllgemeineRoutinen.DateiHandling.FileDirectory(Me.Path)
+            Return AllgemeineRoutinen.DateiHandling.get_FileDirectoryByVal(Me.Path)
         End If
     End Function
 

@@ -171,8 +171,8 @@ Public Class StatikM06_BerechnungIso
 
 
         'The common parameters of fasteners are imported from the DB with the ROH_k values of both timber elements in class Common.
-        TimberElementHT.MaterialProperties(MatKeyTimberElementHT) = FKLKeyTimberElementHT              'Declaration of first timber element
-        TimberElementNT.MaterialProperties(MatKeyTimberElementNT) = FKLKeyTimberElementNT              'Declaration of second timber element
+        TimberElementHT.set_MaterialProperties(MatKeyTimberElementHT, FKLKeyTimberElementHT)             'Declaration of first timber element
+        TimberElementNT.set_MaterialProperties(MatKeyTimberElementNT, FKLKeyTimberElementNT)             'Declaration of second timber element
 
         'The maximum number of connectors (screws) to be verified depend on the manufacturer
         Select Case CurDBConnect.KennungFirma
@@ -604,11 +604,11 @@ Public Class StatikM06_BerechnungIso
         ' k_ax is stored as a number right after the element's angle is set. It keeps that
         ' angle even if the same element object gets an angle again for the other screw
         ' direction.
-        CurFastenerPara.FastenerHTNT_HT.k_ax = CurConnectorHTNT.My_kax(CurConnectorHTNT.HeadElement.ALFA_RAD_FastenerGrain) 'Übergabe der Verbundsicherheit für die Schraube
-        CurFastenerPara.FastenerHTNT_NT.k_ax = CurConnectorHTNT.My_kax(CurConnectorHTNT.PointElement.ALFA_RAD_FastenerGrain) 'Übergabe der Verbundsicherheit für die Schraube
+        CurFastenerPara.FastenerHTNT_HT.k_ax = CurConnectorHTNT.get_My_kax(CurConnectorHTNT.HeadElement.ALFA_RAD_FastenerGrain) 'Übergabe der Verbundsicherheit für die Schraube
+        CurFastenerPara.FastenerHTNT_NT.k_ax = CurConnectorHTNT.get_My_kax(CurConnectorHTNT.PointElement.ALFA_RAD_FastenerGrain) 'Übergabe der Verbundsicherheit für die Schraube
         ' The spacings read from HeadElementSpacing and PointElementSpacing further down are
         ' taken only after this call, with the elements and angles set above.
-        CurConnectorHTNT.MyFastenerSpacing()
+        CurConnectorHTNT.get_MyFastenerSpacing()
 
         'Definiton der Anschlußparamenter Schraube NT -> HT (NT = ProjBrett3 HT = ProjBrett2)
         CurConnectorNTHT.MY_KLED_ID = KLED_ID           'Übergabe der Kennung der Lastdauerklasse
@@ -618,9 +618,9 @@ Public Class StatikM06_BerechnungIso
         CurConnectorNTHT.HeadElement.ALFA_RAD_FastenerGrain = AngleFastenerGrain_NTHT_NT
         CurConnectorNTHT.PointElement = CurFastenerPara.FastenerNTHT_HT.TimberElement         'Übergabe des Brettes, in welches die Spitze eindringt
         CurConnectorNTHT.PointElement.ALFA_RAD_FastenerGrain = AngleFastenerGrain_NTHT_HT
-        CurFastenerPara.FastenerNTHT_NT.k_ax = CurConnectorNTHT.My_kax(CurConnectorNTHT.HeadElement.ALFA_RAD_FastenerGrain) 'Übergabe der Verbundsicherheit für die Schraube
-        CurFastenerPara.FastenerNTHT_HT.k_ax = CurConnectorNTHT.My_kax(CurConnectorNTHT.PointElement.ALFA_RAD_FastenerGrain) 'Übergabe der Verbundsicherheit für die Schraube
-        CurConnectorNTHT.MyFastenerSpacing()
+        CurFastenerPara.FastenerNTHT_NT.k_ax = CurConnectorNTHT.get_My_kax(CurConnectorNTHT.HeadElement.ALFA_RAD_FastenerGrain) 'Übergabe der Verbundsicherheit für die Schraube
+        CurFastenerPara.FastenerNTHT_HT.k_ax = CurConnectorNTHT.get_My_kax(CurConnectorNTHT.PointElement.ALFA_RAD_FastenerGrain) 'Übergabe der Verbundsicherheit für die Schraube
+        CurConnectorNTHT.get_MyFastenerSpacing()
 
         Dim d1 As Single = 0
         Dim SrLengthMax As Single = 0
@@ -1308,7 +1308,7 @@ Public Class StatikM06_BerechnungIso
                                     End If
                                     .KLED_ID = KLED_ID
                                     .NKL_ID = NKL_ID
-                                    .Statik_M10_Einwirkung()
+                                    .get_Statik_M10_Einwirkung()
                                     ' Failure needs both conditions: a_zu_h below 0.7 and
                                     ' F_90Rd below V_d.
                                     If .a_zu_h < 0.7 And .F_90Rd < V_d Then
@@ -1332,7 +1332,7 @@ Public Class StatikM06_BerechnungIso
                                     .TypNrAnschluss = 0
                                     .KLED_ID = KLED_ID
                                     .NKL_ID = NKL_ID
-                                    .Statik_M10_Einwirkung()
+                                    .get_Statik_M10_Einwirkung()
                                     If .a_zu_h < 0.7 And .F_90Rd < V_d Then
                                         NachweisOK = False
                                         ID_VersagensUrsache = 2

@@ -435,6 +435,14 @@ Public Class StatikM07_Berechnung
         M07.Sr.VMSpitze.Druck = Not M07.SrParallel
         M07.Sr.VMSchaft.Druck = False
 
+        ' get_R_ax_Schraube reads thickness and material group of the members at head and tip;
+        ' a head in steel (no density) leaves the tip alone to govern (MatGrpID 1000).
+        Dim HolzSpitze As StatikParameterHolz = IIf(M07.V_Typ = "HH", M07.Holz2, M07.Holz1)
+        M07.Sr.VMKopf.bBauteil = IIf(M07.Sr.VMKopf.ROH_Mat = 0, M07.Stahl.t, M07.Holz1.t)
+        M07.Sr.VMKopf.MatGrpID = IIf(M07.Sr.VMKopf.ROH_Mat = 0, 1000, M07.Holz1.MatProp.charWerte.MatGrpIndex)
+        M07.Sr.VMSpitze.bBauteil = HolzSpitze.t
+        M07.Sr.VMSpitze.MatGrpID = HolzSpitze.MatProp.charWerte.MatGrpIndex
+
         ' Only the DIN 1052 norm string uses get_R_ax_Schraube. Under any other norm, only VM_ID
         ' 614 recomputes R_axd, and all other IDs keep whatever R_axd they already hold.
         If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then

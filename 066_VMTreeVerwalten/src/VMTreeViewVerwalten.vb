@@ -182,8 +182,7 @@ Public Class FastenerTreeViewManagement
     ''' above it. Returns Nothing when Lev1Key is empty or a given key matches no node, including a
     ''' Lev4Key that no leaf has.
     ''' </summary>
-    Public ReadOnly Property TreeNodeToBeSelected(ByVal Lev1Key As String, ByVal Lev2Key As String, ByVal Lev3Key As String, ByVal Lev4Key As String) As TreeNode
-        Get
+    Public Function get_TreeNodeToBeSelected(ByVal Lev1Key As String, ByVal Lev2Key As String, ByVal Lev3Key As String, ByVal Lev4Key As String) As TreeNode
             If Lev1Key = "" Then Return Nothing
             For Each Lev1Node As TreeNode In MyTreeView.Nodes
                 If NodeList.Item(CInt(Lev1Node.Tag)).Level1Entry = Lev1Key Then
@@ -206,11 +205,9 @@ Public Class FastenerTreeViewManagement
                 End If
             Next Lev1Node
             Return Nothing
-        End Get
-    End Property
+    End Function
 
-    Public WriteOnly Property SelectedTreeNodeIntoInfoBoxes(ByVal CurNode As TreeNode, ByVal TBoxSrTyp As MyTextBox, ByVal TBoxSrForm As MyTextBox, ByVal TBoxdSr As MyTextBox, ByVal TBoxlSr As MyTextBox) As Boolean
-        Set(ByVal CheckCurrentTextBox As Boolean)
+    Public Sub set_SelectedTreeNodeIntoInfoBoxes(ByVal CurNode As TreeNode, ByVal TBoxSrTyp As MyTextBox, ByVal TBoxSrForm As MyTextBox, ByVal TBoxdSr As MyTextBox, ByVal TBoxlSr As MyTextBox, ByRef CheckCurrentTextBox As Boolean)
             ' Copies the node's four level entries into the type, head shape, diameter and length
             ' boxes, in that order. For a branch node the deeper entries are Nothing.
             Dim CurSrEntry(3) As String
@@ -227,7 +224,6 @@ Public Class FastenerTreeViewManagement
             If TBoxlSr.Text <> CurSrEntry(3) Then CheckCurrentTextBox = True Else CheckCurrentTextBox = False
             TBoxlSr.Text = CurSrEntry(3)
             CheckCurrentTextBox = True
-        End Set
-    End Property
+    End Sub
 
 End Class

@@ -325,7 +325,7 @@ Public Class VM_TreeVerwaltenClass
         Dim CurFullPath As String = CurNode.FullPath
         Dim CurLevel As Integer = 1
         While InStr(CurFullPath, "\") <> 0
-            CurFullPath = Right(CurFullPath, Len(CurFullPath) - InStr(CurFullPath, "\"))
+            CurFullPath = Strings.Right(CurFullPath, Len(CurFullPath) - InStr(CurFullPath, "\"))
             CurLevel += 1
         End While
         '
@@ -341,8 +341,8 @@ Public Class VM_TreeVerwaltenClass
         '
         If InStr(CurFullPath, "\") Then
             While InStr(CurFullPath, "\") <> 0
-                CurStrAr(CurLevel) = Left(CurFullPath, InStr(CurFullPath, "\") - 1)
-                CurFullPath = Right(CurFullPath, Len(CurFullPath) - InStr(CurFullPath, "\"))
+                CurStrAr(CurLevel) = Strings.Left(CurFullPath, InStr(CurFullPath, "\") - 1)
+                CurFullPath = Strings.Right(CurFullPath, Len(CurFullPath) - InStr(CurFullPath, "\"))
                 CurLevel += 1
             End While
             CurStrAr(CurLevel) = CurFullPath

@@ -210,7 +210,7 @@ End Class
 ''' Dimension chain between Punkt1 and Punkt2. The caller supplies the label text, the base line
 ''' offset and the orthogonal vector.
 ''' </summary>
-Public Class Masskette
+Partial Public Class Masskette
     Inherits ContainerForWpf3DGrafik
 
     Public Const BEM_ExtensionUp As Double = 0.2 / 1  ' Sorgt dafür, daß die Hilfslinien wesentlich größerer sind

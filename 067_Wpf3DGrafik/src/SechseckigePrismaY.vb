@@ -192,7 +192,7 @@ Public Class SechseckigePrismaY
       ' BrushAussen.
       KonfiguriereForm()
 
-      Draw()
+      MyBase.Draw()
 
    End Sub
 

@@ -99,7 +99,7 @@ namespace SteuerelementeVerwalten
 			return;
 		}
 
-		public string get_ItemListForComboBox(string ListKey)
+		public string ItemListForComboBox(string ListKey)
 		{
 			return this.DBCom.get_ItemListForComboBox(ListKey, this.Sprache.LandesKennungInput);
 		}
@@ -152,7 +152,7 @@ namespace SteuerelementeVerwalten
 		/// Returns the first checked radio button among the direct children only, or null when none
 		/// is checked.
 		/// </summary>
-		public static RadioButton get_SelectedRadioButton(Control GrpControl)
+		public static RadioButton SelectedRadioButton(Control GrpControl)
 		{
 			RadioButton setRadioButton = default(RadioButton);
 			foreach (Control CurCon in GrpControl.Controls)

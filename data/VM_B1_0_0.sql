@@ -1,0 +1,27 @@
+-- MELLENIA connector catalogue (VM_B1_0_0.pbdb): Tab_VM, Tab_Lev1, Tab_Lev2, Tab_ModulMatrix.
+PRAGMA user_version=1;
+-- Read by VM_TreeVerwaltenClass (tree, UmschluesselungsTabelleSchrauben), VerbindungsmittelInitialisieren and ConnectorListManagement.
+-- Dimensions in mm (the code divides by 10), strengths in kN and cm.
+CREATE TABLE IF NOT EXISTS Tab_Lev1 (VM_Typ TEXT, VM_Grp INTEGER, VM_ID INTEGER, ZulNr TEXT, DIN1052 BOOLEAN, EC5 BOOLEAN, SIA265 BOOLEAN, D TEXT, GB TEXT);
+INSERT INTO Tab_Lev1 VALUES ('VGS', 5, 1, '', 1, 1, 1, 'Vollgewindeschraube', 'Fully threaded screw');
+CREATE TABLE IF NOT EXISTS Tab_Lev2 (Lev2 TEXT, D TEXT, GB TEXT);
+INSERT INTO Tab_Lev2 VALUES ('SK', 'Senkkopf', 'Countersunk head'), ('ZK', 'Zylinderkopf', 'Cylinder head');
+CREATE TABLE IF NOT EXISTS Tab_ModulMatrix (ModulID TEXT, Lev1 TEXT, Lev2 TEXT, d_1 REAL, DIN1052 BOOLEAN, EC5 BOOLEAN, SIA265 BOOLEAN);
+INSERT INTO Tab_ModulMatrix SELECT m.ModulID, 'VGS', v.Lev2, v.d_1, 1, 1, 1
+  FROM (SELECT 'Modul01' AS ModulID UNION SELECT 'Modul03' UNION SELECT 'Modul06' UNION SELECT 'Modul07' UNION SELECT 'Modul08'
+        UNION SELECT 'Modul09' UNION SELECT 'Modul10' UNION SELECT 'Modul12' UNION SELECT 'Modul13' UNION SELECT 'Modul14' UNION SELECT 'Modul15') m,
+       (SELECT 'SK' AS Lev2, 8 AS d_1 UNION SELECT 'SK', 10 UNION SELECT 'ZK', 8) v;
+CREATE TABLE IF NOT EXISTS Tab_Statik (StatikID INTEGER, M_yk REAL, f_uk REAL, f_yk REAL, f_tensk REAL, f_axk REAL, f_headk REAL, ref_ROH_ax REAL, ref_ROH_head REAL, min_lef REAL, Min_lad_ZU_d REAL, a2c REAL);
+INSERT INTO Tab_Statik VALUES (8, 2.0, 100, 100, 20, 1.15, 1.05, 350, 350, 0, 0, 0), (10, 3.6, 100, 100, 30, 1.05, 1.0, 350, 350, 0, 0, 0);
+CREATE TABLE IF NOT EXISTS Tab_VM (Lev1 TEXT, Lev2 TEXT, d_1 REAL, d_1head REAL, d_s REAL, d_2 REAL, d_k REAL, k REAL, P REAL, l_s REAL, b REAL, bKopf REAL, t_1 REAL,
+  Antrieb TEXT, ArtNr TEXT, NKL_DIN TEXT, NKL_EC TEXT, Beschichtung REAL, StatikID INTEGER, D BOOLEAN, DIN1052 BOOLEAN, EC5 BOOLEAN, SIA265 BOOLEAN);
+INSERT INTO Tab_VM VALUES
+  ('VGS', 'SK', 8, 8, 5.8, 5.3, 15, 5, 4, 160, 150, 0, 0, 'TX40', 'VGS08160SK', '110', '110', 0, 8, 1, 1, 1, 1),
+  ('VGS', 'SK', 8, 8, 5.8, 5.3, 15, 5, 4, 240, 230, 0, 0, 'TX40', 'VGS08240SK', '110', '110', 0, 8, 1, 1, 1, 1),
+  ('VGS', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 300, 290, 0, 0, 'TX50', 'VGS10300SK', '110', '110', 0, 10, 1, 1, 1, 1),
+  ('VGS', 'ZK', 8, 8, 5.8, 5.3, 10, 6, 4, 200, 190, 0, 0, 'TX40', 'VGS08200ZK', '110', '110', 0, 8, 1, 1, 1, 1);
+-- Modul07 (issue 7): a wood screw of the DIN 1052 group 620, so the M07 check has a screw that
+-- Statik_DIN1052_Abs12_8.get_R_ax_Schraube rates (VM_ID 1 of VGS has no rule there).
+INSERT INTO Tab_Lev1 VALUES ('VG', 5, 620, '', 1, 1, 1, 'Holzschraube mit Vollgewinde', 'Fully threaded wood screw');
+INSERT INTO Tab_ModulMatrix VALUES ('Modul07', 'VG', 'SK', 10, 1, 1, 1);
+INSERT INTO Tab_VM VALUES ('VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 300, 290, 0, 0, 'TX50', 'VG10300SK', '110', '110', 0, 10, 1, 1, 1, 1);

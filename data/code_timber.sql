@@ -1,0 +1,45 @@
+-- Timber-code database (DB_Name code_timber in Tab_Code_TIMBER): sections and materials of the codes.
+PRAGMA user_version=1;
+-- Timber classes of DIN 1052:2008 (Tab. F.5, F.9) for the DIN tables (MatTabKennung DIN, KennungNAD DIN);
+-- strengths and moduli in N/mm² (the code divides by 10 to kN/cm²), Roh_k in kg/m³.
+CREATE TABLE IF NOT EXISTS FestigkeitenTeil1DIN (IndexNr INT, IndexMatGrp INT, MaxNKL INT, Teil2 BOOLEAN, tMin DOUBLE, tMax DOUBLE, FKL_D TEXT, FKL_GB TEXT, FKL_I TEXT, FKL_F TEXT, FKL_NL TEXT, FKL_DK TEXT, FKL_E TEXT, FKL_R TEXT, f_mk DOUBLE, f_mzk DOUBLE, f_t0k DOUBLE, f_t90k DOUBLE, f_c0k DOUBLE, f_c90k DOUBLE, f_vk DOUBLE, E_0mean DOUBLE, E_005 DOUBLE, E_90mean DOUBLE, G_mean DOUBLE, Roh_k DOUBLE);
+CREATE TABLE IF NOT EXISTS FestigkeitenTeil2DIN (IndexNr INT, IndexMatGrp INT, MaxNKL INT, Teil2 BOOLEAN, tMin DOUBLE, tMax DOUBLE, FKL_D TEXT, FKL_GB TEXT, FKL_I TEXT, FKL_F TEXT, FKL_NL TEXT, FKL_DK TEXT, FKL_E TEXT, FKL_R TEXT, f_mk DOUBLE, f_mzk DOUBLE, f_t0k DOUBLE, f_t90k DOUBLE, f_c0k DOUBLE, f_c90k DOUBLE, f_vk DOUBLE, E_0mean DOUBLE, E_005 DOUBLE, E_90mean DOUBLE, G_mean DOUBLE, Roh_k DOUBLE);
+INSERT INTO FestigkeitenTeil1DIN VALUES
+ (1,0,3,0,NULL,NULL,'C24','C24','C24','C24','C24','C24','C24','C24',24,24,14,0.4,21,2.5,2.0,11000,7400,370,690,350),
+ (2,0,3,0,NULL,NULL,'C30','C30','C30','C30','C30','C30','C30','C30',30,30,18,0.4,23,2.7,2.0,12000,8000,400,750,380),
+ (3,1,3,0,NULL,NULL,'C24','C24','C24','C24','C24','C24','C24','C24',24,24,14,0.4,21,2.5,2.0,11000,7400,370,690,350),
+ (4,3,3,0,NULL,NULL,'GL24h','GL24h','GL24h','GL24h','GL24h','GL24h','GL24h','GL24h',24,24,16.5,0.5,24,2.7,2.5,11600,9400,390,720,380),
+ (5,4,3,0,NULL,NULL,'GL24c','GL24c','GL24c','GL24c','GL24c','GL24c','GL24c','GL24c',24,24,14,0.35,21,2.4,2.2,11600,9400,320,590,350),
+ (7,12,3,0,NULL,NULL,'C24','C24','C24','C24','C24','C24','C24','C24',24,24,14,0.4,21,2.5,2.0,11000,7400,370,690,350),
+ (6,15,3,0,NULL,NULL,'GL28h','GL28h','GL28h','GL28h','GL28h','GL28h','GL28h','GL28h',28,28,19.5,0.5,26.5,3.0,2.5,12600,10200,420,780,410);
+CREATE TABLE IF NOT EXISTS MaterialKlassenDIN (IndexMatGrp INT, D TEXT, GB TEXT, I TEXT, F TEXT, NL TEXT, DK TEXT, E TEXT, R TEXT, IndexTabM1 INT, IndexTabM2 INT, Spaltgefahr BOOLEAN, HWS BOOLEAN, "Default" INT, GAMMA_M_DIN DOUBLE);
+INSERT INTO MaterialKlassenDIN VALUES
+ (0,'Nadelholz (Fichte, Tanne)','Softwood (spruce, fir)','Softwood (spruce, fir)','Softwood (spruce, fir)','Softwood (spruce, fir)','Softwood (spruce, fir)','Softwood (spruce, fir)','Softwood (spruce, fir)',1,1,1,0,1,1.3),
+ (1,'Kiefer','Pine','Pine','Pine','Pine','Pine','Pine','Pine',1,1,1,0,3,1.3),
+ (3,'Brettschichtholz GL 24h','Glulam GL 24h','Glulam GL 24h','Glulam GL 24h','Glulam GL 24h','Glulam GL 24h','Glulam GL 24h','Glulam GL 24h',1,1,1,0,4,1.3),
+ (4,'Brettschichtholz GL 24c','Glulam GL 24c','Glulam GL 24c','Glulam GL 24c','Glulam GL 24c','Glulam GL 24c','Glulam GL 24c','Glulam GL 24c',1,1,1,0,5,1.3),
+ (12,'Konstruktionsvollholz Fichte','Structural solid timber (spruce)','Structural solid timber (spruce)','Structural solid timber (spruce)','Structural solid timber (spruce)','Structural solid timber (spruce)','Structural solid timber (spruce)','Structural solid timber (spruce)',1,1,1,0,7,1.3),
+ (15,'Brettschichtholz GL 28h','Glulam GL 28h','Glulam GL 28h','Glulam GL 28h','Glulam GL 28h','Glulam GL 28h','Glulam GL 28h','Glulam GL 28h',1,1,1,0,6,1.3);
+-- k_mod (DIN 1052:2008 Tab. F.1) by service class NKL and load-duration class LED_1..5 (permanent .. very short); k_def (Tab. F.2).
+CREATE TABLE IF NOT EXISTS [k_modDIN(TabM1)] (IndexTabM1 INT, NKL INT, LED_1 DOUBLE, LED_2 DOUBLE, LED_3 DOUBLE, LED_4 DOUBLE, LED_5 DOUBLE);
+INSERT INTO [k_modDIN(TabM1)] VALUES (1,1,0.6,0.7,0.8,0.9,1.1),(1,2,0.6,0.7,0.8,0.9,1.1),(1,3,0.5,0.55,0.65,0.7,0.9);
+CREATE TABLE IF NOT EXISTS [k_defDIN(TabM2)] (IndexTabM2 INT, NKL INT, k_def DOUBLE);
+INSERT INTO [k_defDIN(TabM2)] VALUES (1,1,0.6),(1,2,0.8),(1,3,2.0);
+CREATE TABLE IF NOT EXISTS TabEC5_k_cr (IndexMatGrp INT, DIN DOUBLE);
+INSERT INTO TabEC5_k_cr VALUES (0,1.0),(1,1.0),(3,1.0),(4,1.0),(12,1.0),(15,1.0);
+-- External pressure coefficients of roofs (DIN 1055-4:2005, Tab. 3/4), Dachform 0 gable, 1 mono-pitch; c_pe<z>_10 takes
+-- the pressure value where a zone has two, c_pe<z>_01 the suction value (c_pe,1).
+CREATE TABLE IF NOT EXISTS Tab_DIN1055_cp (Dachform INT, DN DOUBLE, c_pe0_10 DOUBLE, c_pe0_01 DOUBLE, c_pe1_10 DOUBLE, c_pe1_01 DOUBLE, c_pe2_10 DOUBLE, c_pe2_01 DOUBLE, c_pe3_10 DOUBLE, c_pe3_01 DOUBLE, c_pe4_10 DOUBLE, c_pe4_01 DOUBLE, c_pe5_10 DOUBLE, c_pe5_01 DOUBLE, c_pe6_10 DOUBLE, c_pe6_01 DOUBLE, c_pe7_10 DOUBLE, c_pe7_01 DOUBLE, c_pe8_10 DOUBLE, c_pe8_01 DOUBLE, c_pe9_10 DOUBLE, c_pe9_01 DOUBLE, c_pe10_10 DOUBLE, c_pe10_01 DOUBLE);
+INSERT INTO Tab_DIN1055_cp VALUES
+ (0,5,0.2,-2.5,0.2,-2,0.2,-1.2,0.2,-0.6,0.2,-0.6,-1.6,-2.2,-1.3,-2,-0.7,-1.2,-0.6,-0.6,0,0,0,0),
+ (0,15,0.2,-2,0.2,-1.5,0.2,-0.3,-0.4,-0.4,-1,-1.5,-1.3,-2,-1.3,-2,-0.6,-1.2,-0.5,-0.5,0,0,0,0),
+ (0,30,0.7,-1.5,0.7,-1.5,0.4,-0.2,-0.4,-0.4,-0.5,-0.5,-1.1,-1.5,-1.4,-2,-0.8,-1.2,-0.5,-0.5,0,0,0,0),
+ (0,45,0.7,0.7,0.7,0.7,0.6,0.6,-0.2,-0.2,-0.3,-0.3,-1.1,-1.5,-1.4,-2,-0.9,-1.2,-0.5,-0.5,0,0,0,0),
+ (0,60,0.7,0.7,0.7,0.7,0.7,0.7,-0.2,-0.2,-0.3,-0.3,-1.1,-1.5,-1.2,-2,-0.8,-1,-0.5,-0.5,0,0,0,0),
+ (0,75,0.8,0.8,0.8,0.8,0.8,0.8,-0.2,-0.2,-0.3,-0.3,-1.1,-1.5,-1.2,-2,-0.8,-1,-0.5,-0.5,0,0,0,0),
+ (1,5,0,-2.5,0,-2,0,-1.2,-2.3,-2.5,-1.3,-2,-0.8,-1.2,-2.1,-2.6,-2.1,-2.4,-1.8,-2,-0.6,-1.2,-0.5,-0.5),
+ (1,15,0.2,-2,0.2,-1.5,0.2,-0.3,-2.5,-2.8,-1.3,-2,-0.9,-1.2,-2.4,-2.9,-1.6,-2.4,-1.9,-2.5,-0.8,-1.2,-0.7,-1.2),
+ (1,30,0.7,-1.5,0.7,-1.5,0.4,-0.2,-1.1,-2.3,-0.8,-1.5,-0.8,-0.8,-2.1,-2.9,-1.3,-2,-1.5,-2,-1,-1.3,-0.8,-1.2),
+ (1,45,0.7,0.7,0.7,0.7,0.6,0.6,-0.6,-1.3,-0.5,-0.5,-0.7,-0.7,-1.5,-2.4,-1.3,-2,-1.4,-2,-1,-1.3,-0.9,-1.2),
+ (1,60,0.7,0.7,0.7,0.7,0.7,0.7,-0.5,-1,-0.5,-0.5,-0.5,-0.5,-1.2,-2,-1.2,-2,-1.2,-2,-1,-1.3,-0.7,-1.2),
+ (1,75,0.8,0.8,0.8,0.8,0.8,0.8,-0.5,-1,-0.5,-0.5,-0.5,-0.5,-1.2,-2,-1.2,-2,-1.2,-2,-1,-1.3,-0.5,-0.5);

@@ -1,0 +1,338 @@
+-- MELLENIA program database (struc_dbb.pbdb), built by data/Databases.targets with sqlite3.
+-- Language columns: D, GB, I, F, NL, DK, E, R (the keys 013 and the language menus use).
+PRAGMA journal_mode=DELETE;
+
+CREATE TABLE IF NOT EXISTS Tab_ProgrammParameter (Parameter TEXT PRIMARY KEY, Wert TEXT);
+INSERT INTO Tab_ProgrammParameter VALUES ('SpracheEingabe','D'),('SpracheEingabeID','0'),
+ ('SpracheAusgabe','D'),('SpracheAusgabeID','0'),('OriginSaftyFactor','TRUE'),('Legend2DScrewGrafics','FALSE');
+
+CREATE TABLE IF NOT EXISTS Tab_Language (TextIndex TEXT PRIMARY KEY, D TEXT, GB TEXT, I TEXT, F TEXT, NL TEXT, DK TEXT, E TEXT, R TEXT);
+
+-- Timber and loads codes; the row with Code=True is the active one. DB_Name names the code database.
+CREATE TABLE IF NOT EXISTS Tab_Code_TIMBER (Kennung TEXT, KennungNAD TEXT, DB_Name TEXT, TabEinwirkungen TEXT,
+ MatTabKennung TEXT, GAMMA_SteelBend DOUBLE, GAMMA_SteelTension DOUBLE, Code BOOLEAN);
+INSERT INTO Tab_Code_TIMBER VALUES
+ ('DIN1052:2008-12','DIN','code_timber','Tab_Einwirkungen','DIN',1.1,1.25,1),
+ ('SIA265','SIA','code_timber','Tab_Einwirkungen','SIA',1.05,1.25,0),
+ ('EC 5 NAD (D)','D','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (F)','F','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (GB)','GB','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (A)','A','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (I)','I','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (NL)','NL','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (DK)','DK','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (S)','S','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (N)','N','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (FIN)','FIN','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
+ ('EC 5 NAD (CZ)','CZ','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0);
+CREATE TABLE IF NOT EXISTS Tab_Code_LOADS (Kennung TEXT, KennungNAD TEXT, DB_Name TEXT, Code BOOLEAN);
+INSERT INTO Tab_Code_LOADS VALUES
+ ('DIN1055','DIN','code_loads',1),('SIA','SIA','code_loads',0),
+ ('EC 1 NAD (D)','D','code_loads',0),('EC 1 NAD (F)','F','code_loads',0),('EC 1 NAD (GB)','GB','code_loads',0),
+ ('EC 1 NAD (A)','A','code_loads',0),('EC 1 NAD (I)','I','code_loads',0),('EC 1 NAD (NL)','NL','code_loads',0),
+ ('EC 1 NAD (DK)','DK','code_loads',0);
+
+-- Message boxes: Titel and Meldung are TextIndex keys of Tab_Language; IconNr/BtnNr are MessageBoxIcon/-Buttons values.
+CREATE TABLE IF NOT EXISTS Tab_MessageBox (MsgIndex INT, ZeilenNr INT, Titel TEXT, IconNr INT, BtnNr INT, Meldung TEXT);
+INSERT INTO Tab_MessageBox VALUES
+ (1000,1,'MSG-T-Frage',32,4,'MSG1000'),(1001,1,'MSG-T-Hinweis',48,0,'MSG1001'),(1002,1,'MSG-T-Frage',32,3,'MSG1002'),
+ (1003,1,'MSG-T-Hinweis',64,0,'MSG1003'),(1004,1,'MSG-T-Frage',32,1,'MSG1004'),(1005,1,'MSG-T-Hinweis',48,0,'MSG1005'),
+ (1006,1,'MSG-T-Hinweis',64,0,'MSG1006'),(1007,1,'MSG-T-Hinweis',48,0,'MSG1007'),(1008,1,'MSG-T-Hinweis',64,0,'MSG1008'),
+ (1020,1,'MSG-T-Update',32,4,'MSG1020'),(1021,1,'MSG-T-Update',64,0,'MSG1021'),(1023,1,'MSG-T-Update',32,4,'MSG1023'),
+ (1026,1,'MSG-T-Update',32,4,'MSG1026'),(1027,1,'MSG-T-Frage',32,4,'MSG1027'),(1028,1,'MSG-T-Hinweis',64,0,'MSG1028'),
+ (1029,1,'MSG-T-Frage',32,4,'MSG1029'),(1030,1,'MSG-T-Frage',32,4,'MSG1030'),(1031,1,'MSG-T-Hinweis',64,0,'MSG1031'),
+ (1101,1,'MSG1101T',16,0,'MSG1101'),(1101,2,'MSG1101T',16,0,'MSG1101b'),
+ (10101,1,'MSG-T-Hinweis',64,0,'MSG10101'),(10102,1,'MSG-T-Hinweis',64,0,'MSG10102');
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('MSG-T-Frage','Frage','Question'),('MSG-T-Hinweis','Hinweis','Note'),('MSG-T-Update','Programm-Update','Program update'),
+ ('MSG1000','Das Projekt existiert bereits. Soll es überschrieben werden?','The project already exists. Overwrite it?'),
+ ('MSG1001','Dieser Positionsname ist bereits vergeben.','This position name already exists.'),
+ ('MSG1002','Die Daten der aktuellen Position wurden geändert. Sollen sie gespeichert werden?','The data of the current position have changed. Save them?'),
+ ('MSG1003','Bitte wählen Sie eine Position aus.','Please select a position.'),
+ ('MSG1004','Soll die Position [#VAR#] gelöscht werden?','Delete position [#VAR#]?'),
+ ('MSG1005','Bitte geben Sie einen Positionsnamen ein.','Please enter a position name.'),
+ ('MSG1006','Es wurden keine Änderungen vorgenommen.','No changes were made.'),
+ ('MSG1007','Der Wert liegt außerhalb des Tabellenbereichs.','The value lies outside the range of the table.'),
+ ('MSG1008','Es ist keine Position zum Drucken geöffnet.','No position is open for printing.'),
+ ('MSG1020','Die letzte Suche nach Updates liegt [#VAR#] Tage zurück. Jetzt suchen?','The last search for updates was [#VAR#] days ago. Search now?'),
+ ('MSG1021','Das Update wurde abgebrochen.','The update was cancelled.'),
+ ('MSG1023','Die Version [#VAR#] ist verfügbar. Jetzt herunterladen?','Version [#VAR#] is available. Download it now?'),
+ ('MSG1026','Ein heruntergeladenes Update mit neuerer Version liegt vor. Jetzt installieren?','A downloaded update with a newer version is available. Install it now?'),
+ ('MSG1027','Soll das Programm beendet werden?','Exit the program?'),
+ ('MSG1028','Die Datei wird im Datenbankformat gelesen und beim Speichern im XML-Format abgelegt.','The file is read in database format and saved in XML format.'),
+ ('MSG1029','Die Datei [#VAR#] existiert bereits. Unter neuem Namen speichern?','The file [#VAR#] already exists. Save under a new name?'),
+ ('MSG1030','Die Sprache wird umgestellt. Fortfahren?','The language will be changed. Continue?'),
+ ('MSG1031','Die Norm wurde umgestellt.','The code has been changed.'),
+ ('MSG1101T','Normeinstellungen','Code settings'),
+ ('MSG1101','Die Normeinstellungen konnten nicht gelesen werden.','The code settings could not be read.'),
+ ('MSG1101b','Bitte wählen Sie eine Norm im Menü Einstellungen.','Please choose a code in the settings menu.'),
+ ('MSG10101','Es wurde keine Lösung mit der angegebenen Sparrenneigung gefunden.','No solution was found for the given rafter pitch.'),
+ ('MSG10102','Die gewählte Variante passt nicht, es wird auf die andere Variante gewechselt.','The chosen variant does not fit; the other variant is used.'),
+ ('Mxx-0012','Die Datei k_modDIN.xml wurde nicht gefunden. Es gelten die Sicherheitsbeiwerte der Datenbank.','The file k_modDIN.xml was not found. The safety factors of the database apply.');
+
+-- Error provider texts of the input boxes (032 TextBoxVerwaltung: 0 none, 1 type, 2 range, 3 missing).
+CREATE TABLE IF NOT EXISTS Tab_ErrProvider (TextIndex INT PRIMARY KEY, D TEXT, GB TEXT, I TEXT, F TEXT, NL TEXT, DK TEXT, E TEXT, R TEXT);
+INSERT INTO Tab_ErrProvider (TextIndex, D, GB) VALUES (0,'',''),(1,'Bitte eine Zahl eingeben!','Please enter a number!'),
+ (2,'Der Wert muss im Bereich liegen:','The value must lie in the range:'),(3,'Bitte einen Wert eingeben!','Please enter a value!');
+
+-- Load groups (031): GrpID from 0 without gaps, MatrixLine one digit per group.
+CREATE TABLE IF NOT EXISTS Tab_LoadGrp (GrpID INT PRIMARY KEY, LGrpBed INT, MatrixLine TEXT, D TEXT, GB TEXT, I TEXT, F TEXT, NL TEXT, DK TEXT, E TEXT, R TEXT);
+INSERT INTO Tab_LoadGrp (GrpID, LGrpBed, MatrixLine, D, GB) VALUES
+ (0,0,'100','keine Gruppe','no group'),(1,1,'010','Gruppe 1','group 1'),(2,1,'001','Gruppe 2','group 2');
+
+CREATE TABLE IF NOT EXISTS Tab_ProjektListe (ProjektName TEXT, ProjektVerzeichnis TEXT, Flag BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_SprachMatrix (Kennung TEXT);
+INSERT INTO Tab_SprachMatrix VALUES ('D'),('GB');
+CREATE TABLE IF NOT EXISTS Tab_TextCodeForOutput (TextKey TEXT PRIMARY KEY, TextCode TEXT);
+CREATE TABLE IF NOT EXISTS Tab_KonvertPosData (Tabelle TEXT);
+
+-- Actions with their load duration class (LED) and combination factors.
+CREATE TABLE IF NOT EXISTS Tab_Einwirkungen (EinwirkungID INT PRIMARY KEY, TextID TEXT, LED INT, xi0 DOUBLE, xi1 DOUBLE, xi2 DOUBLE, OriginID INT);
+
+-- Menus: MenuItem is the caption the designer gives the item; the language column replaces it.
+CREATE TABLE IF NOT EXISTS MELLENIA_Tab_MenuLanguage (MenuItem TEXT, D TEXT, GB TEXT, I TEXT, F TEXT, NL TEXT, DK TEXT, E TEXT, R TEXT, Aktiv BOOLEAN, Enabled BOOLEAN, Checked BOOLEAN);
+CREATE TABLE IF NOT EXISTS MELLENIA_Tab_MenuLanguageSingle (MenuItem TEXT, D TEXT, GB TEXT, I TEXT, F TEXT, NL TEXT, DK TEXT, E TEXT, R TEXT, Aktiv BOOLEAN, Enabled BOOLEAN, Checked BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_ContextMenuLanguage (MenuID TEXT, MenuItem TEXT, D TEXT, GB TEXT, I TEXT, F TEXT, NL TEXT, DK TEXT, E TEXT, R TEXT, Aktiv BOOLEAN, Enabled BOOLEAN, Checked BOOLEAN);
+
+-- Distributor shown below the logo; LabText holds the lines separated by "|".
+CREATE TABLE IF NOT EXISTS MELLENIA_Tab_Distribution (LandesID TEXT, Aktiv BOOLEAN, LabText TEXT);
+INSERT INTO MELLENIA_Tab_Distribution VALUES ('D',1,'MELLENIA');
+
+-- File dialogs: title and file type are TextIndex keys, Extension the file extension.
+CREATE TABLE IF NOT EXISTS Tab_StandarddialogMELLENIA (DialogIndex TEXT PRIMARY KEY, TextIndexTitel TEXT, TextIndexDateiTyp TEXT, Extension TEXT);
+
+-- Module tree: books (Tab_MainStructure) and the MELLENIA modules under them. Aktiv/Visible per
+-- timber code group (DIN = DIN1052:2008-12, SIA = SIA265, EC = the Eurocode rows).
+CREATE TABLE IF NOT EXISTS Tab_MainStructure (Lev1Key TEXT PRIMARY KEY, TextIndex TEXT, AktivDIN BOOLEAN, VisibleDIN BOOLEAN, AktivSIA BOOLEAN, VisibleSIA BOOLEAN, AktivEC BOOLEAN, VisibleEC BOOLEAN);
+CREATE TABLE IF NOT EXISTS MELLENIA_Tab_Module (ModulIndex TEXT PRIMARY KEY, Lev1Key TEXT, Lev2Key TEXT, TextIndex TEXT, TabControls TEXT, TabLabels TEXT, PrintKey TEXT, PrintKeyEC TEXT,
+ AktivDIN BOOLEAN, VisibleDIN BOOLEAN, AktivSIA BOOLEAN, VisibleSIA BOOLEAN, AktivEC BOOLEAN, VisibleEC BOOLEAN);
+INSERT INTO Tab_MainStructure VALUES ('B01','STR-B01',1,1,1,1,1,1),('B02','STR-B02',1,1,1,1,1,1),('B03','STR-B03',1,1,1,1,1,1);
+INSERT INTO MELLENIA_Tab_Module VALUES
+ ('Modul01','B03','Modul01','STR-Modul01','Tab_M01_Controls','Tab_M01_Labels','Modul01','Modul01EC',1,1,1,1,1,1),
+ ('Modul03','B01','Modul03','STR-Modul03','Tab_M03_Controls','Tab_M03_Labels','Modul03','Modul03EC',1,1,1,1,1,1),
+ ('Modul0303','B01','Modul0303','STR-Modul0303','Tab_M0303_Controls','Tab_M0303_Labels','Modul0303','Modul0303EC',1,1,1,1,1,1),
+ ('Modul06','B01','Modul06','STR-Modul06','Tab_M06_Controls','Tab_M06_Labels','Modul06','Modul06EC',1,1,1,1,1,1),
+ ('Modul07','B01','Modul07','STR-Modul07','Tab_M07_Controls','Tab_M07_Labels','Modul07','Modul07EC',1,1,1,1,1,1),
+ ('Modul08','B02','Modul08','STR-Modul08','Tab_M08_Controls','Tab_M08_Labels','Modul08','Modul08EC',1,1,1,1,1,1),
+ ('Modul10','B02','Modul10','STR-Modul10','Tab_M10_Controls','Tab_M10_Labels','Modul10','Modul10EC',1,1,1,1,1,1),
+ ('Modul12','B02','Modul12','STR-Modul12','Tab_M12_Controls','Tab_M12_Labels','Modul12','Modul12EC',1,1,1,1,1,1),
+ ('Modul13','B03','Modul13','STR-Modul13','Tab_M13_Controls','Tab_M13_Labels','Modul13','Modul13EC',1,1,1,1,1,1),
+ ('Modul14','B02','Modul14','STR-Modul14','Tab_M14_Controls','Tab_M14_Labels','Modul14','Modul14EC',1,1,1,1,1,1),
+ ('Modul0601','B03','Modul0601','STR-Modul0601','Tab_M0601_Controls','Tab_M0601_Labels','Modul0601','Modul0601EC',1,1,1,1,1,1),
+ ('Dialog01',NULL,'Dialog01','STR-Dialog01',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
+ ('Dialog02',NULL,'Dialog02','STR-Dialog02',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
+ ('Dialog03',NULL,'Dialog03','STR-Dialog03',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
+ ('Dialog04',NULL,'Dialog04','STR-Dialog04',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
+ ('Dialog05',NULL,'Dialog05','STR-Dialog05',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
+ ('Dialog06',NULL,'Dialog06','STR-Dialog06',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
+ ('PosVer01',NULL,'PosVer01','STR-PosVer01',NULL,NULL,NULL,NULL,0,0,0,0,0,0);
+-- Label and control tables of the modules (rows come with each module).
+CREATE TABLE IF NOT EXISTS Tab_M01_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M01_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M03_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M03_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M0303_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M0303_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M06_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M06_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M07_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M07_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M08_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M08_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M10_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M10_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M12_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M12_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M13_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M13_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M14_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M14_Controls (ControlName TEXT, Linked TEXT);
+CREATE TABLE IF NOT EXISTS Tab_M0601_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_M0601_Controls (ControlName TEXT, Linked TEXT);
+-- File dialogs of the project (DialogIndex = last two letters of SingleModulKey + name; MELLENIA has none).
+INSERT INTO Tab_StandarddialogMELLENIA VALUES ('ProjectNew','DLG-ProjectNew','DLG-DateiTyp','pp'),('ProjectSaveAs','DLG-ProjectSaveAs','DLG-DateiTyp','pp'),('ProjectOpen','DLG-ProjectOpen','DLG-DateiTyp','pp');
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('STR-B01','Verbindungen','Connections'),
+ ('STR-B02','Verstärkungen','Reinforcements'),
+ ('STR-B03','Bauteile','Components'),
+ ('STR-Modul01','Befestigung der Aufsparrendämmung','Fastening of insulation over rafters'),
+ ('STR-Modul03','Holz-Holz-Verbindung auf Abscheren','Timber-to-timber shear connection'),
+ ('STR-Modul0303','Rahmenecke','Frame corner'),
+ ('STR-Modul06','Nebenträger-Hauptträger-Anschluss','Secondary beam to main beam connection'),
+ ('STR-Modul07','Axial beanspruchte Verbindung','Axially loaded connection'),
+ ('STR-Modul08','Ausklinkung','Notched beam end'),
+ ('STR-Modul10','Querzug an Anschlüssen','Tension perpendicular to grain at connections'),
+ ('STR-Modul12','Querdruck am Auflager','Compression perpendicular to grain at supports'),
+ ('STR-Modul13','Verbundquerschnitt','Composite section'),
+ ('STR-Modul14','Trägerverstärkung','Beam reinforcement'),
+ ('STR-Modul0601','Holz-Beton-Verbunddecke','Timber-concrete composite floor'),
+ ('STR-Dialog01','Projektverwaltung','Project management'),
+ ('STR-Dialog02','Neues Projekt','New project'),
+ ('STR-Dialog03','Neue Position','New position'),
+ ('STR-Dialog04','Projekt speichern unter','Save project as'),
+ ('STR-Dialog05','Position speichern unter','Save position as'),
+ ('STR-Dialog06','Sachbearbeiter','Engineer in charge'),
+ ('STR-PosVer01','Positionsverwaltung','Position management'),
+ ('DLG-ProjectNew','Neues Projekt anlegen','Create new project'),
+ ('DLG-ProjectSaveAs','Projekt speichern unter','Save project as'),
+ ('DLG-ProjectOpen','Projekt öffnen','Open project'),
+ ('DLG-DateiTyp','MELLENIA-Projekt','MELLENIA project');
+-- Main menu: MenuItem is the item's designer caption (its name).
+INSERT INTO MELLENIA_Tab_MenuLanguage VALUES
+ ('MenuItem_0100','&Projekt','&Project',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0101','&Neu...','&New...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0102','Ö&ffnen...','&Open...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0103','&Speichern','&Save',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0104','Speichern &unter...','Save &as...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0105','Projekt&liste','Project &list',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0106','&Beenden','E&xit',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0100_A','Projekt&struktur','Project &structure',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0200','P&osition','P&osition',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0201','&Neu...','&New...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0202','Ö&ffnen','&Open',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0203','&Speichern','&Save',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0204','Speichern &unter...','Save &as...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0205','&Löschen','&Delete',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0206','&Umbenennen','&Rename',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0207','S&chließen','&Close',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0200_A','Position s&chließen','&Close position',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0300','E&xtras','&Tools',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0301','&Sachbearbeiter...','&Engineer in charge...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0302','Neue &Lizenz...','New &licence...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0400','&Drucken','&Print',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0401','&Drucken...','&Print...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0402','Druck&vorschau...','Print pre&view...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0500','&Einstellungen','&Settings',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0501','&Sprache','&Language',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050101','&Eingabe','&Input',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010101','Deutsch','German',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010102','Englisch','English',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010103','Italienisch','Italian',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010104','Französisch','French',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010105','Niederländisch','Dutch',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010106','Dänisch','Danish',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010107','Schwedisch','Swedish',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050102','&Ausgabe','&Output',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010201','Deutsch','German',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010202','Englisch','English',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010203','Italienisch','Italian',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05010204','Französisch','French',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0502','&Holzbaunorm','&Timber code',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050201','DIN 1052:2008-12','DIN 1052:2008-12',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050202','SIA 265','SIA 265',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050203','EN 1995 (Eurocode 5)','EN 1995 (Eurocode 5)',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0503','&Lastnorm','&Loads code',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050301','DIN 1055','DIN 1055',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050302','SIA 261','SIA 261',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050303','EN 1991 (Eurocode 1)','EN 1991 (Eurocode 1)',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0504','&VM-Katalog','&Fastener catalogue',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050401','Deutschland','Germany',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050402','Österreich','Austria',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050403','Schweiz','Switzerland',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050404','Italien','Italy',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0505','&Schraubenparameter...','&Screw parameters...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0600','&Hilfe','&Help',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0601','Nach &Updates suchen...','Check for &updates...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0700','&Grafik...','&Graphics...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020301','NA Deutschland','NA Germany',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020302','NA Frankreich','NA France',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020303','NA Großbritannien','NA United Kingdom',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020304','NA Österreich','NA Austria',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020305','NA Italien','NA Italy',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020306','NA Niederlande','NA Netherlands',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020307','NA Dänemark','NA Denmark',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020308','NA Schweden','NA Sweden',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020309','NA Norwegen','NA Norway',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020310','NA Finnland','NA Finland',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020311','NA Tschechien','NA Czech Republic',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050304','NA Deutschland','NA Germany',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050305','NA Frankreich','NA France',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050306','NA Großbritannien','NA United Kingdom',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050307','NA Österreich','NA Austria',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050308','NA Italien','NA Italy',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050309','NA Niederlande','NA Netherlands',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050310','NA Dänemark','NA Denmark',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050311','NA Schweden','NA Sweden',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050312','NA Tschechien','NA Czech Republic',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050405',NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,0,0,0),
+ ('MenuItem_050313',NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,0,0,0);
+-- Context menu of the structure tree (MenuID Structure).
+INSERT INTO Tab_ContextMenuLanguage VALUES
+ ('Structure','MenuItem01','Neue Position...','New position...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('Structure','MenuItem02','Position öffnen','Open position',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('Structure','MenuItem03','Position löschen','Delete position',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('Structure','MenuItem04','',' ',NULL,NULL,NULL,NULL,NULL,NULL,0,1,0);
+-- Actions (DIN 1055-100 Tab. A.2 combination factors, DIN 1052:2008 Tab. 4 load-duration classes LED 1 permanent .. 5 very short);
+-- EinwirkungID gives the context menu item MenuItem<ID:0000> of frm_MainMDI.
+INSERT INTO Tab_Einwirkungen (EinwirkungID, TextID, LED, xi0, xi1, xi2) VALUES
+ (201,'EW0201',1,1,1,1),
+ (301,'EW0301',3,0.7,0.5,0.3),
+ (302,'EW0302',3,0.7,0.5,0.3),
+ (303,'EW0303',4,0.7,0.7,0.6),
+ (304,'EW0304',4,0.7,0.7,0.6),
+ (305,'EW0305',2,1,0.9,0.8),
+ (306,'EW0306',3,0.7,0.7,0.6),
+ (307,'EW0307',3,0.7,0.5,0.3),
+ (308,'EW0308',4,0,0,0),
+ (401,'EW0401',4,0.5,0.2,0),
+ (501,'EW0501',4,0.6,0.5,0),
+ (601,'EW0601',5,1,1,1);
+INSERT INTO Tab_Language (TextIndex, D, GB, I, F, NL, DK, E, R) VALUES
+ ('EW0201','Ständige Einwirkungen','Permanent actions','Permanent actions','Permanent actions','Permanent actions','Permanent actions','Permanent actions','Permanent actions'),
+ ('EW0301','Nutzlast Kat. A: Wohnräume','Imposed load cat. A: domestic','Imposed load cat. A: domestic','Imposed load cat. A: domestic','Imposed load cat. A: domestic','Imposed load cat. A: domestic','Imposed load cat. A: domestic','Imposed load cat. A: domestic'),
+ ('EW0302','Nutzlast Kat. B: Büros','Imposed load cat. B: offices','Imposed load cat. B: offices','Imposed load cat. B: offices','Imposed load cat. B: offices','Imposed load cat. B: offices','Imposed load cat. B: offices','Imposed load cat. B: offices'),
+ ('EW0303','Nutzlast Kat. C: Versammlungsräume','Imposed load cat. C: congregation','Imposed load cat. C: congregation','Imposed load cat. C: congregation','Imposed load cat. C: congregation','Imposed load cat. C: congregation','Imposed load cat. C: congregation','Imposed load cat. C: congregation'),
+ ('EW0304','Nutzlast Kat. D: Verkaufsräume','Imposed load cat. D: shopping','Imposed load cat. D: shopping','Imposed load cat. D: shopping','Imposed load cat. D: shopping','Imposed load cat. D: shopping','Imposed load cat. D: shopping','Imposed load cat. D: shopping'),
+ ('EW0305','Nutzlast Kat. E: Lagerräume','Imposed load cat. E: storage','Imposed load cat. E: storage','Imposed load cat. E: storage','Imposed load cat. E: storage','Imposed load cat. E: storage','Imposed load cat. E: storage','Imposed load cat. E: storage'),
+ ('EW0306','Verkehrslast Kat. F: Fahrzeuge ≤ 30 kN','Traffic cat. F: vehicles ≤ 30 kN','Traffic cat. F: vehicles ≤ 30 kN','Traffic cat. F: vehicles ≤ 30 kN','Traffic cat. F: vehicles ≤ 30 kN','Traffic cat. F: vehicles ≤ 30 kN','Traffic cat. F: vehicles ≤ 30 kN','Traffic cat. F: vehicles ≤ 30 kN'),
+ ('EW0307','Verkehrslast Kat. G: Fahrzeuge ≤ 160 kN','Traffic cat. G: vehicles ≤ 160 kN','Traffic cat. G: vehicles ≤ 160 kN','Traffic cat. G: vehicles ≤ 160 kN','Traffic cat. G: vehicles ≤ 160 kN','Traffic cat. G: vehicles ≤ 160 kN','Traffic cat. G: vehicles ≤ 160 kN','Traffic cat. G: vehicles ≤ 160 kN'),
+ ('EW0308','Nutzlast Kat. H: Dächer','Imposed load cat. H: roofs','Imposed load cat. H: roofs','Imposed load cat. H: roofs','Imposed load cat. H: roofs','Imposed load cat. H: roofs','Imposed load cat. H: roofs','Imposed load cat. H: roofs'),
+ ('EW0401','Schneelast (Orte bis NN + 1000 m)','Snow load (sites up to 1000 m)','Snow load (sites up to 1000 m)','Snow load (sites up to 1000 m)','Snow load (sites up to 1000 m)','Snow load (sites up to 1000 m)','Snow load (sites up to 1000 m)','Snow load (sites up to 1000 m)'),
+ ('EW0501','Windlast','Wind load','Wind load','Wind load','Wind load','Wind load','Wind load','Wind load'),
+ ('EW0601','Außergewöhnliche Einwirkungen','Accidental actions','Accidental actions','Accidental actions','Accidental actions','Accidental actions','Accidental actions','Accidental actions'),
+ ('optLED1','ständig','permanent','permanent','permanent','permanent','permanent','permanent','permanent'),
+ ('optLED2','lang','long-term','long-term','long-term','long-term','long-term','long-term','long-term'),
+ ('optLED3','mittel','medium-term','medium-term','medium-term','medium-term','medium-term','medium-term','medium-term'),
+ ('optLED4','kurz','short-term','short-term','short-term','short-term','short-term','short-term','short-term'),
+ ('optLED5','sehr kurz','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous'),
+ ('000KLED1','ständig','permanent','permanent','permanent','permanent','permanent','permanent','permanent'),
+ ('000KLED2','lang','long-term','long-term','long-term','long-term','long-term','long-term','long-term'),
+ ('000KLED3','mittel','medium-term','medium-term','medium-term','medium-term','medium-term','medium-term','medium-term'),
+ ('000KLED4','kurz','short-term','short-term','short-term','short-term','short-term','short-term','short-term'),
+ ('000KLED5','sehr kurz','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous');
+
+
+-- Input parts (issue 4): module errors 4-6 of MyControls.ErrorTypes and the texts of the load table
+-- (049 LoadConfigControl).
+INSERT OR IGNORE INTO Tab_ErrProvider (TextIndex, D, GB) VALUES
+ (4,'V_d und N_d dürfen nicht beide 0 sein!','V_d and N_d must not both be 0!'),
+ (5,'Für dieses Material ist t1 höchstens 1!','For this material t1 is at most 1!'),
+ (6,'Für dieses Material ist t1 mindestens 0.8!','For this material t1 is at least 0.8!');
+INSERT OR IGNORE INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('LCC_lab101a','Nr','No'),('LCC_lab102a','Lastbeschreibung','Load description'),('LCC_lab103a','KLED','LDC'),
+ ('LCC_lab104a','Gruppe','Group'),('LCC_lab105a','Belastung je Stab','Load per member'),('LCC_lab106a','Fak-tor','Fac-tor'),
+ ('LCC_lab111a','1','1'),('LCC_lab112a','2','2'),('LCC_lab113a','3','3'),('LCC_lab114a','4','4'),('LCC_lab115a','5','5'),('LCC_lab116a','6','6'),
+ ('LCC_lab105b','Lastangaben','Load data'),('LCC_lab111b','a [m]','a [m]'),('LCC_lab112b','q links','q left'),
+ ('LCC_lab113b','q rechts','q right'),('LCC_lab114b','b [m]','b [m]'),('LCC_lab115b','e [m]','e [m]'),('LCC_lab112c','F','F'),
+ ('LoadConfig01','Quelle wählen','Select source'),('LoadConfig02','Zeile nach oben','Move row up'),
+ ('LoadConfig03','Zeile davor einfügen','Insert row before'),('LoadConfig04','Zeile danach einfügen','Insert row after'),
+ ('LoadConfig05','Zeile löschen','Delete row'),('LoadConfig06','Tabelle leeren','Clear table'),('LoadConfig07','Zeile nach unten','Move row down');
+-- 015 VersionsKonverter: the columns of an older project file (old layout "V-MELLENIA-30-07-2007") and their
+-- names in the current template (file_temp TemplateVersion 14-09-2011).
+ALTER TABLE Tab_KonvertPosData ADD COLUMN "V-MELLENIA-14-09-2011" TEXT;
+ALTER TABLE Tab_KonvertPosData ADD COLUMN "V-MELLENIA-30-07-2007" TEXT;
+INSERT INTO Tab_KonvertPosData (Tabelle, "V-MELLENIA-14-09-2011", "V-MELLENIA-30-07-2007") VALUES
+ ('Tab_ProjektVerwaltung','PositionName','PositionName'),('Tab_ProjektVerwaltung','ModulIndex','ModulIndex'),
+ ('Tab_ProjektVerwaltung','PosBeschreibung','PosBeschreibung'),('Tab_ProjektVerwaltung','StatusBerechnung','StatusBerechnung'),
+ ('Tab_ProjektVerwaltung','StatusNachweis','StatusNachweis'),('Tab_ProjektVerwaltung','ErgebnisText','ErgebnisText'),
+ ('Tab_PosDaten','PositionName','PositionName');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i<50), c(Spalte) AS (SELECT printf('T10-%02d', i) FROM n
+ UNION ALL SELECT printf('T50-%02d', i) FROM n WHERE i <= 25 UNION ALL SELECT printf('MEM-%02d', i) FROM n WHERE i <= 4)
+INSERT INTO Tab_KonvertPosData (Tabelle, "V-MELLENIA-14-09-2011", "V-MELLENIA-30-07-2007") SELECT 'Tab_PosDaten', Spalte, Spalte FROM c;
+
+-- Print preview (003 frm_DruckVorschauMitTXTextControl): captions of its designer file.
+INSERT OR IGNORE INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('PrevHeader','Druck-Vorschau','Print preview'),('PrevBtn001','Export...','Export...'),
+ ('PrevBtn007','Drucken','Print'),('PrevLab001','Zoomfaktor','Zoom factor');
+-- Modul06 output (issue 7): names of the two members, read by StatikM06_Ausgabe (HT_Text, NT_Text).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES ('06lab11i', 'Hauptträger', 'Main beam'), ('06lab13i', 'Nebenträger', 'Secondary beam');

@@ -1,0 +1,98 @@
+' Codes (issue 6): DIN 1055-5 snow, DIN 1052 stress check with the timber values of the
+' code database, and the axial capacity of one screw under the approvals GTA 614 and GTA 514.
+' Units as in the program: cm, kN, kN/cm².
+Imports System.IO
+Imports StatikStrukturenDefinieren.StatikStructurenDefInterface
+
+Public Class NormenTests
+
+    Private Shared ReadOnly Ausgabe As String = Path.GetDirectoryName(New Uri(GetType(NormenTests).Assembly.CodeBase).LocalPath)
+
+    <Fact>
+    Public Sub Schneelast_Zone2_300m()
+        Dim Schnee As StatikParameterDIN1055T5_2005
+        Schnee.Zone = "2"
+        Schnee.A = 300
+        Schnee.DF_1.ALFA_Grad = 30
+        Schnee.DF_2.ALFA_Grad = 45
+        StatikDIN1055.Statik_DIN1055_T5.get_Schneelast_DIN1055T5_2005(Schnee)
+        ' sk = 0.25 + 1.91·((300 + 140)/760)² = 0.8902 kN/m², stored / 10000
+        Assert.Equal(0.8902, Schnee.sk * 10000, 3)
+        Assert.Equal(0.8 * 0.8902, Schnee.DF_1.si * 10000, 3)
+        Assert.Equal(0.4 * 0.8902, Schnee.DF_2.si * 10000, 3)
+    End Sub
+
+    ''' <summary>C24 from the code database as the modules read it, as 004 and 035 set it up.</summary>
+    Private Shared Function AnhangF() As Statik_DIN.Statik_DIN_AnhangF
+        Dim DBCom As New MyDBCom.DBCommands With {.FIRM = "MELLENIA", .MyPath = Ausgabe & "\", .Struc_DB = "struc_dbb"}
+        DBCom.ProgrammDatenbankenInitialisieren()
+        Dim MBox As New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
+        NormEinstellungen.NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox, "DIN")
+        NormEinstellungen.NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox, "DIN")
+        Return New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .MBox = MBox, .Sprache = New MyDBCom.Spracheinstellungen(DBCom, "D", "D", "D")}
+    End Function
+
+    <Fact>
+    Public Sub DIN1052_Biegung_C24_Erfuellt_UndNichtErfuellt()
+        Dim F = AnhangF()
+        Dim C24 = F.get_charFestigkeiten(1, 0)
+        Assert.Equal("C24", C24.Name)
+        Dim SG As StatikParameterSchnittgroessen
+        SG.k_mod_M = CSng(F.get_kMod(C24.MatGrpIndex, 1, 3))    ' NKL 1, mittel: 0.8
+        SG.k_mod_Q = SG.k_mod_M
+        SG.Qz = 10
+        Dim QSW As StatikParameterQuerschnitttswerte
+        QSW.b = 10 : QSW.h = 20
+        Dim SIG As StatikParameterStabSpannungen
+        Dim NW As StatikDIN1052Abs10_3_3
+        ' f_md = 0.8·2.4/1.3 = 1.4769; W = 666.7 cm³
+        SG.My = 800     ' sigma 1.2
+        Assert.Equal(0.8125, StatikDIN1052.Statik_DIN1052_Abs10_3_3.StatikNachweis_DIN1052_BiegeKnicken(SG, QSW, C24, C24.GAMMA_M, SIG, NW, F.DBCom), 3)
+        Assert.Equal(0.075, SIG.TauZ, 4)
+        SG.My = 1200    ' sigma 1.8
+        Assert.True(StatikDIN1052.Statik_DIN1052_Abs10_3_3.StatikNachweis_DIN1052_BiegeKnicken(SG, QSW, C24, C24.GAMMA_M, SIG, NW, F.DBCom) > 1)
+    End Sub
+
+    <Fact>
+    Public Sub DIN1052_Knickbeiwert_C24()
+        Dim C24 = AnhangF().get_charFestigkeiten(1, 0)
+        Dim cNW As StatikDIN1052Abs10_3_1
+        cNW.lamda = 100
+        StatikDIN1052.Statik_DIN1052_Abs10_3_1.get_ParaDIN1052Abs10_3_1(C24, cNW, Nothing)
+        ' lamda_rel = 100/pi·sqrt(2.1/740) = 1.696; k = 2.077; k_c = 0.305
+        Assert.Equal(1.696, cNW.lamda_relc, 3)
+        Assert.Equal(0.305, cNW.k_c, 3)
+    End Sub
+
+    ''' <summary>One screw d_1 0.8 with f_axk 1.1 at ROH 350, tip l_ef 8 and head l_ef 6, k_mod 0.8.</summary>
+    Private Shared Function Schraube() As StatikParameterVerbindungsmittelDimensionierung
+        Dim VM As StatikParameterVerbindungsmittelDimensionierung
+        With VM.MainParas
+            .d_1 = 0.8 : .d_k = 1.4 : .f_axk = 1.1 : .ref_ROH_ax = 350 : .f_headk = 1.0 : .ref_ROH_head = 350 : .f_tensk = 20
+        End With
+        VM.VMSpitze.ROH_Mat = 350 : VM.VMSpitze.L_ef = 8 : VM.VMSpitze.ParaWT.BETA_Grad = 90 : VM.VMSpitze.k_mod = 0.8 : VM.VMSpitze.GAMMA_M_Mat = 1.3
+        VM.VMKopf.ROH_Mat = 350 : VM.VMKopf.L_ef = 6 : VM.VMKopf.ParaWT.BETA_Grad = 90 : VM.VMKopf.k_mod = 0.8 : VM.VMKopf.GAMMA_M_Mat = 1.3
+        Return VM
+    End Function
+
+    <Fact>
+    Public Sub GTA614_Vollgewinde_KopfseiteMassgebend()
+        Dim VM = Schraube()
+        StatikTechnicalApprovals.GTA614.GTA614_get_Rax(VM)
+        ' tip 1.1·0.8·8 = 7.04, head thread 1.1·0.8·6 = 5.28
+        Assert.Equal(7.04, VM.VMSpitze.R_axk, 3)
+        Assert.Equal(5.28, VM.MainParas.R_axk, 3)
+        Assert.Equal(0.8 / 1.3 * 5.28, VM.MainParas.R_axd, 3)
+    End Sub
+
+    <Fact>
+    Public Sub GTA514_Kopfdurchziehen()
+        Dim VM = Schraube()
+        StatikTechnicalApprovals.GTA514.GTA514_get_Rax(VM)
+        ' head pull-through 1.0·1.4² = 1.96 governs over the tip 7.04
+        Assert.Equal(7.04, VM.VMSpitze.R_axk, 3)
+        Assert.Equal(1.96, VM.MainParas.R_axk, 3)
+        Assert.Equal(0.8 / 1.3 * 1.96, VM.MainParas.R_axd, 3)
+    End Sub
+
+End Class

@@ -1,0 +1,64 @@
+Imports ProjektDateiLesenSchreibenMitXml
+Imports VersionsKonverter
+Imports MyDBCom
+Imports StructurenDefinieren.SructurenDefInterface
+
+Public Class ProjektDateiTests
+
+    <Fact>
+    Public Sub ProjektXml_ZweiPositionenSchreibenUndLesen()
+        Dim Datei As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".xpro")
+        Dim Schreiben As New ProjektDateiSchreiben(Datei, True)
+        Schreiben.aktuallisiereProjektEigenschaften("Halle", "Dach", "1.0", "01.02.2026", "03.02.2026", "7")
+        Schreiben.aktuallisierePositionEigenschaften("Pos1", "M01", "Sparren", "1", "0", "", "True")
+        Schreiben.aktuallisierePositionEigenschaften("Pos2", "M14", "Pfette", "0", "0", "", "False")
+        Schreiben.aktualisiereEingabeSatz("Pos2", "T10-01", "240", "Spannweite")
+        Schreiben.aktualisiereErgebnisSatz("Pos1", "eta", "0.85")
+
+        Dim Lesen As New ProjektDateiLesen(Datei)
+        Assert.Equal("Halle", Lesen.getProjektName())
+        Assert.Equal("7", Lesen.getProjektTemplateVersion())
+        Assert.Equal(2, Lesen.CountPositionen)
+        Assert.Equal("Pos1", Lesen.getPositionName(0))
+        Assert.Equal("M14", Lesen.getPositionModulIndex("Pos2"))
+        Assert.True(Lesen.getPositionStatusFlag("Pos1"))
+        Assert.Equal("240", Lesen.getPositionEingabeDatenSatzWert("Pos2", "T10-01"))
+        Assert.Equal("0.85", Lesen.getPositionErgebnisSatzWert(0, "eta"))
+        IO.File.Delete(Datei)
+    End Sub
+
+    <Fact>
+    Public Sub VersionsKonverter_AlteProjektDatenbankInAktuelleVorlage()
+        Dim DBCom As New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "\"}
+        DBCom.Struc_DB = "struc_dbb"
+        DBCom.ProgrammDatenbankenInitialisieren()
+        Dim Projekt As New PrivateProjectProperties With {.ProjectName = "Alt",
+            .FileDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName}
+        Projekt.FileName = IO.Path.Combine(Projekt.FileDirectory, "Alt.pbdb")
+        IO.File.Copy(DBCom.MyPath & "file_temp.pbdb", Projekt.FileName)
+        DBCom.ProjektDatenbankenInitialisieren(Projekt.FileName)
+        ' Layout of 30-07-2007: the project properties are columns of one row.
+        Dim Befehl As New OleDb.OleDbCommand("DROP TABLE Tab_ProjektEigenschaften", DBCom.ConProjectDB)
+        DBCom.ConProjectDB.Open()
+        Befehl.ExecuteNonQuery()
+        Befehl.CommandText = "CREATE TABLE Tab_ProjektEigenschaften (ProjektName TEXT, ProjektBeschreibung TEXT, ErstellungsDatum TEXT)"
+        Befehl.ExecuteNonQuery()
+        DBCom.ConProjectDB.Close()
+        DBCommands.AddTableRow("ProjektName", "Alt", "Tab_ProjektEigenschaften", DBCom.ConProjectDB)
+        DBCommands.AddTableRow("PositionName", "Pos1", "Tab_ProjektVerwaltung", DBCom.ConProjectDB)
+        DBCom.change_PositionNameInProjektverwaltung("Pos1", "Pos1", "Sparren")
+        DBCommands.AddTableRow("PositionName", "Pos1", "Tab_PosDaten", DBCom.ConProjectDB)
+
+        Dim Konverter As New VersionsKonverterClass With {.DBCom = DBCom}
+        Assert.Equal("V-MELLENIA-30-07-2007", Konverter.get_ProjectTemplateVersion())
+        Konverter.ProjektInAktuelleVersionKonvertieren(Projekt)
+        Assert.Equal("V-MELLENIA-14-09-2011", Konverter.get_ProjectTemplateVersion())
+        Assert.True(IO.File.Exists(IO.Path.Combine(Projekt.FileDirectory, "Alt.bak")))
+        Dim Positionen = DBCommands.getDataTableFromDB("SELECT PositionName, PosBeschreibung FROM Tab_ProjektVerwaltung", DBCom.ConProjectDB)
+        Assert.Equal(1, Positionen.Rows.Count)
+        Assert.Equal("Sparren", Positionen.Rows(0)("PosBeschreibung"))
+        Assert.Equal(1, DBCommands.getDataTableFromDB("SELECT PositionName FROM Tab_PosDaten", DBCom.ConProjectDB).Rows.Count)
+        IO.Directory.Delete(Projekt.FileDirectory, True)
+    End Sub
+
+End Class
