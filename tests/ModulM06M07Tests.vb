@@ -1,7 +1,10 @@
+' Modules 06 (secondary beam to main beam, inclined screws) and 07 (axially loaded screw joint),
+' issue 7: calculation as the forms call it, and the report variables of the output classes.
 Imports System.Windows.Forms
 Imports MyDBCom
 Imports NormEinstellungen
 Imports VMTreeVerwalten
+Imports Ausgabe
 Imports StatikM06
 Imports StatikM07
 
@@ -11,7 +14,7 @@ Public Class ModulM06M07Tests
     Private Shared Sprache As Spracheinstellungen
     Private Shared AnhangF As Statik_DIN.Statik_DIN_AnhangF
 
-    ''' <summary>MELLENIA databases and DIN 1052 as 004 reads them, and the screw tree of the module.</summary>
+    ''' <summary>MELLENIA databases, DIN 1052 as the start-up reads it, and the screw tree of the module.</summary>
     Private Shared Sub Initialisieren(ByVal Modul As String)
         DBCom = New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "/", .VM_DB = "VM_B1_0_0", .Struc_DB = "struc_dbb"}
         DBCom.ProgrammDatenbankenInitialisieren()
@@ -23,68 +26,96 @@ Public Class ModulM06M07Tests
         Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New TreeView, Modul)
     End Sub
 
-    Private Shared Function Index(ByVal d As Single, ByVal l As Single) As Integer
-        Return Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) Math.Abs(s.d_1 - d) < 0.001 And Math.Abs(s.l_s - l) < 0.001)
+    Private Shared Function Schraube(ByVal Typ As String, ByVal d As Single, ByVal l As Single) As Integer
+        Return Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.VM_Typ = Typ And Math.Abs(s.d_1 - d) < 0.001 And Math.Abs(s.l_s - l) < 0.001)
     End Function
 
     Private Shared Function Sachbearbeiter() As StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter
         Return New StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter With {.Name = "Muster", .Tel = "123", .Fax = ""}
     End Function
 
-    ''' <summary>GL24h main beam 16/32 (cm) and secondary beam 12/24 at right angles, as frm_Modul06 fills it.</summary>
+    ''' <summary>As ModulInitialisierenClass.getNewFrmMod06 joins them.</summary>
+    Private Shared Function BerechnungM06() As StatikM06_Berechnung
+        Return New StatikM06_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF,
+            .StatikM10_BerechnungObj = New StatikM10.StatikM10_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF}}
+    End Function
+
+    ''' <summary>
+    ''' As frm_Modul06.get_EingabeParameter fills it: GL24h main beam b/h = 16/32 cm cut through,
+    ''' GL24h secondary beam 12/24 cm at right angles, single screws, at most 2 groups, NKL 1, LED 3.
+    ''' </summary>
     Private Shared Function EingabeM06(ByVal V_d As Single) As StatikM06_Berechnung.Statik_M06
         Dim M06 As StatikM06_Berechnung.Statik_M06
         M06.Geo.Alfa_H_GRAD = 90
-        M06.Geo.Alfa_V_GRAD = 0
         M06.Eingabe.nSrGrp = 2
         M06.Eingabe.SrVar = 1
-        M06.Eingabe.SrPaare = False
         M06.Eingabe.HtRiegel = True
         M06.Eingabe.V_d = V_d
         M06.Eingabe.NKL = 1
         M06.Eingabe.LED = 3
-        M06.Eingabe.NKL_Text = "1"
-        M06.Eingabe.LED_Text = "mittel"
-        For Each Holz In {"Ht", "Nt"}
-            Dim H As StatikStrukturenDefinieren.StatikStructurenDefInterface.StatikParameterHolz
-            H.MatProp.Material.Index = 3
-            H.MatProp.Material.Name = "Brettschichtholz GL 24h"
-            H.MatProp.FKL.Index = 4
-            H.MatProp.FKL.Name = "GL24h"
-            H.t = IIf(Holz = "Ht", 16, 12)
-            H.h = IIf(Holz = "Ht", 32, 24)
-            If Holz = "Ht" Then M06.Eingabe.MatHt = H Else M06.Eingabe.MatNt = H
-        Next
+        M06.Eingabe.MatHt.MatProp.Material.Index = 3
+        M06.Eingabe.MatHt.MatProp.FKL.Index = 4
+        M06.Eingabe.MatHt.MatProp.FKL.Name = "GL24h"
+        M06.Eingabe.MatNt = M06.Eingabe.MatHt
+        M06.Eingabe.MatHt.t = 16
+        M06.Eingabe.MatHt.h = 32
+        M06.Eingabe.MatNt.t = 12
+        M06.Eingabe.MatNt.h = 24
         Return M06
     End Function
 
     <Fact>
-    Public Sub M06_Erkunden()
+    Public Sub M06_NebentraegerAnHaupttraeger_HandwertUndAusgabe()
         Initialisieren("Modul06")
-        Dim Ber As New StatikM06_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF,
-            .StatikM10_BerechnungObj = New StatikM10.StatikM10_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF}}
+        Dim Ber = BerechnungM06()
         Dim M06 = EingabeM06(10)
         Ber.Nachweis_M06_ForAllScrews(M06)
-        Dim s As String = ""
-        For i = 0 To UBound(VM_TreeVerwaltenClass.SrListe)
-            With VM_TreeVerwaltenClass.SrListe(i)
-                s &= String.Format("{0} {1} {2} {3} ok={4}", i, .VM_Typ, .d_1, .l_s, .VM_Okay) & vbLf
-            End With
-            M06 = EingabeM06(10)
-            Dim ok = Ber.Nachweis_M06_SelectedScrew(VM_TreeVerwaltenClass.SrListe(i), M06)
-            s &= String.Format(" ok={0} nGrp={1} Rd={2} maxtd={3} maxcd={4} LSO={5} LFO={6} LSU={7} LFU={8} GeWiO={9} MinaO={10} kax={11} f1k={12} kmod={13} gM={14} mH={15} mV={16} mNt={17} a90={18} a2c={19} QZNT a/h={20} R90={21} QZHT a/h={22} R90={23} AlfaV1={24}",
-              ok, M06.nGrp, VM_TreeVerwaltenClass.SrListe(i).R_axd, M06.maxR_td, M06.maxR_cd, M06.SrHtNt.L_SchachtO, M06.SrHtNt.L_FreiO, M06.SrHtNt.L_SchachtU, M06.SrHtNt.L_FreiU, M06.SrHtNt.SrO.L_GeWi, M06.SrHtNt.SrO.Min_aGeWiSchwerpunkt,
-              M06.SrHtNt.SrO.ParaWT.kaxSH, M06.SrHtNt.SrO.f_1k, M06.SrHtNt.SrO.k_mod, M06.SrHtNt.SrO.g_M, M06.Geo.mMassHtH, M06.Geo.mMassHtV, M06.Geo.mMassNt, M06.Geo.a90, M06.Geo.aNt.a2c,
-              M06.QuerZugNT.Eingabe.a_zu_h, M06.QuerZugNT.Einwirkung.R_90d, M06.QuerZugHt.Eingabe.a_zu_h, M06.QuerZugHt.Einwirkung.R_90d, M06.Geo.AlfaV1Ht) & vbLf
-        Next
-        Throw New Exception(s)
+        Dim Sr240 = Schraube("VGS", 0.8, 24)
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr240).VM_Node.ImageIndex)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 0.8, 16)).VM_Node.ImageIndex)
+
+        Dim Aus As New StatikM06_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        M06 = EingabeM06(10)
+        Aus.set_OutputVariablesM06(M06, Sr240)
+        ' By hand: one screw takes 10 / (sin 45° + 0.25 cos 45°) = 11.3 kN, so 2 groups (5.66 kN).
+        ' It enters the HT top l_s/2·cos 45° = 8.49 -> 8.5 cm from the joint and is fully
+        ' embedded there (8.5·√2 = 12.02 cm), leaving 24 - 12.02 = 11.98 cm in NT at 45° to the
+        ' grain: R_axd = 0.8/1.3 · 1.15·(380/350)² · 1/(0.5 + 2/3) · 11.98 · 0.8 = 6.85 kN.
+        Assert.Equal(2, M06.nGrp)
+        Assert.Equal(6.85, VM_TreeVerwaltenClass.SrListe(Sr240).R_axd, 2)
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("2 x VGS Senkkopf 8.0x240 gem.  (Art.-Nr. VGS08240SK)", V("Schraube"))
+        Assert.Equal("2", V("n_Sr"))
+        Assert.Equal("8.5", V("m_HT"))
+        Assert.Equal("45.0", V("ALFA_Sr_HT"))
+        Assert.Equal("2.0", V("a2"))
+        Assert.Equal("8.34", V("f_1HTd1"))
+        Assert.Equal("0.86", V("k_axNT1"))
+        Assert.Equal("16.00", V("maxR_td"))
+        ' Tension perpendicular to grain in NT: h_1 = (21.92 - 11.98)·sin 45° = 7.0, a/h = 0.71.
+        Assert.Equal("7.0", V("h_1_NT"))
+        Assert.Equal("False", V("QUERZUG_NT"))
+        Assert.Equal("Hauptträger", V("HT_Text"))
+        Assert.Equal(", Tel 123", V("TelSB"))
+        Assert.Equal("DIN1052:2008-12", V("CodeTimber"))
     End Sub
 
+    <Fact>
+    Public Sub M06_QuerzugImNebentraeger_VersagtDieSchraube()
+        Initialisieren("Modul06")
+        Dim M06 = EingabeM06(10)
+        ' The cylinder-head screw 8x200 sits low in NT (a/h < 0.7) and R_90d stays below V_d.
+        Assert.False(BerechnungM06().Nachweis_M06_SelectedScrew(VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 0.8, 20)), M06))
+        Assert.True(M06.QuerZugNW)
+        Assert.InRange(M06.QuerZugNT.Eingabe.a_zu_h, 0, 0.7)
+        Assert.InRange(M06.QuerZugNT.Einwirkung.R_90d, 0, 10)
+    End Sub
+
+    ''' <summary>As frm_Modul07.get_EingabeParameter fills it: steel plate 10 mm on GL24h 24 cm, screws crossed at 45°.</summary>
     Private Shared Function EingabeM07(ByVal N_d As Single) As StatikM07_Berechnung.StatikM07
         Dim M07 As StatikM07_Berechnung.StatikM07
         M07.V_Typ = "SH"
         M07.ScherflaechenMultiplikator = 1
-        M07.SrParallel = False
         M07.nFaktor = 2
         M07.Sr.ALFA_VM_GRAD = 45
         M07.Sr.ALFA_VM_RAD = CSng(Math.PI / 4)
@@ -100,22 +131,37 @@ Public Class ModulM06M07Tests
     End Function
 
     <Fact>
-    Public Sub M07_Erkunden()
+    Public Sub M07_StahlblechAufHolz_HandwertUndAusgabe()
         Initialisieren("Modul07")
         Dim Ber As New StatikM07_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF}
-        Dim s As String = ""
-        Dim x As Single = 8 / 10
-        Select Case x
-            Case 0.8
-                s &= "case08match" & vbLf
-        End Select
-        For i = 0 To UBound(VM_TreeVerwaltenClass.SrListe)
-            Dim M07 = EingabeM07(20)
-            M07.Sr.MainParas = VM_TreeVerwaltenClass.SrListe(i)
-            Ber.Nachweis_M07_SelectedScrew(M07)
-            s &= String.Format("{0} {1} {2} {3} Rd={4} Raxd={5} Leff={6} beta={7} MinL={8} MaxL={9}", i, M07.Sr.MainParas.VM_Typ, M07.Sr.MainParas.d_1, M07.Sr.MainParas.l_s, M07.R_d, M07.Sr.MainParas.R_axd, M07.Sr.VMSpitze.L_ef, M07.Sr.VMSpitze.ParaWT.BETA_Grad, M07.Sr.Min_L, M07.Sr.Max_L) & vbLf
-        Next
-        Throw New Exception(s)
+        Dim M07 = EingabeM07(20)
+        Ber.Nachweis_M07_ForAllScrews(M07)
+        Dim VG = Schraube("VG", 1, 30)
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(VG).VM_Node.ImageIndex)
+
+        Dim Aus As New StatikM07_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        M07 = EingabeM07(20)
+        Aus.set_OutputVariablesM07(M07, VG)
+        ' By hand: l_ef = 30 - 1/sin 45° = 28.59 cm at 45° to the grain,
+        ' f_1k = 1.05·(380/350)² / (0.5 + 2/3) = 1.061, R_axd = 1.061·1.0·28.59·0.8/1.3 = 18.66
+        ' -> steel 23/1.25 = 18.40 kN; R_d = 2 · 18.40 · cos 45° = 26.02 kN >= N_d = 20.
+        Assert.Equal(26.02, M07.R_d, 2)
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("286", V("l_efSpitze"))
+        Assert.Equal("45.0", V("Beta_Spitze"))
+        Assert.Equal("18.40", V("R_axd"))
+        Assert.Equal("26.02", V("R_d"))
+        Assert.Equal("0.77", V("Eta"))
+        Assert.Equal("2 x VG Senkkopf 10.0x300 gem.  (Art.-Nr. VG10300SK)", V("Schraube"))
+        Assert.Equal("Muster", V("NameSB"))
+    End Sub
+
+    <Fact>
+    Public Sub M07_LastUeberTragfaehigkeit_SchraubeUngeeignet()
+        Initialisieren("Modul07")
+        Dim M07 = EingabeM07(30)
+        Call New StatikM07_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF}.Nachweis_M07_ForAllScrews(M07)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VG", 1, 30)).VM_Node.ImageIndex)
     End Sub
 
 End Class

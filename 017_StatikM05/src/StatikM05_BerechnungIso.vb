@@ -108,8 +108,8 @@ Public Class StatikM05_BerechnungIso
     ''' </summary>
     Private Sub get_MaterialparameterM05()
         'Setzen der Timberelement-Eigenschaften
-        TimberElementSp.MaterialProperties(MatKeyTimberElementSp) = FKLKeyTimberElementSp
-        TimberElementKb.MaterialProperties(MatKeyTimberElementKb) = FKLKeyTimberElementKb
+        TimberElementSp.set_MaterialProperties(MatKeyTimberElementSp, FKLKeyTimberElementSp)
+        TimberElementKb.set_MaterialProperties(MatKeyTimberElementKb, FKLKeyTimberElementKb)
     End Sub
 
     ''' <summary>

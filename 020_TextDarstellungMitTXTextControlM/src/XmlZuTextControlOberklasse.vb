@@ -261,22 +261,22 @@ Public MustInherit Class XmlZuTextControlOberklasse
             Case "Tab_EZL"
                 ' LastfallKombinationObj must be set before a matching block is reached. Otherwise
                 ' this access throws a NullReferenceException.
-                PrintCodeNode = LastfallKombinationObj.PrintCodeEinzellastfaelleXML
+                PrintCodeNode = LastfallKombinationObj.get_PrintCodeEinzellastfaelleXML
 
                 '"Tab_LF_Kombi_1" ist horizontal einzufügen im TextControl	
             Case "Tab_LF_Kombi_1"
                 ' The number at the end of the block name is passed on as the argument, for
                 ' example "Tab_LF_Kombi_12" passes 12.
-                PrintCodeNode = LastfallKombinationObj.PrintCodeKombinationenXML(1)
+                PrintCodeNode = LastfallKombinationObj.get_PrintCodeKombinationenXML(1)
 
             Case "Tab_LF_Kombi_10"
-                PrintCodeNode = LastfallKombinationObj.PrintCodeKombinationenXML(10)
+                PrintCodeNode = LastfallKombinationObj.get_PrintCodeKombinationenXML(10)
             Case "Tab_LF_Kombi_11"
-                PrintCodeNode = LastfallKombinationObj.PrintCodeKombinationenXML(11)
+                PrintCodeNode = LastfallKombinationObj.get_PrintCodeKombinationenXML(11)
             Case "Tab_LF_Kombi_12"
-                PrintCodeNode = LastfallKombinationObj.PrintCodeKombinationenXML(12)
+                PrintCodeNode = LastfallKombinationObj.get_PrintCodeKombinationenXML(12)
             Case "Tab_LF_Kombi_13"
-                PrintCodeNode = LastfallKombinationObj.PrintCodeKombinationenXML(13)
+                PrintCodeNode = LastfallKombinationObj.get_PrintCodeKombinationenXML(13)
         End Select
 
         If PrintCodeNode IsNot Nothing Then

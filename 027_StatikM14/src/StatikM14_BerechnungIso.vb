@@ -46,6 +46,7 @@ Public Class StatikM14_BerechnungIso
     ''' it.
     ''' </summary>
     Private AngleFastenerRAD As Single
+    Private Const PI_Halbe As Single = PI / 2
     ''' <summary>
     ''' Ausführung in Doppelreihe
     ''' </summary>
@@ -269,14 +270,14 @@ Public Class StatikM14_BerechnungIso
         AngleFastenerRAD = AngleFastenerGRAD / 180 * PI
 
         '---Setzen der Bauteilparameter aus den Definitionen
-        TimberElementOld.MaterialProperties.set_MaterialProperties(MatKeyTimberElementOld, FKLKeyTimberElementOld)
+        TimberElementOld.set_MaterialProperties(MatKeyTimberElementOld, FKLKeyTimberElementOld)
         ' Section values are set here because set_Parameter reads Iy.
         TimberElementOld.Querschnittswerte.Set_RechteckQuerschnitt()
         TimberElementOld.ALFA_RAD_FastenerGrain = PI_Halbe
         TimberElementOld.ALFA_RAD_FastenerElement = PI_Halbe - AngleFastenerRAD
         TimberElementOld.ALFA_RAD_LoadGrain = PI_Halbe
 
-        TimberElementReI.MaterialProperties.set_MaterialProperties(MatKeyTimberElementReI, FKLKeyTimberElementReI)
+        TimberElementReI.set_MaterialProperties(MatKeyTimberElementReI, FKLKeyTimberElementReI)
         TimberElementReI.Querschnittswerte.Set_RechteckQuerschnitt()
         TimberElementReI.ALFA_RAD_FastenerGrain = PI_Halbe
         TimberElementReI.ALFA_RAD_FastenerElement = PI_Halbe - AngleFastenerRAD
@@ -286,7 +287,7 @@ Public Class StatikM14_BerechnungIso
         ' The three load effects are fetched before set_Parameter, whose combinations use
         ' their OriginID.
         For i = 0 To 2
-            StandardLoadEffectsList(i) = M13ListOfLoadEffects.get_StandardLoadEffects(StandardLoadEffectsIndexList(i))
+            StandardLoadEffectsList(i) = M13ListOfLoadEffects.StandardLoadEffects(StandardLoadEffectsIndexList(i))
         Next
 
         '-- Vorberechnungen, die für alle Verbindungsmittelanzahlen verwendet werden können
@@ -766,7 +767,7 @@ Public Class StatikM14_BerechnungIso
         Dim phi As Single
 
         '------ Winkel des Verbindungsmittels nach DIN 1052:2008-12
-        phi = CurConnector.PI_Halbe - AngleFastenerRAD
+        phi = PI_Halbe - AngleFastenerRAD
 
         Dim l_zul, a1, B_min, H_min, a_2_Kopf_min, l_s_min, LStahlMin As Single
         '------ Eckdaten für den Bauteilanschluss -> Übertragung der Geometrischen Eigenschafte auf die Verbindungsmittel
@@ -962,7 +963,7 @@ Public Class StatikM14_BerechnungIso
         Dim M020GAControler As New Lastenmanagement.Controler(0, "CtrlM14")
         Dim MyLoadBean As New Lastenmanagement.LoadBean(0)
         Dim MyDefLF As New Lastenmanagement.DefineStandardLoadFactors
-        MyDefLF.FactorsForStressAnalysis = MyLoadBean
+        MyDefLF.set_FactorsForStressAnalysis(MyLoadBean)
 
         Dim Loads_ As New Dictionary(Of Integer, Lastenmanagement.Load)
         ' Keys 0 to 2 must match the indexes of StandardLoadEffectsList and ExternalLoads,
@@ -1022,7 +1023,7 @@ Public Class StatikM14_BerechnungIso
         LfBean_QP_Str_vk_def = LfBean_QP_Str_vk / (1 + TimberElementOld.MaterialProperties.k_def(NKL_ID))
 
         Dim MyDefLF As New Lastenmanagement.DefineStandardLoadFactors
-        MyDefLF.FactorsForServiceAbilityCharacteristicSituation = MyLoadBean
+        MyDefLF.set_FactorsForServiceAbilityCharacteristicSituation(MyLoadBean)
 
         Dim Loads_ As New Dictionary(Of Integer, Lastenmanagement.Load)
 
@@ -1093,7 +1094,7 @@ Public Class StatikM14_BerechnungIso
         Dim MyLoadBean_2 As New Lastenmanagement.LoadBean(0)
 
         Dim MyDefLF_2 As New Lastenmanagement.DefineStandardLoadFactors
-        MyDefLF_2.FactorsForServiceAbilityQuasiPermanentSituation = MyLoadBean_2
+        MyDefLF_2.set_FactorsForServiceAbilityQuasiPermanentSituation(MyLoadBean_2)
 
         Dim Loads2_ As New Dictionary(Of Integer, Lastenmanagement.Load)
 

@@ -119,7 +119,7 @@ Partial Class frm_MainMDI
         Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.imgList_TreeViewVM = New System.Windows.Forms.ImageList(Me.components)
         Me.PrintDoc = New System.Drawing.Printing.PrintDocument
-        Me.OleDbConnection1 = New System.Data.OleDb.OleDbConnection
+        Me.OleDbConnection1 = New OleDb.OleDbConnection
         Me.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog
         Me.ContextMenuEinwirkungen = New System.Windows.Forms.ContextMenu
         Me.MenuItem0201 = New System.Windows.Forms.MenuItem

@@ -133,7 +133,7 @@ Partial Public Class frm_MainMDI
 	''' WithEvents here exposes StateChange, so handlers can react when the connection opens or
 	''' closes.
 	''' </summary>
-	Public WithEvents OleDbConnection1 As System.Data.OleDb.OleDbConnection
+	Public WithEvents OleDbConnection1 As OleDb.OleDbConnection
 
 End Class
 #End Region ' frm_MainMDI

@@ -1,5 +1,5 @@
 Imports System.Math
-Imports System.Data.OleDb
+Imports OleDb
 
 
 Partial Public Class frm_Modul03_PRIROTO

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Imports DBCom.ReadData
 Imports MyControls
 Partial Public Class frm_Modul03_PRIROTO

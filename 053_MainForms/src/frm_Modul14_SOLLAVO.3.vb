@@ -12,8 +12,6 @@ Imports SteuerelementeVerwalten
 Partial Public Class frm_Modul14_SOLLAVO
     Inherits System.Windows.Forms.Form
 
-    Public Property TextBoxVerwaltungObj As TextBoxVerwaltung
-
 #Region "Texbox-Events für M14"
     Private Sub TBoxM14TextChanged(sender As System.Object, e As System.EventArgs)
         Dim CurTBox As MyControls.MyTextBox

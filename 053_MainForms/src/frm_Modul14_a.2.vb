@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Windows.Forms
 Imports SteuerelementeVerwalten
 Imports StatikStructurenDefinieren

@@ -3,7 +3,7 @@ Imports System.Drawing.Image
 Imports System.Drawing.Bitmap
 Imports System.Drawing.Graphics
 Imports System.ComponentModel
-Imports System.Data.OleDb
+Imports OleDb
 Imports system.IO
 Imports System.Resources
 

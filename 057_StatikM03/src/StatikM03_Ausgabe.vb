@@ -210,7 +210,7 @@ Public Class StatikM03_Ausgabe
 
                     ' The header becomes "(" + previous header + " + " + xTeilKette of the
                     ' node path + ")".
-                    .Item("VAR1_HEADER") = "(" & OutputVariables.Item("VAR1_HEADER") & " + " & xTeilKette(SrListe(SchraubenIndex).VM_Node.FullPath, "\"c, 1) & ")"
+                    .Item("VAR1_HEADER") = "(" & OutputVariables.Item("VAR1_HEADER") & " + " & get_xTeilKette(SrListe(SchraubenIndex).VM_Node.FullPath, "\"c, 1) & ")"
 
                 End If
             End If
@@ -357,9 +357,9 @@ Public Class StatikM03_Ausgabe
                         .Add("SchraubePart1", SrListe(SchraubenIndex).NamePart1)
                         .Add("SchraubePart2", SrListe(SchraubenIndex).NamePart2 & " (" & CurVar.Connection.VM.MainParas.ArtNr & ")")
                     Else
-                        .Add("Schraube", SrListe(SchraubenIndex).VM_Name & " - " & xTeilKette(SrListe(SchraubenIndex).VM_Node.FullPath, "\"c, 2))
+                        .Add("Schraube", SrListe(SchraubenIndex).VM_Name & " - " & get_xTeilKette(SrListe(SchraubenIndex).VM_Node.FullPath, "\"c, 2))
                         .Add("SchraubePart1", SrListe(SchraubenIndex).NamePart1)
-                        .Add("SchraubePart2", SrListe(SchraubenIndex).NamePart2 & xTeilKette(SrListe(SchraubenIndex).VM_Node.FullPath, "\"c, 1) & ", " & xTeilKette(SrListe(SchraubenIndex).VM_Node.FullPath, "\"c, 2) & " (" & CurVar.Connection.VM.MainParas.ArtNr & ")")
+                        .Add("SchraubePart2", SrListe(SchraubenIndex).NamePart2 & get_xTeilKette(SrListe(SchraubenIndex).VM_Node.FullPath, "\"c, 1) & ", " & get_xTeilKette(SrListe(SchraubenIndex).VM_Node.FullPath, "\"c, 2) & " (" & CurVar.Connection.VM.MainParas.ArtNr & ")")
                     End If
 
             End Select

@@ -271,12 +271,12 @@ Public Class StatikM03_BerechnungIso
     End Sub
 
     Public Sub MaterialparameterM03()
-        TimberElement1.MaterialProperties(MatKeyTimberElement1) = FKLKeyTimberElement1
-        TimberElement2.MaterialProperties(MatKeyTimberElement2) = FKLKeyTimberElement2
+        TimberElement1.set_MaterialProperties(MatKeyTimberElement1, FKLKeyTimberElement1)
+        TimberElement2.set_MaterialProperties(MatKeyTimberElement2, FKLKeyTimberElement2)
         ' An empty or Nothing FKLKeyInterlayer means there is no interlayer. VB compares
         ' Nothing equal to "", so both skip the assignment.
         If FKLKeyInterlayer <> "" Then
-            InterlayerElement.MaterialProperties(MatKeyInterlayer) = FKLKeyInterlayer
+            InterlayerElement.set_MaterialProperties(MatKeyInterlayer, FKLKeyInterlayer)
         End If
     End Sub
 
@@ -318,7 +318,7 @@ Public Class StatikM03_BerechnungIso
             End Select
         End With
         CurConnector.SteelPlate = SteelPlate
-        CurConnector.MyFastenerSpacing()
+        CurConnector.get_MyFastenerSpacing()
         If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
             ' e)	Beanspruchung zugfester Verbindungsmittel durch Eigenlast 
             If CurDBConnect.KennungFirma = "PRIROTO" Then
@@ -407,9 +407,9 @@ Public Class StatikM03_BerechnungIso
                     ' Val of an empty TFKSchaft is 0.
                     If (Val(CurConnector.TFKSchaft) > 1) Or (My_KLED_ID > 3) Then
                     Else
-                        CurConnector.R_ax(My_NKL_ID, My_KLED_ID)
+                        CurConnector.get_R_ax(My_NKL_ID, My_KLED_ID)
                     End If
-                    CurConnector.R_l(My_NKL_ID, My_KLED_ID)
+                    CurConnector.get_R_l(My_NKL_ID, My_KLED_ID)
                     ' TFKSchaft up to 1 uses linear interaction (Power 1); higher values use
                     ' the quadratic form (Power 2).
                     If Val(CurConnector.TFKSchaft) <= 1 Then
@@ -426,9 +426,9 @@ Public Class StatikM03_BerechnungIso
                         End If
                     End If
                     If (CurConnector.VM_Typ <> "1glattNagel" Or My_KLED_ID > 2) And (TimberElement1.MaterialProperties.MaterialIndex <> HolzFeuchteKlassen.Stahlblech Or TimberElement1.MaterialProperties.MaterialIndex = HolzFeuchteKlassen.Stahlmaterial) Then
-                        CurConnector.R_ax(My_NKL_ID, My_KLED_ID)
+                        CurConnector.get_R_ax(My_NKL_ID, My_KLED_ID)
                     End If
-                    CurConnector.R_l(My_NKL_ID, My_KLED_ID)
+                    CurConnector.get_R_l(My_NKL_ID, My_KLED_ID)
                     ' Only "1glattNagel" uses linear interaction; all other group 4 types use
                     ' the quadratic form.
                     If (CurConnector.VM_Typ = "1glattNagel") Then
@@ -446,7 +446,7 @@ Public Class StatikM03_BerechnungIso
 
                 If Not (TimberElement1.MaterialProperties.MaterialIndex = HolzFeuchteKlassen.Stahlblech Or
                     TimberElement1.MaterialProperties.MaterialIndex = HolzFeuchteKlassen.Stahlmaterial) Then
-                    CurConnector.R_l(My_NKL_ID, My_KLED_ID)
+                    CurConnector.get_R_l(My_NKL_ID, My_KLED_ID)
                 End If
                 CurConnector.ShearConnection.Power = 2
             Case 6
@@ -469,7 +469,7 @@ Public Class StatikM03_BerechnungIso
                 ' A zero R_axd_DEF means there is no fixed axial value, so R_ax computes it.
                 ' The same path is taken for My_KLED_ID above 3.
                 If CurConnector.R_axd_DEF = 0 Or My_KLED_ID > 3 Then 'R_axd_DEF: für Korrosionschutz muss 2.4 N/mm2 statt 2.3N/mm2 berücksichtigt werden.
-                    CurConnector.R_ax(My_NKL_ID, My_KLED_ID)
+                    CurConnector.get_R_ax(My_NKL_ID, My_KLED_ID)
                     'Klammern: max. 30% Tragkraft der Nägel anrechnen
                     If My_KLED_ID >= 4 Then
                         If CurConnector.AxialLoadCapacity.R_ax_td <> 0 And CurConnector.R_axd_DEF > CurConnector.AxialLoadCapacity.R_ax_td And CurConnector.ShearConnection.Klammer30 = True Then
@@ -489,7 +489,7 @@ Public Class StatikM03_BerechnungIso
                         CurConnector.AxialLoadCapacity.R_ax_td = CurConnector.R_axd_DEF / 2
                     End If
                 End If
-                CurConnector.R_l(My_NKL_ID, My_KLED_ID)
+                CurConnector.get_R_l(My_NKL_ID, My_KLED_ID)
                 CurConnector.ShearConnection.Power = 1
         End Select
 

@@ -144,13 +144,13 @@ Public Class StatikM13_BerechnungIso
         AngleRAD_Fasterner = AngleGRAD_Fasterner / 180 * Math.PI 'Winkel zwischen Faser und Schraubenschaft(Radianten)
 
         'Element querschnitt fur Befestigungen
-        TimberElementTop.MaterialProperties(MatKeyTimberElementTop) = FKLKeyTimberElementTop
+        TimberElementTop.set_MaterialProperties(MatKeyTimberElementTop, FKLKeyTimberElementTop)
         TimberElementTop.Querschnittswerte.Set_RechteckQuerschnitt()
 
-        TimberElementSub.MaterialProperties(MatKeyTimberElementSub) = FKLKeyTimberElementSub
+        TimberElementSub.set_MaterialProperties(MatKeyTimberElementSub, FKLKeyTimberElementSub)
         TimberElementSub.Querschnittswerte.Set_RechteckQuerschnitt()
 
-        TimberElementLayer.MaterialProperties(MatKeyTimberElementLayer) = FKLKeyTimberElementLayer
+        TimberElementLayer.set_MaterialProperties(MatKeyTimberElementLayer, FKLKeyTimberElementLayer)
         TimberElementLayer.Querschnittswerte.Set_RechteckQuerschnitt()
 
         For nLoadEssects = 0 To 2
@@ -323,11 +323,11 @@ Public Class StatikM13_BerechnungIso
         For i = 0 To 5
             If AngleGRAD_Fasterner = 90 Then
                 CurConnector.get_R_l(NKL_ID, i)
-                CurFastenerLoadCapicity.FastenerCapacity(i) = CurConnector
+                CurFastenerLoadCapicity.set_FastenerCapacity(i, CurConnector)
                 CurFastenerLoadCapicity.F_Rd_horizontal(i) = CurConnector.ShearLoadCapacity.R_l
             Else
                 CurConnector.get_R_ax(NKL_ID, i)
-                CurFastenerLoadCapicity.FastenerCapacity(i) = CurConnector
+                CurFastenerLoadCapicity.set_FastenerCapacity(i, CurConnector)
                 ' Horizontal capacity is the axial resistance projected onto the joint plane
                 ' plus a friction share. Example: 45° with ETA_friction=0.25 gives
                 ' R_ax_td*(0.707+0.177)=0.884*R_ax_td.
@@ -541,7 +541,7 @@ Public Class StatikM13_BerechnungIso
 
         'Helper that defines standard load factors for the different limit states
         Dim myLoadFactors As New DefineStandardLoadFactors
-        myLoadFactors.FactorsForStressAnalysis = myLoadBean
+        myLoadFactors.set_FactorsForStressAnalysis(myLoadBean)
 
         'Setup load data for load bean
         '------------------------------
@@ -622,7 +622,7 @@ Public Class StatikM13_BerechnungIso
 
         'Helper that defines standard load factors for the different limit states
         Dim myLoadFactors As New DefineStandardLoadFactors
-        myLoadFactors.FactorsForServiceAbilityCharacteristicSituation = myLoadBean
+        myLoadFactors.set_FactorsForServiceAbilityCharacteristicSituation(myLoadBean)
 
         'Setup load data for load bean
         '------------------------------
@@ -704,7 +704,7 @@ Public Class StatikM13_BerechnungIso
 
         'Helper that defines standard load factors for the different limit states
         Dim defineStandardLoadFactors2 As New DefineStandardLoadFactors
-        defineStandardLoadFactors2.FactorsForServiceAbilityQuasiPermanentSituation = loadBean2
+        defineStandardLoadFactors2.set_FactorsForServiceAbilityQuasiPermanentSituation(loadBean2)
 
         'Setup load data for load bean
         '------------------------------

@@ -373,7 +373,6 @@ Friend Module DocxLeser
                     If tc.HeadersAndFooters.GetItem(typ) IsNot Nothing Then Continue For
                     tc.HeadersAndFooters.Add(typ)
                     Dim hf = tc.HeadersAndFooters.GetItem(typ)
-                    hf.Geaendert = tc.Inhalt.Geaendert
                     If mg IsNot Nothing Then hf.Distance = CInt(mg.Attribute(NsW + If(typ = HeaderFooterType.Header, "header", "footer")))
                     leser.Bloecke(hf, lies("word/" & rels(CStr(verweis.Attribute(NsR + "id")))).Root)
                 Next

@@ -63,7 +63,7 @@ End Class
 
 ''' <summary>Something to draw, in twips: text (baseline at Y), a line, an image or a grid line.</summary>
 Friend Class Op
-    Public Art As Integer   ' 0 text, 1 line, 2 image, 3 grid line (screen only)
+    Public Art As Integer   ' 0 text, 1 line (its width in Text), 2 image, 3 grid line (screen only)
     Public X, Y, X2, Y2 As Single
     Public Text As String
     Public Format As Zeichen
