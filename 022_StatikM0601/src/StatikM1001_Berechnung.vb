@@ -175,14 +175,12 @@ Public Class StatikM0601_Berechnung
         HBViFaceSystem.start()
 
         ' Nachweis der Tragfähigkeit der Schrauben
-        Do
-            allesOkay = TragfaehigkeitDerSchraubenNachweisen()
-        Loop While Not allesOkay
+        allesOkay = TragfaehigkeitDerSchraubenNachweisen()
+        If Not allesOkay Then Exit Sub
 
         ' Nachweis der Tragfähigkeit des Holzes
-        Do
-            allesOkay = TragfaehigkeitDesHolzesNachweisen()
-        Loop While Not allesOkay
+        allesOkay = TragfaehigkeitDesHolzesNachweisen()
+        If Not allesOkay Then Exit Sub
 
         SchwingungsNachweis.EA_1 = ConcreteElement.E_cm * ConcreteElement.Querschnittswerte.A
         SchwingungsNachweis.EI_1 = ConcreteElement.E_cm * ConcreteElement.Querschnittswerte.Iy

@@ -504,8 +504,8 @@ Public Class StatikM15_Ausgabe
 
 			.Add("vorgebohrt", IIf(CurVar.ScherVerbindung.Connection.VM.Vorgebohrt, "TRUE", "FALSE"))
 
-			.Add("Formel_f1k", Statik_SchraubenTordetro.FormelText_f1k((SrListe(SchraubenIndex).VM_Typ)))
-			.Add("Formel_f2k", Statik_SchraubenTordetro.FormelText_f2k((SrListe(SchraubenIndex).VM_Typ)))
+			.Add("Formel_f1k", Statik_SchraubenTordetro.get_FormelText_f1k((SrListe(SchraubenIndex).VM_Typ)))
+			.Add("Formel_f2k", Statik_SchraubenTordetro.get_FormelText_f2k((SrListe(SchraubenIndex).VM_Typ)))
 
 			Dim _f_Md As Single
 			Dim _sigma_Md As Single
@@ -675,12 +675,12 @@ Public Class StatikM15_Ausgabe
 			.Add("zul_w1", (CurVar.Eingabe.L_Sys / 300).ToString("0.00"))
 			.Add("zul_w2", (CurVar.Eingabe.L_Sys / 200).ToString("0.00"))
 
-			.Add("Tab_EZL", LastfallKombinationObj.PrintCodeEinzellastfaelle)
-			.Add("Tab_LF_Kombi_1", LastfallKombinationObj.PrintCodeKombinationen(1))
-			.Add("Tab_LF_Kombi_10", LastfallKombinationObj.PrintCodeKombinationen(10))
-			.Add("Tab_LF_Kombi_11", LastfallKombinationObj.PrintCodeKombinationen(11))
-			.Add("Tab_LF_Kombi_12", LastfallKombinationObj.PrintCodeKombinationen(12))
-			.Add("Tab_LF_Kombi_13", LastfallKombinationObj.PrintCodeKombinationen(13))
+			.Add("Tab_EZL", LastfallKombinationObj.get_PrintCodeEinzellastfaelle())
+			.Add("Tab_LF_Kombi_1", LastfallKombinationObj.get_PrintCodeKombinationen(1))
+			.Add("Tab_LF_Kombi_10", LastfallKombinationObj.get_PrintCodeKombinationen(10))
+			.Add("Tab_LF_Kombi_11", LastfallKombinationObj.get_PrintCodeKombinationen(11))
+			.Add("Tab_LF_Kombi_12", LastfallKombinationObj.get_PrintCodeKombinationen(12))
+			.Add("Tab_LF_Kombi_13", LastfallKombinationObj.get_PrintCodeKombinationen(13))
 
 
 			.Add("NameSB", CurSachbearbeiter.Name)

@@ -622,7 +622,7 @@ Public Class StatikM01_BerechnungIso
         ' qWindDef = 0 means the wind pressure is computed. Any other value is taken as given,
         ' with the same /10000 scaling.
         If qWindDef = 0 Then
-            q_wind = WindLastParameter.get_q(WLZ, StandortID, hFirst) / 10000
+            q_wind = WindLastParameter.q(WLZ, StandortID, hFirst) / 10000
         Else
             q_wind = qWindDef / 10000
         End If
