@@ -25,3 +25,43 @@ INSERT INTO Tab_VM VALUES
 INSERT INTO Tab_Lev1 VALUES ('VG', 5, 620, '', 1, 1, 1, 'Holzschraube mit Vollgewinde', 'Fully threaded wood screw');
 INSERT INTO Tab_ModulMatrix VALUES ('Modul07', 'VG', 'SK', 10, 1, 1, 1);
 INSERT INTO Tab_VM VALUES ('VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 300, 290, 0, 0, 'TX50', 'VG10300SK', '110', '110', 0, 10, 1, 1, 1, 1);
+-- Modul14 (issue 8): the wood screw VG 10 (group 620), which get_R_ax_Schraube rates, for the beam reinforcement.
+INSERT INTO Tab_ModulMatrix VALUES ('Modul14', 'VG', 'SK', 10, 1, 1, 1);
+-- M0303_ZD (issue 7): the screws of the frame corner's tension/compression plates, VGS 8 countersunk.
+INSERT INTO Tab_ModulMatrix VALUES ('M0303_ZD', 'VGS', 'SK', 8, 1, 1, 1);
+-- Modul12/Modul13 (issue 8): MELLENIA's fully threaded screw type DoTec/MZS plus, the type the
+-- M12 and M13 checks rate; VGS is no M12 type (its spacings stay 0), so Modul12 lists DoTec only.
+INSERT INTO Tab_Lev1 VALUES ('DoTec/MZS plus', 5, 2, '', 1, 1, 1, 'DoTec/MZS plus Vollgewindeschraube', 'DoTec/MZS plus fully threaded screw');
+INSERT INTO Tab_ModulMatrix VALUES ('Modul12', 'DoTec/MZS plus', 'SK', 10, 1, 1, 1), ('Modul13', 'DoTec/MZS plus', 'SK', 10, 1, 1, 1);
+DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul12' AND Lev1 = 'VGS';
+INSERT INTO Tab_VM VALUES
+  ('DoTec/MZS plus', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 200, 190, 0, 0, 'TX50', 'DMZ10200', '110', '110', 0, 10, 1, 1, 1, 1),
+  ('DoTec/MZS plus', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 300, 290, 0, 0, 'TX50', 'DMZ10300', '110', '110', 0, 10, 1, 1, 1, 1);
+-- Modul09 (issue 9): the fully threaded screw ASSY VG (approval 514, thread under the head
+-- as well, bKopf = b) that M09's spacing rule and Statik_SchraubenTordetro.get_f_1k_Tordetro know.
+INSERT INTO Tab_Lev1 VALUES ('ASSY VG', 5, 514, 'Z-9.1-514', 1, 1, 1, 'ASSY VG Vollgewindeschraube', 'ASSY VG fully threaded screw');
+INSERT INTO Tab_ModulMatrix VALUES ('Modul09', 'ASSY VG', 'SK', 8, 1, 1, 1);
+DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul09' AND Lev1 = 'VGS';
+INSERT INTO Tab_VM VALUES ('ASSY VG', 'SK', 8, 8, 5.8, 5.3, 15, 5, 4, 240, 230, 230, 0, 'TX40', 'AVG08240', '110', '110', 0, 8, 1, 1, 1, 1);
+-- Modul0601 (issue 8): StatikM0601_Berechnung lists the connectors of 'Modul0601_FT' and takes the fifth.
+INSERT INTO Tab_ModulMatrix VALUES ('Modul0601_FT', 'VG', 'SK', 10, 1, 1, 1), ('Modul0601_FT', 'VGS', 'SK', 8, 1, 1, 1),
+  ('Modul0601_FT', 'VGS', 'SK', 10, 1, 1, 1), ('Modul0601_FT', 'VGS', 'ZK', 8, 1, 1, 1);
+-- Modul01 (issue 7): a double-thread screw for on-rafter insulation (thread at the tip and under the head),
+-- the type StatikM01_Berechnung rates through get_AxialSchraubenBemessungsWerteMELLENIA_Zul611.
+INSERT INTO Tab_Lev1 VALUES ('DoTec MZS Duo', 5, 611, '', 1, 1, 1, 'Doppelgewindeschraube', 'Double-thread screw');
+INSERT INTO Tab_ModulMatrix VALUES ('Modul01', 'DoTec MZS Duo', 'ZK', 8, 1, 1, 1);
+INSERT INTO Tab_VM VALUES ('DoTec MZS Duo', 'ZK', 8, 8, 5.8, 5.3, 10, 6, 4, 300, 100, 100, 0, 'TX40', 'MZSD08300', '110', '110', 0, 8, 1, 1, 1, 1);
+-- Modul14a (issue 9): ASSY VG 8x280 for the inclined screws of the overlapped rafter joint.
+INSERT INTO Tab_ModulMatrix VALUES ('Modul14a', 'ASSY VG', 'SK', 8, 1, 1, 1);
+INSERT INTO Tab_VM VALUES ('ASSY VG', 'SK', 8, 8, 5.8, 5.3, 15, 5, 4, 280, 270, 270, 0, 'TX40', 'AVG08280', '110', '110', 0, 8, 1, 1, 1, 1);
+-- Modul10 (issue 8): ASSY VG 8, the type whose spacings Statik_SchraubenTordetro.get_aVM_M10 knows, for the
+-- reinforcement against tension perpendicular to the grain.
+INSERT INTO Tab_ModulMatrix VALUES ('Modul10', 'ASSY VG', 'SK', 8, 1, 1, 1);
+-- Modul05 (issue 9): SOLLAVO's double-threaded screw WT-T 8.2 (ID 472, head and point thread 10 cm,
+-- free shank 2 cm) for the inclined screws rafter on purlin.
+INSERT INTO Tab_Lev1 VALUES ('WT-T', 5, 472, 'Z-9.1-519', 1, 1, 1, 'WT-T Doppelgewindeschraube', 'WT-T double-threaded screw');
+INSERT INTO Tab_ModulMatrix VALUES ('Modul05', 'WT-T', 'SK', 8.2, 1, 1, 1);
+INSERT INTO Tab_VM VALUES ('WT-T', 'SK', 8.2, 8.2, 5.8, 5.4, 10, 5, 4, 220, 100, 100, 0, 'TX40', 'WTT82220', '110', '110', 0, 8, 1, 1, 1, 1);
+-- Modul15 (issue 9): ASSY VG 8, a type the module 13 calculation rates (VGS is none), for the composite beam.
+INSERT INTO Tab_ModulMatrix VALUES ('Modul15', 'ASSY VG', 'SK', 8, 1, 1, 1);
+DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul15' AND Lev1 = 'VGS';

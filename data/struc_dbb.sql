@@ -336,3 +336,19 @@ INSERT OR IGNORE INTO Tab_Language (TextIndex, D, GB) VALUES
  ('PrevBtn007','Drucken','Print'),('PrevLab001','Zoomfaktor','Zoom factor');
 -- Modul06 output (issue 7): names of the two members, read by StatikM06_Ausgabe (HT_Text, NT_Text).
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES ('06lab11i', 'Hauptträger', 'Main beam'), ('06lab13i', 'Nebenträger', 'Secondary beam');
+-- Origin of each action (issue 8), the load origin of Lastenmanagement.DefineStandardLoadFactors
+-- (1 self-weight, 2 wind, 3 snow, 6.. imposed loads 1..); read by Statik_EC5_Abs2 (Modul0601) and
+-- ListOfStandardLoadEffects, which fail on a NULL.
+UPDATE Tab_Einwirkungen SET OriginID = CASE EinwirkungID WHEN 201 THEN 1 WHEN 401 THEN 3 WHEN 501 THEN 2 WHEN 601 THEN 0
+  ELSE EinwirkungID - 295 END WHERE OriginID IS NULL;
+-- Modul13 (issue 8): the word before the screw spacing in the tree's tooltip.
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES ('M13-D-0010', 'Schraubenabstand', 'Screw spacing');
+-- Module 01 (issue 7): arrangement prefixes of the screw tooltips and the failure causes of StatikM01_Berechnung.
+INSERT OR IGNORE INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('01glob0001','Anordnung 1: ','Arrangement 1: '),
+ ('01glob0002','Anordnung 2: ','Arrangement 2: '),
+ ('01URSACHE1','Dämmstoffdicke','Insulation thickness'),
+ ('01URSACHE2','Dämmstoffpressung','Insulation compression'),
+ ('01URSACHE3','Konterlatte','Counter batten'),
+ ('01URSACHE4','Schraube','Screw'),
+ ('01URSACHE5','Schraubengeometrie','Screw geometry');

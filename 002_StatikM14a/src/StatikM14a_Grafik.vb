@@ -127,8 +127,8 @@ Public Class StatikM14a_Grafik
 
         dy_UK = M14a.Eingabe.dy_UK 'Schwerpunktexzentrizitaet
 
-        BreiteGesamt = (BruttoWidth - PicScale * 159)
-        H_Gesamt = BruttoHeight - (PicScale * 158)
+        BreiteGesamt = (PageProperties.BruttoWidth - PicScale * 159)
+        H_Gesamt = PageProperties.BruttoHeight - (PicScale * 158)
         '-----------------------------------------------------------------------
 
 
@@ -483,7 +483,7 @@ Public Class StatikM14a_Grafik
         PointArr1(0).X = X_Start - (PicScale * 16)
         ' The baseline sits 120 * PicScale above the bottom. A negative dy_UK lifts the main beam
         ' by -dy_UK so the lower reinforcement still fits.
-        PointArr1(0).Y = BruttoHeight - (PicScale * 120) - (Skala_Y * (BaseValue1 + IIf(dy_UK < 0, -dy_UK, 0)))
+        PointArr1(0).Y = PageProperties.BruttoHeight - (PicScale * 120) - (Skala_Y * (BaseValue1 + IIf(dy_UK < 0, -dy_UK, 0)))
         PointArr1(1).X = PointArr1(0).X
         PointArr1(1).Y = PointArr1(0).Y - (Skala_Y * h2)
         PointArr1(2).X = PointArr1(1).X - ((L_Lager + BaseValue1) * Skala_X)
@@ -812,7 +812,7 @@ Public Class StatikM14a_Grafik
         '----- Ansichtspositionen (Abfuhren der Kräfte) festsetzen --------------
 
         P2.X = PointArr4(2).X + (Skala_X * L_Lager)
-        P2.Y = BruttoHeight - (PicScale * 120) - (Skala_Y * (1.3 * BaseValue3 + BaseValue1))
+        P2.Y = PageProperties.BruttoHeight - (PicScale * 120) - (Skala_Y * (1.3 * BaseValue3 + BaseValue1))
         P1.X = Kruecke1X - (Skala_X * L_Lager)
         P1.Y = P2.Y
 

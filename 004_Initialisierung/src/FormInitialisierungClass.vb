@@ -784,9 +784,8 @@ Public Class FormInitialisierungClass
 	End Sub
 
 	Private Sub LEDKlassenInitialisieren()
-		' Only the ListeKLED getter is evaluated. The result is held in a local variable and
-		' dropped when the method returns.
-		Dim KLEDListe = statik_DIN_AnhangF_Obj.ListeKLED
+		' Fills the shared ListeKLED with the load-duration class names in the output language.
+		statik_DIN_AnhangF_Obj.get_ListeKLED()
 	End Sub
 
 	Private Sub UmschluesselungsTabelleSchrauben()
@@ -834,7 +833,7 @@ Public Class FormInitialisierungClass
 				End If
 			End If
 			Dim PositionVerwaltenObj As PrivateClassPositionenVerwalten
-			PositionVerwaltenObj = PositionenVerwaltenOberklasse.PositionByName("SinglePosition")
+			PositionVerwaltenObj = PositionenVerwaltenOberklasse.get_PositionByName("SinglePosition")
 			ProjekteUndPositionenVerwaltenManagerObj.PositionOeffnen(PositionVerwaltenObj, frmMainMDI, frmSTRUCTURE, frmPosVerwaltung, True)
 			' Cleared after the template is opened, so set_ProgramName and DBCom.CurProject below
 			' see an empty project name.
@@ -850,21 +849,21 @@ Public Class FormInitialisierungClass
 				' position. With an empty SingleModulKey, an existing project is left as found and
 				' no position is opened here.
 				If ProjekteUndPositionenVerwaltenManagerObj.ProjektVerwaltenMitXmlObj.check_ExistCurrentProject() = False Then
-					ModulInitialisierenObj.DialogInitialisieren(2, frmPosVerwaltung, frmMainMDI)
+					ModulInitialisierenObj.DialogInitialisieren("Dialog02", frmPosVerwaltung, frmMainMDI)
 				Else
 					If SingleModulKey <> "" Then
 						Dim PositionVerwaltenObj As PrivateClassPositionenVerwalten
-						PositionVerwaltenObj = PositionenVerwaltenOberklasse.PositionByName(ProjekteVerwaltenOberklasse.CurProject.ProjectName)
+						PositionVerwaltenObj = PositionenVerwaltenOberklasse.get_PositionByName(ProjekteVerwaltenOberklasse.CurProject.ProjectName)
 						ProjekteUndPositionenVerwaltenManagerObj.PositionOeffnen(PositionVerwaltenObj, frmMainMDI, frmSTRUCTURE, frmPosVerwaltung, True)
 					End If
 				End If
 			Else
 				If ProjekteUndPositionenVerwaltenManagerObj.ProjektVerwaltenObj.check_ExistCurrentProject() = False Then
-					ModulInitialisierenObj.DialogInitialisieren(2, frmPosVerwaltung, frmMainMDI)
+					ModulInitialisierenObj.DialogInitialisieren("Dialog02", frmPosVerwaltung, frmMainMDI)
 				Else
 					If SingleModulKey <> "" Then
 						Dim PositionVerwaltenObj As PrivateClassPositionenVerwalten
-						PositionVerwaltenObj = PositionenVerwaltenOberklasse.PositionByName(ProjekteVerwaltenOberklasse.CurProject.ProjectName)
+						PositionVerwaltenObj = PositionenVerwaltenOberklasse.get_PositionByName(ProjekteVerwaltenOberklasse.CurProject.ProjectName)
 						ProjekteUndPositionenVerwaltenManagerObj.PositionOeffnen(PositionVerwaltenObj, frmMainMDI, frmSTRUCTURE, frmPosVerwaltung, True)
 					End If
 				End If

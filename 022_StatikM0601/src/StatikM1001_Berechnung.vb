@@ -127,12 +127,12 @@ Public Class StatikM0601_Berechnung
 
         ' statisches System vordimensionieren
         SystemVordimensionieren()
-        ' Row 2 of the combination matrix holds the load-duration key for k_mod. There is one
-        ' k_mod per column, and it must exist before the shear-coverage evaluation receives
-        ' the list.
+        ' The last row of the combination matrix (below one row of factors per load) holds the
+        ' load-duration key for k_mod. There is one k_mod per column, and it must exist before
+        ' the shear-coverage evaluation receives the list.
         KombinationsMatrix = HBViFaceBalken.contr.LBean.getPerm
         For myI = 0 To UBound(KombinationsMatrix, 2)
-            KLEDs.Add(TimberElement.MaterialProperties.k_mod(KombinationsMatrix(2, myI), 0))
+            KLEDs.Add(TimberElement.MaterialProperties.k_mod(KombinationsMatrix(UBound(KombinationsMatrix, 1), myI), 0))
         Next
         HBViFaceBalken.erg_UG.AuswertungenSchubkraftdeckungsLinie(KLEDs)
         VerbindungsmittelInitialisieren()
@@ -146,8 +146,8 @@ Public Class StatikM0601_Berechnung
         ' Maximale Querkraft
         V_Area = HBViFaceBalken.erg_UG.V_AreaMax * Sc_y / EI_eff * KLEDs(HBViFaceBalken.erg_UG.AreaMaxLoadCaseNr)
         ' Called before R_l_0 is read, so the capacity belongs to service class My_NKL_ID and
-        ' the governing load case.
-        CurConnector.get_R_ax(My_NKL_ID, HBViFaceBalken.erg_UG.AreaMaxLoadCaseNr)
+        ' the load-duration class of the governing load case (last matrix row).
+        CurConnector.get_R_ax(My_NKL_ID, KombinationsMatrix(UBound(KombinationsMatrix, 1), HBViFaceBalken.erg_UG.AreaMaxLoadCaseNr))
 
         ' Screw count from the shear flow divided by the capacity of one screw. It is rounded
         ' down and then capped by how many fit at spacing min_a0.

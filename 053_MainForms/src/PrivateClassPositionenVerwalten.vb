@@ -1,6 +1,3 @@
-Imports System.Collections.ICollection
-Imports System.Collections.IEnumerable
-Imports System.Collections.IEnumerator
 Imports System.Collections.CollectionBase
 Imports StructurenDefinieren.SructurenDefInterface
 Imports SteuerelementeVerwalten.ValueForControl

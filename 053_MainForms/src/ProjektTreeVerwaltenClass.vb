@@ -104,7 +104,7 @@ Public Class ProjektTreeVerwaltenClass
 
         ' Positionenliste löschen
         Dim MyElement As PrivateClassPositionenVerwalten
-        For Each MyElement In PositionenVerwaltenOberklasse.PositionenCol()
+        For Each MyElement In PositionenVerwaltenOberklasse.PositionenCol
             MyElement.Remove()
         Next
         PositionenVerwaltenOberklasse.PositionenCol.Clear()

@@ -139,7 +139,7 @@ Inherits ProjekteVerwaltenOberklasse
         ' automatically.
         If SingleModulKey <> "" Then
             Dim SinglePosition As PrivateClassPositionenVerwalten
-            SinglePosition = PositionenVerwaltenOberklasse.PositionByName("SinglePosition")
+            SinglePosition = PositionenVerwaltenOberklasse.get_PositionByName("SinglePosition")
             PositionVerwaltenObj.PositionOeffnen(SinglePosition, frmMainMDI, frmSTRUCTURE, frmPosVerwaltung, _
             ProjekteVerwaltenManagerObj, False)
         End If
@@ -153,7 +153,7 @@ Inherits ProjekteVerwaltenOberklasse
     Public Overrides Sub ProjectRead(ByVal FileDirectory As String)
         DBCom.ProjektDatenbankenInitialisieren(FileDirectory)
 
-        Dim tmpProjektVersion As String = VersionsKonverterObj.ProjectTemplateVersion
+        Dim tmpProjektVersion As String = VersionsKonverterObj.get_ProjectTemplateVersion()
 
         '~~~> Variablen für Projekteigenschaften deklarieren
         Dim Tab_ProjektData As DataTable

@@ -73,7 +73,7 @@ Public Class ProjekteVerwaltenMitXmlClass
             ProjekteVerwaltenManagerObj.FilePath = SelectedFile
             SetNewProjectParas(SelectedFile, SelectedDirectory, False)
 
-            ProjektTreeVerwaltenObj.ModulStructureIntoProductTree(frmSTRUCTURE)
+            ProjektTreeVerwaltenObj.get_ModulStructureIntoProductTree(frmSTRUCTURE)
         Else
             Return False
         End If
@@ -85,7 +85,7 @@ Public Class ProjekteVerwaltenMitXmlClass
                          frmPosVerwaltung)
         End If
 
-        frmMainMDI.ProgramNameFromXml()
+        frmMainMDI.set_ProgramNameFromXml()
         MainMDIFormEigenschaftenSetzenFuerProjektNeuUndOeffnen()
         Return True
     End Function
@@ -304,9 +304,9 @@ Public Class ProjekteVerwaltenMitXmlClass
 
         End If
 
-        frmMainMDI.ProgramNameFromXml()
+        frmMainMDI.set_ProgramNameFromXml()
     End Sub
-    Public Sub ProjektSpeichernUnter(ByRef ProjekteVerwaltenManagerObj As ProjekteUndPositionenVerwaltenManager, _
+    Public Overloads Sub ProjektSpeichernUnter(ByRef ProjekteVerwaltenManagerObj As ProjekteUndPositionenVerwaltenManager, _
                                            ByVal createNew As Boolean, _
                                            ByVal xmlName As String, _
                                            Optional ByVal warXml As Boolean = False)
@@ -340,13 +340,13 @@ Public Class ProjekteVerwaltenMitXmlClass
 
         SetNewProjectParas(SelectedFile, SelectedDirectory, True, warXml)
 
-        frmMainMDI.ProgramNameFromXml()
+        frmMainMDI.set_ProgramNameFromXml()
     End Sub
     Public Overrides Function ProjektOeffnen(ByVal ProjekteVerwaltenManagerObj As ProjekteUndPositionenVerwaltenManager) As Boolean
         ''''''''''''''''''''''''''''''''''''''' Die Zuletzt bearbeitete Position automatisch öffnen '''''''''''''''''''
         If Me.SingleModulKey <> "" Then
             ' In single-module mode, the position named "SinglePosition" is opened at once.
-            Dim objlocal As PrivateClassPositionenVerwalten = PositionenVerwaltenOberklasse.PositionByName("SinglePosition")
+            Dim objlocal As PrivateClassPositionenVerwalten = PositionenVerwaltenOberklasse.get_PositionByName("SinglePosition")
 
             PositionVerwaltenObj.PositionOeffnen(objlocal, _
                                                  frmMainMDI, _
@@ -355,7 +355,7 @@ Public Class ProjekteVerwaltenMitXmlClass
                                                  ProjekteVerwaltenManagerObj, False)
         End If
 
-        frmMainMDI.ProgramNameFromXml()
+        frmMainMDI.set_ProgramNameFromXml()
         MainMDIFormEigenschaftenSetzenFuerProjektNeuUndOeffnen()
 
         Return True
@@ -375,14 +375,14 @@ Public Class ProjekteVerwaltenMitXmlClass
         frmPosVerwaltung.grp_PositionProperties.Text = CurProject.ProjectName
         ' Projekt-Eigenschaften
         ' ProjectDB Projekttabelle
-        CurProject.FileDirectory = AllgemeineRoutinen.DateiHandling.FileDirectoryByVal(FileDirectory)
+        CurProject.FileDirectory = AllgemeineRoutinen.DateiHandling.get_FileDirectoryByVal(FileDirectory)
         CurProject.FileName = FileDirectory
         CurProject.Description = ProjektDateiLesenObj.getProjektBeschreibung()
         CurProject.TemplateVersion = ProjektDateiLesenObj.getProjektTemplateVersion()
         CurProject.Version = ProjektDateiLesenObj.getProjektVersion()
 
 
-        ProjektTreeVerwaltenObj.ModulStructureIntoProductTree(frmSTRUCTURE)
+        ProjektTreeVerwaltenObj.get_ModulStructureIntoProductTree(frmSTRUCTURE)
 
         '##### ProjektStruktur Eintragen #######
         PositionVerwaltenObj.ProjektStrukturLesen(frmSTRUCTURE)

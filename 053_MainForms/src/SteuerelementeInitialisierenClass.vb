@@ -151,5 +151,24 @@ Partial Public Class SteuerelementeInitialisierenClass
         Next
     End Sub
 
+    ''' <summary>
+    ''' Copies each row of the module's control table onto the MyTextBox of that name on the
+    ''' current module's form: every column other than ControlName sets the property of the same
+    ''' name (Linked, InputTyp, DefaultValue, MinDef, MaxDef, ...); DBNull leaves it unchanged.
+    ''' </summary>
+    Private Sub TextBoxInitialisieren(ByVal DB_Table_ControlInfo As DataTable, ByRef frmMainMDI As MainForms.frm_MainMDI)
+        For Each DB_Row_ControlInfo As DataRow In DB_Table_ControlInfo.Rows
+            Dim CurTextBox As MyControls.MyTextBox = TryCast(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurModul.CurForm, DB_Row_ControlInfo("ControlName")), MyControls.MyTextBox)
+            If CurTextBox IsNot Nothing Then
+                For Each Spalte As DataColumn In DB_Table_ControlInfo.Columns
+                    If Spalte.ColumnName <> "ControlName" AndAlso Not IsDBNull(DB_Row_ControlInfo(Spalte)) Then
+                        CallByName(CurTextBox, Spalte.ColumnName, CallType.Let, DB_Row_ControlInfo(Spalte))
+                    End If
+                Next
+                ColOfmyTextBoxes.Add(CurTextBox)
+            End If
+        Next
+    End Sub
+
 
 End Class

@@ -141,7 +141,7 @@ Public Class frm_EditVM_DB
         'auf dem selktierten Knoten abproben
         'eine Klasse enthält keie Position -> Ghap (Gleiche Icons werden ausgeblendet)
 
-        If VM_TreeVerwaltenClass.LevelOfNode(Tree_VM.SelectedNode) < 4 Then
+        If VM_TreeVerwaltenClass.get_LevelOfNode(Tree_VM.SelectedNode) < 4 Then
             'kein Chap -> Exit Sub
             Exit Sub
         End If

@@ -424,7 +424,7 @@ Partial Public Class frm_MainMDI
 
             ' The loads menu item is looked up by a Tag equal to KennungNAD_EC5. It is checked
             ' and then stored, so the menu and the database stay in step.
-            Dim CurLoadsMenuItem As MenuItem = MainMenuObj.MenuItemFromItemByTag(MenuItem_0503, NormEinstellungenClass.CurrentNorm.KennungNAD_EC5)
+            Dim CurLoadsMenuItem As MenuItem = MainMenuObj.get_MenuItemFromItemByTag(MenuItem_0503, NormEinstellungenClass.CurrentNorm.KennungNAD_EC5)
             CurLoadsMenuItem.Checked = True
             NormEinstellungenClass.SetCurLoadsNormIntoDB(CurLoadsMenuItem.Tag, DBCom, MBox)
 
@@ -448,7 +448,7 @@ Partial Public Class frm_MainMDI
 
         Me.BackColor = GlobalBackroundColor
 
-        Dim CurModulProperties = ModulInitialisierenObj.ModulProperties("PosVer01", Me, frmPosVerwaltung)
+        ModulInitialisierenObj.get_ModulProperties("PosVer01", Me, frmPosVerwaltung)
 
         SteuerelemeteInitialisierenObj.SteuerelementeInitialisieren(Me)
 

@@ -421,7 +421,7 @@ Partial Public Class frm_MainMDI
         End If
 
         ' The selected node's text is taken as the position name.
-        Dim CurPosPo As PrivateClassPositionenVerwalten = PositionenVerwaltenOberklasse.PositionByName(frmSTRUCTURE.tree_Module.SelectedNode.Text)
+        Dim CurPosPo As PrivateClassPositionenVerwalten = PositionenVerwaltenOberklasse.get_PositionByName(frmSTRUCTURE.tree_Module.SelectedNode.Text)
 
         ' An empty ModulIndex stops here with message 1003 before the manager is called.
         If CurPosPo.ModulIndex = "" Then
@@ -451,7 +451,7 @@ Partial Public Class frm_MainMDI
         End If
 
 
-        Dim CurPosPo As PrivateClassPositionenVerwalten = PositionenVerwaltenOberklasse.PositionByName(frmSTRUCTURE.tree_Module.SelectedNode.Text)
+        Dim CurPosPo As PrivateClassPositionenVerwalten = PositionenVerwaltenOberklasse.get_PositionByName(frmSTRUCTURE.tree_Module.SelectedNode.Text)
         If CurPosPo.ModulIndex = "" Then
             MBox.ShowMyMessage(1003)
             Exit Sub

@@ -61,7 +61,7 @@ Partial Public Class frm_MainMDI
 #Region "Handling MDIFormReset: Das innere Frame der MDI-Frames reseten.  min_version_lic"
     'Für einen Interface-Aufruf definieren, damit bei einem klick auf das IBN-Fenster das Child zurückgesetzt wird
     'z.B. aus einem Menu- oder ToolbarClick heraus wird das MDI-Child geschlossen
-    Private Event MDIFormReset As MDIFormResetEventHandler
+    Public Event MDIFormReset As MDIFormResetEventHandler
 #End Region
 
 

@@ -492,6 +492,22 @@ Partial Public Class frm_MainMDI
     End Sub
 #End Region
 
+    ' Menu 0302: registers a new licence through the firm-key dialog.
+    Private Sub NeueLizenz_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        SetFirmenCodierung()
+    End Sub
+
+    ' Menu 0505: the screw parameters are edited in the fastener database editor.
+    Private Sub SchraubenParaEinstellungen_click(ByVal sender As Object, ByVal e As System.EventArgs)
+        btn_MainMenu9901_Click(sender, e)
+    End Sub
+
+    ' Menu 0700: switches the written legend of the screw graphics, as the toolbar button does.
+    Private Sub GrafikEinstellungen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Legende.Pushed = Not Legende.Pushed
+        LegendeSchalten()
+    End Sub
+
     Private Sub DruckErgebnis_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem_0401.Click
         '----------------------------------------------------------------------------------------------------
         ' Drucken ohne Vorschau:

@@ -16,6 +16,7 @@ Partial Public Class frm_Modul01
     Private Sub tree_VM_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Tree_VM.MouseMove
 
         Dim TmpNode As System.Windows.Forms.TreeNode, TagNr As Integer
+        Static CurTreeNodeWithMouseOverEvent As System.Windows.Forms.TreeNode
 
         ' Hit-test with the current cursor position converted to tree coordinates, not with the
         ' event's own coordinates.
@@ -52,8 +53,8 @@ Partial Public Class frm_Modul01
 
         ' Minimum image size 765 x 355, with 270 pixels kept for the panel. Example: client height
         ' 800 gives image height 530 and panel top 530.
-        Me.PicSystemImage.Width = Max(765, ClientSize.Width)
-        Me.PicSystemImage.Height = Max(355, ClientSize.Height - 270)
+        Me.PicSystemImage.Width = Math.Max(765, ClientSize.Width)
+        Me.PicSystemImage.Height = Math.Max(355, ClientSize.Height - 270)
         Me.MainPanelM01.Top = Me.PicSystemImage.Height
         Me.PicSystemImage.Invalidate()
     End Sub

@@ -114,7 +114,7 @@ Partial Public Class frm_Modul01_DIN
             Case "DIN1052:2008-12"
                 ' With nothing selected in dd_Standort, SelectedIndex + 1 is 0. For SIA265 and any
                 ' other norm, txt_qWind is left unchanged.
-                txt_qWind.Text = KommaInPunkt(Statik_DIN1055_T4.Geschwindigkeitsdruck(CInt(Val(RadioButtonsVerwalten.SelectedRadioButton(grp24).Tag)), dd_Standort.SelectedIndex + 1, intIndex).ToString("0.00"))
+                txt_qWind.Text = KommaInPunkt(Statik_DIN1055_T4.get_Geschwindigkeitsdruck(CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(grp24).Tag)), dd_Standort.SelectedIndex + 1, intIndex).ToString("0.00"))
             Case "SIA265"
 
         End Select

@@ -401,6 +401,7 @@ Partial Public Class frm_Modul01_GALDETRA
     Private Sub tree_VM_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Tree_VM.MouseMove
 
         Dim CurNode As TreeNode = Me.Tree_VM.GetNodeAt(Me.Tree_VM.PointToClient(Control.MousePosition))
+        Static CurrentNode As TreeNode
         'Status des CurNode testen
         If IsNothing(CurNode) Then
             'CurNode ist nicht aktiv

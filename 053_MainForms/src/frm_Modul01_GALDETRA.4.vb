@@ -21,11 +21,11 @@ Partial Public Class frm_Modul01_GALDETRA
     '################################################################################################
     Private Sub btnDiBT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim btn As Button = CType(sender, Button)
-        GlobaleVariablen.GLobalLocation = frmMainMDI.Location
+        GlobaleVariablen.GlobaleVariablenClass.GLobalLocation = frmMainMDI.Location
         If btn.Name = "btn_21" Then
             ' GlobalString01 carries the dialog mode in and is read back afterwards as the
             ' selection.
-            GlobaleVariablen.GlobalString01 = "4"
+            GlobaleVariablen.GlobaleVariablenClass.GlobalString01 = "4"
             Dim dlgResult As DialogResult = Me.ModulInitialisierenObj.DialogInitialisieren("eksM910", frmMainMDI.frmPosVerwaltung, frmMainMDI)
             If dlgResult = DialogResult.OK And GlobalString01 <> "" Then
                 For Each ctlTab1 As Control In Me.grp24.Controls
@@ -38,7 +38,7 @@ Partial Public Class frm_Modul01_GALDETRA
                 Next
             End If
         Else
-            GlobaleVariablen.GlobalString01 = "5"
+            GlobaleVariablen.GlobaleVariablenClass.GlobalString01 = "5"
             Dim dlgResult As DialogResult = Me.ModulInitialisierenObj.DialogInitialisieren("eksM911", frmMainMDI.frmPosVerwaltung, frmMainMDI)
             ' The dialog result is read as "tag|flags". For example, "3|F1V250" gives tag "3" and
             ' flags "F1V250".

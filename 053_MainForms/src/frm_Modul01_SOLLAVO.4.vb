@@ -9,7 +9,7 @@ Partial Public Class frm_Modul01_SOLLAVO
     Private Sub get_ParameterSchnee()
 
         Dim SchneeLastPara As StatikDIN1055.Statik_DIN1055_T5Iso
-        SchneeLastPara = M01_Object.SchneeLastParameter()
+        SchneeLastPara = M01_Object.SchneeLastParameter
 
         With SchneeLastPara.DF_1
             .ALFA_Grad = Val(txt_DN.Text)
@@ -21,7 +21,7 @@ Partial Public Class frm_Modul01_SOLLAVO
         SchneeLastPara.Zone = RadioButtonsVerwalten.SelectedRadioButton(Me.grp32).Tag
 
         ' This must run after angle, altitude and zone are set, since it computes sk from them.
-        M01_Object.SchneeLastParameter.Schneelast_DIN1055T5_2005()
+        M01_Object.SchneeLastParameter.get_Schneelast_DIN1055T5_2005()
 
     End Sub
 
@@ -425,6 +425,7 @@ Partial Public Class frm_Modul01_SOLLAVO
     Private Sub tree_VM_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Tree_VM.MouseMove
 
         Dim NodeAtPoint As TreeNode = CType(Tree_VM.GetNodeAt(Tree_VM.PointToClient(System.Windows.Forms.Control.MousePosition)), TreeNode)
+        Static v As TreeNode
 
         ' With no node under the cursor, v is set to Nothing so the next node entered is treated
         ' as new.
@@ -499,7 +500,7 @@ Partial Public Class frm_Modul01_SOLLAVO
                 ' txt_s instead.
                 If M01_Object.SchneeLastParameter.Zone <> "0" Then
                     get_ParameterSchnee()
-                    M01_Object.SchneeLastParameter.Schneelast_DIN1055T5_2005()
+                    M01_Object.SchneeLastParameter.get_Schneelast_DIN1055T5_2005()
                     txt_s.Text = (1.0E+07 * M01_Object.SchneeLastParameter.sk).ToString("0")
                 Else
                     M01_Object.SchneeLastParameter.sk = CSng(Val(txt_s.Text) / 1.0E+07)
@@ -702,7 +703,7 @@ Partial Public Class frm_Modul01_SOLLAVO
         ' The variables are cleared, then replaced by the set for the screw selected in the tree,
         ' so Tree_VM must have a selected node.
         Ausgabe.AusgabeKonstruktor.OutputVariables.Clear()
-        Ausgabe.AusgabeKonstruktor.OutputVariables = M01_Object.OutputObj.OutputVariablesM01(M01_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID)
+        OutputVariablesSetzen(M01_Object.OutputObj.OutputVariablesM01(M01_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID))
 
         Dim SQLString, TextCode As String
         Dim DRow As DataRow

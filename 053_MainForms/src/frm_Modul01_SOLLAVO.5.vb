@@ -5,13 +5,13 @@ Partial Public Class frm_Modul01_SOLLAVO
 
     Private Sub btnDiBT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim aktBtn As System.Windows.Forms.Button = sender
-        GLobalLocation = frmMainMDI.Location
+        GlobaleVariablenClass.GLobalLocation = frmMainMDI.Location
         'Window öffnen zur Auswahl des DiBT-Standortes
         Select Case aktBtn.Name
             Case "btn_21"
                 ' GlobalString01 carries the dialog mode in and the chosen zone back out; the
                 ' radio button whose Tag equals the result gets checked.
-                GlobalString01 = "4"
+                GlobaleVariablenClass.GlobalString01 = "4"
                 Select Case ModulInitialisierenObj.DialogInitialisieren("eksM910", frmMainMDI.frmPosVerwaltung, frmMainMDI)
                     Case DialogResult.OK
                         If GlobalString01 <> "" Then
@@ -33,7 +33,7 @@ Partial Public Class frm_Modul01_SOLLAVO
                 End Select
 
             Case Else
-                GlobalString01 = "5"
+                GlobaleVariablenClass.GlobalString01 = "5"
                 Dim iPosTn As Integer
                 Select Case ModulInitialisierenObj.DialogInitialisieren("eksM911", frmMainMDI.frmPosVerwaltung, frmMainMDI)
                     Case DialogResult.OK
@@ -104,12 +104,12 @@ Partial Public Class frm_Modul01_SOLLAVO
         End If
         Dim Geschiebeklasse As Integer = CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(Me.grp24).Tag))
 
-        If NormEinstellungen.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
+        If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
             ' The dropdown index is 0-based, so get_q gets it 1-based. CInt rounds the height to
             ' the nearest integer. KommaInPunkt keeps a dot decimal separator whatever the
             ' culture. Under SIA265, txt_qWind is left unchanged.
-            Me.txt_qWind.Text = AllgemeineRoutinen.KommaInPunkt(M01_Object.WindLastParameter.get_q(CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(Me.grp24).Tag)), Me.dd_Standort.SelectedIndex + 1, CInt(Val(Me.txt_optHoehe.Text))).ToString("0.00")) 'kN/m^2
-        ElseIf NormEinstellungen.CurrentNorm.NormKennung_TIMBER = "SIA265" Then
+            Me.txt_qWind.Text = AllgemeineRoutinen.AllgemeineRoutinenClass.KommaInPunkt(M01_Object.WindLastParameter.q(CInt(Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(Me.grp24).Tag)), Me.dd_Standort.SelectedIndex + 1, CInt(Val(Me.txt_optHoehe.Text))).ToString("0.00")) 'kN/m^2
+        ElseIf NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "SIA265" Then
 
         End If
     End Sub

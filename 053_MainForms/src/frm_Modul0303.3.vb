@@ -354,7 +354,7 @@ Partial Public Class frm_Modul0303
         Else
             M0303.Binder.MatProp.FKL.Name = dd_FKLBauteil1.SelectedItem
         End If
-        M0303.Binder.MatProp.FKL = MaterialVerwObj.Liste1FKL.Item(dd_FKLBauteil1.SelectedIndex)
+        M0303.Binder.MatProp.FKL = MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex)
 
         'Binder
         '##########################################################################################
@@ -389,7 +389,7 @@ Partial Public Class frm_Modul0303
         Else
             M0303.Stuetze.MatProp.FKL.Name = dd_FKLBauteil2.SelectedItem
         End If
-        M0303.Stuetze.MatProp.FKL = MaterialVerwObj.Liste1FKL.Item(dd_FKLBauteil2.SelectedIndex)
+        M0303.Stuetze.MatProp.FKL = MaterialVerwObj.Liste1FKL(dd_FKLBauteil2.SelectedIndex)
 
         'Geometrische Eigenschaften
         M0303.Stuetze.GeoProp.b = Val(txt_bStuetze.Text / 100)

@@ -216,7 +216,7 @@ Partial Public Class frm_Modul03_PRIROTO
             VM_TreeVerwaltenObj.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
         End If
 
-        NachweisM03 = get_EingabeParameter()
+        NachweisM03 = EingabeParameter
         ' The per-fastener check runs only when a length is shown, because the node Tag is then
         ' used as an index into SrListe.
         If CType(txt_lSr, TextBox).Text <> "" Then
@@ -297,7 +297,7 @@ Partial Public Class frm_Modul03_PRIROTO
                     ' outside the fastener boxes resets CalculationDone.
                     If CalculationDone = False Then
                         Me.Cursor = Cursors.WaitCursor
-                        NachweisM03 = get_EingabeParameter()
+                        NachweisM03 = EingabeParameter
                         StatikM_Berechnung_Obj.Nachweis_M03_ForAllScrews(NachweisM03, False)
                         CalculationDone = True
                         VM_TreeVerwaltenClass.CheckMainNodes(Tree_VM)
@@ -462,6 +462,7 @@ Partial Public Class frm_Modul03_PRIROTO
 
     Private Sub tree_VM_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Tree_VM.MouseMove
         Dim CurNode As TreeNode
+        Static x As TreeNode
         Dim NodeIndex As Integer
 
         ' x holds the last node whose tooltip was set, so the tooltip is changed only when the
@@ -542,7 +543,7 @@ Partial Public Class frm_Modul03_PRIROTO
         ' With no fastener chosen, the parameters are rebuilt from the inputs on every paint.
         ' Otherwise the stored ones are drawn along with the selected fastener.
         If CType(txt_lSr, TextBox).Text = "" Then
-            NachweisM03 = get_EingabeParameter()
+            NachweisM03 = EingabeParameter
             WithSrLoeschen = False
         Else
             WithSrLoeschen = True

@@ -61,12 +61,12 @@ Partial Public Class frm_Modul03_PRIROTO
         xVMTree.SrListe(SrListCount).TFKKopf = dd_TFKKopf.SelectedItem
 
         If IsNumeric(txt_TFKSchaft.Text) Then
-            xVMTree.SrListe(SrListCount).xf1k = Statik_DIN1052_Abs12_8.xf1kNagel(Val(TextWithDecimalPoint(txt_TFKSchaft.Text)))
+            xVMTree.SrListe(SrListCount).xf1k = Statik_DIN1052_Abs12_8.get_xf1kNagel(Val(TextWithDecimalPoint(txt_TFKSchaft.Text)))
         Else
             xVMTree.SrListe(SrListCount).xf1k = 0
         End If
         If IsNumeric(txt_TFKKopf.Text) Then
-            xVMTree.SrListe(SrListCount).xf2k = Statik_DIN1052_Abs12_8.xf2kNagel(Val(TextWithDecimalPoint(txt_TFKKopf.Text)))
+            xVMTree.SrListe(SrListCount).xf2k = Statik_DIN1052_Abs12_8.get_xf2kNagel(Val(TextWithDecimalPoint(txt_TFKKopf.Text)))
         Else
             xVMTree.SrListe(SrListCount).xf2k = 0
         End If

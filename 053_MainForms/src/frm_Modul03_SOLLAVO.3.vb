@@ -186,7 +186,7 @@ Partial Public Class frm_Modul03_SOLLAVO
         Dim RefCB As System.Windows.Forms.TreeNode, j As Integer
         Me.TextBoxVerwaltungObj.TextBoxesChange(CurBox)  'überprüfung der Texteingabe
         If Me.CheckCurrentTextBox = True Then
-            If CurBox.InputTyp = TextboxInputVerwaltung.TextBoxInputTyp.NumInput Then
+            If CurBox.InputTyp = MyControls.ENUMTextBoxInputTyp.Eingabe Then
                 If CType(sender, MyControls.MyTextBox).Name = "txt_V_d" Or CType(sender, MyControls.MyTextBox).Name = "txt_N_d" Then
                     If Val(Me.txt_V_d.Text) = 0.0# And Val(Me.txt_N_d.Text) = 0.0# Then
                         ' Error 301 is only set over a zero code and only cleared when it is 301,
@@ -364,7 +364,7 @@ Partial Public Class frm_Modul03_SOLLAVO
         'Jetzt für alle verbindungsmittel die Nachweise ausgeben
         Ausgabe.AusgabeKonstruktor.OutputVariables.Clear() 'Die Liste löschen
         ' A node must be selected. Its Tag is the index into NodeList.
-        Ausgabe.AusgabeKonstruktor.OutputVariables = Me.M03_Object.OutputObj.OutputVariablesM03(Me.M03_Object, MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)
+        OutputVariablesSetzen(Me.M03_Object.OutputObj.OutputVariablesM03(Me.M03_Object, MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID))
         'Dann den Text Ausgeben
         SelectCommand = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M03-D-DIN1052-08';"
         RefDT = MyDBCom.DBCommands.getDataTableFromDB(SelectCommand, DBCom.ConProgrDB)

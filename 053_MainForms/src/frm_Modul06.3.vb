@@ -230,7 +230,7 @@ Partial Public Class frm_Modul06
 
 
                 ' If no tree node matches the four screw boxes, all four boxes are cleared below.
-                Dim CurNode As TreeNode = VMTreeVerwalten.VM_TreeVerwaltenClass.TreeNodeToBeSelected(Tree_VM, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr)
+                Dim CurNode As TreeNode = VMTreeVerwalten.VM_TreeVerwaltenClass.get_TreeNodeToBeSelected(Tree_VM, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr)
                 If Not IsNothing(CurNode) Then
                     Me.get_EingabeParameter()
 

@@ -106,7 +106,7 @@ Partial Public Class frm_Modul06_SOLLAVO
                 (txt_SrTyp.Text <> "" And txt_Kopfform.Text <> "" And txt_dSr.Text <> "" And txt_lSr.Text <> "") Then
 
 
-                Dim MyNodeToBeSelcted As TreeNode = MyTreeViewManagement.TreeNodeToBeSelected(txt_SrTyp.Text, _
+                Dim MyNodeToBeSelcted As TreeNode = MyTreeViewManagement.get_TreeNodeToBeSelected(txt_SrTyp.Text, _
                                                                                               txt_Kopfform.Text, _
                                                                                               txt_dSr.Text, _
                                                                                               txt_lSr.Text)
@@ -320,7 +320,7 @@ Partial Public Class frm_Modul06_SOLLAVO
 
         ' Needs a selected tree node. Its Tag is the key into NodeList for the connector whose
         ' results are output.
-        OutputVariables = M06_Object.OutputObj.OutputVariablesM06(M06_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID)
+        OutputVariablesSetzen(M06_Object.OutputObj.OutputVariablesM06(M06_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID))
 
 
         'aus datenbank datatable erstellen für Text code

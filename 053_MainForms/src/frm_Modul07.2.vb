@@ -5,7 +5,7 @@ Imports Lastannahmen.Lastannahmen
 Imports StatikElemente
 Imports DateiVerwaltung
 Imports VMTreeVerwalten.VM_TreeVerwaltenClass
-Imports ModulInitialisierenClass
+Imports MainForms.ModulInitialisierenClass
 Imports GlobaleVariablen
 Imports SteuerelementeVerwalten.RadioButtonsVerwalten
 

@@ -430,7 +430,7 @@ Public Class frm_Modul08_SOLLAVO
         M08_Object.MatKeyTimberElement = CStr(MaterialVerwObj.get_MaterialListIndex(CStr(Me.dd_MatTraeger.SelectedItem)).Index)
         ' The strength class is looked up by position, so the combo order must match Liste1FKL,
         ' and a class must be selected.
-        M08_Object.FKLKeyTimberElement = CStr(MaterialVerwObj.Liste1FKL.Item(Me.dd_FKLTraeger.SelectedIndex).Index)
+        M08_Object.FKLKeyTimberElement = CStr(MaterialVerwObj.Liste1FKL(Me.dd_FKLTraeger.SelectedIndex).Index)
         ' The angle is fixed at 90 degrees, which is 0.5 pi radians.
         M08_Object.TimberElement.ALFA_RAD_FastenerGrain = CSng(0.5 * Math.PI) 'Angabe in Rad nach den bisherigen Modulen --> Annahme stets 90°
         M08_Object.TimberElement.Predrilled = False
@@ -775,7 +775,7 @@ Public Class frm_Modul08_SOLLAVO
         '##############################################
         '### Übergabe der Berechnungsdexte an StatikMS
         '##############################################
-        AusgabeKonstruktor.OutputVariables = M08_Object.OutputObj.OutputVariablesM08(M08_Object, CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID))
+        OutputVariablesSetzen(M08_Object.OutputObj.OutputVariablesM08(M08_Object, CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)))
 
         '##############################################
         '### Einlesen des Titels "Aufnehmbare_Kräfte"

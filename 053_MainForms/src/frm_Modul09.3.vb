@@ -339,7 +339,7 @@ Partial Public Class frm_Modul09
                 If CalculationDone = False Then
                     Me.Cursor = Cursors.WaitCursor
 
-                    NachweisM09.Eingabe = EingabeParameter
+                    NachweisM09.Eingabe = get_EingabeParameter()
                     ' The inputs must be copied into the check object before the calculation reads
                     ' them.
                     StatikM_Berechnung_Obj.Nachweis_M09_ForAllScrews(NachweisM09)
@@ -355,7 +355,7 @@ Partial Public Class frm_Modul09
                 If CalculationDone = False Then
                     Me.Cursor = Cursors.WaitCursor
 
-                    NachweisM09.Eingabe = EingabeParameter
+                    NachweisM09.Eingabe = get_EingabeParameter()
                     StatikM_Berechnung_Obj.Nachweis_M09_ForAllScrews(NachweisM09)
                     CalculationDone = True
 
@@ -634,7 +634,7 @@ Partial Public Class frm_Modul09
                     ' The calculation for all screws must exist before the selected screw is
                     ' calculated from it.
                     If CalculationDone = False Then
-                        NachweisM09.Eingabe = EingabeParameter
+                        NachweisM09.Eingabe = get_EingabeParameter()
                         StatikM_Berechnung_Obj.Nachweis_M09_ForAllScrews(NachweisM09)
                         CalculationDone = True
                     End If

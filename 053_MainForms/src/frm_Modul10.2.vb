@@ -399,7 +399,7 @@ Partial Public Class frm_Modul10
             Eingabe.MatIndex = MaterialVerwObj.Liste1FKL(dd_FKLTraeger.SelectedIndex).Index
 
             'Id der LED ermitteln
-            Eingabe.LED = StatikM_Berechnung_Obj.Statik_DIN_AnhangF_Obj.LED(txt_LED.Text, ModulInitialisierenClass.CurCalModul.CurForm)
+            Eingabe.LED = StatikM_Berechnung_Obj.Statik_DIN_AnhangF_Obj.get_LED(txt_LED.Text, ModulInitialisierenClass.CurCalModul.CurForm)
             If Eingabe.LED = 0 Then
                 Eingabe.LED_Text = ""
             Else
@@ -407,7 +407,7 @@ Partial Public Class frm_Modul10
             End If
 
             'Id der Nutzungsklasse ermitteln
-            Eingabe.NKL = StatikM_Berechnung_Obj.Statik_DIN_AnhangF_Obj.NKL(txt_NKL.Text, ModulInitialisierenClass.CurCalModul.CurForm)
+            Eingabe.NKL = StatikM_Berechnung_Obj.Statik_DIN_AnhangF_Obj.get_NKL(txt_NKL.Text, ModulInitialisierenClass.CurCalModul.CurForm)
             If Eingabe.NKL = 0 Then
                 Eingabe.NKL_Text = ""
             Else
@@ -618,7 +618,7 @@ Partial Public Class frm_Modul10
                 'Falls Schraubentyp, Kopfform, Schaftdurchmesser und Schaftlänge festgelegt sind,
                 'versuche diese an TreeView weiterzugeben und zu prüfen, ob ein entsprechendes Element existiert.
                 Dim BasisKnoten As TreeNode = _
-               VM_TreeVerwaltenClass.TreeNodeToBeSelected(Tree_VM, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr)
+               VM_TreeVerwaltenClass.get_TreeNodeToBeSelected(Tree_VM, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr)
 
                 If Not IsNothing(BasisKnoten) Then
                     Dim Selected As Integer

@@ -1,7 +1,7 @@
 Option Explicit On
 Imports MyMsgBox
 Imports StatikM10.StatikM10_Berechnung
-Imports MainForms.GlobaleVariablen
+Imports GlobaleVariablen
 
 
 Partial Public Class frm_Modul10

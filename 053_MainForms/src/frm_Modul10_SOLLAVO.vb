@@ -1,6 +1,6 @@
 Imports SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass
 Imports Ausgabe.AusgabeTabulator
-Imports ModulInitialisierenClass
+Imports MainForms.ModulInitialisierenClass
 Imports SteuerelementeVerwalten
 
 Public Class frm_Modul10_SOLLAVO

@@ -43,7 +43,7 @@ Partial Public Class frm_Modul13
             If CurRadioButton.Checked = True And CurRadioButton.Name <> txt_AlfaSrVar.Text Then
                 txt_AlfaSrVar.Text = CurRadioButton.Name
             End If
-            RadioButtonCheckedChanced(CurRadioButton)
+            RadioButtonsVerwalten.RadioButtonCheckedChanced(CurRadioButton)
             CurTextBox = txt_AlfaSr
             ' opt22C is the free-angle choice, so the angle box is opened and emptied for user
             ' input. For the other choices the radio button's Tag is written in as a fixed angle
@@ -71,7 +71,7 @@ Partial Public Class frm_Modul13
             If CurRadioButton.Checked = True And CurRadioButton.Name <> txt_eSrVar.Text Then
                 txt_eSrVar.Text = CurRadioButton.Name
             End If
-            RadioButtonCheckedChanced(CurRadioButton)
+            RadioButtonsVerwalten.RadioButtonCheckedChanced(CurRadioButton)
         End If
 
     End Sub
@@ -87,7 +87,7 @@ Partial Public Class frm_Modul13
             If CurRadioButton.Checked = True And CurRadioButton.Name <> txt_oprSrRichtung.Text Then
                 txt_oprSrRichtung.Text = CurRadioButton.Name
             End If
-            RadioButtonCheckedChanced(CurRadioButton)
+            RadioButtonsVerwalten.RadioButtonCheckedChanced(CurRadioButton)
 
         End If
         PicSystemImage.Invalidate()
@@ -111,7 +111,7 @@ Partial Public Class frm_Modul13
             If CurRadioButton.Checked = True And CurRadioButton.Name <> txt_BemVar.Text Then
                 txt_BemVar.Text = CurRadioButton.Name
             End If
-            RadioButtonCheckedChanced(CurRadioButton)
+            RadioButtonsVerwalten.RadioButtonCheckedChanced(CurRadioButton)
             ' Variant 31A works from g, q and the system length, so the section forces and l_ef
             ' are emptied. The other variants empty g, q and LSys instead. Panel 31B with opt31B
             ' unchecked needs only l_ef, so Md, Vd and nd are emptied and disabled there.
@@ -398,7 +398,7 @@ Partial Public Class frm_Modul13
             If (CurTextBox.Name = "txt_SrTyp" Or CurTextBox.Name = "txt_Kopfform" Or _
             CurTextBox.Name = "txt_dSr" Or CurTextBox.Name = "txt_lSr") And _
             Not (txt_SrTyp.Text = "" Or txt_Kopfform.Text = "" Or txt_dSr.Text = "" Or txt_lSr.Text = "") Then
-                CurNode = VM_TreeVerwaltenClass.TreeNodeToBeSelected(Tree_VM, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr)
+                CurNode = VM_TreeVerwaltenClass.get_TreeNodeToBeSelected(Tree_VM, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr)
                 If IsNothing(CurNode) = False Then
                     get_EingabeParameter()
                     CurNode.EnsureVisible()

@@ -780,6 +780,7 @@ Partial Public Class frm_Modul13_SOLLAVO
 
         Dim node As TreeNode
         Dim ScrewXL As Integer
+        Static MyLastNode As TreeNode
         node = Tree_VM.GetNodeAt(Tree_VM.PointToClient(MousePosition))
 
         If IsNothing(node) Then

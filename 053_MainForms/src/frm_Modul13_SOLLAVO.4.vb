@@ -62,7 +62,7 @@ Partial Public Class frm_Modul13_SOLLAVO
 
                     ' Returns Nothing when no tree node matches the four values, and then all four
                     ' fields are cleared.
-                    Dim sel As Windows.Forms.TreeNode = MyTreeViewManagement.TreeNodeToBeSelected(txt_SrTyp.Text, txt_Kopfform.Text, txt_dSr.Text, txt_lSr.Text)
+                    Dim sel As Windows.Forms.TreeNode = MyTreeViewManagement.get_TreeNodeToBeSelected(txt_SrTyp.Text, txt_Kopfform.Text, txt_dSr.Text, txt_lSr.Text)
 
                     If Not IsNothing(sel) Then
                         'Eingabe lesen
@@ -71,7 +71,7 @@ Partial Public Class frm_Modul13_SOLLAVO
                         sel.EnsureVisible()
                         Tree_VM.SelectedNode = sel
 
-                        MyTreeViewManagement.SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
+                        MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
 
 
                         ' The verification for all screws runs once per input state. A change to
@@ -92,7 +92,7 @@ Partial Public Class frm_Modul13_SOLLAVO
                         ConnectorListID = MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID
 
                         If M13_Object.MyConnectorList.ConnectorList(MyTreeViewManagement.NodeList(ConnectorListID).FastenerListID).ImgIndex = 1 Then
-                            MyTreeViewManagement.SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
+                            MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
                         End If
                     Else
                         txt_SrTyp.Text = ""
@@ -198,7 +198,7 @@ Partial Public Class frm_Modul13_SOLLAVO
 
         Ausgabe.AusgabeKonstruktor.OutputVariables.Clear()
         ' A tree node must be selected, because its Tag indexes NodeList.
-        Ausgabe.AusgabeKonstruktor.OutputVariables = M13_Object.OutputObj.OutputVariablesM13(M13_Object, MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID)
+        OutputVariablesSetzen(M13_Object.OutputObj.OutputVariablesM13(M13_Object, MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID))
 
 
         Dim SQL As String

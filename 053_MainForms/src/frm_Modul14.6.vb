@@ -87,7 +87,7 @@ Partial Public Class frm_Modul14
                         dd_KERTO.Items.Add(BauteilDicken(i))
                     Next
                     ' Selects the thickness matching txt_b2, or the first one if none matches.
-                    dd_KERTO.SelectedIndex = Prop_KERTO.KERTO_ListIndex(dd_FKLBauteil2.Text, txt_b2.Text)
+                    dd_KERTO.SelectedIndex = Prop_KERTO.get_KERTO_ListIndex(dd_FKLBauteil2.Text, txt_b2.Text)
 
                     If dd_KERTO.SelectedIndex = -1 Then
                         dd_KERTO.SelectedIndex = 0
@@ -150,6 +150,7 @@ Partial Public Class frm_Modul14
 
     Private Sub tree_VM_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Tree_VM.MouseMove
         Dim CurrentTreeNode As TreeNode = Tree_VM.GetNodeAt(Tree_VM.PointToClient(Control.MousePosition))
+        Static LastMovedTreeNode As TreeNode
 
         If IsNothing(CurrentTreeNode) Then
             ' LastMovedTreeNode is reset to Nothing so re-entering the same node shows its tooltip
@@ -250,19 +251,19 @@ Partial Public Class frm_Modul14
             End If
 
             If MatKERTO And MEProp.Name = "txt_b2" Then
-                dd_KERTO.SelectedIndex = Prop_KERTO.KERTO_ListIndex(dd_FKLBauteil2.Text, txt_b2.Text)
+                dd_KERTO.SelectedIndex = Prop_KERTO.get_KERTO_ListIndex(dd_FKLBauteil2.Text, txt_b2.Text)
             End If
 
             ' The limit for txt_aGrp1 is recomputed only when one of its inputs changes.
             If MEProp.Name = "txt_b1" Or MEProp.Name = "txt_h1" Or MEProp.Name = "txt_LSys" Or MEProp.Name = "txt_btn31" _
                 Or MEProp.Name = "txt_FKLBauteil1" Or MEProp.Name = "txt_g" Or MEProp.Name = "txt_q" Or MEProp.Name = "txt_aGrp1" Then
                 NachweisM14.Eingabe.Nutzung.LED = get_KLED_fromButton(btn_31)
-                NachweisM14.Para.Holz2.MatProp.charWerte = MyStatik_DIN_AnhangF_Obj.charFestigkeiten(MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index, ValSng(txt_b1.Text))
-                NachweisM14.Eingabe.Nutzung.NKL = StatikM_Berechnung_Obj.Statik_DIN_AnhangF_Obj.NKL(txt_NKL.Text, ModulInitialisierenClass.CurCalModul.CurForm)
+                NachweisM14.Para.Holz2.MatProp.charWerte = MyStatik_DIN_AnhangF_Obj.get_charFestigkeiten(MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index, ValSng(txt_b1.Text))
+                NachweisM14.Eingabe.Nutzung.NKL = StatikM_Berechnung_Obj.Statik_DIN_AnhangF_Obj.get_NKL(txt_NKL.Text, ModulInitialisierenClass.CurCalModul.CurForm)
 
                 ' b1·h1²/6. Example: b1=10, h1=20 gives 666.7.
                 Dim I_v As Single = ValSng(txt_b1.Text) * ValSng(txt_h1.Text) ^ 2 / 6
-                Dim kmod As Double = MyStatik_DIN_AnhangF_Obj.kMod(NachweisM14.Para.Holz2.MatProp.Material.Index, NachweisM14.Eingabe.Nutzung.NKL, NachweisM14.Eingabe.Nutzung.LED)
+                Dim kmod As Double = MyStatik_DIN_AnhangF_Obj.get_kMod(NachweisM14.Para.Holz2.MatProp.Material.Index, NachweisM14.Eingabe.Nutzung.NKL, NachweisM14.Eingabe.Nutzung.LED)
                 Dim selGamma_G As Single
                 Dim selGamma_Q As Single
 
@@ -315,7 +316,7 @@ Partial Public Class frm_Modul14
             If (MEProp.Name = "txt_SrTyp" Or MEProp.Name = "txt_Kopfform" Or MEProp.Name = "txt_dSr" Or MEProp.Name = "txt_lSr") _
                                         And txt_SrTyp.Text <> "" And txt_Kopfform.Text <> "" And txt_dSr.Text <> "" And txt_lSr.Text <> "" Then
 
-                Dim TNode As TreeNode = VM_TreeVerwaltenClass.TreeNodeToBeSelected(Tree_VM, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr)
+                Dim TNode As TreeNode = VM_TreeVerwaltenClass.get_TreeNodeToBeSelected(Tree_VM, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr)
 
                 If IsNothing(TNode) Then
                     ' With no matching node, the fields are cleared only after the length entry.

@@ -33,7 +33,7 @@ Partial Public Class frm_Modul_St01
 
                     NachweisSt01.SchneePara.A = Val(txt_HueNN.Text)
                     NachweisSt01.SchneePara.Zone = .Tag
-                    Statik_DIN1055_T5.Schneelast_DIN1055T5_2005(NachweisSt01.SchneePara)
+                    Statik_DIN1055_T5.get_Schneelast_DIN1055T5_2005(NachweisSt01.SchneePara)
                     ' Worked example: an sk of 0.000085 gives 10000 × 0.000085 = 0.85, which is
                     ' shown with two decimals.
                     strsk = (10000.0F * NachweisSt01.SchneePara.sk).ToString("0.00")    'Achtung: in Normen Einheit in kN/m² (in Programm ist sk aber in N/cm² abgelegt

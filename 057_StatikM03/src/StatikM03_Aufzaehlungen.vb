@@ -8,32 +8,32 @@ Public Enum VM_Gruppen
 End Enum
 
 ''' <summary>
-''' Material groups as MaterialManagement.MaterialIndex (IndexMatGrp) holds them. 0 softwood
-''' and 11 OSB as the M01 output prints them; 8, 14 and 22 the steel groups that
-''' StatikM03_Berechnung rejects screws in.
+''' Material groups as MaterialManagement.MaterialIndex (IndexMatGrp) holds them, numbered as
+''' the DIN checks of StatikM03_Berechnung group the same materials (check_RandbdingungenSchraubeOK,
+''' the screw exclusion of 8, 14 and 22) and as the M01 output labels 0 and 11.
 ''' </summary>
 Public Enum HolzFeuchteKlassen
     Nadelholz = 0
-    NadelLaubHoelzer = 1
+    Brettschichtholz = 1
     Laubholz = 2
-    Brettschichtholz = 3
-    Balkenschichtholz = 4
-    FunierschichtholzLVL = 5
-    Sperrholz = 6
-    Buchensperrholz = 7
+    NadelLaubHoelzer = 3
+    Sonstige_Sperrholzer = 4
+    Gipskarton_Platte_GKP = 5
+    Buchensperrholz = 6
+    Sperrholz = 7
     Stahlundichtung = 8
-    Sperrholz_Birke = 9
-    Sonstige_Sperrholzer = 10
+    FermacellFused_Gipsfaserplatte = 9
+    Spanplatte_P4_P5 = 10
     OSB_Platte = 11
-    Spanplatte_P4_P5 = 12
-    Gipskarton_Platte_GKP = 13
+    FunierschichtholzLVL = 12
+    Balkenschichtholz = 13
     Stahlblech = 14
-    Gipsfaser_Platte = 15
-    FermacellFused_Gipsfaserplatte = 16
-    STA_K_Press_Masse = 17
-    Porenbeton = 18
-    FaserHartE = 19
-    FaserHartD = 20
-    StrangPresse = 21
+    STA_K_Press_Masse = 15
+    Porenbeton = 16
+    FaserHartE = 17
+    FaserHartD = 18
+    StrangPresse = 19
+    Sperrholz_Birke = 20
+    Gipsfaser_Platte = 21
     Stahlmaterial = 22
 End Enum

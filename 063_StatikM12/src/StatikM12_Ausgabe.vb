@@ -116,12 +116,7 @@ Public Class StatikM12_Ausgabe
             .Add("R_axd", CurVar.Calcul.R_axd.ToString("0.00"))
             .Add("R_kid", CurVar.Calcul.R_kid.ToString("0.00"))
 
-            If CurSr.VM_Typ = "ASSY VG" Then
-                Formula = (CurSr.f_axk / (CurSr.ref_ROH_ax ^ 2)).ToString("0.000000")
-            Else
-                Formula = CurSr.xf1k.ToString("0.000000")
-            End If
-            .Add("Formel_f1k", Formula & " · [SYM]r[/SYM][TIEF]k[/TIEF][HOCH]2[/HOCH]")
+            .Add("Formel_f1k", (CurSr.f_axk / (CurSr.ref_ROH_ax ^ 2)).ToString("0.000000") & " · [SYM]r[/SYM][TIEF]k[/TIEF][HOCH]2[/HOCH]")
             .Add("f_1k", (10.0F * CurVar.Calcul.f_1Alfak).ToString("0.00"))
             .Add("f_axk", (10.0F * CurSr.f_axk).ToString("0.00"))
             .Add("ref_ROH_ax", CurSr.ref_ROH_ax.ToString("0"))

@@ -273,7 +273,7 @@ Public Class StatikM12_Berechnung
                     M12.Calcul.aSr.a2 = 5.0 * CurSr.d_1
                     M12.Calcul.aSr.a2c = 4.0 * CurSr.d_1
 
-                    M12.Calcul.f_1Alfak = CurSr.xf1k * M12.Calcul.charWerte.ROH ^ 2
+                    M12.Calcul.f_1Alfak = get_faxk(CurSr, M12.Calcul.charWerte.ROH, 0)
                     Select Case CurSr.d_1
                         ' R_tuk is set only for d_1 of 0.8 or 1. Other diameters keep the
                         ' previous value.

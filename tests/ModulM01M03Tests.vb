@@ -1,0 +1,261 @@
+' Modules 01 (insulation over rafters), 03 (timber shear joint) and 0303 (frame corner),
+' issue 7: calculation as the forms call it, and the report variables of the output classes.
+Imports System.Windows.Forms
+Imports MyDBCom
+Imports NormEinstellungen
+Imports VMTreeVerwalten
+Imports Ausgabe
+Imports StatikM0303
+Imports StatikM03
+Imports StatikM01
+
+Public Class ModulM01M03Tests
+
+    Private Shared DBCom As DBCommands
+    Private Shared Sprache As Spracheinstellungen
+    Private Shared MBox As MyMsgBox.ClassMyMsgBox
+    Private Shared AnhangF As Statik_DIN.Statik_DIN_AnhangF
+
+    ''' <summary>MELLENIA databases, DIN 1052 as the start-up reads it, and the screw tree of the module.</summary>
+    Private Shared Sub Initialisieren(ByVal Modul As String)
+        DBCom = New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "/", .VM_DB = "VM_B1_0_0", .Struc_DB = "struc_dbb"}
+        DBCom.ProgrammDatenbankenInitialisieren()
+        MBox = New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
+        NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox)
+        NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox)
+        Sprache = New Spracheinstellungen(DBCom, "D", "D", "D")
+        AnhangF = New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .Sprache = Sprache, .MBox = MBox}
+        If Modul <> "" Then Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New TreeView, Modul)
+    End Sub
+
+    Private Shared Function Schraube(ByVal Typ As String, ByVal d As Single, ByVal l As Single) As Integer
+        Return Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.VM_Typ = Typ And Math.Abs(s.d_1 - d) < 0.001 And Math.Abs(s.l_s - l) < 0.001)
+    End Function
+
+    Private Shared Function Sachbearbeiter() As StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter
+        Return New StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter With {.Name = "Muster", .Tel = "123", .Fax = ""}
+    End Function
+
+    ''' <summary>Runs the job and closes the message box it opens.</summary>
+    Private Shared Sub MitMeldung(ByVal Job As Action)
+        Dim Uhr As New Timer With {.Interval = 50}
+        AddHandler Uhr.Tick,
+            Sub()
+                For Each F As Form In Application.OpenForms
+                    If F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing Then
+                        F.Close()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        Uhr.Start()
+        Try
+            Job()
+        Finally
+            Uhr.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' As frm_Modul0303.DatenSatzZuweisen fills it: GL24h beam 16/40 cm and column 16/h cm, all
+    ''' angles 0, NKL 1, one load case with a moment difference of 30 kNm in LED 3.
+    ''' </summary>
+    Private Shared Function EingabeM0303(ByVal hStuetze As Single) As StatikM0303_Berechnung.StatikM0303
+        Dim M As StatikM0303_Berechnung.StatikM0303
+        ReDim M.LF(0)
+        ReDim M.Binder.Nachweise(0)
+        M.Binder.MatProp.Material.Index = 3
+        M.Binder.MatProp.FKL.Index = 4
+        M.Stuetze.MatProp = M.Binder.MatProp
+        M.Binder.GeoProp.b = 16
+        M.Binder.GeoProp.h_Rand = 40
+        M.Stuetze.GeoProp.b = 16
+        M.Stuetze.GeoProp.h_Rand = hStuetze
+        M.NKL = 1
+        M.LF(0).M_Links = 3000
+        M.LF(0).KLED = 3
+        M.LF(0).k_mod_Binder = AnhangF.get_kMod(3, 1, 3)
+        M.LF(0).k_mod_Stuetze = M.LF(0).k_mod_Binder
+        M.d1_Binder = 1
+        Return M
+    End Function
+
+    Private Shared Function BerechnungM0303() As StatikM0303_Berechnung
+        Return New StatikM0303_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF,
+            .VM_IntitialisierenObj = New StatikVerbindungsmittelAllgemein.VerbindungsmittelInitialisieren(DBCom, Sprache)}
+    End Function
+
+    <Fact>
+    Public Sub M0303_RahmenEcke_HebelarmUndSchraubenanzahl()
+        Initialisieren("")
+        Dim M = EingabeM0303(30)
+        ' The result message box is closed if it shows.
+        MitMeldung(Sub() BerechnungM0303().RahmenEckeDimensionieren(M))
+        ' By hand: x_i = 30, start 30 - 5·d1 = 25; tau = 1.5·(3000/h)/(16·40) must stay below
+        ' f_vd = 0.8·0.25/1.3 = 0.1538, so h >= 45.7 -> 46 cm.
+        Assert.Equal(46.0F, M.ParaM0303.erf_xM_eff)
+        ' VGS 8x240 governs: R_axd = 0.8/1.3·1.15·(380/350)²·0.8·21.4/1.25 = 11.43 kN;
+        ' F = 3000/46 = 65.2 kN, n = ceil(65.2 / (3·11.43)) = 2 on each plate.
+        Assert.Equal(11.43, M.LF(0).ZD_PlatteInnen.F_axRd, 2)
+        Assert.Equal(2, M.nZD_Innen)
+        Assert.Equal(2, M.nZD_Aussen)
+    End Sub
+
+    <Fact>
+    Public Sub M0303_StuetzeZuSchmal_KeineSchraubePasst()
+        Initialisieren("")
+        ' (16 - 2.6)·sin 30° = 6.7 cm: no screw fits a 6 cm column, R_axd stays 0.
+        Dim M = EingabeM0303(6)
+        Assert.Throws(Of OverflowException)(Sub() BerechnungM0303().RahmenEckeDimensionieren(M))
+    End Sub
+
+    ''' <summary>
+    ''' As frm_Modul03.get_EingabeParameter fills it: timber-to-timber (HH), C24 6 cm
+    ''' on C24 12 cm, screw at right angles to the joint, predrilled, NKL 1, LED 3.
+    ''' </summary>
+    Private Shared Function EingabeM03(ByVal V_d As Single) As StatikM03_Berechnung.Statik_M03
+        Dim M03 As StatikM03_Berechnung.Statik_M03
+        M03.Connection.VM.von1zu2 = True
+        M03.Connection.VM.ALFA_VM_GRAD = 90
+        M03.Connection.VM.Vorgebohrt = True
+        M03.Connection.ScherflaechenMultiplikator = 1
+        M03.Connection.V_Typ = "HH"
+        M03.V_d = V_d
+        M03.LED = 3
+        M03.NKL = 1
+        M03.Connection.Holz1.MatProp.Material.Index = 0
+        M03.Connection.Holz1.MatProp.FKL.Index = 1
+        M03.Connection.Holz1.MatProp.FKL.Name = "C24"
+        M03.Connection.Holz2 = M03.Connection.Holz1
+        M03.Connection.Holz1.t = 6
+        M03.Connection.Holz2.t = 12
+        M03.Connection.Holz2.VM_Schaft = True
+        M03.Connection.VM.VM_Grp = 5
+        Return M03
+    End Function
+
+    Private Shared Function BerechnungM03() As StatikM03_Berechnung
+        Return New StatikM03_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = DBCom.FIRM, .MBox = MBox, .Statik_DIN_AnhangF_Obj = AnhangF}
+    End Function
+
+    <Fact>
+    Public Sub M03_HolzHolz_HandwertUndAusgabe()
+        Initialisieren("Modul03")
+        Dim Ber = BerechnungM03()
+        Dim M03 = EingabeM03(2)
+        Ber.Nachweis_M03_ForAllScrews(M03)
+        Dim Sr = Schraube("VGS", 0.8, 16)
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
+        ' By hand: f_hk = 0.082·(1 - 0.08)·350 = 26.4 N/mm², f_hd = 0.8·2.64/1.3 = 1.625 kN/cm²,
+        ' M_yd = 2.0/1.1 kNcm: R_d = sqrt(2·1.818·1.625·0.8) = 2.17 kN, 2/2.17 = 0.92.
+        ' DIN 1052 12.8 gives this screw group no withdrawal value, so there is no rope effect.
+        Assert.Equal(2.17, VM_TreeVerwaltenClass.SrListe(Sr).R_d, 2)
+
+        Dim Aus As New StatikM03_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        M03 = EingabeM03(2)
+        Aus.set_OutputVariablesM03(M03, Sr)
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("1 x VGS Senkkopf 8.0x160 gem.  (Art.-Nr. VGS08160SK)", V("Schraube"))
+        Assert.Equal("2.64", V("f_h1k"))
+        Assert.Equal("1.62", V("f_h1d"))
+        Assert.Equal("2.17", V("R_6d"))
+        Assert.Equal("0.00", V("dR_d"))
+        Assert.Equal("2.17", V("R_d"))
+        Assert.Equal("0.92", V("FlaD_zu_RlaD"))
+        Assert.Equal("6.0", V("t1"))
+        Assert.Equal("Muster", V("NameSB"))
+        Assert.Equal("DIN1052:2008-12", V("CodeTimber"))
+    End Sub
+
+    <Fact>
+    Public Sub M03_LastUeberTragfaehigkeit_SchraubeUngeeignet()
+        Initialisieren("Modul03")
+        Dim M03 = EingabeM03(2.5)
+        BerechnungM03().Nachweis_M03_ForAllScrews(M03)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 0.8, 16)).VM_Node.ImageIndex)
+    End Sub
+
+    ''' <summary>
+    ''' As frm_Modul01_DIN.get_EingabeParameter fills it: gable roof 30°, 100 m², rafters 6 m at
+    ''' 80 cm, ridge 8 m, wind zone 2 inland, snow zone 2 at 300 m, roofing 550 N/m²,
+    ''' insulation d_Dae not pressure-resistant, counter battens 60/40 (strength class 5), screws at 60°.
+    ''' </summary>
+    Private Shared Function EingabeM01(ByVal d_Dae As Single) As StatikM01_Berechnung.StatikM01
+        Dim M01 As StatikM01_Berechnung.StatikM01
+        With M01.Eingabe
+            .hFirst = 8
+            .hID = 1
+            .HuNN1000 = True
+            .WLZ = 2
+            .StandortID = 1
+            .DN_Grad = 30
+            .e_Sp = 80
+            .L_Sp = 600
+            .A_Dach = 100 * 10000
+            .SattelDach = True
+            .g = 0.55
+            .d_Dae = d_Dae
+            .tUK1 = 2.4
+            .EinSchraubWinkel_GRAD = 60
+            .MatGLisNH = True
+            .bGL = 6
+            .hGL = 4
+            .MatIndexGL = 5
+            .MatIndexSp = 5
+        End With
+        M01.Berechnung.Schnee.DF_1.ALFA_Grad = 30
+        M01.Berechnung.Schnee.A = 300
+        M01.Berechnung.Schnee.Zone = "2"
+        StatikDIN1055.Statik_DIN1055_T5.get_Schneelast_DIN1055T5_2005(M01.Berechnung.Schnee)
+        Return M01
+    End Function
+
+    Private Shared Function BerechnungM01() As StatikM01_Berechnung
+        Return New StatikM01_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .MBox = MBox, .Statik_DIN_AnhangF_Obj = AnhangF}
+    End Function
+
+    <Fact>
+    Public Sub M01_Aufsparrendaemmung_HandwertUndAusgabe()
+        Initialisieren("Modul01")
+        Dim Ber = BerechnungM01()
+        Dim M01 = EingabeM01(12)
+        Ber.Nachweis_M01_ForAllScrews(M01, 0, 0, "")
+        Dim Sr = Schraube("DoTec MZS Duo", 0.8, 30)
+        ' VGS 10x300 is long enough but has no compression rating for a crossed pair.
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 1, 30)).VM_Node.ImageIndex)
+        ' By hand, crossed pair at 60°: tension R_axd = 0.9/1.3·1.225/1.083·0.8·4.62 = 2.89 kN
+        ' (k_mod 0.9, head thread in the 4 cm batten). Combination 0.9 g + 1.5 wind suction
+        ' (q.p = 0.00209, q.s = -0.0073 kN/cm) loads the batten 60/40 (f_mk 24 N/mm²) with
+        ' M = q.s·55²/8 + Q·55/2 = 21.8 kNcm at a spacing of 110 (Q = 0.895 kN):
+        ' 21.8/13.87/2.4·1.3/0.9 = 0.95; at 115 it is 1.04. Two screws per 110 cm over
+        ' 100 m²/0.8 m + 2·6 m = 137 m of batten: 2·ceil(13700/110) = 250; shown per screw 55 cm.
+        Assert.Equal("Anordnung 1: e_Sr=55cm, n_Sr=250", VM_TreeVerwaltenClass.SrListe(Sr).ToolTipText)
+
+        Dim Aus As New StatikM01_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        Aus.set_OutputVariablesM01(M01, Sr, "Haus")
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("55", V("eSr"))
+        Assert.Equal("250", V("nSr60"))
+        Assert.Equal("250", V("nSr"))
+        Assert.Equal("1", V("VarID"))
+        Assert.Equal("60", V("SrWinkel"))
+        Assert.Equal("137", V("lfdmGL"))
+        Assert.Equal("120", V("dDae"))
+        Assert.Equal("550", V("g"))
+        Assert.Equal("FALSE", V("Druckfest"))
+        Assert.Equal("(MZSD08300)", V("ArtNr"))
+    End Sub
+
+    <Fact>
+    Public Sub M01_DaemmungZuDick_KeineSchraubeReicht()
+        Initialisieren("Modul01")
+        ' 4 + 20 + 2.4 = 26.4 cm at 30° need 30.5 + 4 cm: longer than every screw.
+        Dim M01 = EingabeM01(20)
+        ' Message 10101 follows ("no solution"); it is closed if it shows.
+        MitMeldung(Sub() BerechnungM01().Nachweis_M01_ForAllScrews(M01, 0, 0, ""))
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec MZS Duo", 0.8, 30)).VM_Node.ImageIndex)
+        Assert.Equal("Schraubengeometrie", M01.Berechnung.VersagensUrsache)
+    End Sub
+
+End Class

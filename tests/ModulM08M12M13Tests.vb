@@ -1,0 +1,187 @@
+' Modules 08 (notch reinforcement), 12 (bearing reinforcement) and 13 (screwed composite beam),
+' issue 8: calculation as the forms call it, and the report variables of the output classes.
+Imports System.Windows.Forms
+Imports MyDBCom
+Imports NormEinstellungen
+Imports VMTreeVerwalten
+Imports Ausgabe
+
+Public Class ModulM08M12M13Tests
+
+    Private Shared DBCom As DBCommands
+    Private Shared Sprache As Spracheinstellungen
+    Private Shared AnhangF As Statik_DIN.Statik_DIN_AnhangF
+
+    ''' <summary>MELLENIA databases, DIN 1052 as the start-up reads it, and the screw tree of the module.</summary>
+    Private Shared Sub Initialisieren(ByVal Modul As String)
+        DBCom = New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "/", .VM_DB = "VM_B1_0_0", .Struc_DB = "struc_dbb"}
+        DBCom.ProgrammDatenbankenInitialisieren()
+        Dim MBox As New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
+        NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox)
+        NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox)
+        Sprache = New Spracheinstellungen(DBCom, "D", "D", "D")
+        AnhangF = New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .Sprache = Sprache, .MBox = MBox}
+        Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New TreeView, Modul)
+    End Sub
+
+    Private Shared Function Schraube(ByVal Typ As String, ByVal d As Single, ByVal l As Single) As Integer
+        Return Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.VM_Typ = Typ And Math.Abs(s.d_1 - d) < 0.001 And Math.Abs(s.l_s - l) < 0.001)
+    End Function
+
+    Private Shared Function Sachbearbeiter() As StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter
+        Return New StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter With {.Name = "Muster", .Tel = "123", .Fax = ""}
+    End Function
+
+    ''' <summary>
+    ''' As frm_Modul08.get_EingabeParameter fills it: GL24h 12/20 cm, notch to h_e = 15 cm with
+    ''' c = 5 cm and a vertical edge, NKL 1, LED 3.
+    ''' </summary>
+    <Fact>
+    Public Sub M08_Ausklinkung_QuerschnittVersagt_HandwertUndAusgabe()
+        Initialisieren("Modul08")
+        Dim Ber As New StatikM08.StatikM08_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF}
+        Dim AK As StatikM08.StatikM08_Berechnung.Statik_Ausklinkung
+        With AK.Eingabe
+            .b = 12 : .h = 20 : .h_e = 15 : .c = 5 : .eps = 90
+            .MatIndex = 4 : .MatGrpIndex = 3 : .MatName = "Brettschichtholz GL 24h" : .MatFKL = "GL24h"
+            .NKL = 1 : .LED = 3 : .NKL_Text = "1" : .LED_Text = "mittel"
+            .V_d = 20
+        End With
+        Ber.Nachweis_Ausklinkung_ForAllScrews(AK)
+        ' By hand: k_90 = 5 / (√200 · (√(0.75·0.25) + 0.8·5/20·√(1/0.75 - 0.75²))) = 0.581,
+        ' max_R_d = 0.8/1.3 · 0.25 · 12 · 15 / 1.5 = 18.46 kN < V_d = 20: no screw helps.
+        Assert.Equal(0.581, AK.NW_Querschnitt.k_90, 3)
+        Assert.Equal(18.46, AK.NW_Querschnitt.max_R_d, 2)
+        Assert.Equal(10.72, AK.NW_Querschnitt.R_d, 2)
+        Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
+
+        Dim Aus As New StatikM08.StatikM08_Ausgabe With {.FIRM = "MELLENIA", .CurSachbearbeiter = Sachbearbeiter()}
+        Aus.set_OutputVariablesM08(AK, 0)
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("0.58", V("k_v"))
+        Assert.Equal("18.46", V("max_R_d"))
+        Assert.Equal("4.06", V("F_t90d")) ' 1.3 · 20 · (3·0.25² - 2·0.25³)
+        Assert.Equal("0.75", V("alfa"))
+        Assert.Equal("GL24h", V("FKL"))
+        Assert.Equal(", Tel 123", V("TelSB"))
+    End Sub
+
+    ''' <summary>
+    ''' As frm_Modul12.get_EingabeParameter fills it: GL24h 12/40 cm on a 12 x 10 cm intermediate
+    ''' bearing (LagerTyp 2) with l_1 = 10 cm, NKL 1, LED 3.
+    ''' </summary>
+    Private Shared Function EingabeM12(ByVal V_d As Single) As StatikM12.StatikM12_Berechnung.Statik_M12
+        Dim M12 As StatikM12.StatikM12_Berechnung.Statik_M12
+        With M12.Input
+            .bT = 12 : .hT = 40 : .bLager = 12 : .lLager = 10 : .dl_Lager = 0 : .L1 = 10
+            .LagerTyp = 2 : .LagerText = "Zwischenauflager"
+            .MatFKLIndex = 4 : .MatGrpIndex = 3 : .MatName = "Brettschichtholz GL 24h" : .MatFKL = "GL24h"
+            .NKL = 1 : .LED = 3 : .NKL_Text = "1" : .LED_Text = "mittel"
+            .V_d = V_d
+        End With
+        Return M12
+    End Function
+
+    <Fact>
+    Public Sub M12_Auflagerverstaerkung_HandwertUndAusgabe()
+        Initialisieren("Modul12")
+        Dim Ber As New StatikM12.StatikM12_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = "MELLENIA", .Statik_DIN_AnhangF_Obj = AnhangF}
+        Dim M12 = EingabeM12(55)
+        Ber.Nachweis_M12_ForAllScrews(M12)
+        Dim Sr = Schraube("DoTec/MZS plus", 1, 20)
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
+
+        Dim Aus As New StatikM12.StatikM12_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        Aus.set_OutputVariablesM12(M12, Sr)
+        ' By hand: f_c90d = 0.8/1.3 · 0.27 = 0.1662, timber 1 · 12 · (10 + 3 + 3) · 0.1662 = 31.90;
+        ' one screw R_axd = min(25/1.25; 0.8/1.3 · 1.05·(380/350)² · 19 · 1.0) = 14.47 (R_ki,d 15.3).
+        ' One column fits the 12 cm width; two rows give 31.90 + 2 · 14.47 = 60.85 kN > 55.
+        Assert.Equal(60.85, M12.Calcul.R_190d, 2)
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("2", V("n_Sr"))
+        Assert.Equal("1", V("n_90"))
+        Assert.Equal("60.85", V("R_90d"))
+        Assert.Equal("89.72", V("R_290d")) ' 12 · (2 · 20 + 5) · 0.1662
+        Assert.Equal("14.47", V("R_axd"))
+        Assert.Equal("450", V("l_ef2"))
+        Assert.Equal("TRUE", V("Einzellast"))
+        Assert.Equal("2xDoTec/MZS plus Senkkopf 10.0x200 gem.  (Art.-Nr. DMZ10200)", V("Schraube"))
+    End Sub
+
+    <Fact>
+    Public Sub M12_LastUeberZweiReihen_SchraubeUngeeignet()
+        Initialisieren("Modul12")
+        Dim M12 = EingabeM12(70)
+        Dim Ber As New StatikM12.StatikM12_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = "MELLENIA", .Statik_DIN_AnhangF_Obj = AnhangF}
+        Ber.Nachweis_M12_SelectedScrew(VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 1, 20)), M12)
+        ' Only two rows fit the 10 cm bearing: 60.85 kN stays below 70.
+        Assert.Equal(0, M12.Calcul.n)
+        Ber.Nachweis_M12_ForAllScrews(M12)
+        Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
+    End Sub
+
+    ''' <summary>
+    ''' As frm_Modul13.get_EingabeParameter fills it: GL24h 12/12 cm (part 0, screw heads) on GL24h
+    ''' 12/24 cm (part 1), screws at 90°, span 4 m, g = 1 and q kN/m (Var_Bem 0), NKL 1, LED 3.
+    ''' </summary>
+    Private Shared Function EingabeM13(ByVal LK As LastfallKombination.LastfallKombinationClass, ByVal q As Single) As StatikM13.StatikM13_Berechnung.StatikM13
+        Dim M13 As StatikM13.StatikM13_Berechnung.StatikM13
+        ReDim M13.QuerschnittsWerte_t0.TQS(1)
+        ReDim M13.Spannungen_t0(1)
+        M13.ScherVerbindung.Connection.V_Typ = "HH"
+        For qs As Integer = 0 To 1
+            With M13.QuerschnittsWerte_t0.TQS(qs)
+                .QGeo.b = 12
+                .QGeo.h = If(qs = 0, 12, 24)
+                .QGeo.QuerschnittsID = 1
+                .z0i = If(qs = 0, 24 + .QGeo.h / 2, .QGeo.h / 2)
+                .SelMat.Mat.Index = 3 : .SelMat.Mat.IndexTabM1 = 1 : .SelMat.Mat.IndexTabM2 = 1 : .SelMat.Mat.Name = "Brettschichtholz GL 24h"
+                .SelMat.FKL_ID = 4 : .SelMat.NameFKL = "GL24h"
+                .VM.VM_ParaM03.ALFA_VM_GRAD = 90
+                .VM.VM_ParaM03.ALFA_VM_RAD = CSng(Math.PI / 2)
+                .VM.VM_ParaM03.VM_Grp = 5
+                .VM.VM_ParaM03.MainParas.VM_ID = 614
+                .VM.VM_ParaM03.von1zu2 = True
+            End With
+        Next
+        With M13.Eingabe
+            .Var_AlfaVM = 90 : .TopToBottom = True
+            .L_Sys = 400 : .g = 0.01 : .q1 = q / 100
+            .IndexNKL = 1 : .NKL_Text = "1" : .IndexLED = 3 : .LED_Text = "mittel"
+        End With
+        M13.QuerschnittsWerte_t0.QuerschnittID = 103
+        ReDim LK.EinzelLastfall(2)
+        For i As Integer = 1 To 2
+            LK.EinzelLastfall(i).ID_LF = i - 1
+            LK.EinzelLastfall(i).KLED = If(i = 1, 1, M13.Eingabe.IndexLED)
+            ReDim LK.EinzelLastfall(i).SG(1, StatikVV.Statik_VV.AnzIntervalle)
+        Next
+        ReDim StatikVV.Statik_SystemDefinition.StatischesSystem.Staebe(1)
+        M13.QuerschnittsWerte_t0.L_ef = M13.Eingabe.L_Sys
+        Return M13
+    End Function
+
+    ''' <summary>As ModulInitialisierenClass.getNewFrmMod13 joins them, with its own module 03 calculation.</summary>
+    Private Shared Function BerechnungM13() As StatikM13.StatikM13_Berechnung
+        Dim M03 As New StatikM03.StatikM03_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = "MELLENIA", .MBox = AnhangF.MBox, .Statik_DIN_AnhangF_Obj = AnhangF}
+        Return New StatikM13.StatikM13_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF, .StatikM03_BerechnungObj = M03,
+            .LastfallKombinationObj = New LastfallKombination.LastfallKombinationClass With {.Statik_DIN_AnhangF_Obj = AnhangF}}
+    End Function
+
+    <Fact>
+    Public Sub M13_Verbundtraeger_HandwertUndAusgabe()
+        Initialisieren("Modul13")
+        Dim Ber = BerechnungM13()
+        Dim M13 = EingabeM13(Ber.LastfallKombinationObj, 2)
+        Ber.Nachweis_M13_ForAllScrews(M13, "Modul13")
+        Dim Sr = Schraube("DoTec/MZS plus", 1, 20)
+        Dim Aus As New StatikM13.StatikM13_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        Aus.set_OutputVariablesM13(M13, Sr, "Modul13")
+        Dim V = AusgabeKonstruktor.OutputVariables
+        For Each k As String In V.Keys
+            Console.WriteLine(k & " = " & V(k))
+        Next
+        Console.WriteLine("Image " & VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
+    End Sub
+
+End Class

@@ -1,0 +1,174 @@
+' Modules 10 (tension perpendicular to grain) and 14 (beam reinforcement), issue 8: calculation
+' as the forms call it, and the report variables of the output classes.
+Imports System.Windows.Forms
+Imports MyDBCom
+Imports NormEinstellungen
+Imports VMTreeVerwalten
+Imports Ausgabe
+Imports StatikM10
+Imports StatikM14
+
+Public Class ModulM10M14M0601Tests
+
+    Private Shared DBCom As DBCommands
+    Private Shared Sprache As Spracheinstellungen
+    Private Shared AnhangF As Statik_DIN.Statik_DIN_AnhangF
+
+    ''' <summary>MELLENIA databases, DIN 1052 as the start-up reads it, and the screw tree of the module.</summary>
+    Private Shared Sub Initialisieren(ByVal Modul As String)
+        DBCom = New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "/", .VM_DB = "VM_B1_0_0", .Struc_DB = "struc_dbb"}
+        DBCom.ProgrammDatenbankenInitialisieren()
+        Dim MBox As New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
+        NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox)
+        NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox)
+        Sprache = New Spracheinstellungen(DBCom, "D", "D", "D")
+        AnhangF = New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .Sprache = Sprache, .MBox = MBox}
+        Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New TreeView, Modul)
+    End Sub
+
+    Private Shared Function Schraube(ByVal Typ As String, ByVal d As Single, ByVal l As Single) As Integer
+        Return Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.VM_Typ = Typ And Math.Abs(s.d_1 - d) < 0.001 And Math.Abs(s.l_s - l) < 0.001)
+    End Function
+
+    Private Shared Function Sachbearbeiter() As StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter
+        Return New StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter With {.Name = "Muster", .Tel = "123", .Fax = ""}
+    End Function
+
+    ''' <summary>
+    ''' As frm_Modul10.EingabeParameter fills it: GL24h beam b/h = 12/30 cm, two dowel rows
+    ''' (d = 12 mm, a_1 = 10 cm) on both sides at h_1 = 15 cm, F_90d = 20 kN, NKL 1, LED 3.
+    ''' </summary>
+    <Fact>
+    Public Sub M10_Querzug_HandwertUndAusgabe()
+        Initialisieren("Modul10")
+        Dim Ber As New StatikM10_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = "MELLENIA", .Statik_DIN_AnhangF_Obj = AnhangF}
+        Dim M10 As StatikM10_Berechnung.Statik_M10
+        With M10.Eingabe
+            .b = 12 : .h = 30 : .n = 2 : .h_1 = 15 : .a_1 = 10 : .d_VM = 1.2F : .t_VM = 12
+            .MatGrpIndex = 3 : .MatIndex = 4 : .MatName = "Brettschichtholz GL 24h" : .MatFKL = "GL24h"
+            .NKL = 1 : .LED = 3 : .F_90d = 20
+        End With
+        Ber.Nachweis_M10_ForAllScrews(M10)
+        ' By hand: a/h = 0.5 gives F_t90d = (1 - 3/4 + 2/8) · 20 = 10; k_r = 2 / (1 + (15/25)²) = 1.47,
+        ' t_ef = min(12, 24, 28.8) = 12, f_t90d = 0.05 · 0.8/1.3, so
+        ' R_90d = 1.47 · (6.5 + 18/4) · (12 · 30 · 100)^0.8 · 0.0308 · 10/1000 = 21.98 kN.
+        Assert.Equal(21.98, M10.Einwirkung.R_90d, 2)
+        ' ASSY VG 8x240 (unit strength 1 kN/cm², DIN branch of approval 514): 15 cm of thread on each
+        ' side of the joint, R_axd = 1 · 0.8 · 15 · 0.8/1.3 = 7.38 kN, so ceil(10/7.38) = 2 screws,
+        ' one per row in the required two rows. VGS gets no axial rating under DIN 1052 (VM_ID 1
+        ' has no rule), so its reinforcement check fails.
+        Dim ASSY = Schraube("ASSY VG", 0.8, 24)
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(ASSY).VM_Node.ImageIndex)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 1, 30)).VM_Node.ImageIndex)
+
+        Dim Aus As New StatikM10_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        Aus.set_OutputVariablesM10(M10, ASSY)
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("0.33", V("a_ZU_h"))
+        Assert.Equal("1.47", V("k_r"))
+        Assert.Equal("12.00", V("t_ef"))
+        Assert.Equal("21.98", V("R_90d"))
+        Assert.Equal("10.00", V("F_t90d"))
+        Assert.Equal("0.45", V("Eta_90"))
+        Assert.Equal("7.38", V("R_axd"))
+        Assert.Equal("2", V("n_Sr"))
+        Assert.Equal("0.68", V("Eta_Sr"))
+        Assert.Equal("ASSY VG Senkkopf 8.0x240 gem. Z-9.1-514 (Art.-Nr. AVG08240)", V("Schraube"))
+        Assert.Equal(", Tel 123", V("TelSB"))
+    End Sub
+
+    ''' <summary>As ModulInitialisierenClass.StatikM14Initialisieren joins them; the form fills two load cases.</summary>
+    Private Shared Function BerechnungM14() As StatikM14_Berechnung
+        Dim LK As New LastfallKombination.LastfallKombinationClass With {.Statik_DIN_AnhangF_Obj = AnhangF}
+        ReDim LK.EinzelLastfall(2)
+        Return New StatikM14_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF, .LastfallKombinationObj = LK,
+            .StatikM03_BerechnungObj = New StatikM03.StatikM03_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = "MELLENIA", .Statik_DIN_AnhangF_Obj = AnhangF}}
+    End Function
+
+    ''' <summary>
+    ''' As frm_Modul14.get_EingabeParameter fills it: softwood C24 beam 16/24 cm reinforced by a C24
+    ''' 16/24 beside it, one row of predrilled screws at 90°, span 5 m, g = 2 and q kN/m (LED 3), NKL 1.
+    ''' </summary>
+    Private Shared Function EingabeM14(ByVal Ber As StatikM14_Berechnung, ByVal q As Single) As StatikM14_Berechnung.StatikM14
+        Dim M14 As StatikM14_Berechnung.StatikM14
+        With M14.Para.Holz2
+            .MatProp.Material.Name = "Nadelholz (Fichte, Tanne)"
+            .MatProp.Material.IndexTabM1 = 1
+            .MatProp.Material.IndexTabM2 = 1
+            .MatProp.FKL.Index = 1
+            .MatProp.FKL.Name = "C24"
+            .KF_Winkel = CSng(Math.PI / 2)
+            .t = 16
+            .h = 24
+        End With
+        M14.Para.Holz1 = M14.Para.Holz2
+        M14.Para.Holz2.VM_Schaft = True
+        M14.Para.V_Typ = "HH"
+        M14.Para.ScherflaechenMultiplikator = 1
+        M14.Para.VM.ALFA_VM_GRAD = 90
+        M14.Para.VM.VM_Grp = 5
+        M14.Para.VM.Vorgebohrt = True
+        M14.Para.VM.von1zu2 = True
+        With M14.Eingabe
+            .nBauteile = 1
+            .VerstaerkungHolz = True
+            .RichtungVH = True
+            .LSys = 500
+            .nVM = 1
+            .ALFA_Sr_GRAD = 90
+            .ALFA_Sr_RAD = CSng(Math.PI / 2)
+            .n_VM_Grp = 4
+            .Nutzung.NKL = 1
+            .Nutzung.LED = 3
+            .g = 0.02
+            .q1 = q
+        End With
+        With Ber.LastfallKombinationObj
+            .EinzelLastfall(1).KLED = 1
+            ReDim .EinzelLastfall(1).SG(1, Ber.AnzIntervalle)
+            .EinzelLastfall(2).ID_LF = 1
+            .EinzelLastfall(2).KLED = 3
+            ReDim .EinzelLastfall(2).SG(1, Ber.AnzIntervalle)
+        End With
+        ReDim StatikVV.Statik_SystemDefinition.StatischesSystem.Staebe(1)
+        Return M14
+    End Function
+
+    <Fact>
+    Public Sub M14_Balkenverstaerkung_HandwertUndAusgabe()
+        Initialisieren("Modul14")
+        Dim Ber = BerechnungM14()
+        Dim M14 = EingabeM14(Ber, 0.03)
+        Ber.Nachweis_M14_ForAllScrews(M14)
+        Dim VG = Schraube("VG", 1, 30)
+        ' By hand: q_d = 1.35 · 0.02 + 1.5 · 0.03 = 0.072 kN/cm, half of it in the reinforcement
+        ' (equal stiffness): 0.036 kN/cm. The screw carries R_90d = 4.90 kN, so at least
+        ' 4.90/0.036 = 135 cm apart, which gives 4 fields of 125 cm and F_90d = 4.50 kN.
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(VG).VM_Node.ImageIndex)
+        Assert.Equal("Schraubenabstand = 125.0cm", VM_TreeVerwaltenClass.SrListe(VG).ToolTipText)
+
+        Dim Aus As New StatikM14_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        Aus.set_OutputVariablesM14(EingabeM14(Ber, 0.03), VG)
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("0.50", V("f_q1"))
+        Assert.Equal("0.04", V("q_d_VM"))
+        Assert.Equal("125.0", V("eVM"))
+        Assert.Equal("4.50", V("F_90d"))
+        ' M_d = 0.5 · 0.072 · 500²/8 = 1125 kNcm; 1125 / (16 · 24²/6) / (0.8 · 2.4/1.3) = 0.50.
+        Assert.Equal("1125", V("M_d1"))
+        Assert.Equal("9.00", V("V_d1"))
+        Assert.Equal("0.50", V("Eta_M1"))
+        Assert.Equal("VG Senkkopf 10.0x300 gem.  (Art.-Nr. VG10300SK)", V("Schraube"))
+        Assert.Equal("DIN1052:2008-12", V("CodeTimber"))
+    End Sub
+
+    <Fact>
+    Public Sub M14_BiegungUeberschritten_VersagtDieSchraube()
+        Initialisieren("Modul14")
+        Dim Ber = BerechnungM14()
+        ' q = 10 kN/m: M_d = 0.5 · 0.177 · 500²/8 = 2766 kNcm, eta = 2766/1536/1.477 = 1.22 > 1.
+        Ber.Nachweis_M14_ForAllScrews(EingabeM14(Ber, 0.1))
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VG", 1, 30)).VM_Node.ImageIndex)
+    End Sub
+
+End Class
