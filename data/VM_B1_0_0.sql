@@ -30,10 +30,11 @@ INSERT INTO Tab_ModulMatrix VALUES ('Modul14', 'VG', 'SK', 10, 1, 1, 1);
 -- M0303_ZD (issue 7): the screws of the frame corner's tension/compression plates, VGS 8 countersunk.
 INSERT INTO Tab_ModulMatrix VALUES ('M0303_ZD', 'VGS', 'SK', 8, 1, 1, 1);
 -- Modul12/Modul13 (issue 8): MELLENIA's fully threaded screw type DoTec/MZS plus, the type the
--- M12 and M13 checks rate; VGS is no M12 type (its spacings stay 0), so Modul12 lists DoTec only.
-INSERT INTO Tab_Lev1 VALUES ('DoTec/MZS plus', 5, 2, '', 1, 1, 1, 'DoTec/MZS plus Vollgewindeschraube', 'DoTec/MZS plus fully threaded screw');
+-- M12 and M13 checks rate (VM_ID 681 as in Statik_VM_MELLENIA); VGS (VM_ID 1) has no M12 spacings
+-- and no M13 spacing rule, so Modul12 and Modul13 list DoTec only.
+INSERT INTO Tab_Lev1 VALUES ('DoTec/MZS plus', 5, 681, '', 1, 1, 1, 'DoTec/MZS plus Vollgewindeschraube', 'DoTec/MZS plus fully threaded screw');
 INSERT INTO Tab_ModulMatrix VALUES ('Modul12', 'DoTec/MZS plus', 'SK', 10, 1, 1, 1), ('Modul13', 'DoTec/MZS plus', 'SK', 10, 1, 1, 1);
-DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul12' AND Lev1 = 'VGS';
+DELETE FROM Tab_ModulMatrix WHERE ModulID IN ('Modul12', 'Modul13') AND Lev1 = 'VGS';
 INSERT INTO Tab_VM VALUES
   ('DoTec/MZS plus', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 200, 190, 0, 0, 'TX50', 'DMZ10200', '110', '110', 0, 10, 1, 1, 1, 1),
   ('DoTec/MZS plus', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 300, 290, 0, 0, 'TX50', 'DMZ10300', '110', '110', 0, 10, 1, 1, 1, 1);
@@ -62,6 +63,12 @@ INSERT INTO Tab_ModulMatrix VALUES ('Modul10', 'ASSY VG', 'SK', 8, 1, 1, 1);
 INSERT INTO Tab_Lev1 VALUES ('WT-T', 5, 472, 'Z-9.1-519', 1, 1, 1, 'WT-T Doppelgewindeschraube', 'WT-T double-threaded screw');
 INSERT INTO Tab_ModulMatrix VALUES ('Modul05', 'WT-T', 'SK', 8.2, 1, 1, 1);
 INSERT INTO Tab_VM VALUES ('WT-T', 'SK', 8.2, 8.2, 5.8, 5.4, 10, 5, 4, 220, 100, 100, 0, 'TX40', 'WTT82220', '110', '110', 0, 8, 1, 1, 1, 1);
--- Modul15 (issue 9): ASSY VG 8, a type the module 13 calculation rates (VGS is none), for the composite beam.
-INSERT INTO Tab_ModulMatrix VALUES ('Modul15', 'ASSY VG', 'SK', 8, 1, 1, 1);
+-- Modul15 (issue 9): the timber-concrete composite screw Componelle 8x280 (ID 648, the type
+-- frm_Modul15 presets; cylinder head with thread in the slab), which the module 13 calculation rates.
+INSERT INTO Tab_Lev1 VALUES ('Componelle', 5, 648, '', 1, 1, 1, 'Componelle HBV-Schraube', 'Componelle timber-concrete screw');
+INSERT INTO Tab_ModulMatrix VALUES ('Modul15', 'Componelle', 'ZK', 8, 1, 1, 1);
+INSERT INTO Tab_VM VALUES ('Componelle', 'ZK', 8, 8, 5.8, 5.3, 10, 6, 4, 280, 170, 100, 0, 'TX40', 'CMP08280', '110', '110', 0, 8, 1, 1, 1, 1);
 DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul15' AND Lev1 = 'VGS';
+-- Modul08 (issue 8): ASSY VG 8 (approval 514), a type whose spacings and axial capacity the notch
+-- reinforcement knows; as the first type of the list it also gives the spacings for the others.
+INSERT INTO Tab_ModulMatrix VALUES ('Modul08', 'ASSY VG', 'SK', 8, 1, 1, 1);

@@ -237,11 +237,26 @@ Public Class ModulM05M09M14aM15Tests
         M15.QuerschnittsWerte_t0.L_ef = 500 : M15.QuerschnittsWerte_tX.L_ef = 500
 
         Ber.Nachweis_M13_ForAllScrews(M15, "Modul15")
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(0).VM_Node.ImageIndex)
+        ' By hand: Componelle 8x280 at 45°, l_ef = 28 - 5 - 2.4/sin45° = 19.61 cm, K_ser = 10 · l_ef
+        ' = 196.1 kN/cm, T_d = 56 · 19.61/100 · 0.8/1.3 = 6.76 kN. Final spacing one row at 17.5 cm:
+        ' γ1 = 1/(1 + π² · 3200 · 600 · 17.5/(196.1 · 500²)) = 0.1288; concrete 60/10 and GL24h 12/24
+        ' 19.4 cm apart: a2 = 8.25, a1 = 11.15,
+        ' EI_ef = 3200 · 5000 + 1160 · 13824 + 0.1288 · 3200 · 600 · 11.15² + 1160 · 288 · 8.25² = 8.551e7 kNcm².
+        With M15.QuerschnittsWerte_t0
+            Assert.Equal(17.5, .TQS(0).VM.eVM, 3)
+            Assert.Equal(196.06, .TQS(0).VM.K_ser, 2)
+            Assert.Equal(6.756, .TQS(0).VM.R_horVMd, 3)
+            Assert.InRange(.EI_ef_GTK, 85500000.0F, 85520000.0F)
+        End With
+
         Dim Aus As New StatikM15.StatikM15_Ausgabe With {.StatikM13_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter(), .LastfallKombinationObj = LK}
-        Dim Sr = Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.l_s = 28)
-        Aus.set_OutputVariablesM15(M15, Sr, "Modul15")
+        Aus.set_OutputVariablesM15(M15, 0, "Modul15")
         Dim V = AusgabeKonstruktor.OutputVariables
-        Throw New Exception(String.Join(" ", V.Keys.Cast(Of String).Select(Function(k) k & "=" & V(k))) & " IMG " & String.Join(",", VM_TreeVerwaltenClass.SrListe.Select(Function(s) s.l_s & ":" & s.VM_Node.ImageIndex)))
+        Assert.Equal("6.76", V("T_d"))
+        Assert.Equal("19.6", V("l_effSpitze"))
+        Assert.Equal("5.00", V("LSys"))
+        Assert.Equal("Muster", V("NameSB"))
     End Sub
 
 End Class

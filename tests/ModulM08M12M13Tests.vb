@@ -33,37 +33,61 @@ Public Class ModulM08M12M13Tests
     End Function
 
     ''' <summary>
-    ''' As frm_Modul08.get_EingabeParameter fills it: GL24h 12/20 cm, notch to h_e = 15 cm with
-    ''' c = 5 cm and a vertical edge, NKL 1, LED 3.
+    ''' As frm_Modul08.get_EingabeParameter fills it: GL24h 12 cm wide, notch to h_e = 0.75 h with
+    ''' c = 5 cm and a vertical edge, NKL 1, LED 3, V_d = 20 kN.
     ''' </summary>
-    <Fact>
-    Public Sub M08_Ausklinkung_QuerschnittVersagt_HandwertUndAusgabe()
-        Initialisieren("Modul08")
-        Dim Ber As New StatikM08.StatikM08_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF}
+    Private Shared Function EingabeM08(ByVal h As Single) As StatikM08.StatikM08_Berechnung.Statik_Ausklinkung
         Dim AK As StatikM08.StatikM08_Berechnung.Statik_Ausklinkung
         With AK.Eingabe
-            .b = 12 : .h = 20 : .h_e = 15 : .c = 5 : .eps = 90
+            .b = 12 : .h = h : .h_e = 0.75 * h : .c = 5 : .eps = 90
             .MatIndex = 4 : .MatGrpIndex = 3 : .MatName = "Brettschichtholz GL 24h" : .MatFKL = "GL24h"
             .NKL = 1 : .LED = 3 : .NKL_Text = "1" : .LED_Text = "mittel"
             .V_d = 20
         End With
-        Ber.Nachweis_Ausklinkung_ForAllScrews(AK)
-        ' By hand: k_90 = 5 / (√200 · (√(0.75·0.25) + 0.8·5/20·√(1/0.75 - 0.75²))) = 0.581,
-        ' max_R_d = 0.8/1.3 · 0.25 · 12 · 15 / 1.5 = 18.46 kN < V_d = 20: no screw helps.
-        Assert.Equal(0.581, AK.NW_Querschnitt.k_90, 3)
-        Assert.Equal(18.46, AK.NW_Querschnitt.max_R_d, 2)
-        Assert.Equal(10.72, AK.NW_Querschnitt.R_d, 2)
-        Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
+        Return AK
+    End Function
 
-        Dim Aus As New StatikM08.StatikM08_Ausgabe With {.FIRM = "MELLENIA", .CurSachbearbeiter = Sachbearbeiter()}
-        Aus.set_OutputVariablesM08(AK, 0)
+    Private Shared Function BerechnungM08() As StatikM08.StatikM08_Berechnung
+        Return New StatikM08.StatikM08_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF}
+    End Function
+
+    ''' <summary>TORDETRO, whose screws the notch check rates (frm_Modul08 serves it too).</summary>
+    <Fact>
+    Public Sub M08_Ausklinkung_HandwertUndAusgabe()
+        Initialisieren("Modul08")
+        DBCom.FIRM = "TORDETRO"
+        Dim Ber = BerechnungM08()
+        Dim AK = EingabeM08(30)
+        Ber.Nachweis_Ausklinkung_ForAllScrews(AK)
+        Dim Sr = Schraube("ASSY VG", 0.8, 24)
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
+
+        Dim Aus As New StatikM08.StatikM08_Ausgabe With {.FIRM = "TORDETRO", .CurSachbearbeiter = Sachbearbeiter()}
+        Aus.set_OutputVariablesM08(AK, Sr)
+        ' By hand: k_90 = 5 / (√300 · (√(0.75·0.25) + 0.8·5/30·√(1/0.75 - 0.75²))) = 0.525,
+        ' max_R_d = 0.8/1.3 · 0.25 · 12 · 22.5 / 1.5 = 27.69 kN >= V_d, R_d = 0.525 · 27.69 = 14.53 kN;
+        ' F_t90d = 1.3 · 20 · (3·0.25² - 2·0.25³) = 4.06 kN. The screw reaches l_ef = 30 - 22.5 = 7.5 cm
+        ' above the notch: R_axd = 0.8/1.3 · 1.0 · 0.8 · 7.5 = 3.69 kN, so 2 screws.
         Dim V = AusgabeKonstruktor.OutputVariables
-        Assert.Equal("0.58", V("k_v"))
-        Assert.Equal("18.46", V("max_R_d"))
-        Assert.Equal("4.06", V("F_t90d")) ' 1.3 · 20 · (3·0.25² - 2·0.25³)
-        Assert.Equal("0.75", V("alfa"))
-        Assert.Equal("GL24h", V("FKL"))
+        Assert.Equal("0.52", V("k_v"))
+        Assert.Equal("27.69", V("max_R_d"))
+        Assert.Equal("14.53", V("R_d"))
+        Assert.Equal("4.06", V("F_t90d"))
+        Assert.Equal("75", V("l_ef"))
+        Assert.Equal("3.69", V("R_axd"))
+        Assert.Equal("2", V("n_Sr"))
+        Assert.Equal("2 x ASSY VG Senkkopf 8.0x240 (Art.-Nr. AVG08240)", V("Schraube"))
         Assert.Equal(", Tel 123", V("TelSB"))
+    End Sub
+
+    <Fact>
+    Public Sub M08_QuerschnittVersagt_KeineSchraubeHilft()
+        Initialisieren("Modul08")
+        Dim AK = EingabeM08(20)
+        BerechnungM08().Nachweis_Ausklinkung_ForAllScrews(AK)
+        ' max_R_d = 0.8/1.3 · 0.25 · 12 · 15 / 1.5 = 18.46 kN < V_d = 20.
+        Assert.Equal(18.46, AK.NW_Querschnitt.max_R_d, 2)
+        Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
     End Sub
 
     ''' <summary>
@@ -135,8 +159,8 @@ Public Class ModulM08M12M13Tests
                 .QGeo.h = If(qs = 0, 12, 24)
                 .QGeo.QuerschnittsID = 1
                 .z0i = If(qs = 0, 24 + .QGeo.h / 2, .QGeo.h / 2)
-                .SelMat.Mat.Index = 3 : .SelMat.Mat.IndexTabM1 = 1 : .SelMat.Mat.IndexTabM2 = 1 : .SelMat.Mat.Name = "Brettschichtholz GL 24h"
-                .SelMat.FKL_ID = 4 : .SelMat.NameFKL = "GL24h"
+                .SelMat.Mat.Index = 0 : .SelMat.Mat.IndexTabM1 = 1 : .SelMat.Mat.IndexTabM2 = 1 : .SelMat.Mat.Name = "Nadelholz (Fichte, Tanne)"
+                .SelMat.FKL_ID = 1 : .SelMat.NameFKL = "C24"
                 .VM.VM_ParaM03.ALFA_VM_GRAD = 90
                 .VM.VM_ParaM03.ALFA_VM_RAD = CSng(Math.PI / 2)
                 .VM.VM_ParaM03.VM_Grp = 5
@@ -175,13 +199,35 @@ Public Class ModulM08M12M13Tests
         Dim M13 = EingabeM13(Ber.LastfallKombinationObj, 2)
         Ber.Nachweis_M13_ForAllScrews(M13, "Modul13")
         Dim Sr = Schraube("DoTec/MZS plus", 1, 20)
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
+
         Dim Aus As New StatikM13.StatikM13_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
         Aus.set_OutputVariablesM13(M13, Sr, "Modul13")
+        ' By hand: M_d = 1.35 · 1 · 4²/8 + 1.5 · 2 · 4²/8 = 8.70 kNm (k_mod 0.8).
+        ' Per screw (DIN 1052, not predrilled): f_hk = 0.082 · 350 · 10^-0.3 = 14.38 N/mm²,
+        ' R_d = √(2 · 3.6/1.1 · 0.8 · 1.438/1.3 · 1.0) + 0.25 · R_axd = 2.41 + 0.25 · 5.17 = 3.70 kN,
+        ' with R_axd = 0.8/1.3 · 1.05 · 1.0 · 8 cm in the lower part.
+        Assert.Equal(870, M13.Spannungen_t0(0).Md, 0)
         Dim V = AusgabeKonstruktor.OutputVariables
-        For Each k As String In V.Keys
-            Console.WriteLine(k & " = " & V(k))
-        Next
-        Console.WriteLine("Image " & VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
+        Assert.Equal("3.70", V("R_hord1_t0"))
+        Assert.Equal("5.17", V("R_axd"))
+        Assert.Equal("0.80", V("k_mod_M1_t0"))
+        Assert.Equal("1", V("n90"))
+        Assert.Equal("100.0", V("eVM1")) ' start spacing L/4, enough here
+        Assert.Equal("1.33", V("zul_w1"))
+        Assert.Equal("DoTec/MZS plus Senkkopf 10.0x200 gem.  (Art.-Nr. DMZ10200), e[TIEF]Sr[/TIEF] = 100.0cm", V("Schrauben"))
+        Assert.Equal("Muster", V("NameSB"))
+    End Sub
+
+    <Fact>
+    Public Sub M13_BiegespannungZuHoch_SchraubeUngeeignet()
+        Initialisieren("Modul13")
+        Dim Ber = BerechnungM13()
+        ' q = 20 kN/m: even the rigid section 12/36 (W = 2592 cm³) is stressed to 6.27 kNm / 2592 cm³
+        ' = 2.42 kN/cm² > f_md = 0.8 · 2.4/1.3 = 1.48, so no screw spacing helps.
+        Dim M13 = EingabeM13(Ber.LastfallKombinationObj, 20)
+        Ber.Nachweis_M13_ForAllScrews(M13, "Modul13")
+        Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
     End Sub
 
 End Class

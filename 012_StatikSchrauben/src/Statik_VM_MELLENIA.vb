@@ -139,31 +139,31 @@ Public Class Statik_VM_MELLENIA
                     '*** Bemessung auf 0.7 * fu,tens,k
                     Select Case CurSr.d_1
 
-                        Case 0.3
+                        Case 0.3F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 2.6)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 2.6 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
-                        Case 0.35
+                        Case 0.35F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 3.6)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 3.6 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
-                        Case 0.4
+                        Case 0.4F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 4.7)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 4.7 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
-                        Case 0.45
+                        Case 0.45F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 6.6)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 6.6 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
                         Case 0.5
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 9)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 9 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
-                        Case 0.6
+                        Case 0.6F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 11)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 11 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
-                        Case 0.8
+                        Case 0.8F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 19.5)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 19.5 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
                         Case 1
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 23)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 23 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
-                        Case 1.2
+                        Case 1.2F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 29)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 29 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
 
@@ -172,16 +172,16 @@ Public Class Statik_VM_MELLENIA
                     'Bemessung auf 600A bei BK
                     Select Case CurSr.d_1
                         ' Only these four diameters get a steel cap for 670.
-                        Case 0.4
+                        Case 0.4F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 5.0)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 5.0 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
-                        Case 0.45
+                        Case 0.45F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 6.4)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 6.4 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
                         Case 0.5
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 7.9)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 7.9 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
-                        Case 0.6
+                        Case 0.6F
                             CurSr.R_axk = Math.Min(CurSr.R_axk, 11.3)
                             CurSr.R_axd = Math.Min(CurSr.R_axd, 11.3 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension)
                     End Select
@@ -193,7 +193,7 @@ Public Class Statik_VM_MELLENIA
                     CurSr.R_axk = 0
                 Else
                     Select Case CurSr.d_1
-                        Case 0.8
+                        Case 0.8F
                             CurSr.R_axk = Math.Min(23.0, CurSr.f_1k * CurSr.d_1 * l_ef / (Sin(alfa) ^ 2 + (4 / 3) * Cos(alfa) ^ 2))
                             CurSr.R_axd = Math.Min(23 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelTension, (k_mod_Spitze / GAMMA_M_Spitze) * CurSr.f_1k * CurSr.d_1 * l_ef / (Sin(alfa) ^ 2 + (4 / 3) * Cos(alfa) ^ 2))
                         Case 1.0
@@ -211,7 +211,7 @@ Public Class Statik_VM_MELLENIA
     Public Shared Function get_MELLENIA_VG_Rkid(ByVal ROH As Single, ByVal d1 As Single) As Single
 
         Select Case d1
-            Case 0.8
+            Case 0.8F
                 Select Case ROH
                     Case Is >= 450
                         Return 12.0

@@ -471,13 +471,15 @@ Partial Public Class frm_MainMDI
 
 
         'Druckränder setzen
-        Dim CurMargins As System.Drawing.Printing.Margins = PrintDoc.DefaultPageSettings.Margins
+        ' The margins are set, not read: Mono's Margins getter throws when no printer is installed.
+        Dim CurMargins As New System.Drawing.Printing.Margins
         ' Margins are in hundredths of an inch, so 79 is about 0.79 in, roughly 20 mm, on
         ' every side.
         CurMargins.Left = 79
         CurMargins.Right = 79
         CurMargins.Top = 79
         CurMargins.Bottom = 79
+        PrintDoc.DefaultPageSettings.Margins = CurMargins
 
         TabCon_Main01.Visible = False
 

@@ -315,7 +315,7 @@ Item1_Exit:
             Case "TORDETRO"
                 If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
                     CurSr.f_1k = StatikSchrauben.AllgemeineSchraubenBerechnungen.get_faxk(CurSr, AK.NW_Querschnitt.charWerte.ROH, 0)
-                    StatikSchrauben.Statik_SchraubenTordetro.get_R_ax_TORDETRO(CurSr, CurSr.l_ef, 90.0, CSng(AK.NW_Querschnitt.k_Mod), 1.0, 1.3, 1.3)
+                    StatikSchrauben.Statik_SchraubenTordetro.get_R_ax_TORDETRO(CurSr, AK.SchraubenVerstaerkung.l_ef, 90.0, CSng(AK.NW_Querschnitt.k_Mod), 1.0, 1.3, 1.3)
                     MaxRaxd = CurSr.R_axd
                     MaxRaxk = CurSr.R_axk
                 Else
