@@ -435,7 +435,10 @@ Partial Public Class frm_MainMDI
 
 
         ' The structure form is shown first and then hidden if not needed. The window size
-        ' depends on it: 700x495 without the structure panel, 1024x768 with it.
+        ' depends on it: 700x495 without the structure panel, 1024x768 with it. RefreshMainForm
+        ' first makes it an MDI child in its panel: Mono draws a form moved into a panel only if
+        ' it is moved before its window exists, and raises Load again for a recreated window.
+        RefreshMainForm()
         frmSTRUCTURE.Show()
         If StructureVisible = False Then
             frmSTRUCTURE.Visible = False

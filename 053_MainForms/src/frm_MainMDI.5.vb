@@ -308,7 +308,13 @@ Partial Public Class frm_MainMDI
 
 
     Private Sub schliesseProgramm()
+        ' Application.Exit raises Closing again, which calls this again: .NET ignores an Exit
+        ' nested in a running one, Mono would recurse without end.
+        Static ExitLaeuft As Boolean
+        If ExitLaeuft Then Exit Sub
+        ExitLaeuft = True
         Application.Exit()
+        ExitLaeuft = False
     End Sub
 
 #Region " Menu / Projekt "

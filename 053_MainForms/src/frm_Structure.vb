@@ -302,11 +302,6 @@ Public Class frm_Structure
     ''' sizes, must be set before the form is shown.
     ''' </summary>
     Private Sub frm_Structure_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Mono raises Load again when setting MdiParent recreates the shown form's window; the form
-        ' is set up once, as on .NET.
-        Static Geladen As Boolean
-        If Geladen Then Exit Sub
-        Geladen = True
         If FIRM = "ELBETIA" Then
         End If
 
