@@ -108,17 +108,17 @@ CREATE TABLE IF NOT EXISTS MELLENIA_Tab_Module (ModulIndex TEXT PRIMARY KEY, Lev
  AktivDIN BOOLEAN, VisibleDIN BOOLEAN, AktivSIA BOOLEAN, VisibleSIA BOOLEAN, AktivEC BOOLEAN, VisibleEC BOOLEAN);
 INSERT INTO Tab_MainStructure VALUES ('B01','STR-B01',1,1,1,1,1,1),('B02','STR-B02',1,1,1,1,1,1),('B03','STR-B03',1,1,1,1,1,1);
 INSERT INTO MELLENIA_Tab_Module VALUES
- ('Modul01','B03','Modul01','STR-Modul01','Tab_M01_Controls','Tab_M01_Labels','Modul01','Modul01EC',1,1,1,1,1,1),
- ('Modul03','B01','Modul03','STR-Modul03','Tab_M03_Controls','Tab_M03_Labels','Modul03','Modul03EC',1,1,1,1,1,1),
- ('Modul0303','B01','Modul0303','STR-Modul0303','Tab_M0303_Controls','Tab_M0303_Labels','Modul0303','Modul0303EC',1,1,1,1,1,1),
- ('Modul06','B01','Modul06','STR-Modul06','Tab_M06_Controls','Tab_M06_Labels','Modul06','Modul06EC',1,1,1,1,1,1),
- ('Modul07','B01','Modul07','STR-Modul07','Tab_M07_Controls','Tab_M07_Labels','Modul07','Modul07EC',1,1,1,1,1,1),
- ('Modul08','B02','Modul08','STR-Modul08','Tab_M08_Controls','Tab_M08_Labels','Modul08','Modul08EC',1,1,1,1,1,1),
- ('Modul10','B02','Modul10','STR-Modul10','Tab_M10_Controls','Tab_M10_Labels','Modul10','Modul10EC',1,1,1,1,1,1),
- ('Modul12','B02','Modul12','STR-Modul12','Tab_M12_Controls','Tab_M12_Labels','Modul12','Modul12EC',1,1,1,1,1,1),
- ('Modul13','B03','Modul13','STR-Modul13','Tab_M13_Controls','Tab_M13_Labels','Modul13','Modul13EC',1,1,1,1,1,1),
- ('Modul14','B02','Modul14','STR-Modul14','Tab_M14_Controls','Tab_M14_Labels','Modul14','Modul14EC',1,1,1,1,1,1),
- ('Modul0601','B03','Modul0601','STR-Modul0601','Tab_M0601_Controls','Tab_M0601_Labels','Modul0601','Modul0601EC',1,1,1,1,1,1),
+ ('Modul01','B03','Modul01','STR-Modul01','Tab_M01_Controls','Tab_M01_Labels','Modul01','Modul01',1,1,1,1,1,1),
+ ('Modul03','B01','Modul03','STR-Modul03','Tab_M03_Controls','Tab_M03_Labels','Modul03','Modul03',1,1,1,1,1,1),
+ ('Modul0303','B01','Modul0303','STR-Modul0303','Tab_M0303_Controls','Tab_M0303_Labels','Modul0303','Modul0303',1,1,1,1,1,1),
+ ('Modul06','B01','Modul06','STR-Modul06','Tab_M06_Controls','Tab_M06_Labels','Modul06','Modul06',1,1,1,1,1,1),
+ ('Modul07','B01','Modul07','STR-Modul07','Tab_M07_Controls','Tab_M07_Labels','Modul07','Modul07',1,1,1,1,1,1),
+ ('Modul08','B02','Modul08','STR-Modul08','Tab_M08_Controls','Tab_M08_Labels','Modul08','Modul08',1,1,1,1,1,1),
+ ('Modul10','B02','Modul10','STR-Modul10','Tab_M10_Controls','Tab_M10_Labels','Modul10','Modul10',1,1,1,1,1,1),
+ ('Modul12','B02','Modul12','STR-Modul12','Tab_M12_Controls','Tab_M12_Labels','Modul12','Modul12',1,1,1,1,1,1),
+ ('Modul13','B03','Modul13','STR-Modul13','Tab_M13_Controls','Tab_M13_Labels','Modul13','Modul13',1,1,1,1,1,1),
+ ('Modul14','B02','Modul14','STR-Modul14','Tab_M14_Controls','Tab_M14_Labels','Modul14','Modul14',1,1,1,1,1,1),
+ ('Modul0601','B03','Modul0601','STR-Modul0601','Tab_M0601_Controls','Tab_M0601_Labels','Modul0601','Modul0601',1,1,1,1,1,1),
  ('Dialog01',NULL,'Dialog01','STR-Dialog01',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
  ('Dialog02',NULL,'Dialog02','STR-Dialog02',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
  ('Dialog03',NULL,'Dialog03','STR-Dialog03',NULL,NULL,NULL,NULL,0,0,0,0,0,0),
@@ -186,7 +186,7 @@ INSERT INTO MELLENIA_Tab_MenuLanguage VALUES
  ('MenuItem_0104','Speichern &unter...','Save &as...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0105','Projekt&liste','Project &list',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0106','&Beenden','E&xit',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
- ('MenuItem_0100_A','Projekt&struktur','Project &structure',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0100_A','Projekt&struktur','Project &structure',NULL,NULL,NULL,NULL,NULL,NULL,0,1,0),
  ('MenuItem_0200','P&osition','P&osition',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0201','&Neu...','&New...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0202','Ö&ffnen','&Open',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
@@ -195,7 +195,7 @@ INSERT INTO MELLENIA_Tab_MenuLanguage VALUES
  ('MenuItem_0205','&Löschen','&Delete',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0206','&Umbenennen','&Rename',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0207','S&chließen','&Close',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
- ('MenuItem_0200_A','Position s&chließen','&Close position',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0200_A','Position s&chließen','&Close position',NULL,NULL,NULL,NULL,NULL,NULL,0,1,0),
  ('MenuItem_0300','E&xtras','&Tools',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0301','&Sachbearbeiter...','&Engineer in charge...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0302','Neue &Lizenz...','New &licence...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
@@ -352,3 +352,182 @@ INSERT OR IGNORE INTO Tab_Language (TextIndex, D, GB) VALUES
  ('01URSACHE3','Konterlatte','Counter batten'),
  ('01URSACHE4','Schraube','Screw'),
  ('01URSACHE5','Schraubengeometrie','Screw geometry');
+-- Captions of the position panel (PosVer01) and the dialogs Dialog02 (new project), Dialog03/05
+-- (new position, position save as) and Dialog06 (clerk): label tables of their module rows.
+CREATE TABLE IF NOT EXISTS Tab_PosVer01_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_Dialog02_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_Dialog03_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_Dialog06_Labels (ControlName TEXT, TextIndex TEXT, TextIndexToolTip TEXT, Visible BOOLEAN, Enable BOOLEAN, Font TEXT, Size DOUBLE, Bold BOOLEAN, Italic BOOLEAN);
+UPDATE MELLENIA_Tab_Module SET TabLabels='Tab_PosVer01_Labels' WHERE ModulIndex='PosVer01';
+UPDATE MELLENIA_Tab_Module SET TabLabels='Tab_Dialog02_Labels' WHERE ModulIndex IN ('Dialog02','Dialog04');
+UPDATE MELLENIA_Tab_Module SET TabLabels='Tab_Dialog03_Labels' WHERE ModulIndex IN ('Dialog03','Dialog05');
+UPDATE MELLENIA_Tab_Module SET TabLabels='Tab_Dialog06_Labels' WHERE ModulIndex='Dialog06';
+INSERT INTO Tab_PosVer01_Labels VALUES
+ ('grp_PositionProperties','PV-Position','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_CurPosName','PV-Name','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_CurPosBeschreibung','PV-Beschreibung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_CurPosStatusBerechnung','PV-StatusBerechnung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_CurPosStatusNachweise','PV-StatusNachweise','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_CurPosErgebnisse','PV-Ergebnisse','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Dialog02_Labels VALUES
+ ('lab_ProjektBezeichnung','D02-Bezeichnung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_ProjektBeschreibung','D02-Beschreibung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_Directory','D02-Verzeichnis','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('btn_OK','DLG-OK','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('btn_Cancel','DLG-Abbrechen','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Dialog03_Labels VALUES
+ ('lab_PositionBezeichnung','D03-Bezeichnung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_PositionBeschreibung','D03-Beschreibung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_ModulName','D03-Modul','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('btn_OK','DLG-OK','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('btn_Cancel','DLG-Abbrechen','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Dialog06_Labels VALUES
+ ('lab_t11head','D06-Name','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12head','D06-Telefon','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13head','D06-Fax','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('btn_OK','DLG-OK','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('btn_Cancel','DLG-Abbrechen','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('TT-Keiner',NULL,NULL),
+ ('PV-Position','Position','Position'),
+ ('PV-Name','Positionsname','Position name'),
+ ('PV-Beschreibung','Beschreibung','Description'),
+ ('PV-StatusBerechnung','Status Berechnung','Calculation status'),
+ ('PV-StatusNachweise','Status Nachweise','Verification status'),
+ ('PV-Ergebnisse','Ergebnisse','Results'),
+ ('D02-Bezeichnung','Projektbezeichnung:','Project name:'),
+ ('D02-Beschreibung','Projektbeschreibung:','Project description:'),
+ ('D02-Verzeichnis','Verzeichnis:','Directory:'),
+ ('D03-Bezeichnung','Positionsbezeichnung:','Position name:'),
+ ('D03-Beschreibung','Positionsbeschreibung:','Position description:'),
+ ('D03-Modul','Modul:','Module:'),
+ ('D06-Name','Name','Name'),
+ ('D06-Telefon','Telefon','Phone'),
+ ('D06-Fax','Fax','Fax'),
+ ('DLG-OK','OK','OK'),
+ ('DLG-Abbrechen','Abbrechen','Cancel');
+-- Report templates of the MELLENIA modules (frm_ModulNN.ShowSolutions): title, main inputs and
+-- results; [VAR] names are those StatikMxx_Ausgabe.set_OutputVariablesMxx sets. The EC keys hold
+-- the same text. The print path reads the same content from <PrintKey>.xml.
+INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
+('M01-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul01[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Dachneigung|[VAR]DN[/VAR] °[/LINE]
+[LINE]Sparrenabstand|[VAR]eSp[/VAR] cm[/LINE]
+[LINE]Dämmung|[VAR]NameDae[/VAR], d = [VAR]dDae[/VAR] mm[/LINE]
+[LINE]Eindeckung|[VAR]g[/VAR] N/m²[/LINE]
+[LINE]Konterlatte|[VAR]GL_Text[/VAR] mm[/LINE]
+[LINE]Verbindungsmittel|[VAR]Schraube60[/VAR][/LINE]
+[LINE]Einschraubwinkel|[VAR]SrWinkel[/VAR] °[/LINE]
+[LINE]Schraubenabstand|[VAR]eSr[/VAR] cm[/LINE]
+[LINE]Anzahl Schrauben|[VAR]nSr[/VAR][/LINE]
+[LINE]Konterlatten gesamt|[VAR]lfdmGL[/VAR] m[/LINE]
+[/PARA]'),
+('M03-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul03[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Bauteil 1|[VAR]FKL1[/VAR], t = [VAR]t1[/VAR] cm[/LINE]
+[LINE]Bauteil 2|[VAR]FKL2[/VAR], t = [VAR]t2[/VAR] cm[/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
+[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE]Querkraft (Bemessungswert)|[VAR]V_d[/VAR] kN[/LINE]
+[LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
+[LINE]Tragfähigkeit|[VAR]R_d[/VAR] kN[/LINE]
+[LINE]Ausnutzungsgrad|[VAR]Flad_ZU_Rlad[/VAR][/LINE]
+[/PARA]'),
+('M06-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul06[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Hauptträger|[VAR]FKL_HT[/VAR], b/h = [VAR]b_HT[/VAR]/[VAR]h_HT[/VAR] cm[/LINE]
+[LINE]Nebenträger|[VAR]FKL_NT[/VAR], b/h = [VAR]b_NT[/VAR]/[VAR]h_NT[/VAR] cm[/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
+[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE]Querkraft (Bemessungswert)|[VAR]V_d[/VAR] kN[/LINE]
+[LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
+[LINE]Einschraubwinkel HT/NT|[VAR]SrWinkel[/VAR] °[/LINE]
+[LINE]Anzahl Schrauben|[VAR]n_Sr[/VAR][/LINE]
+[LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
+[/PARA]'),
+('M07-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul07[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Holz|[VAR]FKL_1[/VAR], t = [VAR]t_1[/VAR] mm[/LINE]
+[LINE]Stahlblech|[VAR]Stahl[/VAR], t = [VAR]t_S[/VAR] mm[/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
+[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE]Normalkraft (Bemessungswert)|[VAR]N_d[/VAR] kN[/LINE]
+[LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
+[LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
+[LINE]Tragfähigkeit des Anschlusses|[VAR]R_d[/VAR] kN[/LINE]
+[LINE]Ausnutzungsgrad|[VAR]Eta[/VAR][/LINE]
+[LINE]Ergebnis|[IF]NachweisOK[IS]True[THEN]Nachweis erfüllt[ELSE]Nachweis nicht erfüllt[/IF][/LINE]
+[/PARA]'),
+('M08-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul08[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Träger|[VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm[/LINE]
+[LINE]Ausklinkung|h_e = [VAR]h_e[/VAR] cm, c = [VAR]c[/VAR] cm[/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
+[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE]Querkraft (Bemessungswert)|[VAR]V_d[/VAR] kN[/LINE]
+[LINE]Tragfähigkeit ohne Verstärkung|[VAR]R_d[/VAR] kN[/LINE]
+[LINE]Querzugkraft|[VAR]F_t90d[/VAR] kN[/LINE]
+[LINE]Verstärkung|[VAR]Schraube[/VAR][/LINE]
+[LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
+[/PARA]'),
+('M10-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul10[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Träger|[VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm[/LINE]
+[LINE]Anschluss|[VAR]Anschluss[/VAR][/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
+[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE]Anschlusskraft rechtwinklig zur Faser|[VAR]F_90d[/VAR] kN[/LINE]
+[LINE]Querzugkraft|[VAR]F_t90d[/VAR] kN[/LINE]
+[LINE]Querzugtragfähigkeit|[VAR]R_90d[/VAR] kN[/LINE]
+[LINE]Ausnutzungsgrad Querzug|[VAR]Eta_90[/VAR][/LINE]
+[LINE]Verstärkung|[VAR]Schraube[/VAR][/LINE]
+[LINE]Anzahl Schrauben|[VAR]n_Sr[/VAR][/LINE]
+[LINE]Ausnutzungsgrad Schrauben|[VAR]Eta_Sr[/VAR][/LINE]
+[/PARA]'),
+('M12-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul12[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Träger|[VAR]FKL[/VAR], b/h = [VAR]b_T[/VAR]/[VAR]h_T[/VAR] cm[/LINE]
+[LINE]Auflager|[VAR]L_Typ[/VAR], b/l = [VAR]b_L[/VAR]/[VAR]L_L[/VAR] cm[/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
+[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE]Auflagerkraft (Bemessungswert)|[VAR]V_d[/VAR] kN[/LINE]
+[LINE]Verstärkung|[VAR]Schraube[/VAR][/LINE]
+[LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
+[LINE]Querdrucktragfähigkeit|[VAR]R_90d[/VAR] kN[/LINE]
+[/PARA]'),
+('M13-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul13[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Bauteil 1|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[/LINE]
+[LINE]Bauteil 2|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
+[LINE]Stützweite|[VAR]LSys[/VAR] m[/LINE]
+[LINE]Lasten|g = [VAR]gLast[/VAR] kN/m, p = [VAR]p1Last[/VAR] kN/m[/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
+[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE]Verbindungsmittel|[VAR]Schrauben[/VAR][/LINE]
+[LINE]Tragfähigkeit je Schraube|[VAR]R_hord1_t0[/VAR] kN[/LINE]
+[LINE]Ausnutzungsgrad Biegung|[VAR]mue_M1_t0[/VAR] / [VAR]mue_M2_t0[/VAR][/LINE]
+[LINE]Durchbiegung|[VAR]w_Qinst_1[/VAR] cm (zulässig [VAR]zul_w1[/VAR] cm)[/LINE]
+[/PARA]'),
+('M14-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul14[/TXTID][/LINE]
+[TAB][COL]40/% L,60/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Träger|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
+[LINE]Verstärkung|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[/LINE]
+[LINE]Stützweite|[VAR]LSys[/VAR] cm[/LINE]
+[LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
+[LINE]Schraubenabstand|[VAR]eVM[/VAR] cm[/LINE]
+[LINE]Kraft je Schraube|[VAR]F_90d[/VAR] kN[/LINE]
+[LINE]Tragfähigkeit je Schraube|[VAR]R_90d[/VAR] kN[/LINE]
+[LINE]Ausnutzungsgrad Biegung / Schub|[VAR]Eta_M1[/VAR] / [VAR]Eta_V1[/VAR][/LINE]
+[/PARA]');
+INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT replace(TextKey, '-DIN1052-08', '-EC'), TextCode
+ FROM Tab_TextCodeForOutput WHERE TextKey IN ('M03-D-DIN1052-08', 'M06-D-DIN1052-08', 'M07-D-DIN1052-08', 'M08-D-DIN1052-08', 'M10-D-DIN1052-08', 'M12-D-DIN1052-08', 'M13-D-DIN1052-08', 'M14-D-DIN1052-08');

@@ -20,14 +20,7 @@ Public Class DatenbankTests
 
     ''' <summary>As 004 does it: MyPath with a trailing backslash, then the MELLENIA file names.</summary>
     Private Shared Function NeueDBCom(ByVal Ordner As String) As DBCommands
-        Dim DBCom As New DBCommands
-        DBCom.FIRM = "MELLENIA"
-        DBCom.MyPath = Ordner & "\"
-        DBCom.VM_DB = "VM_B1_0_0"
-        DBCom.VM_PW = "<VM_PASSWORD>"
-        DBCom.Struc_DB = "struc_dbb"
-        DBCom.ProgrammDatenbankenInitialisieren()
-        Return DBCom
+        Return ModulTestUmgebung.NeueDBCom(Ordner & "\", VM_PW:="<VM_PASSWORD>")
     End Function
 
     <Fact>
@@ -42,23 +35,14 @@ Public Class DatenbankTests
     <Fact>
     Public Sub Meldung_FuelltPlatzhalter()
         Dim MBox As New MyMsgBox.ClassMyMsgBox With {.DBCon = NeueDBCom(Ausgabe).ConProgrDB, .LandesKennungInput = "GB"}
-        Dim Text As String = Nothing
         ' The box is closed as soon as it is open; its text is read from Mono's MessageBoxForm.
-        Dim Uhr As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler Uhr.Tick,
-            Sub()
-                For Each F As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
-                    Dim Feld = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                    If Feld IsNot Nothing Then
-                        Uhr.Stop()
-                        Text = Feld.GetValue(F)
-                        F.Close()
-                        Exit For
-                    End If
-                Next
-            End Sub
-        Uhr.Start()
-        MBox.ShowMyMessage(1004, "Pos 7")
+        ' Under Mono a box now and then ends its modal loop at once (Cancel, ~30 ms) before it
+        ' can be read; the text is the same on each try.
+        Dim Text As String = Nothing
+        For Versuch = 1 To 3
+            Text = MitMeldung(Sub() MBox.ShowMyMessage(1004, "Pos 7"))
+            If Text IsNot Nothing Then Exit For
+        Next
         Assert.Equal("Delete position Pos 7?", Text)
     End Sub
 

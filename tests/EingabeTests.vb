@@ -33,11 +33,8 @@ Public Class EingabeTests
 
     <Fact>
     Public Sub GlobaleMaterialliste_UndIndexNachName()
-        Dim DBCom As New DBCommands With {.FIRM = "MELLENIA", .MyPath = Ausgabe & "\", .VM_DB = "VM_B1_0_0", .Struc_DB = "struc_dbb"}
-        DBCom.ProgrammDatenbankenInitialisieren()
-        Dim MBox As New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
-        NormEinstellungen.NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox)
-        NormEinstellungen.NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox)
+        Dim DBCom = NeueDBCom(Ausgabe & "\")
+        NormenLesen(DBCom)
         Dim Material As New MaterialVerwalten.MaterialVerwaltenClass With {.DBCom = DBCom, .Sprache = New Spracheinstellungen(DBCom, "D", "D", "D")}
         Material.GlobaleMateriallisteEinlesen()
         Dim Anzahl = DBCommands.getDataTableFromDB("SELECT * FROM MaterialKlassenDIN;", DBCom.ConNormDB).Rows.Count

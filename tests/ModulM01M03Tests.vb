@@ -1,8 +1,5 @@
 ' Modules 01 (insulation over rafters), 03 (timber shear joint) and 0303 (frame corner),
 ' issue 7: calculation as the forms call it, and the report variables of the output classes.
-Imports System.Windows.Forms
-Imports MyDBCom
-Imports NormEinstellungen
 Imports VMTreeVerwalten
 Imports Ausgabe
 Imports StatikM0303
@@ -10,51 +7,6 @@ Imports StatikM03
 Imports StatikM01
 
 Public Class ModulM01M03Tests
-
-    Private Shared DBCom As DBCommands
-    Private Shared Sprache As Spracheinstellungen
-    Private Shared MBox As MyMsgBox.ClassMyMsgBox
-    Private Shared AnhangF As Statik_DIN.Statik_DIN_AnhangF
-
-    ''' <summary>MELLENIA databases, DIN 1052 as the start-up reads it, and the screw tree of the module.</summary>
-    Private Shared Sub Initialisieren(ByVal Modul As String)
-        DBCom = New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "/", .VM_DB = "VM_B1_0_0", .Struc_DB = "struc_dbb"}
-        DBCom.ProgrammDatenbankenInitialisieren()
-        MBox = New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
-        NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox)
-        NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox)
-        Sprache = New Spracheinstellungen(DBCom, "D", "D", "D")
-        AnhangF = New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .Sprache = Sprache, .MBox = MBox}
-        If Modul <> "" Then Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New TreeView, Modul)
-    End Sub
-
-    Private Shared Function Schraube(ByVal Typ As String, ByVal d As Single, ByVal l As Single) As Integer
-        Return Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.VM_Typ = Typ And Math.Abs(s.d_1 - d) < 0.001 And Math.Abs(s.l_s - l) < 0.001)
-    End Function
-
-    Private Shared Function Sachbearbeiter() As StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter
-        Return New StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter With {.Name = "Muster", .Tel = "123", .Fax = ""}
-    End Function
-
-    ''' <summary>Runs the job and closes the message box it opens.</summary>
-    Private Shared Sub MitMeldung(ByVal Job As Action)
-        Dim Uhr As New Timer With {.Interval = 50}
-        AddHandler Uhr.Tick,
-            Sub()
-                For Each F As Form In Application.OpenForms
-                    If F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing Then
-                        F.Close()
-                        Exit For
-                    End If
-                Next
-            End Sub
-        Uhr.Start()
-        Try
-            Job()
-        Finally
-            Uhr.Stop()
-        End Try
-    End Sub
 
     ''' <summary>
     ''' As frm_Modul0303.DatenSatzZuweisen fills it: GL24h beam 16/40 cm and column 16/h cm, all

@@ -2,33 +2,11 @@
 ' reinforced with screws), 14a (overlapped rafter joint with its dowel circle) and 15 (composite
 ' beam through module 13): calculation as the forms call it and the output class variables.
 ' Units as in the program: cm, kN, kN/cm².
-Imports System.Windows.Forms
-Imports MyDBCom
 Imports NormEinstellungen
 Imports VMTreeVerwalten
 Imports Ausgabe
 
 Public Class ModulM05M09M14aM15Tests
-
-    Private Shared DBCom As DBCommands
-    Private Shared Sprache As Spracheinstellungen
-    Private Shared AnhangF As Statik_DIN.Statik_DIN_AnhangF
-
-    ''' <summary>MELLENIA databases, DIN 1052 as the start-up reads it, and the screw tree of the module.</summary>
-    Private Shared Sub Initialisieren(ByVal Modul As String)
-        DBCom = New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "/", .VM_DB = "VM_B1_0_0", .Struc_DB = "struc_dbb"}
-        DBCom.ProgrammDatenbankenInitialisieren()
-        Dim MBox As New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
-        NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox)
-        NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox)
-        Sprache = New Spracheinstellungen(DBCom, "D", "D", "D")
-        AnhangF = New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .Sprache = Sprache, .MBox = MBox}
-        Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New TreeView, Modul)
-    End Sub
-
-    Private Shared Function Sachbearbeiter() As StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter
-        Return New StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter With {.Name = "Muster", .Tel = "", .Fax = "456"}
-    End Function
 
     ''' <summary>
     ''' As frm_Modul09 fills it (TORDETRO): GL24h 12/40 cm with a round hole h_d = a = 12 cm in
@@ -58,7 +36,7 @@ Public Class ModulM05M09M14aM15Tests
         Assert.Equal(1, Sr.Anzahl)
         Assert.Equal(0, Sr.VM_Node.ImageIndex)
 
-        Dim Aus As New StatikM09.StatikM09_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        Dim Aus As New StatikM09.StatikM09_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter(Tel:="", Fax:="456")}
         Aus.set_OutputVariablesM09(M09, 0)
         Dim V = AusgabeKonstruktor.OutputVariables
         Assert.Equal("3.61", V("F_t90d"))
@@ -102,7 +80,7 @@ Public Class ModulM05M09M14aM15Tests
         Assert.Equal({1, 0}, VM_TreeVerwaltenClass.SrListe.Select(Function(s) s.VM_Node.ImageIndex))
         Dim Sr = Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.l_s = 28)
 
-        Dim Aus As New StatikM14_a.StatikM14a_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        Dim Aus As New StatikM14_a.StatikM14a_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter(Tel:="", Fax:="456")}
         Aus.set_OutputVariablesM14a(M14a, Sr)
         ' By hand (LK 2, q_d = 0.0285 kN/cm): V = 0.0285 · 250 - 50 · 0.0285 = 5.70 kN,
         ' M = 7.125 · 55 - 50² · 0.0285/2 = 356.25 kNcm. Tip l_ef = 28 - 12/cos45° = 11.03 cm,
@@ -250,7 +228,7 @@ Public Class ModulM05M09M14aM15Tests
             Assert.InRange(.EI_ef_GTK, 85500000.0F, 85520000.0F)
         End With
 
-        Dim Aus As New StatikM15.StatikM15_Ausgabe With {.StatikM13_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter(), .LastfallKombinationObj = LK}
+        Dim Aus As New StatikM15.StatikM15_Ausgabe With {.StatikM13_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter(Tel:="", Fax:="456"), .LastfallKombinationObj = LK}
         Aus.set_OutputVariablesM15(M15, 0, "Modul15")
         Dim V = AusgabeKonstruktor.OutputVariables
         Assert.Equal("6.76", V("T_d"))

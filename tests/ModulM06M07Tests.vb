@@ -1,38 +1,11 @@
 ' Modules 06 (secondary beam to main beam, inclined screws) and 07 (axially loaded screw joint),
 ' issue 7: calculation as the forms call it, and the report variables of the output classes.
-Imports System.Windows.Forms
-Imports MyDBCom
-Imports NormEinstellungen
 Imports VMTreeVerwalten
 Imports Ausgabe
 Imports StatikM06
 Imports StatikM07
 
 Public Class ModulM06M07Tests
-
-    Private Shared DBCom As DBCommands
-    Private Shared Sprache As Spracheinstellungen
-    Private Shared AnhangF As Statik_DIN.Statik_DIN_AnhangF
-
-    ''' <summary>MELLENIA databases, DIN 1052 as the start-up reads it, and the screw tree of the module.</summary>
-    Private Shared Sub Initialisieren(ByVal Modul As String)
-        DBCom = New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "/", .VM_DB = "VM_B1_0_0", .Struc_DB = "struc_dbb"}
-        DBCom.ProgrammDatenbankenInitialisieren()
-        Dim MBox As New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
-        NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox)
-        NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox)
-        Sprache = New Spracheinstellungen(DBCom, "D", "D", "D")
-        AnhangF = New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .Sprache = Sprache, .MBox = MBox}
-        Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New TreeView, Modul)
-    End Sub
-
-    Private Shared Function Schraube(ByVal Typ As String, ByVal d As Single, ByVal l As Single) As Integer
-        Return Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.VM_Typ = Typ And Math.Abs(s.d_1 - d) < 0.001 And Math.Abs(s.l_s - l) < 0.001)
-    End Function
-
-    Private Shared Function Sachbearbeiter() As StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter
-        Return New StructurenDefinieren.SructurenDefInterface.PrivatePropertiesSachbearbeiter With {.Name = "Muster", .Tel = "123", .Fax = ""}
-    End Function
 
     ''' <summary>As ModulInitialisierenClass.getNewFrmMod06 joins them.</summary>
     Private Shared Function BerechnungM06() As StatikM06_Berechnung

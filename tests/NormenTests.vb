@@ -24,11 +24,8 @@ Public Class NormenTests
 
     ''' <summary>C24 from the code database as the modules read it, as 004 and 035 set it up.</summary>
     Private Shared Function AnhangF() As Statik_DIN.Statik_DIN_AnhangF
-        Dim DBCom As New MyDBCom.DBCommands With {.FIRM = "MELLENIA", .MyPath = Ausgabe & "\", .Struc_DB = "struc_dbb"}
-        DBCom.ProgrammDatenbankenInitialisieren()
-        Dim MBox As New MyMsgBox.ClassMyMsgBox With {.DBCon = DBCom.ConProgrDB, .LandesKennungInput = "D"}
-        NormEinstellungen.NormEinstellungenClass.NormEinstellungenTimberLesen(DBCom, MBox, "DIN")
-        NormEinstellungen.NormEinstellungenClass.NormEinstellungenLoadsLesen(DBCom, MBox, "DIN")
+        Dim DBCom = NeueDBCom(Ausgabe & "\", VM_DB:=Nothing)
+        Dim MBox = NormenLesen(DBCom, "DIN")
         Return New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .MBox = MBox, .Sprache = New MyDBCom.Spracheinstellungen(DBCom, "D", "D", "D")}
     End Function
 

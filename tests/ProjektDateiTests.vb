@@ -29,9 +29,7 @@ Public Class ProjektDateiTests
 
     <Fact>
     Public Sub VersionsKonverter_AlteProjektDatenbankInAktuelleVorlage()
-        Dim DBCom As New DBCommands With {.FIRM = "MELLENIA", .MyPath = AppDomain.CurrentDomain.BaseDirectory & "\"}
-        DBCom.Struc_DB = "struc_dbb"
-        DBCom.ProgrammDatenbankenInitialisieren()
+        Dim DBCom = NeueDBCom(AppDomain.CurrentDomain.BaseDirectory & "\", VM_DB:=Nothing)
         Dim Projekt As New PrivateProjectProperties With {.ProjectName = "Alt",
             .FileDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName}
         Projekt.FileName = IO.Path.Combine(Projekt.FileDirectory, "Alt.pbdb")

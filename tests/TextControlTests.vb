@@ -8,11 +8,7 @@ Public Class TextControlTests
 
     <Fact>
     Public Sub BerichtMitTabelleUndVariableLandetImTextControl()
-        Dim DBCom As New DBCommands
-        DBCom.FIRM = "MELLENIA"
-        DBCom.MyPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\"
-        DBCom.Struc_DB = "struc_dbb"
-        DBCom.ProgrammDatenbankenInitialisieren()
+        Dim DBCom = NeueDBCom(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\", VM_DB:=Nothing)
         Dim Datei = Path.GetTempFileName()
         File.WriteAllText(Datei, "<ROOT><DOC>" &
             "<FONT SIZE=""12"" NAME=""Arial"" BOLD=""True""/><TXTID>STR-B03</TXTID>" &

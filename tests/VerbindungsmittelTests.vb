@@ -6,12 +6,7 @@ Imports VMTreeVerwalten
 Public Class VerbindungsmittelTests
 
     Private Function VMTreeMELLENIA() As VM_TreeVerwaltenClass
-        Dim DBCom As New DBCommands
-        DBCom.FIRM = "MELLENIA"
-        DBCom.MyPath = AppDomain.CurrentDomain.BaseDirectory & "/"
-        DBCom.VM_DB = "VM_B1_0_0"
-        DBCom.Struc_DB = "struc_dbb"
-        DBCom.ProgrammDatenbankenInitialisieren()
+        Dim DBCom = NeueDBCom()
         Return New VM_TreeVerwaltenClass(DBCom, New Spracheinstellungen(DBCom, "D", "D", "D"))
     End Function
 

@@ -438,8 +438,10 @@ Partial Public Class frm_MainMDI
         ' depends on it: 700x495 without the structure panel, 1024x768 with it. RefreshMainForm
         ' first makes it an MDI child in its panel: Mono draws a form moved into a panel only if
         ' it is moved before its window exists, and raises Load again for a recreated window.
+        ' Shown as MDI child, it is then put back to the panel's left edge from Mono's cascade.
         RefreshMainForm()
         frmSTRUCTURE.Show()
+        frmSTRUCTURE.Left = 0
         If StructureVisible = False Then
             frmSTRUCTURE.Visible = False
             Me.Width = 700

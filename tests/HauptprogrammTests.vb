@@ -1,0 +1,62 @@
+' The main program's start as Sub Main runs it (004 FormInitialisierungClass), under Xvfb.
+Imports System.Windows.Forms
+
+Public Class HauptprogrammTests
+
+    ''' <summary>
+    ''' Without a current project the start-up opens the new-project dialog (cancelled here); then
+    ''' the main window shows the MELLENIA title, the captioned menus and the module tree with the
+    ''' MELLENIA modules, and closing it ends the message loop.
+    ''' </summary>
+    <Fact>
+    Public Sub StartZeigtHauptfensterUndSchliesst()
+        ' Dialogs are closed as a user cancels them; the message loop ends after 20 s at the latest.
+        Dim Uhr As New Timer With {.Interval = 200}
+        Dim Ticks As Integer
+        AddHandler Uhr.Tick,
+            Sub()
+                Ticks += 1
+                If Ticks > 100 Then Application.ExitThread()
+                For Each F As Form In Application.OpenForms
+                    If F.Modal Then F.Close() : Exit For
+                Next
+            End Sub
+        Uhr.Start()
+        ' Under Mono a quit message left by an earlier Application.Exit ends the next modal loop at
+        ' once: empty dialogs take them until one is really shown.
+        Dim Gezeigt As Boolean
+        Do Until Gezeigt
+            Using Leer As New Form With {.ShowInTaskbar = False}
+                AddHandler Leer.Shown, Sub()
+                                           Gezeigt = True
+                                           Leer.Close()
+                                       End Sub
+                Leer.ShowDialog()
+            End Using
+        Loop
+        ' The start-up's TextBoxVerwaltung keeps its trace file CheckInput.txt open in the working
+        ' directory, which is therefore a folder of its own.
+        Dim Arbeitsordner As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        Call New Initialisierung.FormInitialisierungClass().InitialisiereProject(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Initialisierung.exe"))
+        Environment.CurrentDirectory = Arbeitsordner
+
+        Dim Haupt As MainForms.frm_MainMDI = Application.OpenForms.OfType(Of MainForms.frm_MainMDI)().Single()
+        Assert.Equal("Dialog02", MainForms.ModulInitialisierenClass.CurModul.Key)
+        Assert.True(Haupt.Visible)
+        Assert.Equal("MELLENIA DoTec-Rechner (V2.00 - 14.09.2011)", Haupt.Text)
+        Dim Menues = Haupt.MDIMenu.MenuItems.Cast(Of MenuItem)().Where(Function(m) m.Visible).Select(Function(m) m.Text.Replace("&", ""))
+        Assert.Equal({"Projekt", "Position", "Extras", "Drucken", "Einstellungen", "Hilfe", "Grafik..."}, Menues)
+        Dim Baum As TreeView = Haupt.frmSTRUCTURE.tree_Module
+        Assert.Equal({"Verbindungen", "Verstärkungen", "Bauteile"}, Baum.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+        Assert.Equal(11, Baum.Nodes.Cast(Of TreeNode)().Sum(Function(n) n.Nodes.Count))
+
+        ' Closed from the message loop, which ends as the program's does.
+        Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
+        Application.Run()
+        Uhr.Stop()
+        Assert.True(Haupt.IsDisposed)
+        Assert.Empty(Application.OpenForms.OfType(Of MainForms.frm_MainMDI)())
+    End Sub
+
+End Class
