@@ -44,9 +44,15 @@ INSERT INTO Tab_Lev1 VALUES ('ASSY VG', 5, 514, 'Z-9.1-514', 1, 1, 1, 'ASSY VG V
 INSERT INTO Tab_ModulMatrix VALUES ('Modul09', 'ASSY VG', 'SK', 8, 1, 1, 1);
 DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul09' AND Lev1 = 'VGS';
 INSERT INTO Tab_VM VALUES ('ASSY VG', 'SK', 8, 8, 5.8, 5.3, 15, 5, 4, 240, 230, 230, 0, 'TX40', 'AVG08240', '110', '110', 0, 8, 1, 1, 1, 1);
--- Modul0601 (issue 8): StatikM0601_Berechnung lists the connectors of 'Modul0601_FT' and takes the fifth.
-INSERT INTO Tab_ModulMatrix VALUES ('Modul0601_FT', 'VG', 'SK', 10, 1, 1, 1), ('Modul0601_FT', 'VGS', 'SK', 8, 1, 1, 1),
-  ('Modul0601_FT', 'VGS', 'SK', 10, 1, 1, 1), ('Modul0601_FT', 'VGS', 'ZK', 8, 1, 1, 1);
+-- Modul0601 (issue 8): StatikM0601_Berechnung lists the connectors of 'Modul0601_FT' and rates the fifth
+-- (get_R_ax, HBV30/HBV45). TypeConnector gives a MELLENIA connector its rules only for the IDs 279, 472,
+-- 514, 614 and 632, so the list holds ASSY VG (514) only: 8x240, 8x280, then 10x160, 10x200 and, fifth,
+-- 10x240, fully threaded (bKopf = b), as the bond length of the HBV connections counts the thread from under the head.
+INSERT INTO Tab_ModulMatrix VALUES ('Modul0601_FT', 'ASSY VG', 'SK', 8, 1, 1, 1), ('Modul0601_FT', 'ASSY VG', 'SK', 10, 1, 1, 1);
+INSERT INTO Tab_VM VALUES
+  ('ASSY VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 160, 150, 150, 0, 'TX50', 'AVG10160', '110', '110', 0, 10, 1, 1, 1, 1),
+  ('ASSY VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 200, 190, 190, 0, 'TX50', 'AVG10200', '110', '110', 0, 10, 1, 1, 1, 1),
+  ('ASSY VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 240, 230, 230, 0, 'TX50', 'AVG10240', '110', '110', 0, 10, 1, 1, 1, 1);
 -- Modul01 (issue 7): a double-thread screw for on-rafter insulation (thread at the tip and under the head),
 -- the type StatikM01_Berechnung rates through get_AxialSchraubenBemessungsWerteMELLENIA_Zul611.
 INSERT INTO Tab_Lev1 VALUES ('DoTec MZS Duo', 5, 611, '', 1, 1, 1, 'Doppelgewindeschraube', 'Double-thread screw');

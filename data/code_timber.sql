@@ -48,3 +48,9 @@ INSERT INTO Tab_DIN1055_cp VALUES
 INSERT INTO FestigkeitenTeil1DIN VALUES (0,0,3,0,NULL,NULL,'C16','C16','C16','C16','C16','C16','C16','C16',16,16,10,0.4,17,2.2,2.0,8000,5400,270,500,310);
 -- Stress redistribution factor, read by MaterialManagement.GetPropertiesMaterial (issue 8, Modul0601); no calculation uses it.
 ALTER TABLE MaterialKlassenDIN ADD COLUMN BETA_KSL DOUBLE DEFAULT 1;
+-- Steel sections for Modul14 (group 11 = IPE): A cm², Iy cm⁴, Wy/Sy cm³; b, h, h2c (straight web), s, t in mm.
+CREATE TABLE IF NOT EXISTS Tab_StahlbauProfile (ProfilGrpID INT, ProfilName TEXT, A DOUBLE, Iy DOUBLE, Wy DOUBLE, Sy DOUBLE, b DOUBLE, h DOUBLE, h2c DOUBLE, s DOUBLE, t DOUBLE);
+INSERT INTO Tab_StahlbauProfile VALUES
+ (11,'IPE 200',28.5,1943,194,110,100,200,159,5.6,8.5),
+ (11,'IPE 240',39.1,3892,324,183,120,240,190.4,6.2,9.8),
+ (11,'IPE 300',53.8,8356,557,314,150,300,248.6,7.1,10.7);

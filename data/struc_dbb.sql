@@ -62,7 +62,7 @@ INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('MSG1028','Die Datei wird im Datenbankformat gelesen und beim Speichern im XML-Format abgelegt.','The file is read in database format and saved in XML format.'),
  ('MSG1029','Die Datei [#VAR#] existiert bereits. Unter neuem Namen speichern?','The file [#VAR#] already exists. Save under a new name?'),
  ('MSG1030','Die Sprache wird umgestellt. Fortfahren?','The language will be changed. Continue?'),
- ('MSG1031','Die Norm wurde umgestellt.','The code has been changed.'),
+ ('MSG1031','Die Einstellung wurde geändert. Das Programm wird beendet.','The setting has been changed. The program will now close.'),
  ('MSG1101T','Normeinstellungen','Code settings'),
  ('MSG1101','Die Normeinstellungen konnten nicht gelesen werden.','The code settings could not be read.'),
  ('MSG1101b','Bitte wählen Sie eine Norm im Menü Einstellungen.','Please choose a code in the settings menu.'),
@@ -531,3 +531,34 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [/PARA]');
 INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT replace(TextKey, '-DIN1052-08', '-EC'), TextCode
  FROM Tab_TextCodeForOutput WHERE TextKey IN ('M03-D-DIN1052-08', 'M06-D-DIN1052-08', 'M07-D-DIN1052-08', 'M08-D-DIN1052-08', 'M10-D-DIN1052-08', 'M12-D-DIN1052-08', 'M13-D-DIN1052-08', 'M14-D-DIN1052-08');
+-- Materials offered per module input (ModulIndex = key the form passes, Nr = order; DIN = offered under
+-- KennungNAD DIN); MaterialNr is IndexMatGrp of MaterialKlassenDIN. All timbers for the MELLENIA modules.
+CREATE TABLE IF NOT EXISTS Tab_ModulMatKombiDIN (ModulIndex TEXT, Nr INT, MaterialNr INT, DIN BOOLEAN);
+INSERT INTO Tab_ModulMatKombiDIN SELECT k.column1, m.column1, m.column2, 1 FROM
+ (VALUES ('Modul03-1'),('Modul03-2'),('Modul07-1'),('Modul07-2'),('Modul08'),('Modul10'),('Modul12-1'),('Modul13-1'),('Modul13-2'),('Modul14-1'),('Modul14-2'),('Modul0601-1'),('Modul0601-2')) AS k,
+ (VALUES (1,0),(2,1),(3,12),(4,3),(5,4),(6,15)) AS m;
+-- Modul01: sites per wind zone (DIN 1055-4 Tab. B.3), "item|item|" lists, the form appends the index.
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('01cbox-0','Binnenland|','Inland|'),
+ ('01cbox-1','Binnenland|Küste und Inseln der Ostsee|','Inland|Coast and Baltic Sea islands|'),
+ ('01cbox-2','Binnenland|Küste und Inseln der Ostsee|','Inland|Coast and Baltic Sea islands|'),
+ ('01cbox-3','Binnenland|Küste der Nord- und Ostsee|Inseln der Nordsee|','Inland|North and Baltic Sea coast|North Sea islands|');
+-- Text boxes of the position panel (PosVer01) and the dialogs Dialog02/04 (new project) and Dialog03/05
+-- (new position, position save as): control tables of their module rows (InputTyp 1 = text;
+-- MustInput: an empty name is reported and keeps OK disabled).
+CREATE TABLE IF NOT EXISTS Tab_PosVer01_Controls (ControlName TEXT, Linked TEXT, InputTyp INT, MustInput BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_Dialog02_Controls (ControlName TEXT, Linked TEXT, InputTyp INT, MustInput BOOLEAN);
+CREATE TABLE IF NOT EXISTS Tab_Dialog03_Controls (ControlName TEXT, Linked TEXT, InputTyp INT, MustInput BOOLEAN);
+UPDATE MELLENIA_Tab_Module SET TabControls='Tab_PosVer01_Controls' WHERE ModulIndex='PosVer01';
+UPDATE MELLENIA_Tab_Module SET TabControls='Tab_Dialog02_Controls' WHERE ModulIndex IN ('Dialog02','Dialog04');
+UPDATE MELLENIA_Tab_Module SET TabControls='Tab_Dialog03_Controls' WHERE ModulIndex IN ('Dialog03','Dialog05');
+INSERT INTO Tab_PosVer01_Controls VALUES
+ ('txt_CurPosName',NULL,1,1),('txt_CurPosBeschreibung',NULL,1,0),('txt_CurPosStatusBerechnung',NULL,1,0),
+ ('txt_CurPosStatusNachweise',NULL,1,0),('txt_CurPosErgebnisse',NULL,1,0);
+INSERT INTO Tab_Dialog02_Controls VALUES
+ ('txt_ProjektBezeichnung',NULL,1,1),('txt_ProjektBeschreibung',NULL,1,0),('txt_SelectedDirectory',NULL,1,1);
+INSERT INTO Tab_Dialog03_Controls VALUES ('txt_PositionBezeichnung',NULL,1,1),('txt_PositionBeschreibung',NULL,1,0);
+-- Modul06 and Modul0303 (frm_Modul06, frm_Modul0303 pass these keys): the same timbers as the modules above.
+INSERT INTO Tab_ModulMatKombiDIN SELECT k.column1, m.column1, m.column2, 1 FROM
+ (VALUES ('Modul06-1'),('Modul06-2'),('Modul0303-1'),('Modul0303-2')) AS k,
+ (VALUES (1,0),(2,1),(3,12),(4,3),(5,4),(6,15)) AS m;

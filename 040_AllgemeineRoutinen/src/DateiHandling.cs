@@ -74,9 +74,9 @@ namespace AllgemeineRoutinen
 
 		public static string getSelectedDirectory(string SelectedFile)
 		{
-			// InStrRev returns 0 when there is no backslash, and the length of -1 then makes Mid
-			// throw. For example, "C:\a\b.txt" gives "C:\a".
-			string POS = Conversions.ToString(Strings.InStrRev(SelectedFile, @"\", -1, Microsoft.VisualBasic.CompareMethod.Binary));
+			// The last separator, a backslash or (file dialogs under Mono) a slash; without one,
+			// the length of -1 makes Mid throw. For example, "C:\a\b.txt" gives "C:\a".
+			string POS = Conversions.ToString(Math.Max(SelectedFile.LastIndexOf('\\'), SelectedFile.LastIndexOf('/')) + 1);
 
 			string Teil = Strings.Mid(SelectedFile, 1, (int)(Conversions.ToDouble(POS) - 1));
 			return Teil;

@@ -125,9 +125,10 @@ Public Class DBCommands
         Ausfuehren("UPDATE Tab_ProjektEigenschaften SET Wert=? WHERE ProjektEigenschaft=?;", ConProjectDB, Wert, Name)
     End Sub
 
-    ''' <summary>Marks the opened project in the program database's project list.</summary>
+    ''' <summary>Enters the opened project (its file from the project connection) into the program database's project list, marked.</summary>
     Public Sub ProjektFlagSetzen(ByVal ProjectName As String)
-        Ausfuehren("UPDATE Tab_ProjektListe SET Flag=True WHERE ProjektName=?;", ConProgrDB, ProjectName)
+        Ausfuehren("DELETE FROM Tab_ProjektListe WHERE ProjektName=?;", ConProgrDB, ProjectName)
+        Ausfuehren("INSERT INTO Tab_ProjektListe (ProjektName, ProjektVerzeichnis, Flag) VALUES (?, ?, True);", ConProgrDB, ProjectName, ConProjectDB.DataSource)
     End Sub
 
     Public Sub ProjektFlagEntfernen()

@@ -287,7 +287,7 @@ Public Class frm_Dialog03
             End If
 
             ' if Modul comboBox selected then schließen
-            If Me.dd_ModulName.Enabled Then
+            If Me.dd_ModulName.Visible Then
                 ' wird hier erst, wenn berechnungsmodul da ist
                 If SelModulIndex(dd_ModulName.SelectedIndex) <> PositionenVerwaltenClass.CurPosition.CurPosProperties.ModulIndex Then
                     ModulInitialisierenObj.AktuellesBerechnungsModulSchliessen()

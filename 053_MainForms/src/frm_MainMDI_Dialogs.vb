@@ -416,7 +416,7 @@ Partial Public Class frm_MainMDI
 
     Private Sub VM_KatalogSetzen(ByVal SelItem As MenuItem)
         Dim CurMenuItem As MenuItem
-        For Each CurMenuItem In MenuItem_0503.MenuItems
+        For Each CurMenuItem In MenuItem_0504.MenuItems
             If CurMenuItem Is SelItem Then
                 CurMenuItem.Checked = True
             Else

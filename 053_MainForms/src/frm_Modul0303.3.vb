@@ -227,6 +227,21 @@ Partial Public Class frm_Modul0303
             .Height = Me.ClientSize.Height - 270
         End With
 
+        Wpf3DGrafikErzeugen()
+    End Sub
+
+    ''' <summary>
+    ''' WPF-Teil der 3D-Grafik. Die WPF-Typen stehen nur in diesen Routinen, die allein bei
+    ''' Einsetze3DGrafik laufen; so lädt die Form auch ohne WPF.
+    ''' </summary>
+    Private Sub Wpf3DGrafikErzeugen()
+        Dim Host As New System.Windows.Forms.Integration.ElementHost With {.BackColor = PicSystemImage3D.BackColor, .Bounds = PicSystemImage3D.Bounds, .Name = PicSystemImage3D.Name, .TabIndex = PicSystemImage3D.TabIndex, .Visible = False}
+        UserControl11 = New Pic3DErgebnis.UserControl1
+        Host.Child = UserControl11
+        Me.Controls.Remove(PicSystemImage3D)
+        Me.Controls.Add(Host)
+        PicSystemImage3D = Host
+
         'Load-Event der Maske manuell auslösen!
         UserControl11.RaiseEvent(New System.Windows.RoutedEventArgs(System.Windows.FrameworkElement.LoadedEvent))
 
@@ -235,6 +250,20 @@ Partial Public Class frm_Modul0303
 
         'WpfVieport3D der Grafikklasse zuweisen
         StatikM_Grafik_Obj.MainViewport = MainViewport3D
+    End Sub
+
+    Private Sub Wpf3DKameraSetzen(ByVal Depth As Integer)
+        'Initialisierung von Orthographic-Camera
+        SetOrthographicCamera((New Point3D(9.0, 8.0, 10.0)), (New Vector3D(-9.0, -8.0, -10.0)), Depth, MainViewport3D)
+    End Sub
+
+    Private Sub Wpf3DAnsichtEinstellen()
+        UserControl11.GroessteDimensionen = StatikM_Grafik_Obj.GroessteDimensionen
+        UserControl11.MaxVonDimensionen = StatikM_Grafik_Obj.MaxVonDimensionen
+        ' The centre is moved down 5 units in Y, so (0, 5, 0) becomes (0, 0, 0).
+        UserControl11.MittelPunkt = StatikM_Grafik_Obj.MittelPunkt - New Point3D(0.0, 5.0, 0.0)
+        Dim Depth As Integer = UserControl11.MaxVonDimensionen * 2.7
+        Wpf3DKameraSetzen(Depth)
     End Sub
 
 #End Region
@@ -296,8 +325,7 @@ Partial Public Class frm_Modul0303
                 ' The product is converted to Integer, so a largest dimension of 10 gives a depth
                 ' of 27.
                 Depth = StatikM_Grafik_Obj.MaxVonDimensionen * 2.7 'Evtl. ein bischen kleiner machen
-                'Initialisierung von Orthographic-Camera
-                SetOrthographicCamera((New Point3D(9.0, 8.0, 10.0)), (New Vector3D(-9.0, -8.0, -10.0)), Depth, MainViewport3D)
+                Wpf3DKameraSetzen(Depth)
             Else
                 Me.PicSystemImage3D.Visible = False
                 Me.PicSystemImage.Visible = True
@@ -541,12 +569,7 @@ Partial Public Class frm_Modul0303
         If Me.PicSystemImage3D.Visible = True And Einsetze3DGrafik Then
             Me.PicSystemImage.Visible = False
             StatikM_Grafik_Obj.Draw(False, 50, 50)
-            UserControl11.GroessteDimensionen = StatikM_Grafik_Obj.GroessteDimensionen
-            UserControl11.MaxVonDimensionen = StatikM_Grafik_Obj.MaxVonDimensionen
-            ' The centre is moved down 5 units in Y, so (0, 5, 0) becomes (0, 0, 0).
-            UserControl11.MittelPunkt = StatikM_Grafik_Obj.MittelPunkt - New Point3D(0.0, 5.0, 0.0)
-            Dim Depth As Integer = UserControl11.MaxVonDimensionen * 2.7
-            SetOrthographicCamera((New Point3D(9.0, 8.0, 10.0)), (New Vector3D(-9.0, -8.0, -10.0)), Depth, MainViewport3D)
+            Wpf3DAnsichtEinstellen()
         End If
     End Sub
 

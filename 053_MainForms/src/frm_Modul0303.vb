@@ -58,15 +58,15 @@ Partial Public Class frm_Modul0303
     Friend WithEvents lab5_061 As System.Windows.Forms.Label
     Friend WithEvents lab5_051 As System.Windows.Forms.Label
     ''' <summary>
-    ''' ElementHost is the Windows Forms control that hosts WPF content. The 3D picture of the
-    ''' system is shown here, apart from the 2D picture in PicSystemImage.
+    ''' The 3D picture of the system is shown here, apart from the 2D picture in PicSystemImage.
+    ''' With 3D it becomes the ElementHost that hosts the WPF content (Wpf3DGrafikErzeugen).
     ''' </summary>
-    Friend WithEvents PicSystemImage3D As System.Windows.Forms.Integration.ElementHost
+    Friend WithEvents PicSystemImage3D As System.Windows.Forms.Control
     ''' <summary>
     ''' Declared without WithEvents, unlike the other controls, so no Handles clause can bind to its
     ''' events. Any event wiring for this control has to go through AddHandler.
     ''' </summary>
-    Friend UserControl11 As Pic3DErgebnis.UserControl1
+    Friend UserControl11 As Object
     Friend WithEvents grp_NKL As System.Windows.Forms.GroupBox
     ''' <summary>
     ''' Declared alongside the service class options opt_NKL1 to opt_NKL3.
@@ -96,12 +96,12 @@ Partial Public Class frm_Modul0303
 
     ' Steuerelementevariablen der Form  --------------------------------------------------------------------------------------------------
     ' Colektionen
-    Private ColOfPanels As ArrayList
+    Private ColOfPanels As New ArrayList
     ''' <summary>
     ''' ArrayList is untyped, so every item read back is an Object and needs a cast to RadioButton
     ''' before use. The same applies to the other ArrayList fields.
     ''' </summary>
-    Private ColOfPanelButtons As ArrayList
+    Private ColOfPanelButtons As New ArrayList
 
     ''' <summary>
     ''' Both references are Nothing until first assigned. Code that reads them before any button has
@@ -148,7 +148,7 @@ Partial Public Class frm_Modul0303
     Private CurSysBMP As Image
 
     '' 3D Grafik ----
-    Private MainViewport3D As System.Windows.Controls.Viewport3D
+    Private MainViewport3D As Object
     ''' <summary>
     ''' Defaults to False until assigned.
     ''' </summary>
@@ -160,7 +160,10 @@ Partial Public Class frm_Modul0303
     ''' </summary>
     Private _StatikM_Berechnung_Obj As StatikM0303_Berechnung
     Private _StatikM_Ausgabe_Obj As StatikM0303_Ausgabe
-    Private _StatikM_Grafik_Obj As StatikM0303_Grafik
+    ''' <summary>
+    ''' Held as Object, as in frm_Modul06: StatikM0303_Grafik derives from the WPF 3D classes.
+    ''' </summary>
+    Private _StatikM_Grafik_Obj As Object
 
     ''' <summary>
     ''' At class level Dim means Private, so these fields have the same access as the Private fields

@@ -329,13 +329,7 @@ Partial Public Class frm_Modul06
                 .Top = 0
                 .Height = Me.ClientSize.Height - 270
             End With
-            ' The WPF Loaded event is raised by hand on the hosted control before its viewport is
-            ' read and handed to the graphics object.
-            UserControl11.[RaiseEvent](New System.Windows.RoutedEventArgs(System.Windows.FrameworkElement.LoadedEvent))
-            ' Viewport
-            MainViewport3D = UserControl11.mainViewport3D
-            ' StatikM_Grafik_Obj must already be set when the form loads in 3D mode.
-            Me.StatikM_Grafik_Obj.MainViewport = MainViewport3D
+            Wpf3DGrafikErzeugen()
         End If
 
         'Bitmap und Graphics erzeugen
@@ -455,11 +449,7 @@ Partial Public Class frm_Modul06
                     ' The camera width scales with the model, e.g. MaxVonDimensionen 400 gives
                     ' CInt(1040) = 1040. The factor 2.6 leaves a margin around the joint.
                     Kameraweite = CInt(StatikM_Grafik_Obj.MaxVonDimensionen * 2.6)
-                    Dim Kameraposition As New System.Windows.Media.Media3D.Point3D(6, 5, 8)
-                    ' The view direction is the exact negative of the camera position, so the
-                    ' camera always looks at the origin.
-                    Dim Blickrichtung As New System.Windows.Media.Media3D.Vector3D(-6, -5, -8)
-                    WpfAllgemeineRoutinen.WpfAllgemeineRoutinenClass.SetOrthographicCamera(Kameraposition, Blickrichtung, Kameraweite, MainViewport3D)
+                    Wpf3DKameraSetzen(Kameraweite)
                 Else
                     PicSystemImage3D.Visible = False
                     Me.PicSystemImage.Visible = True

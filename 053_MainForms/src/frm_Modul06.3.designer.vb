@@ -115,8 +115,7 @@ Partial Class frm_Modul06
         Me.dd_FKLBauteil1 = New System.Windows.Forms.ComboBox
         Me.lab_MatBauteil1 = New System.Windows.Forms.Label
         Me.dd_MatBauteil1 = New System.Windows.Forms.ComboBox
-        Me.PicSystemImage3D = New System.Windows.Forms.Integration.ElementHost
-        Me.UserControl11 = New Pic3DErgebnis.UserControl1
+        Me.PicSystemImage3D = New System.Windows.Forms.Control
         CType(Me.PicSystemImage, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.MainPanelM06.SuspendLayout()
         Me.P05.SuspendLayout()
@@ -1575,7 +1574,6 @@ Partial Class frm_Modul06
         Me.PicSystemImage3D.Size = New System.Drawing.Size(655, 304)
         Me.PicSystemImage3D.TabIndex = 24
         Me.PicSystemImage3D.Visible = False
-        Me.PicSystemImage3D.Child = Me.UserControl11
         '
         'frm_Modul06
         '

@@ -591,7 +591,6 @@ Partial Public Class frm_Modul06
 
         Dim SrIndex As Integer
         Dim SelSr As Boolean
-        Dim DimX, DimY, DimZ As Double
         ' VisibleChanged fires on both show and hide. The scene is built only when the 3D host
         ' becomes visible in 3D mode.
         If Me.PicSystemImage3D.Visible = True And Einsetze3DGrafik Then
@@ -621,43 +620,75 @@ Partial Public Class frm_Modul06
                 StatikM_Grafik_Obj.Draw(False, 50, 50, NachweisM06, Me.NameOfCurTBox, SelSr, False, SrIndex, False)
             End If
 
-            'Hier müssen zwei Dinge erledigt werden: Die Groesste dimensionen von der Grafik übernehmen
-            'und eine lookatposition übergeben
-            With Me.UserControl11
-                .GroessteDimensionen = Me.StatikM_Grafik_Obj.GroessteDimensionen
-                .MaxVonDimensionen = Me.StatikM_Grafik_Obj.MaxVonDimensionen
-                .MittelPunkt = Me.StatikM_Grafik_Obj.MittelPunkt
-
-                ' The orthographic view width is 2.5 times the largest dimension. For example, 12
-                ' gives 30.
-                Dim a As Integer = CInt(.MaxVonDimensionen * 2.5)
-                DimX = .GroessteDimensionen.X + 3.5
-                DimY = .GroessteDimensionen.Y
-                DimZ = .GroessteDimensionen.Z
-
-                ' When DimY equals DimZ, the first case applies. For example, dimensions (10, 8,
-                ' 6) give a camera at (13.5, 14.7, 11) looking along (-13.5, -13.7, -11), toward
-                ' the origin and slightly raised by the +1 in Y.
-                Select Case Math.Max(DimY, DimZ)
-                    Case Is = DimY
-                        DimY = DimY + 6.7
-                        DimZ = DimZ + 5
-                    Case Is = DimZ
-                        DimY = DimY + 5
-                        DimZ = DimZ + 6
-                End Select
-
-                Dim MyCameraPos As New System.Windows.Media.Media3D.Point3D(DimX, DimY, DimZ)
-                Dim MyCameraPosPoint As System.Windows.Media.Media3D.Point3D = MyCameraPos
-                Dim LookDirection As New System.Windows.Media.Media3D.Vector3D(-DimX, -DimY + 1, -DimZ)
-
-                Call WpfAllgemeineRoutinen.WpfAllgemeineRoutinenClass.SetOrthographicCamera(MyCameraPosPoint, LookDirection, a, MainViewport3D)
-
-            End With
+            Wpf3DKameraAusrichten()
 
         End If
 
     End Sub
 
+    ''' <summary>
+    ''' WPF-Teil der 3D-Darstellung. Die WPF-Typen stehen nur in diesen Routinen, die allein bei
+    ''' Einsetze3DGrafik laufen; so lädt die Form auch ohne WPF (2D-Skizze).
+    ''' </summary>
+    Private Sub Wpf3DGrafikErzeugen()
+        Dim Host As New System.Windows.Forms.Integration.ElementHost With {.BackColor = PicSystemImage3D.BackColor, .Bounds = PicSystemImage3D.Bounds, .Name = PicSystemImage3D.Name, .TabIndex = PicSystemImage3D.TabIndex, .Visible = False}
+        UserControl11 = New Pic3DErgebnis.UserControl1
+        Host.Child = UserControl11
+        Me.Controls.Remove(PicSystemImage3D)
+        Me.Controls.Add(Host)
+        PicSystemImage3D = Host
+        ' The WPF Loaded event is raised by hand on the hosted control before its viewport is
+        ' read and handed to the graphics object.
+        UserControl11.RaiseEvent(New System.Windows.RoutedEventArgs(System.Windows.FrameworkElement.LoadedEvent))
+        ' Viewport
+        MainViewport3D = UserControl11.mainViewport3D
+        ' StatikM_Grafik_Obj must already be set when the form loads in 3D mode.
+        Me.StatikM_Grafik_Obj.MainViewport = MainViewport3D
+    End Sub
+
+    Private Sub Wpf3DKameraSetzen(ByVal Kameraweite As Integer)
+        Dim Kameraposition As New System.Windows.Media.Media3D.Point3D(6, 5, 8)
+        ' The view direction is the exact negative of the camera position, so the
+        ' camera always looks at the origin.
+        Dim Blickrichtung As New System.Windows.Media.Media3D.Vector3D(-6, -5, -8)
+        WpfAllgemeineRoutinen.WpfAllgemeineRoutinenClass.SetOrthographicCamera(Kameraposition, Blickrichtung, Kameraweite, MainViewport3D)
+    End Sub
+
+    Private Sub Wpf3DKameraAusrichten()
+        Dim DimX, DimY, DimZ As Double
+        'Hier müssen zwei Dinge erledigt werden: Die Groesste dimensionen von der Grafik übernehmen
+        'und eine lookatposition übergeben
+        With Me.UserControl11
+            .GroessteDimensionen = Me.StatikM_Grafik_Obj.GroessteDimensionen
+            .MaxVonDimensionen = Me.StatikM_Grafik_Obj.MaxVonDimensionen
+            .MittelPunkt = Me.StatikM_Grafik_Obj.MittelPunkt
+
+            ' The orthographic view width is 2.5 times the largest dimension. For example, 12
+            ' gives 30.
+            Dim a As Integer = CInt(.MaxVonDimensionen * 2.5)
+            DimX = .GroessteDimensionen.X + 3.5
+            DimY = .GroessteDimensionen.Y
+            DimZ = .GroessteDimensionen.Z
+
+            ' When DimY equals DimZ, the first case applies. For example, dimensions (10, 8,
+            ' 6) give a camera at (13.5, 14.7, 11) looking along (-13.5, -13.7, -11), toward
+            ' the origin and slightly raised by the +1 in Y.
+            Select Case Math.Max(DimY, DimZ)
+                Case Is = DimY
+                    DimY = DimY + 6.7
+                    DimZ = DimZ + 5
+                Case Is = DimZ
+                    DimY = DimY + 5
+                    DimZ = DimZ + 6
+            End Select
+
+            Dim MyCameraPos As New System.Windows.Media.Media3D.Point3D(DimX, DimY, DimZ)
+            Dim MyCameraPosPoint As System.Windows.Media.Media3D.Point3D = MyCameraPos
+            Dim LookDirection As New System.Windows.Media.Media3D.Vector3D(-DimX, -DimY + 1, -DimZ)
+
+            Call WpfAllgemeineRoutinen.WpfAllgemeineRoutinenClass.SetOrthographicCamera(MyCameraPosPoint, LookDirection, a, MainViewport3D)
+
+        End With
+    End Sub
 
 End Class

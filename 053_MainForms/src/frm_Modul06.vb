@@ -49,7 +49,7 @@ Partial Public Class frm_Modul06
     ''' This field is declared without WithEvents, so no Handles clause can bind to its events. Any
     ''' handler must be attached with AddHandler.
     ''' </summary>
-    Friend UserControl11 As Pic3DErgebnis.UserControl1
+    Friend UserControl11 As Object
 
     ''' <summary>
     ''' ColOfPanels是一个动态数组，用于存储面板对象。
@@ -114,7 +114,7 @@ Partial Public Class frm_Modul06
     ''' Viewport3D is a WPF element with thread affinity. It may only be accessed on the thread that
     ''' created it, normally the UI thread.
     ''' </summary>
-    Private MainViewport3D As System.Windows.Controls.Viewport3D
+    Private MainViewport3D As Object
 
     ''' <summary>
     ''' A Boolean field starts as False until it is set.
@@ -127,7 +127,11 @@ Partial Public Class frm_Modul06
     ''' </summary>
     Private _StatikM_Berechnung_Obj As StatikM06.StatikM06_Berechnung
     Private _StatikM_Ausgabe_Obj As StatikM06.StatikM06_Ausgabe
-    Private _StatikM_Grafik_Obj As StatikM06.StatikM06_Grafik
+    ''' <summary>
+    ''' Held as Object: StatikM06_Grafik derives from the WPF 3D classes, so a field of that type
+    ''' would keep the form from loading where WPF is missing.
+    ''' </summary>
+    Private _StatikM_Grafik_Obj As Object
     Private _DBCom As MyDBCom.DBCommands
     Private _Sprache As MyDBCom.Spracheinstellungen
     Private _FIRM As String
