@@ -73,7 +73,7 @@ Partial Public Class frm_Modul13
             End If
         Next
         Me.opt22A.Checked = True
-        Me.txt_sSrVar.Text = ("opt22A")
+        Me.txt_AlfaSrVar.Text = ("opt22A")
         For Each c In Me.grp23.Controls
             If TypeOf (c) Is RadioButton Then
                 Dim opt23 As RadioButton = c
@@ -81,7 +81,7 @@ Partial Public Class frm_Modul13
             End If
         Next
         Me.opt23A.Checked = True
-        Me.txt_sSrVar.Text = ("opt23A")
+        Me.txt_eSrVar.Text = ("opt23A")
         For Each c In Me.grp24.Controls
             If TypeOf (c) Is RadioButton Then
                 Dim opt24 As RadioButton = c
