@@ -78,3 +78,7 @@ DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul15' AND Lev1 = 'VGS';
 -- Modul08 (issue 8): ASSY VG 8 (approval 514), a type whose spacings and axial capacity the notch
 -- reinforcement knows; as the first type of the list it also gives the spacings for the others.
 INSERT INTO Tab_ModulMatrix VALUES ('Modul08', 'ASSY VG', 'SK', 8, 1, 1, 1);
+-- Screw catalogue in the older layout, read by VM_TreeInitialisieren (frm_Modul08 for every firm but
+-- TORDETRO): which screw types a module offers. No rows: under MELLENIA Modul08 rates no screw.
+CREATE TABLE IF NOT EXISTS Tab_Kombi_ModulTyp (ModulIndex TEXT, SrTyp TEXT);
+CREATE TABLE IF NOT EXISTS Tab_SrTyp (SrTyp TEXT, VM_ID INTEGER, VM_Grp INTEGER, f_1k REAL, f_2k REAL, TFK_Schaft REAL, TFK_Kopf REAL, g_M REAL, Min_lad_ZU_d REAL, a2c REAL, ZulNr TEXT, D TEXT, GB TEXT);

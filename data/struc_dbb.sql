@@ -14,17 +14,17 @@ CREATE TABLE IF NOT EXISTS Tab_Code_TIMBER (Kennung TEXT, KennungNAD TEXT, DB_Na
 INSERT INTO Tab_Code_TIMBER VALUES
  ('DIN1052:2008-12','DIN','code_timber','Tab_Einwirkungen','DIN',1.1,1.25,1),
  ('SIA265','SIA','code_timber','Tab_Einwirkungen','SIA',1.05,1.25,0),
- ('EC 5 NAD (D)','D','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (F)','F','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (GB)','GB','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (A)','A','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (I)','I','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (NL)','NL','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (DK)','DK','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (S)','S','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (N)','N','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (FIN)','FIN','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0),
- ('EC 5 NAD (CZ)','CZ','code_timber','Tab_Einwirkungen','EC5 NA',1.1,1.25,0);
+ ('EC 5 NAD (D)','D','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (F)','F','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (GB)','GB','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (A)','A','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (I)','I','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (NL)','NL','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (DK)','DK','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (S)','S','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (N)','N','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (FIN)','FIN','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0),
+ ('EC 5 NAD (CZ)','CZ','code_timber','Tab_Einwirkungen','EC5',1.1,1.25,0);
 CREATE TABLE IF NOT EXISTS Tab_Code_LOADS (Kennung TEXT, KennungNAD TEXT, DB_Name TEXT, Code BOOLEAN);
 INSERT INTO Tab_Code_LOADS VALUES
  ('DIN1055','DIN','code_loads',1),('SIA','SIA','code_loads',0),
@@ -198,7 +198,7 @@ INSERT INTO MELLENIA_Tab_MenuLanguage VALUES
  ('MenuItem_0200_A','Position s&chließen','&Close position',NULL,NULL,NULL,NULL,NULL,NULL,0,1,0),
  ('MenuItem_0300','E&xtras','&Tools',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0301','&Sachbearbeiter...','&Engineer in charge...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
- ('MenuItem_0302','Neue &Lizenz...','New &licence...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_0302','Neue &Lizenz...','New &licence...',NULL,NULL,NULL,NULL,NULL,NULL,0,1,0),
  ('MenuItem_0400','&Drucken','&Print',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0401','&Drucken...','&Print...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_0402','Druck&vorschau...','Print pre&view...',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
@@ -220,11 +220,11 @@ INSERT INTO MELLENIA_Tab_MenuLanguage VALUES
  ('MenuItem_0502','&Holzbaunorm','&Timber code',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_050201','DIN 1052:2008-12','DIN 1052:2008-12',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_050202','SIA 265','SIA 265',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
- ('MenuItem_050203','EN 1995 (Eurocode 5)','EN 1995 (Eurocode 5)',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050203','EN 1995 (Eurocode 5)','EN 1995 (Eurocode 5)',NULL,NULL,NULL,NULL,NULL,NULL,1,0,0),
  ('MenuItem_0503','&Lastnorm','&Loads code',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_050301','DIN 1055','DIN 1055',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_050302','SIA 261','SIA 261',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
- ('MenuItem_050303','EN 1991 (Eurocode 1)','EN 1991 (Eurocode 1)',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_050303','EN 1991 (Eurocode 1)','EN 1991 (Eurocode 1)',NULL,NULL,NULL,NULL,NULL,NULL,1,0,0),
  ('MenuItem_0504','&VM-Katalog','&Fastener catalogue',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_050401','Deutschland','Germany',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_050402','Österreich','Austria',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
@@ -241,9 +241,9 @@ INSERT INTO MELLENIA_Tab_MenuLanguage VALUES
  ('MenuItem_05020305','NA Italien','NA Italy',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_05020306','NA Niederlande','NA Netherlands',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_05020307','NA Dänemark','NA Denmark',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
- ('MenuItem_05020308','NA Schweden','NA Sweden',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
- ('MenuItem_05020309','NA Norwegen','NA Norway',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
- ('MenuItem_05020310','NA Finnland','NA Finland',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
+ ('MenuItem_05020308','NA Schweden','NA Sweden',NULL,NULL,NULL,NULL,NULL,NULL,0,1,0),
+ ('MenuItem_05020309','NA Norwegen','NA Norway',NULL,NULL,NULL,NULL,NULL,NULL,0,1,0),
+ ('MenuItem_05020310','NA Finnland','NA Finland',NULL,NULL,NULL,NULL,NULL,NULL,0,1,0),
  ('MenuItem_05020311','NA Tschechien','NA Czech Republic',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_050304','NA Deutschland','NA Germany',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
  ('MenuItem_050305','NA Frankreich','NA France',NULL,NULL,NULL,NULL,NULL,NULL,1,1,0),
@@ -731,3 +731,70 @@ INSERT INTO Tab_M14_Controls (ControlName, Linked, DefaultValue) VALUES
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('10cbox21-0','Nägel|Holzschrauben|Stabdübel, Passbolzen|Dübel besonderer Bauart|ohne Verbindungsmittel|','Nails|Screws|Dowels, fitted bolts|Connectors|No fasteners|'),
  ('10cbox21-1','Nägel|Holzschrauben|Stabdübel, Passbolzen|Dübel besonderer Bauart|Gewindestangen|','Nails|Screws|Dowels, fitted bolts|Connectors|Threaded rods|');
+-- Position data of the MELLENIA module forms (issue 11): Linked names the Tab_PosDaten column that keeps a
+-- box's value (T10-nn by row, T50-nn for the screw's texts; PositionenVerwaltenClass reads the type and the
+-- last two digits); InputTyp 2 = the box holds the name of the option button that set it, which a
+-- reopened position checks again.
+ALTER TABLE Tab_M03_Controls ADD COLUMN InputTyp INT;
+UPDATE Tab_M03_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+ALTER TABLE Tab_M07_Controls ADD COLUMN InputTyp INT;
+UPDATE Tab_M07_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+ALTER TABLE Tab_M08_Controls ADD COLUMN InputTyp INT;
+UPDATE Tab_M08_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+ALTER TABLE Tab_M10_Controls ADD COLUMN InputTyp INT;
+UPDATE Tab_M10_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+ALTER TABLE Tab_M12_Controls ADD COLUMN InputTyp INT;
+UPDATE Tab_M12_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+ALTER TABLE Tab_M13_Controls ADD COLUMN InputTyp INT;
+UPDATE Tab_M13_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+ALTER TABLE Tab_M14_Controls ADD COLUMN InputTyp INT;
+UPDATE Tab_M14_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+-- Materials offered per module input under the Eurocode 5 annexes (one column per KennungNAD): those of DIN.
+CREATE VIEW IF NOT EXISTS Tab_ModulMatKombiEC5 AS SELECT ModulIndex, Nr, MaterialNr, DIN AS D, DIN AS F, DIN AS GB, DIN AS A, DIN AS I,
+ DIN AS NL, DIN AS DK, DIN AS S, DIN AS N, DIN AS FIN, DIN AS CZ FROM Tab_ModulMatKombiDIN;
+INSERT INTO Tab_Code_LOADS VALUES ('EC 1 NAD (S)','SWE','code_loads',0),('EC 1 NAD (CZ)','CZ','code_loads',0);
+-- MELLENIA menu rows: 0302 (new licence, SOLLAVO only) hidden; the headings 050203/050303 (Tag XX, no code)
+-- disabled; timber annexes S, N, FIN hidden: frm_MainMDI_Load pairs the timber annex with the loads item of the
+-- same Tag, and the loads menu has none for them (Sweden is tagged SWE).
+-- Header of the calculation status window (frm_StatusAnzeige, opened by the Modul01 screw search).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES ('state_header','Berechnung läuft ...','Calculating ...');
+-- Modul08: panel group of each input box (continueCheck reads panel button GrpIndex - 1).
+ALTER TABLE Tab_M08_Controls ADD COLUMN GrpIndex INTEGER;
+UPDATE Tab_M08_Controls SET GrpIndex = CASE
+ WHEN ControlName IN ('txt_b','txt_h','txt_Mat','txt_FKL') THEN 1
+ WHEN ControlName IN ('txt_h_e','txt_c','txt_l_eps','txt_eps') THEN 2
+ WHEN ControlName IN ('txt_V_d','txt_LED','txt_NKL') THEN 3 ELSE 4 END;
+-- Modul01 input defaults (roof 30°, rafters 6 m at 80 cm, eaves 8 m, 300 m above sea level, ridge 10 m,
+-- insulation 120 mm, boarding 24 mm, battens 60/40 mm, first arrangement); the load and option boxes follow
+-- the option buttons the form checks on load. Linked and InputTyp as for the other modules (issue 11).
+ALTER TABLE Tab_M01_Controls ADD COLUMN DefaultValue TEXT;
+ALTER TABLE Tab_M01_Controls ADD COLUMN InputTyp INT;
+INSERT INTO Tab_M01_Controls (ControlName, Linked, DefaultValue) VALUES
+ ('txt_lSr','txt_lSr',''),
+ ('txt_dSr','txt_dSr',''),
+ ('txt_Kopfform','txt_Kopfform',''),
+ ('txt_SrTyp','txt_SrTyp',''),
+ ('txt_HueNN','txt_HueNN','300'),
+ ('txt_optHoehe','txt_optHoehe','10'),
+ ('txt_DN','txt_DN','30'),
+ ('txt_eSp','txt_eSp','80'),
+ ('txt_lSp','txt_lSp','6'),
+ ('txt_lTraufe','txt_lTraufe','8'),
+ ('txt_d_Dae','txt_d_Dae','120'),
+ ('txt_t1UK','txt_t1UK','24'),
+ ('txt_hGL','txt_hGL','60'),
+ ('txt_bGL','txt_bGL','40'),
+ ('txt_opt51','txt_opt51','opt51A'),
+ ('txt_Projekt','txt_Projekt',''),
+ ('txt_Auftrag','txt_Auftrag',''),
+ ('txt_Strasse','txt_Strasse',''),
+ ('txt_Ort','txt_Ort',''),
+ ('txt_Tel','txt_Tel',''),
+ ('txt_Fax','txt_Fax',''),
+ ('txt_Mail','txt_Mail','');
+UPDATE Tab_M01_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+-- Modul03: one shear plane (the form now checks opt12A on load) carries 1 kN by default.
+UPDATE Tab_M03_Controls SET DefaultValue = '1' WHERE ControlName = 'txt_V_d';
+-- Message 1006 (frm_PositionVerwaltung, renaming ends with changes): a Yes/No question, No reverts the edit.
+UPDATE Tab_MessageBox SET Titel='MSG-T-Frage', IconNr=32, BtnNr=4 WHERE MsgIndex=1006;
+UPDATE Tab_Language SET D='Sollen die Änderungen an der Position übernommen werden?', GB='Apply the changes to the position?' WHERE TextIndex='MSG1006';

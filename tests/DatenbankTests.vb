@@ -61,6 +61,8 @@ Public Class DatenbankTests
         NormEinstellungen.NormEinstellungenClass.SetCurTimberNormIntoDB("GB", DBCom, MBox)
         Assert.Equal("EC 5 NAD (GB)", NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER)
         Assert.Equal(1, DBCommands.getDataTableFromDB("SELECT * FROM Tab_Code_TIMBER WHERE Code=True;", DBCom.ConProgrDB).Rows.Count)
+        ' The EC 5 tables of the code database: glulam GL24h with its γM of the UK annex.
+        Assert.Equal(1.25F, New Statik_DIN.Statik_DIN_AnhangF With {.DBCom = DBCom, .Sprache = New Spracheinstellungen(DBCom, "D", "D", "D")}.get_charFestigkeiten(4, 0).GAMMA_M)
     End Sub
 
     <Fact>

@@ -6,8 +6,8 @@ Public Class ModulFormWpfTests
 
     ''' <summary>
     ''' Both forms are created as ModulInitialisierenClass creates them (New, then the objects it
-    ''' hands over; its factory itself also creates the WPF-based StatikM06_Grafik/StatikM0303_Grafik).
-    ''' Without 3D the 3D host stays a plain control; 0303 then loads its six panels and, on its
+    ''' hands over, with the graphics object derived from the WPF 3D classes). Without 3D the 3D host
+    ''' stays a plain control; 0303 then loads its six panels and, on its
     ''' result panel, dimensions the frame corner from the inputs.
     ''' </summary>
     <Fact>
@@ -21,6 +21,7 @@ Public Class ModulFormWpfTests
         Dim B As New StatikM0303.StatikM0303_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF,
             .VM_IntitialisierenObj = New StatikVerbindungsmittelAllgemein.VerbindungsmittelInitialisieren(DBCom, Sprache)}
         Dim F As New frm_Modul0303 With {.StatikM_Berechnung_Obj = B, .MaterialVerwObj = Mat, .frmMainMDI = New frm_MainMDI,
+            .StatikM_Grafik_Obj = New StatikM0303.StatikM0303_Grafik With {.StatikM_BerechnungObj = B},
             .StatikM_Ausgabe_Obj = New StatikM0303.StatikM0303_Ausgabe With {.StatikM_Berechnung_Obj = B}}
         F.Show()
         Dim Feld = Function(Name As String) F.Controls.Find(Name, True).Single()
@@ -40,6 +41,37 @@ Public Class ModulFormWpfTests
         ' The result message: lever arm and screws on the inner and outer plate.
         Assert.StartsWith("Hebelarm=77cm; Innen n=2Stk.; Aussen n=2", MitMeldung(Sub() CType(Feld("btn_P06"), RadioButton).PerformClick()))
         F.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Module 06 without WPF draws its 2D sketch through the graphics object the factory creates, as
+    ''' PicSystemImage_Paint does, here for the case of ModulM06M07Tests: GL24h main beam 16/32 cm cut
+    ''' through, secondary beam 12/24 cm at right angles, V_d = 10 kN, screws VGS 8x240.
+    ''' </summary>
+    <Fact>
+    Public Sub Modul06_SkizzeOhneWpf()
+        Initialisieren("Modul06")
+        Dim B As New StatikM06.StatikM06_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF,
+            .StatikM10_BerechnungObj = New StatikM10.StatikM10_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF}}
+        Dim M06 As StatikM06.StatikM06_Berechnung.Statik_M06
+        M06.Geo.Alfa_H_GRAD = 90
+        With M06.Eingabe
+            .nSrGrp = 2 : .SrVar = 1 : .HtRiegel = True : .V_d = 10 : .NKL = 1 : .LED = 3
+            .MatHt.MatProp.Material.Index = 3 : .MatHt.MatProp.FKL.Index = 4 : .MatHt.MatProp.FKL.Name = "GL24h"
+            .MatNt = .MatHt
+            .MatHt.t = 16 : .MatHt.h = 32 : .MatNt.t = 12 : .MatNt.h = 24
+        End With
+        Dim Sr = Schraube("VGS", 0.8, 24)
+        B.Nachweis_M06_SelectedScrew(VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(Sr), M06)
+        B.M06GeometrieRechnen(45, M06)
+        Dim Bild As New Drawing.Bitmap(800, 600)
+        Ausgabe.AusgabeTabulator.InitialisiereDisplay(Bild)
+        Using G = Drawing.Graphics.FromImage(Bild)
+            Call New StatikM06.StatikM06_Grafik With {.StatikM_BerechnungObj = B}.PaintGraphikM06(G, M06, "", True, True, Sr, True)
+        End Using
+        ' Beams, screw and dimension chains drawn on the empty bitmap.
+        Dim Gezeichnet = Enumerable.Range(0, 800 * 600).Count(Function(i) Bild.GetPixel(i Mod 800, i \ 800).A > 0)
+        Assert.True(Gezeichnet > 2000, Gezeichnet & " Punkte gezeichnet")
     End Sub
 
 End Class

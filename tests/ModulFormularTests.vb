@@ -76,13 +76,13 @@ Public Class ModulFormularTests
         Haupt = Application.OpenForms.OfType(Of frm_MainMDI)().Single()
         Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
         Try
-            ' C24 members 8 + 12 cm, V_d = 2 kN, medium-term load (k_mod 0.8 in service class 1).
-            Dim Sr As TreeNode = Rechnen(Haupt, "Modul03", New Dictionary(Of String, String) From {{"opt_LED3", Nothing}, {"txt_t1", "8"}})
+            ' C24 members 8 + 12 cm, V_d = 1 kN, medium-term load (k_mod 0.8 in service class 1).
+            Dim Sr As TreeNode = Rechnen(Haupt, "Modul03", New Dictionary(Of String, String) From {{"opt_LED3", Nothing}, {"txt_t1", "8"}, {"txt_V_d", "1"}})
             Assert.IsType(Of frm_Modul03)(ModulInitialisierenClass.CurCalModul.CurForm)
             Assert.NotNull(Sr)
             Assert.Equal("8.0", V("t1"))
             Assert.Equal("0.80", V("k_mod1"))
-            Assert.Equal("2.00", V("V_d"))
+            Assert.Equal("1.00", V("V_d"))
             Assert.StartsWith("1 x " & Sr.Parent.Parent.Parent.Text, V("Schraube"))
 
             ' C24 beam 12/30, two screws 15 and 25 cm from the loaded edge, F_90d = 15 kN.

@@ -236,8 +236,8 @@ Partial Public Class frm_Modul03
                 AddHandler optButton.CheckedChanged, AddressOf optScherfugen_CheckedChanged
             End If
         Next
-        Me.opt11A.Checked = True
-        CType(Me.txt_Schnittigkeit, TextBox).Text = "opt11A"
+        Me.opt12A.Checked = True
+        CType(Me.txt_Scherfugen, TextBox).Text = "opt12A"
 
 
         'Schichtfolge einstellen
@@ -258,7 +258,7 @@ Partial Public Class frm_Modul03
             End If
         Next
         Me.opt16A.Checked = True
-        CType(Me.txt_Schichtfolge, TextBox).Text = "opt16A"
+        CType(Me.txt_Vorgebohrt, TextBox).Text = "opt16A"
 
         'Stahlqualität einstellen
         For Each Control In grp23.Controls

@@ -26,7 +26,8 @@ Public Class StatikM0303_Grafik
     Dim BemKetten2() As Masskette
     Dim bemassungObj As Bemassung
 
-    Dim Origin As Point3D
+    ' Point3D fields are held as Object, so the class loads without WPF.
+    Dim Origin As Object
     Dim xScale As Single
     Dim yScale As Single
 
@@ -122,9 +123,10 @@ Public Class StatikM0303_Grafik
         End Set
     End Property
 
-    Dim _GroessteDimensionen As New Point3D
+    Dim _GroessteDimensionen As Object
     Public ReadOnly Property GroessteDimensionen As Point3D
         Get
+            If _GroessteDimensionen Is Nothing Then _GroessteDimensionen = New Point3D
             ' Valid only after KonfiguriereForm has created the frame, otherwise this throws. The
             ' extra 0.5 and 1 pad the X and Y extents so the view leaves a margin.
             _GroessteDimensionen.X = BiegesteiferahmeneckeObj.L2_1 + BiegesteiferahmeneckeObj.L2_2 + BiegesteiferahmeneckeObj.L2_3 + 0.5
@@ -144,9 +146,10 @@ Public Class StatikM0303_Grafik
     End Property
 
 
-    Dim _MittelPunkt As New Point3D
+    Dim _MittelPunkt As Object
     Public ReadOnly Property MittelPunkt As Point3D
         Get
+            If _MittelPunkt Is Nothing Then _MittelPunkt = New Point3D
             ' Half of GroessteDimensionen with the same padding, so both properties must be
             ' changed together or the view centre drifts from the model extents.
             _MittelPunkt.X = (BiegesteiferahmeneckeObj.L2_1 + BiegesteiferahmeneckeObj.L2_2 + BiegesteiferahmeneckeObj.L2_3 + 0.5) / 2

@@ -27,9 +27,10 @@ Partial Public Class StatikM06_Grafik
 
     ''' <summary>
     ''' Set by PaintGraphikM06 and read by the 3D rebuilds, which therefore use the scale of the
-    ''' last 2D paint.
+    ''' last 2D paint. Held as Object (Point3D), like the other WPF fields here, so the class loads
+    ''' without WPF.
     ''' </summary>
-    Private Origin As Point3D
+    Private Origin As Object
     Private xScale As Single
     Private yScale As Single
 
@@ -155,9 +156,10 @@ Partial Public Class StatikM06_Grafik
     End Property
 
     'Neue Eigenschaften für automatisierte Strecken- und Winkelanpassung
-    Private _GroessteDimensionen As New Point3D
+    Private _GroessteDimensionen As Object
     Public ReadOnly Property GroessteDimensionen() As Point3D
         Get
+            If _GroessteDimensionen Is Nothing Then _GroessteDimensionen = New Point3D
             ' Adds one dimension margin in X and two in Z. With PicScale = 1 one margin is 24 / 75
             ' = 0.32 model units.
             _GroessteDimensionen.X = Abs(parallelepipedHT.Point0.X - parallelepipedHT.Point1.X) + GrafikGrundeinstellungenClass.PicScale * 24 * Einheit
@@ -177,9 +179,10 @@ Partial Public Class StatikM06_Grafik
         End Get
     End Property
 
-    Private _MittelPunkt As New Point3D
+    Private _MittelPunkt As Object
     Public ReadOnly Property MittelPunkt() As Point3D
         Get
+            If _MittelPunkt Is Nothing Then _MittelPunkt = New Point3D
             _MittelPunkt.X = (parallelepipedHT.Point0.X + parallelepipedHT.Point1.X) * 0.5
             _MittelPunkt.Y = ((parallelepipedHT.Point0.Y + parallelepipedHT.Point4.Y) * 0.5 + (parallelepipedNT.Point0.Y + parallelepipedNT.Point4.Y) * 0.5) * 0.5
             ' Shifted by one margin, half of the two margins added to the Z extent in

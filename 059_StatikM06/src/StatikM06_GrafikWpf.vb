@@ -19,6 +19,7 @@ Partial Public Class StatikM06_Grafik
         End With
         If xScale = 0 Then xScale = 1
         If yScale = 0 Then yScale = 1
+        If Origin Is Nothing Then Origin = New Point3D
         ErzeugeModelNeu()
 
         ' HT: 0-3 top face, 4-7 bottom face; NT joins HT at its face Z = 0 and runs along +X.

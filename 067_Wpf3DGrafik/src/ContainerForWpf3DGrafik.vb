@@ -11,21 +11,19 @@ Public MustInherit Class ContainerForWpf3DGrafik
     ''' <summary>
     ''' Eigenschaft für das Erscheinungsbild
     ''' </summary>
-    Protected _model As Model3D
+    Protected _model As Object
     ''' <summary>
     ''' Eigenschaft für das Erscheinungsbild
     ''' </summary>
     Public ReadOnly Property Model() As Model3D
         Get
+            ' Made on first use (Model3DGroup), so the class loads without WPF. Add, LoescheKind and
+            ' LoescheKinder all cast Model to Model3DGroup. Anything a subclass assigns to _model must
+            ' stay a Model3DGroup, or those casts throw InvalidCastException.
+            If _model Is Nothing Then _model = New Model3DGroup
             Return _model
         End Get
     End Property
-
-    Sub New()
-        ' Add, LoescheKind and LoescheKinder all cast Model to Model3DGroup. Anything a subclass
-        ' assigns to _model must stay a Model3DGroup, or those casts throw InvalidCastException.
-        _model = New Model3DGroup
-    End Sub
 
     ''' <summary>
     ''' Zeichnet ein konfiguriertes Model3D in einen Viewport3D

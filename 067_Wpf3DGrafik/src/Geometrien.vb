@@ -9,24 +9,24 @@ Imports WpfAllgemeineRoutinen.WpfAllgemeineRoutinenClass
 
 ''' <summary>
 ''' Base for all shapes. It holds the model, the target viewport, the outer and inner brush, and the
-''' two segment counts that KonfiguriereForm turns into a mesh.
+''' two segment counts that KonfiguriereForm turns into a mesh. The WPF fields (Model3D, Viewport3D,
+''' Brush) are held as Object and the model is made on first use, so the class loads without WPF.
 ''' </summary>
 Public MustInherit Class Oberklasse3DGrafik
-    Protected _Model As Model3D
-    Protected _mainViewport As Viewport3D
-    Protected _brushAussen As Brush
-    Protected _brushInnen As Brush
+    Protected _Model As Object
+    Private _ModelErzeugt As Boolean
+    Protected _mainViewport As Object
+    Protected _brushAussen As Object
+    Protected _brushInnen As Object
     Protected _segments1, _segments2 As Integer
 
     ''' <summary>
     ''' Builds the geometry into Model. Each shape defines what segments1 and segments2 mean for it.
     ''' </summary>
     Public MustOverride Sub KonfiguriereForm(ByVal segments1 As Integer, ByVal segments2 As Integer)
-    Public Sub New()
-        _Model = New GeometryModel3D
-    End Sub 'New
     Public ReadOnly Property Model() As Model3D
         Get
+            If Not _ModelErzeugt Then ErzeugeModelNeu()
             Model = _Model
         End Get
     End Property
@@ -101,6 +101,7 @@ Public MustInherit Class Oberklasse3DGrafik
     End Sub
     Public Sub ErzeugeModelNeu()
         _Model = New GeometryModel3D
+        _ModelErzeugt = True
     End Sub
     ''' <summary>
     ''' Model is Nothing after this. ErzeugeModelNeu assigns a new GeometryModel3D.
