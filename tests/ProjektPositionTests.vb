@@ -1,0 +1,192 @@
+' Projects and positions (issue 11) as a user runs them from the main program's start
+' (004 FormInitialisierungClass, MELLENIA: projects are databases), under Xvfb.
+Imports System.Windows.Forms
+Imports MainForms
+
+Public Class ProjektPositionTests
+
+    ''' <summary>Program folder of its own (databases, icons), so the project list starts empty.</summary>
+    Private ReadOnly Ordner As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+    ''' <summary>How the test answers the next modal dialog; the message boxes' texts.</summary>
+    Private Antwort As Action(Of Form)
+    Private ReadOnly Meldungen As New List(Of String)
+    Private Haupt As frm_MainMDI
+
+    Private Shared Function Element(ByVal Obj As Object, ByVal Name As String) As Object
+        Return Obj.GetType().GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(Obj)
+    End Function
+
+    ''' <summary>Runs a menu item as a click does; its dialogs are answered by Antwort, its message boxes with OK.</summary>
+    Private Sub Menue(ByVal Nr As String, Optional ByVal Dialog As Action(Of Form) = Nothing)
+        Antwort = Dialog
+        CType(Element(Haupt, "MenuItem_" & Nr), MenuItem).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Answers the program's file dialog with the file Datei.</summary>
+    Private Function Datei(ByVal Name As String) As Action(Of Form)
+        Return Sub(F)
+                   For Each D As FileDialog In {Haupt.SaveFileDialog, Haupt.OpenFileDialog}
+                       If GetType(FileDialog).GetField("form", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D) Is F Then
+                           CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D), ComboBox).Text = IO.Path.Combine(Ordner, Name)
+                           CType(GetType(FileDialog).GetField("openSaveButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D), Button).PerformClick()
+                       End If
+                   Next
+               End Sub
+    End Function
+
+    ''' <summary>Answers frm_Dialog03 (new position, Save As) with name, description and module text.</summary>
+    Private Shared Function Position(ByVal Name As String, Optional ByVal Modul As String = "Axial beanspruchte Verbindung") As Action(Of Form)
+        Return Sub(F)
+                   CType(Element(F, "txt_PositionBezeichnung"), TextBox).Text = Name
+                   CType(Element(F, "txt_PositionBeschreibung"), TextBox).Text = "Beschreibung " & Name
+                   CType(Element(F, "dd_ModulName"), ComboBox).SelectedItem = Modul
+                   F.BeginInvoke(New Action(AddressOf CType(Element(F, "btn_OK"), Button).PerformClick))
+               End Sub
+    End Function
+
+    ''' <summary>Program folder, the answering timer, and the quit messages of an earlier test taken.</summary>
+    Private Sub Einrichten()
+        For Each D In IO.Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory).Where(Function(f) {".pbdb", ".ico", ".docx"}.Contains(IO.Path.GetExtension(f).ToLower()))
+            IO.File.Copy(D, IO.Path.Combine(Ordner, IO.Path.GetFileName(D)))
+        Next
+        Uhr = New Timer With {.Interval = 100}
+        AddHandler Uhr.Tick,
+            Sub()
+                For Each F As Form In Application.OpenForms
+                    Dim Text = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    If Text IsNot Nothing Then
+                        Meldungen.Add(Text.GetValue(F))
+                        ' Mono's message box: the first button is OK or Yes.
+                        F.Controls.OfType(Of Button)().First().PerformClick()
+                        Exit For
+                    ElseIf F.Modal Then
+                        If Antwort Is Nothing Then F.Close() Else Antwort(F)
+                        Exit For
+                    End If
+                Next
+            End Sub
+        MitMeldung(Sub()
+                   End Sub)
+        Uhr.Start()
+    End Sub
+
+    Private Uhr As Timer
+
+    Private Sub Starten()
+        Dim Arbeitsordner As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(Ordner, IO.Path.GetRandomFileName())).FullName
+        Antwort = Nothing
+        Call New Initialisierung.FormInitialisierungClass().InitialisiereProject(IO.Path.Combine(Ordner, "Initialisierung.exe"))
+        Environment.CurrentDirectory = Arbeitsordner
+        Haupt = Application.OpenForms.OfType(Of frm_MainMDI)().Single()
+    End Sub
+
+    Private Sub Beenden()
+        Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
+        Application.Run()
+        ' Mono: quit messages left by Application.Exit are taken by dialogs that close themselves.
+        MitMeldung(Sub()
+                   End Sub)
+    End Sub
+
+    Private Function Eingabe() As TextBox
+        Return CType(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "txt_N_d"), TextBox)
+    End Function
+
+    Private Function PosDaten(ByVal Spalte As String) As String()
+        Dim Werte As New List(Of String)
+        For Each Zeile As System.Data.DataRow In MyDBCom.DBCommands.getDataTableFromDB("SELECT * FROM Tab_PosDaten ORDER BY PositionName", Haupt.DBCom.ConProjectDB).Rows
+            Werte.Add(Zeile("PositionName").ToString() & "=" & Zeile(Spalte).ToString())
+        Next
+        Return Werte.ToArray()
+    End Function
+
+    Private Function Baum() As String()
+        Return Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).Select(Function(n) n.Text).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' New project (file dialog, copy of file_temp), two Modul07 positions with their loads saved,
+    ''' the name check, the project saved as a copy; the first opened, then reopened at the next
+    ''' start with both positions, whose inputs come back into the module form.
+    ''' </summary>
+    <Fact>
+    Public Sub ProjektMitZweiPositionenAnlegenUndWiederOeffnen()
+        Einrichten()
+        Starten()
+
+        Menue("0101", Datei("Hallendach.pp"))
+        Assert.True(IO.File.Exists(IO.Path.Combine(Ordner, "Hallendach.pp")))
+        Assert.Equal("Hallendach", MyDBCom.DBCommands.getDataTableFromDB("SELECT Wert FROM Tab_ProjektEigenschaften WHERE ProjektEigenschaft='ProjektName'", Haupt.DBCom.ConProjectDB).Rows(0)(0))
+
+        Menue("0201", Position("Pos 1"))
+        Eingabe().Text = "12"
+        Menue("0203")
+        Menue("0201", Position("Pos 2"))
+        Eingabe().Text = "15"
+        Menue("0203")
+        Menue("0201", Position("Pos 1"))
+        Assert.Equal("Dieser Positionsname ist bereits vergeben.", Meldungen.Last())
+        Dim Spalte As String = MyDBCom.DBCommands.getDataTableFromDB("SELECT Linked FROM Tab_M07_Controls WHERE ControlName='txt_N_d'", Haupt.DBCom.ConProgrDB).Rows(0)(0)
+        Assert.Equal({"Pos 1=12", "Pos 2=15"}, PosDaten(Spalte))
+        Menue("0104", Datei("Hallendach2.pp"))
+        Assert.Equal(IO.Path.Combine(Ordner, "Hallendach2.pp"), Haupt.DBCom.ConProjectDB.DataSource)
+        Assert.Equal({"Pos 1=12", "Pos 2=15"}, PosDaten(Spalte))
+
+        Menue("0102", Datei("Hallendach.pp"))
+        Assert.Equal({"Pos 1", "Pos 2"}, Baum())
+        Beenden()
+
+        Starten()
+        Assert.Equal({"Pos 1", "Pos 2"}, Baum())
+        Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
+        Menue("0202")
+        Assert.Equal("12", Eingabe().Text)
+        Menue("0207")
+        Assert.Null(ModulInitialisierenClass.CurCalModul.CurForm)
+        Beenden()
+        Uhr.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' A position saved under another name (Dialog05, another module in the hidden combo: the
+    ''' module form keeps its inputs), renamed on the position panel, the empty name refused,
+    ''' and a position deleted after the question.
+    ''' </summary>
+    <Fact>
+    Public Sub PositionSpeichernUnterUmbenennenUndLoeschen()
+        Einrichten()
+        Starten()
+        Menue("0101", Datei("Stall.pp"))
+        Menue("0201", Position("Pos 1"))
+        Eingabe().Text = "12"
+        Menue("0204", Position("Pos 2", "Holz-Holz-Verbindung auf Abscheren"))
+        Dim Spalte As String = MyDBCom.DBCommands.getDataTableFromDB("SELECT Linked FROM Tab_M07_Controls WHERE ControlName='txt_N_d'", Haupt.DBCom.ConProgrDB).Rows(0)(0)
+        Assert.Equal({"Pos 1", "Pos 2=12"}, PosDaten(Spalte).Select(Function(p) If(p.StartsWith("Pos 1="), "Pos 1", p)))
+
+        ' Renamed on the position panel (its check box as a click sets it), then the empty name.
+        Dim Panel As frm_PositionVerwaltung = Haupt.frmPosVerwaltung
+        Panel.check_PosUmbenennen.CheckState = CheckState.Checked
+        Panel.txt_CurPosName.Text = "Pos 2a"
+        Panel.check_PosUmbenennen.CheckState = CheckState.Unchecked
+        Assert.Equal("Pos 2a=12", PosDaten(Spalte)(1))
+        Assert.Equal({"Pos 1", "Pos 2a"}, Baum())
+        Panel.check_PosUmbenennen.CheckState = CheckState.Checked
+        Panel.txt_CurPosName.Text = ""
+        Panel.check_PosUmbenennen.CheckState = CheckState.Unchecked
+        Assert.Equal("Bitte geben Sie einen Positionsnamen ein.", Meldungen.Last())
+        Assert.DoesNotContain(PosDaten(Spalte), Function(p) p.StartsWith("="))
+
+        Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
+        Menue("0205")
+        Assert.Equal("Soll die Position Pos 1 gelöscht werden?", Meldungen.Last())
+        Assert.Equal(1, PosDaten(Spalte).Length)
+        Assert.Equal(1, Baum().Length)
+        Menue("0207")
+        Assert.Null(ModulInitialisierenClass.CurCalModul.CurForm)
+        Beenden()
+        Uhr.Stop()
+    End Sub
+
+End Class
