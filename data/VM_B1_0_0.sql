@@ -82,3 +82,6 @@ INSERT INTO Tab_ModulMatrix VALUES ('Modul08', 'ASSY VG', 'SK', 8, 1, 1, 1);
 -- TORDETRO): which screw types a module offers. No rows: under MELLENIA Modul08 rates no screw.
 CREATE TABLE IF NOT EXISTS Tab_Kombi_ModulTyp (ModulIndex TEXT, SrTyp TEXT);
 CREATE TABLE IF NOT EXISTS Tab_SrTyp (SrTyp TEXT, VM_ID INTEGER, VM_Grp INTEGER, f_1k REAL, f_2k REAL, TFK_Schaft REAL, TFK_Kopf REAL, g_M REAL, Min_lad_ZU_d REAL, a2c REAL, ZulNr TEXT, D TEXT, GB TEXT);
+-- VG 10 (group 620) is fully threaded: thread under the head as well (bKopf = b), which the M07 timber-timber
+-- joint (head-side withdrawal) and the inclined M14 reinforcement (no screw without head thread) rate.
+UPDATE Tab_VM SET bKopf = b WHERE Lev1 = 'VG';

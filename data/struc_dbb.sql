@@ -798,3 +798,128 @@ UPDATE Tab_M03_Controls SET DefaultValue = '1' WHERE ControlName = 'txt_V_d';
 -- Message 1006 (frm_PositionVerwaltung, renaming ends with changes): a Yes/No question, No reverts the edit.
 UPDATE Tab_MessageBox SET Titel='MSG-T-Frage', IconNr=32, BtnNr=4 WHERE MsgIndex=1006;
 UPDATE Tab_Language SET D='Sollen die Änderungen an der Position übernommen werden?', GB='Apply the changes to the position?' WHERE TextIndex='MSG1006';
+-- Modul06 and Modul0601 inputs (issue 11 style: T10-nn by row, T50-nn for texts; InputTyp 0 number, 1 text,
+-- 2 option button name). Modul06: V_d 10 kN, main beam 12/24, secondary beam 10/20 cm, beams at 90°.
+-- Modul0601: the span, support and cross-section boxes come from the structure dialog (no default).
+ALTER TABLE Tab_M06_Controls ADD COLUMN DefaultValue TEXT;
+ALTER TABLE Tab_M06_Controls ADD COLUMN InputTyp INT;
+INSERT INTO Tab_M06_Controls (ControlName, Linked, DefaultValue) VALUES
+ ('txt_lSr','',''),('txt_dSr','',''),('txt_Kopfform','',''),('txt_SrTyp','',''),('txt_V_d','','10'),
+ ('txt_LED','','opt_LED1'),('txt_NKL','','opt_NKL1'),('txt_VarHT','','opt11A'),('txt_AlfaSr','','opt23A'),
+ ('txt_SrBild','','opt21B'),('txt_HTLager','','opt22A'),('txt_AlfaH','','90'),('txt_AlfaV','','0'),
+ ('txt_hHT','','24'),('txt_bHT','','12'),('txt_hNT','','20'),('txt_bNT','','10'),
+ ('txt_FKLBauteil1','','0'),('txt_MatBauteil1','','0'),('txt_FKLBauteil2','','0'),('txt_MatBauteil2','','0');
+ALTER TABLE Tab_M0601_Controls ADD COLUMN DefaultValue TEXT;
+ALTER TABLE Tab_M0601_Controls ADD COLUMN InputTyp INT;
+INSERT INTO Tab_M0601_Controls (ControlName, Linked) VALUES
+ ('TBox_L1',''),('TBox_L2',''),('TBox_L3',''),('TBox_L4',''),('TBox_L5',''),('TBox_L6',''),
+ ('TBox_LLager1',''),('TBox_LLager2',''),('TBox_LLager3',''),('TBox_LLager4',''),('TBox_LLager5',''),
+ ('TBox_eM',''),('TBox_e_cL',''),('TBox_e_cR',''),('txt_bT1',''),('txt_hT1',''),('txt_bT2',''),('txt_hT2',''),('txt_hBeton',''),
+ ('txt_FKLBauteil1',''),('txt_MatBauteil1',''),('txt_FKLBauteil2',''),('txt_MatBauteil2',''),
+ ('txt_LastTyp11',''),('txt_LastTyp21',''),('txt_LastTyp31','');
+UPDATE Tab_M06_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
+UPDATE Tab_M0601_Controls SET Linked = CASE WHEN ControlName LIKE 'txt_LastTyp%' THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = 0;
+-- Modul01: the project address boxes keep text (T50); the screw's type and head form are text in every module.
+UPDATE Tab_M01_Controls SET Linked = printf('T50-%02d', rowid) WHERE ControlName IN ('txt_Projekt','txt_Auftrag','txt_Strasse','txt_Ort','txt_Tel','txt_Fax','txt_Mail');
+UPDATE Tab_M01_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M03_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M06_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M07_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M08_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M10_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M12_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M13_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M14_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+UPDATE Tab_M0601_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
+-- Input ranges of the number boxes (TextBoxVerwaltung.Check_InputTextBox, error 2 outside): sizes in cm and
+-- spacings 0..1000 (above 0 where the box has a size by default), screw d/l in mm 0..5000, angles in degrees
+-- 0..90 (load direction ALFA_XY 0..360, beam angle AlfaH 0..180), forces and moments (kN, kNm) -1000..1000,
+-- shear forces V_d 0..1000 kN, line and area loads 0..100 kN/m, spans in m 0..100, height above sea level
+-- 0..3000 m, screw count n 1..100; list indexes (FKL, Mat) 0..1000.
+ALTER TABLE Tab_M01_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M01_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M01_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M01_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M01_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M01_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M03_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M03_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M03_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M03_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M03_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M03_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M06_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M06_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M06_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M06_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M06_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M06_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M07_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M07_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M07_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M07_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M07_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M07_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M08_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M08_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M08_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M08_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M08_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M08_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M10_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M10_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M10_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M10_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M10_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M10_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M12_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M12_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M12_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M12_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M12_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M12_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M13_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M13_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M13_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M13_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M13_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M13_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M14_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M14_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M14_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M14_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M14_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M14_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+ALTER TABLE Tab_M0601_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M0601_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M0601_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M0601_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M0601_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CASE WHEN ControlName IN ('txt_N_d','txt_Md','txt_Vd','txt_nd','TBox_eM','TBox_e_cL','TBox_e_cR') THEN -1000 WHEN ControlName = 'txt_n' THEN 1 ELSE 0 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
+ WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
+ WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
+UPDATE Tab_M0601_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+-- Modul0303 (frame corner; the form builds its boxes by reflection, without Tags, so no option boxes): girder 12/40
+-- at 15° roof pitch and column 12/40 (axis angles in degrees, edges parallel to the axis), sizes in cm.
+ALTER TABLE Tab_M0303_Controls ADD COLUMN DefaultValue TEXT;
+ALTER TABLE Tab_M0303_Controls ADD COLUMN InputTyp INT;
+INSERT INTO Tab_M0303_Controls (ControlName, Linked, DefaultValue) VALUES
+ ('txt_bBinder','','12'),('txt_hBinder','','40'),('txt_AlfaFaserBinder','','15'),('txt_AlfaAussenBinder','','0'),('txt_AlfaInnenBinder','','0'),
+ ('txt_bStuetze','','12'),('txt_hStuetze','','40'),('txt_AlfaFaserStuetze','','0'),('txt_AlfaAussenStuetze','','0'),('txt_AlfaInnenStuetze','','0'),
+ ('txt_FKLBauteil1','','0'),('txt_MatBauteil1','','0'),('txt_FKLBauteil2','','0'),('txt_MatBauteil2','','0');
+ALTER TABLE Tab_M0303_Controls ADD COLUMN MinDef DOUBLE; ALTER TABLE Tab_M0303_Controls ADD COLUMN MaxDef DOUBLE;
+ALTER TABLE Tab_M0303_Controls ADD COLUMN MinDefInclude BOOLEAN; ALTER TABLE Tab_M0303_Controls ADD COLUMN MaxDefInclude BOOLEAN;
+UPDATE Tab_M0303_Controls SET Linked = printf('T10-%02d', rowid), InputTyp = 0, MinDef = 0, MinDefInclude = CASE WHEN ControlName GLOB 'txt_[bh]*' THEN 0 ELSE 1 END,
+ MaxDef = CASE WHEN ControlName LIKE 'txt_Alfa%' THEN 90 ELSE 1000 END, MaxDefInclude = 1;
+-- Module defaults a catalogue screw passes with: Modul07 timber-timber at 45° needs t1 >= 12.5·d (VG 10) and
+-- leaves 4.3 kN for permanent load; Modul12 end bearing needs the beam end 5 cm beyond the bearing for a1c = 10·d.
+UPDATE Tab_M07_Controls SET DefaultValue = '13' WHERE ControlName = 'txt_t1';
+UPDATE Tab_M07_Controls SET DefaultValue = '4' WHERE ControlName = 'txt_N_d';
+UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager';

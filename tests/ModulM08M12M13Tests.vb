@@ -178,12 +178,13 @@ Public Class ModulM08M12M13Tests
         Aus.set_OutputVariablesM13(M13, Sr, "Modul13")
         ' By hand: M_d = 1.35 · 1 · 4²/8 + 1.5 · 2 · 4²/8 = 8.70 kNm (k_mod 0.8).
         ' Per screw (DIN 1052, not predrilled): f_hk = 0.082 · 350 · 10^-0.3 = 14.38 N/mm²,
-        ' R_d = √(2 · 3.6/1.1 · 0.8 · 1.438/1.3 · 1.0) + 0.25 · R_axd = 2.41 + 0.25 · 5.17 = 3.70 kN,
-        ' with R_axd = 0.8/1.3 · 1.05 · 1.0 · 8 cm in the lower part.
+        ' R_d = √(2 · 3.6/1.1 · 0.8 · 1.438/1.3 · 1.0) + 0.25 · R_axd = 2.41 + 0.25 · 5.82 = 3.86 kN,
+        ' with R_axd = 0.8/1.3 · 1.05 · 1.0 · 9 cm: the screw sits sVM = 12 - 20/2 = 2 cm deep, and the
+        ' shear calculation gets that setting depth (8 cm in the lower part without it).
         Assert.Equal(870, M13.Spannungen_t0(0).Md, 0)
         Dim V = AusgabeKonstruktor.OutputVariables
-        Assert.Equal("3.70", V("R_hord1_t0"))
-        Assert.Equal("5.17", V("R_axd"))
+        Assert.Equal("3.86", V("R_hord1_t0"))
+        Assert.Equal("5.82", V("R_axd"))
         Assert.Equal("0.80", V("k_mod_M1_t0"))
         Assert.Equal("1", V("n90"))
         Assert.Equal("100.0", V("eVM1")) ' start spacing L/4, enough here

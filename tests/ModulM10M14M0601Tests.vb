@@ -144,4 +144,16 @@ Public Class ModulM10M14M0601Tests
         Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VG", 1, 30)).VM_Node.ImageIndex)
     End Sub
 
+    <Fact>
+    Public Sub M14_SchraegeSchraube_TraegtAufHerausziehen()
+        Initialisieren("Modul14")
+        Dim Ber = BerechnungM14()
+        Dim M14 = EingabeM14(Ber, 0.03)
+        M14.Eingabe.ALFA_Sr_GRAD = 45
+        M14.Eingabe.ALFA_Sr_RAD = CSng(Math.PI / 4)
+        Ber.Nachweis_M14_ForAllScrews(M14)
+        ' At 45° the screw carries by withdrawal, rated with the 16 cm member under the head.
+        Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Schraube("VG", 1, 30)).VM_Node.ImageIndex)
+    End Sub
+
 End Class

@@ -189,4 +189,29 @@ Public Class ProjektPositionTests
         Uhr.Stop()
     End Sub
 
+    ''' <summary>
+    ''' A Modul06 position (its control table): the load typed into its box passes the input
+    ''' check within its range, a negative one does not; saved, the position reopens with it.
+    ''' </summary>
+    <Fact>
+    Public Sub Modul06EingabePruefenSpeichernUndWiederOeffnen()
+        Einrichten()
+        Starten()
+        Menue("0101", Datei("Anschluss.pp"))
+        Menue("0201", Position("Pos 1", "Nebenträger-Hauptträger-Anschluss"))
+        Dim V_d = CType(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "txt_V_d"), MyControls.MyTextBox)
+        V_d.Text = "-5"
+        Assert.Equal(2, V_d.ErrorNr)
+        V_d.Text = "25"
+        Assert.Equal(0, V_d.ErrorNr)
+        Menue("0203")
+        Menue("0207")
+        Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
+        Menue("0202")
+        Assert.Equal("25", SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "txt_V_d").Text)
+        Menue("0207")
+        Beenden()
+        Uhr.Stop()
+    End Sub
+
 End Class

@@ -1217,6 +1217,8 @@ Public Class StatikM14_Berechnung
                     ' only VM_ID 514 and 614 have routines. Other IDs keep the R_axd value that
                     ' came in with CurVM.
                     If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
+                        ' get_R_ax_Schraube reads the thickness of the member under the head.
+                        M14.Para.VM.VMKopf.bBauteil = IIf(M14.Eingabe.RichtungVH, M14.Para.Holz1.t, M14.Para.Holz2.t)
                         Call get_R_ax_Schraube(M14.Para.VM)
                     Else
                         Select Case CurVM.VM_ID

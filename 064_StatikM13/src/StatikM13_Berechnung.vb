@@ -884,7 +884,7 @@ Public Class StatikM13_Berechnung
                         .ScherVerbindung.Connection.Holz2.MatProp.k_mod = .Spannungen_t0(BottomIndex).k_mod_V
                         .ScherVerbindung.Connection.Holz2.MatProp.charWerte = .QuerschnittsWerte_t0.TQS(BottomIndex).CharWerte
                         ' The fastener data come from part 1 regardless of TopToBottom.
-                        .ScherVerbindung.Connection.VM = .QuerschnittsWerte_t0.TQS(1).VM.VM_ParaM03
+                        .ScherVerbindung.Connection.VM = .QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03
                         .ScherVerbindung.LED = .Eingabe.IndexLED
                         .ScherVerbindung.NKL = .Eingabe.IndexNKL
                         If CurSr.VM_ID = 648 Then
