@@ -59,10 +59,17 @@ Public Class AusgabeKonstruktor
 		End Get
 	End Property
 
-	Public Shared ReadOnly Property OutputVariables() As System.Collections.Specialized.StringDictionary
+	Public Shared Property OutputVariables() As System.Collections.Specialized.StringDictionary
 		Get
 			OutputVariables = _OutputVariables
 		End Get
+		Set(ByVal value As System.Collections.Specialized.StringDictionary)
+			' Takes over the entries, so whoever holds the shared dictionary sees the new values.
+			_OutputVariables.Clear()
+			For Each Eintrag As DictionaryEntry In value
+				_OutputVariables.Add(Eintrag.Key, Eintrag.Value)
+			Next
+		End Set
 	End Property
 
 #Region "Funktionen zum Abgriff auf die Datenbank"

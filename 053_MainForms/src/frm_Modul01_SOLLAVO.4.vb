@@ -703,7 +703,7 @@ Partial Public Class frm_Modul01_SOLLAVO
         ' The variables are cleared, then replaced by the set for the screw selected in the tree,
         ' so Tree_VM must have a selected node.
         Ausgabe.AusgabeKonstruktor.OutputVariables.Clear()
-        OutputVariablesSetzen(M01_Object.OutputObj.OutputVariablesM01(M01_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID))
+        Ausgabe.AusgabeKonstruktor.OutputVariables = M01_Object.OutputObj.OutputVariablesM01(M01_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID)
 
         Dim SQLString, TextCode As String
         Dim DRow As DataRow

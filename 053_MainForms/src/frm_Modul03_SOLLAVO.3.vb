@@ -364,7 +364,7 @@ Partial Public Class frm_Modul03_SOLLAVO
         'Jetzt für alle verbindungsmittel die Nachweise ausgeben
         Ausgabe.AusgabeKonstruktor.OutputVariables.Clear() 'Die Liste löschen
         ' A node must be selected. Its Tag is the index into NodeList.
-        OutputVariablesSetzen(Me.M03_Object.OutputObj.OutputVariablesM03(Me.M03_Object, MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID))
+        Ausgabe.AusgabeKonstruktor.OutputVariables = Me.M03_Object.OutputObj.OutputVariablesM03(Me.M03_Object, MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)
         'Dann den Text Ausgeben
         SelectCommand = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M03-D-DIN1052-08';"
         RefDT = MyDBCom.DBCommands.getDataTableFromDB(SelectCommand, DBCom.ConProgrDB)

@@ -701,7 +701,7 @@ Public Class frm_Modul05_SOLLAVO
         InitialisiereBITMAP(SoluBMP)
         OutputVariables.Clear()
 
-        OutputVariablesSetzen(M05_Object.OutputObj.OutputVariablesM05(M05_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID))
+        OutputVariables = M05_Object.OutputObj.OutputVariablesM05(M05_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID)
 
         Dim ZeileInDB As DataRow
         Dim strSQL As String

@@ -320,7 +320,7 @@ Partial Public Class frm_Modul06_SOLLAVO
 
         ' Needs a selected tree node. Its Tag is the key into NodeList for the connector whose
         ' results are output.
-        OutputVariablesSetzen(M06_Object.OutputObj.OutputVariablesM06(M06_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID))
+        OutputVariables = M06_Object.OutputObj.OutputVariablesM06(M06_Object, MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID)
 
 
         'aus datenbank datatable erstellen für Text code

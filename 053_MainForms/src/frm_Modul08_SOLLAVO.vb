@@ -775,7 +775,7 @@ Public Class frm_Modul08_SOLLAVO
         '##############################################
         '### Übergabe der Berechnungsdexte an StatikMS
         '##############################################
-        OutputVariablesSetzen(M08_Object.OutputObj.OutputVariablesM08(M08_Object, CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)))
+        AusgabeKonstruktor.OutputVariables = M08_Object.OutputObj.OutputVariablesM08(M08_Object, CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID))
 
         '##############################################
         '### Einlesen des Titels "Aufnehmbare_Kräfte"

@@ -815,7 +815,7 @@ Partial Public Class frm_Modul09_SOLLAVO
             OutputVariables.Clear()
 
             ' The output values belong to the screw selected in the tree.
-            OutputVariablesSetzen(M09_Object.OutputObj.OutputVariablesM09(M09_Object, MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID))
+            OutputVariables = M09_Object.OutputObj.OutputVariablesM09(M09_Object, MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID)
             Dim SQLString As String
             SQLString = "SELECT TextCode" & _
                        " FROM Tab_TextCodeForOutput" & _

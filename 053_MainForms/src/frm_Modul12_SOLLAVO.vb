@@ -652,7 +652,7 @@ Public Class frm_Modul12_SOLLAVO
 
             Ausgabe.AusgabeKonstruktor.OutputVariables.Clear()
             ' Output values belong to the screw of the selected node, so a node must be selected.
-            OutputVariablesSetzen(Me.M12_Object.OutputObj.OutputVariablesM12(Me.M12_Object, Me.MyTreeViewManagement.NodeList(Me.Tree_VM.SelectedNode.Tag).FastenerListID))
+            Ausgabe.AusgabeKonstruktor.OutputVariables = Me.M12_Object.OutputObj.OutputVariablesM12(Me.M12_Object, Me.MyTreeViewManagement.NodeList(Me.Tree_VM.SelectedNode.Tag).FastenerListID)
 
             'OutputString für die Ausgabe der Nachweisergebnisse des Bolzens festlegen
             Dim strSQL As String = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M12-D-DIN1052-08s';"

@@ -198,7 +198,7 @@ Partial Public Class frm_Modul13_SOLLAVO
 
         Ausgabe.AusgabeKonstruktor.OutputVariables.Clear()
         ' A tree node must be selected, because its Tag indexes NodeList.
-        OutputVariablesSetzen(M13_Object.OutputObj.OutputVariablesM13(M13_Object, MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID))
+        Ausgabe.AusgabeKonstruktor.OutputVariables = M13_Object.OutputObj.OutputVariablesM13(M13_Object, MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID)
 
 
         Dim SQL As String

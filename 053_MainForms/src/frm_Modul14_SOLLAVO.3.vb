@@ -172,7 +172,7 @@ Partial Public Class frm_Modul14_SOLLAVO
         Call AusgabeTabulator.InitialisiereBITMAP(SoluBMP)
         Call AusgabeKonstruktor.OutputVariables.Clear()
         ' This requires a selected tree node.
-        OutputVariablesSetzen(M14_Object.OutputObj.OutputVariablesM14(M14_Object, MyTreeViewManagement.NodeList(Tree_VM.SelectedNode.Tag).FastenerListID))
+        AusgabeKonstruktor.OutputVariables = M14_Object.OutputObj.OutputVariablesM14(M14_Object, MyTreeViewManagement.NodeList(Tree_VM.SelectedNode.Tag).FastenerListID)
 
         'Titel Einschalten
         SQL = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M14-D-DIN1052-08s';"
