@@ -20,16 +20,16 @@ INSERT INTO Tab_VM VALUES
   ('VGS', 'SK', 8, 8, 5.8, 5.3, 15, 5, 4, 240, 230, 0, 0, 'TX40', 'VGS08240SK', '110', '110', 0, 8, 1, 1, 1, 1),
   ('VGS', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 300, 290, 0, 0, 'TX50', 'VGS10300SK', '110', '110', 0, 10, 1, 1, 1, 1),
   ('VGS', 'ZK', 8, 8, 5.8, 5.3, 10, 6, 4, 200, 190, 0, 0, 'TX40', 'VGS08200ZK', '110', '110', 0, 8, 1, 1, 1, 1);
--- Modul07 (issue 7): a wood screw of the DIN 1052 group 620, so the M07 check has a screw that
+-- Modul07: a wood screw of the DIN 1052 group 620, so the M07 check has a screw that
 -- Statik_DIN1052_Abs12_8.get_R_ax_Schraube rates (VM_ID 1 of VGS has no rule there).
 INSERT INTO Tab_Lev1 VALUES ('VG', 5, 620, '', 1, 1, 1, 'Holzschraube mit Vollgewinde', 'Fully threaded wood screw');
 INSERT INTO Tab_ModulMatrix VALUES ('Modul07', 'VG', 'SK', 10, 1, 1, 1);
 INSERT INTO Tab_VM VALUES ('VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 300, 290, 0, 0, 'TX50', 'VG10300SK', '110', '110', 0, 10, 1, 1, 1, 1);
--- Modul14 (issue 8): the wood screw VG 10 (group 620), which get_R_ax_Schraube rates, for the beam reinforcement.
+-- Modul14: the wood screw VG 10 (group 620), which get_R_ax_Schraube rates, for the beam reinforcement.
 INSERT INTO Tab_ModulMatrix VALUES ('Modul14', 'VG', 'SK', 10, 1, 1, 1);
--- M0303_ZD (issue 7): the screws of the frame corner's tension/compression plates, VGS 8 countersunk.
+-- M0303_ZD: the screws of the frame corner's tension/compression plates, VGS 8 countersunk.
 INSERT INTO Tab_ModulMatrix VALUES ('M0303_ZD', 'VGS', 'SK', 8, 1, 1, 1);
--- Modul12/Modul13 (issue 8): MELLENIA's fully threaded screw type DoTec/MZS plus, the type the
+-- Modul12/Modul13: MELLENIA's fully threaded screw type DoTec/MZS plus, the type the
 -- M12 and M13 checks rate (VM_ID 681 as in Statik_VM_MELLENIA); VGS (VM_ID 1) has no M12 spacings
 -- and no M13 spacing rule, so Modul12 and Modul13 list DoTec only.
 INSERT INTO Tab_Lev1 VALUES ('DoTec/MZS plus', 5, 681, '', 1, 1, 1, 'DoTec/MZS plus Vollgewindeschraube', 'DoTec/MZS plus fully threaded screw');
@@ -38,13 +38,13 @@ DELETE FROM Tab_ModulMatrix WHERE ModulID IN ('Modul12', 'Modul13') AND Lev1 = '
 INSERT INTO Tab_VM VALUES
   ('DoTec/MZS plus', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 200, 190, 0, 0, 'TX50', 'DMZ10200', '110', '110', 0, 10, 1, 1, 1, 1),
   ('DoTec/MZS plus', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 300, 290, 0, 0, 'TX50', 'DMZ10300', '110', '110', 0, 10, 1, 1, 1, 1);
--- Modul09 (issue 9): the fully threaded screw ASSY VG (approval 514, thread under the head
+-- Modul09: the fully threaded screw ASSY VG (approval 514, thread under the head
 -- as well, bKopf = b) that M09's spacing rule and Statik_SchraubenTordetro.get_f_1k_Tordetro know.
 INSERT INTO Tab_Lev1 VALUES ('ASSY VG', 5, 514, 'Z-9.1-514', 1, 1, 1, 'ASSY VG Vollgewindeschraube', 'ASSY VG fully threaded screw');
 INSERT INTO Tab_ModulMatrix VALUES ('Modul09', 'ASSY VG', 'SK', 8, 1, 1, 1);
 DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul09' AND Lev1 = 'VGS';
 INSERT INTO Tab_VM VALUES ('ASSY VG', 'SK', 8, 8, 5.8, 5.3, 15, 5, 4, 240, 230, 230, 0, 'TX40', 'AVG08240', '110', '110', 0, 8, 1, 1, 1, 1);
--- Modul0601 (issue 8): StatikM0601_Berechnung lists the connectors of 'Modul0601_FT' and rates the fifth
+-- Modul0601: StatikM0601_Berechnung lists the connectors of 'Modul0601_FT' and rates the fifth
 -- (get_R_ax, HBV30/HBV45). TypeConnector gives a MELLENIA connector its rules only for the IDs 279, 472,
 -- 514, 614 and 632, so the list holds ASSY VG (514) only: 8x240, 8x280, then 10x160, 10x200 and, fifth,
 -- 10x240, fully threaded (bKopf = b), as the bond length of the HBV connections counts the thread from under the head.
@@ -53,29 +53,29 @@ INSERT INTO Tab_VM VALUES
   ('ASSY VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 160, 150, 150, 0, 'TX50', 'AVG10160', '110', '110', 0, 10, 1, 1, 1, 1),
   ('ASSY VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 200, 190, 190, 0, 'TX50', 'AVG10200', '110', '110', 0, 10, 1, 1, 1, 1),
   ('ASSY VG', 'SK', 10, 10, 7.0, 6.4, 19, 6, 5, 240, 230, 230, 0, 'TX50', 'AVG10240', '110', '110', 0, 10, 1, 1, 1, 1);
--- Modul01 (issue 7): a double-thread screw for on-rafter insulation (thread at the tip and under the head),
+-- Modul01: a double-thread screw for on-rafter insulation (thread at the tip and under the head),
 -- the type StatikM01_Berechnung rates through get_AxialSchraubenBemessungsWerteMELLENIA_Zul611.
 INSERT INTO Tab_Lev1 VALUES ('DoTec MZS Duo', 5, 611, '', 1, 1, 1, 'Doppelgewindeschraube', 'Double-thread screw');
 INSERT INTO Tab_ModulMatrix VALUES ('Modul01', 'DoTec MZS Duo', 'ZK', 8, 1, 1, 1);
 INSERT INTO Tab_VM VALUES ('DoTec MZS Duo', 'ZK', 8, 8, 5.8, 5.3, 10, 6, 4, 300, 100, 100, 0, 'TX40', 'MZSD08300', '110', '110', 0, 8, 1, 1, 1, 1);
--- Modul14a (issue 9): ASSY VG 8x280 for the inclined screws of the overlapped rafter joint.
+-- Modul14a: ASSY VG 8x280 for the inclined screws of the overlapped rafter joint.
 INSERT INTO Tab_ModulMatrix VALUES ('Modul14a', 'ASSY VG', 'SK', 8, 1, 1, 1);
 INSERT INTO Tab_VM VALUES ('ASSY VG', 'SK', 8, 8, 5.8, 5.3, 15, 5, 4, 280, 270, 270, 0, 'TX40', 'AVG08280', '110', '110', 0, 8, 1, 1, 1, 1);
--- Modul10 (issue 8): ASSY VG 8, the type whose spacings Statik_SchraubenTordetro.get_aVM_M10 knows, for the
+-- Modul10: ASSY VG 8, the type whose spacings Statik_SchraubenTordetro.get_aVM_M10 knows, for the
 -- reinforcement against tension perpendicular to the grain.
 INSERT INTO Tab_ModulMatrix VALUES ('Modul10', 'ASSY VG', 'SK', 8, 1, 1, 1);
--- Modul05 (issue 9): SOLLAVO's double-threaded screw WT-T 8.2 (ID 472, head and point thread 10 cm,
+-- Modul05: SOLLAVO's double-threaded screw WT-T 8.2 (ID 472, head and point thread 10 cm,
 -- free shank 2 cm) for the inclined screws rafter on purlin.
 INSERT INTO Tab_Lev1 VALUES ('WT-T', 5, 472, 'Z-9.1-519', 1, 1, 1, 'WT-T Doppelgewindeschraube', 'WT-T double-threaded screw');
 INSERT INTO Tab_ModulMatrix VALUES ('Modul05', 'WT-T', 'SK', 8.2, 1, 1, 1);
 INSERT INTO Tab_VM VALUES ('WT-T', 'SK', 8.2, 8.2, 5.8, 5.4, 10, 5, 4, 220, 100, 100, 0, 'TX40', 'WTT82220', '110', '110', 0, 8, 1, 1, 1, 1);
--- Modul15 (issue 9): the timber-concrete composite screw Componelle 8x280 (ID 648, the type
+-- Modul15: the timber-concrete composite screw Componelle 8x280 (ID 648, the type
 -- frm_Modul15 presets; cylinder head with thread in the slab), which the module 13 calculation rates.
 INSERT INTO Tab_Lev1 VALUES ('Componelle', 5, 648, '', 1, 1, 1, 'Componelle HBV-Schraube', 'Componelle timber-concrete screw');
 INSERT INTO Tab_ModulMatrix VALUES ('Modul15', 'Componelle', 'ZK', 8, 1, 1, 1);
 INSERT INTO Tab_VM VALUES ('Componelle', 'ZK', 8, 8, 5.8, 5.3, 10, 6, 4, 280, 170, 100, 0, 'TX40', 'CMP08280', '110', '110', 0, 8, 1, 1, 1, 1);
 DELETE FROM Tab_ModulMatrix WHERE ModulID = 'Modul15' AND Lev1 = 'VGS';
--- Modul08 (issue 8): ASSY VG 8 (approval 514), a type whose spacings and axial capacity the notch
+-- Modul08: ASSY VG 8 (approval 514), a type whose spacings and axial capacity the notch
 -- reinforcement knows; as the first type of the list it also gives the spacings for the others.
 INSERT INTO Tab_ModulMatrix VALUES ('Modul08', 'ASSY VG', 'SK', 8, 1, 1, 1);
 -- Screw catalogue in the older layout, read by VM_TreeInitialisieren (frm_Modul08 for every firm but

@@ -43,10 +43,10 @@ INSERT INTO Tab_DIN1055_cp VALUES
  (1,45,0.7,0.7,0.7,0.7,0.6,0.6,-0.6,-1.3,-0.5,-0.5,-0.7,-0.7,-1.5,-2.4,-1.3,-2,-1.4,-2,-1,-1.3,-0.9,-1.2),
  (1,60,0.7,0.7,0.7,0.7,0.7,0.7,-0.5,-1,-0.5,-0.5,-0.5,-0.5,-1.2,-2,-1.2,-2,-1.2,-2,-1,-1.3,-0.7,-1.2),
  (1,75,0.8,0.8,0.8,0.8,0.8,0.8,-0.5,-1,-0.5,-0.5,-0.5,-0.5,-1.2,-2,-1.2,-2,-1.2,-2,-1,-1.3,-0.5,-0.5);
--- Strength class IndexNr 0 (issue 7): frm_Modul03 leaves the reinforcement's FKL index at 0 when there is
+-- Strength class IndexNr 0: frm_Modul03 leaves the reinforcement's FKL index at 0 when there is
 -- none, and StatikM03_Berechnung.MaterialparameterM03 reads that row on every check. Softwood C16 (DIN 1052 Tab. F.5).
 INSERT INTO FestigkeitenTeil1DIN VALUES (0,0,3,0,NULL,NULL,'C16','C16','C16','C16','C16','C16','C16','C16',16,16,10,0.4,17,2.2,2.0,8000,5400,270,500,310);
--- Stress redistribution factor, read by MaterialManagement.GetPropertiesMaterial (issue 8, Modul0601); no calculation uses it.
+-- Stress redistribution factor, read by MaterialManagement.GetPropertiesMaterial (Modul0601); no calculation uses it.
 ALTER TABLE MaterialKlassenDIN ADD COLUMN BETA_KSL DOUBLE DEFAULT 1;
 -- Steel sections for Modul14 (group 11 = IPE): A cm², Iy cm⁴, Wy/Sy cm³; b, h, h2c (straight web), s, t in mm.
 CREATE TABLE IF NOT EXISTS Tab_StahlbauProfile (ProfilGrpID INT, ProfilName TEXT, A DOUBLE, Iy DOUBLE, Wy DOUBLE, Sy DOUBLE, b DOUBLE, h DOUBLE, h2c DOUBLE, s DOUBLE, t DOUBLE);

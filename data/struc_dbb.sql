@@ -302,7 +302,7 @@ INSERT INTO Tab_Language (TextIndex, D, GB, I, F, NL, DK, E, R) VALUES
  ('000KLED5','sehr kurz','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous','instantaneous');
 
 
--- Input parts (issue 4): module errors 4-6 of MyControls.ErrorTypes and the texts of the load table
+-- Input parts: module errors 4-6 of MyControls.ErrorTypes and the texts of the load table
 -- (049 LoadConfigControl).
 INSERT OR IGNORE INTO Tab_ErrProvider (TextIndex, D, GB) VALUES
  (4,'V_d und N_d dürfen nicht beide 0 sein!','V_d and N_d must not both be 0!'),
@@ -334,16 +334,16 @@ INSERT INTO Tab_KonvertPosData (Tabelle, "V-MELLENIA-14-09-2011", "V-MELLENIA-30
 INSERT OR IGNORE INTO Tab_Language (TextIndex, D, GB) VALUES
  ('PrevHeader','Druck-Vorschau','Print preview'),('PrevBtn001','Export...','Export...'),
  ('PrevBtn007','Drucken','Print'),('PrevLab001','Zoomfaktor','Zoom factor');
--- Modul06 output (issue 7): names of the two members, read by StatikM06_Ausgabe (HT_Text, NT_Text).
+-- Modul06 output: names of the two members, read by StatikM06_Ausgabe (HT_Text, NT_Text).
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES ('06lab11i', 'Hauptträger', 'Main beam'), ('06lab13i', 'Nebenträger', 'Secondary beam');
--- Origin of each action (issue 8), the load origin of Lastenmanagement.DefineStandardLoadFactors
+-- Origin of each action, the load origin of Lastenmanagement.DefineStandardLoadFactors
 -- (1 self-weight, 2 wind, 3 snow, 6.. imposed loads 1..); read by Statik_EC5_Abs2 (Modul0601) and
 -- ListOfStandardLoadEffects, which fail on a NULL.
 UPDATE Tab_Einwirkungen SET OriginID = CASE EinwirkungID WHEN 201 THEN 1 WHEN 401 THEN 3 WHEN 501 THEN 2 WHEN 601 THEN 0
   ELSE EinwirkungID - 295 END WHERE OriginID IS NULL;
--- Modul13 (issue 8): the word before the screw spacing in the tree's tooltip.
+-- Modul13: the word before the screw spacing in the tree's tooltip.
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES ('M13-D-0010', 'Schraubenabstand', 'Screw spacing');
--- Module 01 (issue 7): arrangement prefixes of the screw tooltips and the failure causes of StatikM01_Berechnung.
+-- Module 01: arrangement prefixes of the screw tooltips and the failure causes of StatikM01_Berechnung.
 INSERT OR IGNORE INTO Tab_Language (TextIndex, D, GB) VALUES
  ('01glob0001','Anordnung 1: ','Arrangement 1: '),
  ('01glob0002','Anordnung 2: ','Arrangement 2: '),
@@ -731,7 +731,7 @@ INSERT INTO Tab_M14_Controls (ControlName, Linked, DefaultValue) VALUES
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('10cbox21-0','Nägel|Holzschrauben|Stabdübel, Passbolzen|Dübel besonderer Bauart|ohne Verbindungsmittel|','Nails|Screws|Dowels, fitted bolts|Connectors|No fasteners|'),
  ('10cbox21-1','Nägel|Holzschrauben|Stabdübel, Passbolzen|Dübel besonderer Bauart|Gewindestangen|','Nails|Screws|Dowels, fitted bolts|Connectors|Threaded rods|');
--- Position data of the MELLENIA module forms (issue 11): Linked names the Tab_PosDaten column that keeps a
+-- Position data of the MELLENIA module forms: Linked names the Tab_PosDaten column that keeps a
 -- box's value (T10-nn by row, T50-nn for the screw's texts; PositionenVerwaltenClass reads the type and the
 -- last two digits); InputTyp 2 = the box holds the name of the option button that set it, which a
 -- reopened position checks again.
@@ -766,7 +766,7 @@ UPDATE Tab_M08_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_V_d','txt_LED','txt_NKL') THEN 3 ELSE 4 END;
 -- Modul01 input defaults (roof 30°, rafters 6 m at 80 cm, eaves 8 m, 300 m above sea level, ridge 10 m,
 -- insulation 120 mm, boarding 24 mm, battens 60/40 mm, first arrangement); the load and option boxes follow
--- the option buttons the form checks on load. Linked and InputTyp as for the other modules (issue 11).
+-- the option buttons the form checks on load. Linked and InputTyp as for the other modules.
 ALTER TABLE Tab_M01_Controls ADD COLUMN DefaultValue TEXT;
 ALTER TABLE Tab_M01_Controls ADD COLUMN InputTyp INT;
 INSERT INTO Tab_M01_Controls (ControlName, Linked, DefaultValue) VALUES
@@ -798,7 +798,7 @@ UPDATE Tab_M03_Controls SET DefaultValue = '1' WHERE ControlName = 'txt_V_d';
 -- Message 1006 (frm_PositionVerwaltung, renaming ends with changes): a Yes/No question, No reverts the edit.
 UPDATE Tab_MessageBox SET Titel='MSG-T-Frage', IconNr=32, BtnNr=4 WHERE MsgIndex=1006;
 UPDATE Tab_Language SET D='Sollen die Änderungen an der Position übernommen werden?', GB='Apply the changes to the position?' WHERE TextIndex='MSG1006';
--- Modul06 and Modul0601 inputs (issue 11 style: T10-nn by row, T50-nn for texts; InputTyp 0 number, 1 text,
+-- Modul06 and Modul0601 inputs (T10-nn by row, T50-nn for texts; InputTyp 0 number, 1 text,
 -- 2 option button name). Modul06: V_d 10 kN, main beam 12/24, secondary beam 10/20 cm, beams at 90°.
 -- Modul0601: the span, support and cross-section boxes come from the structure dialog (no default).
 ALTER TABLE Tab_M06_Controls ADD COLUMN DefaultValue TEXT;
@@ -923,3 +923,27 @@ UPDATE Tab_M0303_Controls SET Linked = printf('T10-%02d', rowid), InputTyp = 0, 
 UPDATE Tab_M07_Controls SET DefaultValue = '13' WHERE ControlName = 'txt_t1';
 UPDATE Tab_M07_Controls SET DefaultValue = '4' WHERE ControlName = 'txt_N_d';
 UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager';
+
+-- Main window: position panel and dialogs.
+
+-- Modul01 form: captions, panel checks, position data.
+
+-- Modul03 form: captions, panel checks.
+
+-- Modul07 form: captions, panel checks.
+
+-- Modul06 form: captions, panel checks.
+
+-- Modul08 form: captions, panel checks.
+
+-- Modul10 form: captions, panel checks.
+
+-- Modul12 form: captions, panel checks.
+
+-- Modul13 form: captions, panel checks.
+
+-- Modul14 form: captions, panel checks.
+
+-- Modul0303 form: captions, panel checks.
+
+-- Modul0601 form: captions, panel checks.

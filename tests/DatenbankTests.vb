@@ -1,4 +1,4 @@
-' Databases (issue 3): texts, message boxes, codes, language tool 013 and project file rows,
+' Databases: texts, message boxes, codes, language tool 013 and project file rows,
 ' through MyDBCom.DBCommands on the .pbdb files built from data/*.sql.
 Imports System.IO
 Imports MyDBCom

@@ -1,4 +1,4 @@
-' Input parts (issue 4): the input check of the text boxes, the control lookup, the global material
+' Input parts: the input check of the text boxes, the control lookup, the global material
 ' list and the load table with its text form, through the project's classes on the built databases.
 Imports System.IO
 Imports System.Windows.Forms

@@ -1,5 +1,5 @@
 ' Modules 01 (insulation over rafters), 03 (timber shear joint) and 0303 (frame corner),
-' issue 7: calculation as the forms call it, and the report variables of the output classes.
+' Calculation as the forms call it, and the report variables of the output classes.
 Imports VMTreeVerwalten
 Imports Ausgabe
 Imports StatikM0303

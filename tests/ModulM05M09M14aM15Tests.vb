@@ -1,4 +1,4 @@
-' Modules of the other editions (issue 9): 05 (inclined screws rafter on purlin), 09 (beam hole
+' Modules of the other editions: 05 (inclined screws rafter on purlin), 09 (beam hole
 ' reinforced with screws), 14a (overlapped rafter joint with its dowel circle) and 15 (composite
 ' beam through module 13): calculation as the forms call it and the output class variables.
 ' Units as in the program: cm, kN, kN/cm².

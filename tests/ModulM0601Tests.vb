@@ -1,4 +1,4 @@
-' Module 0601, timber-concrete composite beam (issue 8): StatikM0601_Berechnung as frm_Modul0601
+' Module 0601, timber-concrete composite beam: StatikM0601_Berechnung as frm_Modul0601
 ' fills and starts it. Nothing calls a set_OutputVariables for 0601, so there is no report to test.
 Imports NormEinstellungen
 

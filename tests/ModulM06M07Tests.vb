@@ -1,5 +1,5 @@
 ' Modules 06 (secondary beam to main beam, inclined screws) and 07 (axially loaded screw joint),
-' issue 7: calculation as the forms call it, and the report variables of the output classes.
+' Calculation as the forms call it, and the report variables of the output classes.
 Imports VMTreeVerwalten
 Imports Ausgabe
 Imports StatikM06

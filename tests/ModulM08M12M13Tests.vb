@@ -1,5 +1,5 @@
 ' Modules 08 (notch reinforcement), 12 (bearing reinforcement) and 13 (screwed composite beam),
-' issue 8: calculation as the forms call it, and the report variables of the output classes.
+' Calculation as the forms call it, and the report variables of the output classes.
 Imports VMTreeVerwalten
 Imports Ausgabe
 

@@ -1,4 +1,4 @@
-' Modules 10 (tension perpendicular to grain) and 14 (beam reinforcement), issue 8: calculation
+' Modules 10 (tension perpendicular to grain) and 14 (beam reinforcement): calculation
 ' as the forms call it, and the report variables of the output classes.
 Imports VMTreeVerwalten
 Imports Ausgabe

@@ -1,4 +1,4 @@
-' Codes (issue 6): DIN 1055-5 snow, DIN 1052 stress check with the timber values of the
+' Codes: DIN 1055-5 snow, DIN 1052 stress check with the timber values of the
 ' code database, and the axial capacity of one screw under the approvals GTA 614 and GTA 514.
 ' Units as in the program: cm, kN, kN/cm².
 Imports System.IO

@@ -1,4 +1,4 @@
-' Projects and positions (issue 11) as a user runs them from the main program's start
+' Projects and positions as a user runs them from the main program's start
 ' (004 FormInitialisierungClass, MELLENIA: projects are databases), under Xvfb.
 Imports System.Windows.Forms
 Imports MainForms
