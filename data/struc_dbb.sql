@@ -925,6 +925,11 @@ UPDATE Tab_M07_Controls SET DefaultValue = '4' WHERE ControlName = 'txt_N_d';
 UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager';
 
 -- Main window: position panel and dialogs.
+-- The position panel and the new-position dialog open with empty boxes (their rows' DefaultValue).
+ALTER TABLE Tab_PosVer01_Controls ADD COLUMN DefaultValue TEXT DEFAULT '';
+ALTER TABLE Tab_Dialog03_Controls ADD COLUMN DefaultValue TEXT DEFAULT '';
+-- Drucken and Druckvorschau start disabled; a module form enables them once it has results.
+UPDATE MELLENIA_Tab_MenuLanguage SET Enabled = 0 WHERE MenuItem IN ('MenuItem_0401','MenuItem_0402');
 
 -- Modul01 form: captions, panel checks, position data.
 

@@ -45,6 +45,32 @@ Public Class ProjektPositionTests
                End Sub
     End Function
 
+    ''' <summary>
+    ''' Answers the first start's new-project dialog (frm_Dialog02): name and description, the file
+    ''' chosen with "..." (its folder browser cancelled, then the save dialog), then OK.
+    ''' </summary>
+    Private Function NeuesProjekt(ByVal Name As String, ByVal Beschreibung As String) As Action(Of Form)
+        Dim Schritt As Integer = 0
+        Return Sub(F)
+                   ' Asked while the start-up shows the dialog, before Starten has the main window.
+                   Haupt = Application.OpenForms.OfType(Of frm_MainMDI)().Single()
+                   ' The dialog on top: "..." opens its dialogs over frm_Dialog02.
+                   F = Application.OpenForms.Cast(Of Form)().Last(Function(o) o.Modal)
+                   If TypeOf F Is frm_Dialog02 AndAlso Schritt = 0 Then
+                       CType(Element(F, "txt_ProjektBezeichnung"), TextBox).Text = Name
+                       CType(Element(F, "txt_ProjektBeschreibung"), TextBox).Text = Beschreibung
+                       F.BeginInvoke(New Action(AddressOf CType(Element(F, "btn_Directory"), Button).PerformClick))
+                       Schritt = 1
+                   ElseIf TypeOf F Is frm_Dialog02 AndAlso CType(Element(F, "txt_SelectedDirectory"), TextBox).Text <> "" Then
+                       F.BeginInvoke(New Action(AddressOf CType(Element(F, "btn_OK"), Button).PerformClick))
+                   ElseIf GetType(CommonDialog).GetField("form", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Haupt.FolderBrowserDialog) Is F Then
+                       F.Close()
+                   ElseIf TypeOf F IsNot frm_Dialog02 Then
+                       Datei(Name & ".pp")(F)
+                   End If
+               End Sub
+    End Function
+
     ''' <summary>Program folder, the answering timer, and the quit messages of an earlier test taken.</summary>
     Private Sub Einrichten()
         For Each D In IO.Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory).Where(Function(f) {".pbdb", ".ico", ".docx"}.Contains(IO.Path.GetExtension(f).ToLower()))
@@ -73,10 +99,10 @@ Public Class ProjektPositionTests
 
     Private Uhr As Timer
 
-    Private Sub Starten()
+    Private Sub Starten(Optional ByVal Dialog As Action(Of Form) = Nothing)
         Dim Arbeitsordner As String = Environment.CurrentDirectory
         Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(Ordner, IO.Path.GetRandomFileName())).FullName
-        Antwort = Nothing
+        Antwort = Dialog
         Call New Initialisierung.FormInitialisierungClass().InitialisiereProject(IO.Path.Combine(Ordner, "Initialisierung.exe"))
         Environment.CurrentDirectory = Arbeitsordner
         Haupt = Application.OpenForms.OfType(Of frm_MainMDI)().Single()
@@ -107,20 +133,30 @@ Public Class ProjektPositionTests
     End Function
 
     ''' <summary>
-    ''' New project (file dialog, copy of file_temp), two Modul07 positions with their loads saved,
-    ''' the name check, the project saved as a copy; the first opened, then reopened at the next
-    ''' start with both positions, whose inputs come back into the module form.
+    ''' The first start's project (new-project dialog) made with its name and description, shown in
+    ''' the title and reopened at the next start; a new project (file dialog, copy of file_temp),
+    ''' two Modul07 positions with their loads saved (the module form placed beside the tree), the
+    ''' name check, the project saved as a copy; the first opened, then reopened at the next start
+    ''' with both positions, whose inputs come back into the module form.
     ''' </summary>
     <Fact>
     Public Sub ProjektMitZweiPositionenAnlegenUndWiederOeffnen()
         Einrichten()
+        Starten(NeuesProjekt("Halle Nord", "Lagerhalle"))
+        Assert.Equal("MELLENIA DoTec-Rechner (V2.00 - 14.09.2011) - Halle Nord.pp [---]", Haupt.Text)
+        Assert.Equal("", Haupt.frmPosVerwaltung.txt_CurPosName.Text)
+        Beenden()
         Starten()
+        Assert.Equal("MELLENIA DoTec-Rechner (V2.00 - 14.09.2011) - Halle Nord(Halle Nord.pp)", Haupt.Text)
+        Assert.Equal("Lagerhalle", ProjekteVerwaltenOberklasse.CurProject.Description)
 
         Menue("0101", Datei("Hallendach.pp"))
         Assert.True(IO.File.Exists(IO.Path.Combine(Ordner, "Hallendach.pp")))
         Assert.Equal("Hallendach", MyDBCom.DBCommands.getDataTableFromDB("SELECT Wert FROM Tab_ProjektEigenschaften WHERE ProjektEigenschaft='ProjektName'", Haupt.DBCom.ConProjectDB).Rows(0)(0))
+        Assert.False(Haupt.MenuItem_0402.Enabled)
 
         Menue("0201", Position("Pos 1"))
+        Assert.Equal(New Drawing.Point(Haupt.frmSTRUCTURE.Width, 0), ModulInitialisierenClass.CurCalModul.CurForm.Location)
         Eingabe().Text = "12"
         Menue("0203")
         Menue("0201", Position("Pos 2"))

@@ -36,4 +36,24 @@ Public Class TextControlTests
         Assert.True(Text.IndexOf("b = 120") < Text.IndexOf("Breite"))
     End Sub
 
+    ''' <summary>
+    ''' The report footer's tab in the PDF export: no "?" for it, and the text behind it at the next
+    ''' tab stop, where the preview's DrawString puts it (Arial 10 pt, the stand-in's default).
+    ''' </summary>
+    <Fact>
+    Public Sub PdfSetztTabWieDieVorschau()
+        Dim tc As New TXTextControl.TextControl
+        tc.Selection.Text = "12/15/2026" & vbTab & "Seite 1"
+        Dim Datei = Path.GetTempFileName()
+        tc.Save(Datei, TXTextControl.StreamType.AdobePDFFormat)
+        Dim Teile = System.Text.RegularExpressions.Regex.Matches(File.ReadAllText(Datei), "([\d.]+) [\d.]+ Td \((.*?)\) Tj").Cast(Of System.Text.RegularExpressions.Match)().ToList()
+        File.Delete(Datei)
+        Assert.Equal({"12/15/2026", "Seite 1"}, Teile.Select(Function(m) m.Groups(2).Value))
+        Dim Format As New System.Drawing.StringFormat(System.Drawing.StringFormat.GenericTypographic)
+        Format.FormatFlags = Format.FormatFlags Or System.Drawing.StringFormatFlags.MeasureTrailingSpaces
+        Using Flaeche = System.Drawing.Graphics.FromImage(New System.Drawing.Bitmap(1, 1)), Schrift As New System.Drawing.Font("Arial", 100, System.Drawing.GraphicsUnit.Pixel)
+            Assert.Equal(Flaeche.MeasureString("12/15/2026" & vbTab, Schrift, System.Drawing.PointF.Empty, Format).Width / 10.0, Val(Teile(1).Groups(1).Value) - Val(Teile(0).Groups(1).Value), 1)
+        End Using
+    End Sub
+
 End Class

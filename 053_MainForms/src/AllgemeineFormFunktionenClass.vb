@@ -6,6 +6,9 @@ Public Class AllgemeineFormFunktionenClass
     Public Shared Sub BildschirmGroesseBerechnungsModulEinstellen(ByVal ModulForm As Form, ByVal frmMainMDI As frm_MainMDI, ByVal frmSTRUCTURE As frm_Structure)
         With ModulForm
             .MdiParent = frmMainMDI
+            ' Keeps the place set here when shown; by default an MDI child is moved to the next
+            ' cascade position.
+            .StartPosition = FormStartPosition.Manual
             .Top = 0
             If frmMainMDI.FIRM = "GALDETRA" Then
                 .Width = frmMainMDI.MainMDI_Panel1.Width

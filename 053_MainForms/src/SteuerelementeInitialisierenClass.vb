@@ -165,6 +165,9 @@ Partial Public Class SteuerelementeInitialisierenClass
                         CallByName(CurTextBox, Spalte.ColumnName, CallType.Let, DB_Row_ControlInfo(Spalte))
                     End If
                 Next
+                ' A box without a Linked field shows the row's DefaultValue; linked boxes get theirs
+                ' from set_MyTextBoxeOnDefault or the position's data.
+                If CurTextBox.Linked Is Nothing AndAlso CurTextBox.DefaultValue IsNot Nothing Then CurTextBox.Text = CurTextBox.DefaultValue
                 ColOfmyTextBoxes.Add(CurTextBox)
             End If
         Next

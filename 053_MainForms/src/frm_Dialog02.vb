@@ -170,7 +170,7 @@ Public Class frm_Dialog02
             SelectedFile = frmMainMDI.SaveFileDialog.FileName
 
             'Setzen des Aktuellen Verzeichnis
-            SelectedDirectory = System.Environment.CurrentDirectory
+            SelectedDirectory = AllgemeineRoutinen.DateiHandling.getSelectedDirectory(SelectedFile)
 
             txt_SelectedDirectory.Text = frmMainMDI.SaveFileDialog.FileName
 
@@ -230,16 +230,19 @@ Public Class frm_Dialog02
                 DateiVerwaltung.Dateiverwaltung01.NeueProjektDatenbankAnlegen(MyTemplate, ProjekteVerwaltenOberklasse.CurProject.FileName, DBCom)
             End If
             'Anmerkung der Speicherdatei (ist bei Dialog02 bereis hier aktualisiert)
-            AddTableRow("ProjektName", ProjekteVerwaltenOberklasse.CurProject.ProjectName, "Tab_ProjektEigenschaften", DBCom.ConProjectDB)
+            DBCom.ProjektEigenschaftSetzen("ProjektName", ProjekteVerwaltenOberklasse.CurProject.ProjectName)
         End If
 
         'Setzen der Spezifischen Projekteigenschaften                       
-        AddTableRow("ProjektName", ProjekteVerwaltenOberklasse.CurProject.ProjectName, "Tab_ProjektEigenschaften", DBCom.ConProjectDB)
+        DBCom.ProjektEigenschaftSetzen("ProjektBeschreibung", ProjekteVerwaltenOberklasse.CurProject.Description)
 
         ' DBCom sees the updated project only after the file has been written; an exception above
         ' leaves it on the old project.
         DBCom.CurProject = ProjekteVerwaltenOberklasse.CurProject
-
+        ' Entered in the project list under its name and marked, so the next start opens it.
+        DBCom.ProjektFlagEntfernen()
+        DBCom.ProjektFlagSetzen(ProjekteVerwaltenOberklasse.CurProject.ProjectName)
+        Me.frmMainMDI.set_ProgramName()
 
     End Sub
 

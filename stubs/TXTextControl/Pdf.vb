@@ -94,6 +94,14 @@ Friend Module PdfSchreiber
                         Dim x = o.X
                         Dim i = 0
                         While i < o.Text.Length
+                            ' A tab moves on to the next multiple of its own width from the start of the
+                            ' run, where DrawString puts it on the screen.
+                            If o.Text(i) = ControlChars.Tab Then
+                                Dim tabBreite = Satz.Breite(f, ControlChars.Tab)
+                                x = o.X + (CSng(Math.Floor((x - o.X) / tabBreite)) + 1) * tabBreite
+                                i += 1
+                                Continue While
+                            End If
                             Dim symbol As Boolean
                             Kodieren(o.Text(i), symbol)
                             Dim teil As New System.Text.StringBuilder
@@ -101,7 +109,7 @@ Friend Module PdfSchreiber
                             Dim sym2 As Boolean
                             While i < o.Text.Length
                                 Dim bt = Kodieren(o.Text(i), sym2)
-                                If sym2 <> symbol Then Exit While
+                                If sym2 <> symbol OrElse o.Text(i) = ControlChars.Tab Then Exit While
                                 If bt = 40 OrElse bt = 41 OrElse bt = 92 Then teil.Append("\"c)
                                 teil.Append(ChrW(bt))
                                 breite += Satz.Breite(f, o.Text(i))
