@@ -932,9 +932,23 @@ UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager
 
 -- Modul07 form: captions, panel checks.
 
--- Modul06 form: captions, panel checks.
+-- Modul06 form: captions, panel checks; the screw boxes and the list of screw groups.
+-- The tree writes "L=240mm" / "d=8.0mm" into txt_lSr / txt_dSr: text boxes, like type and head form.
+UPDATE Tab_M06_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+-- dd_nVMGrp: the most screw groups the calculation may use; "auto" (value 0) leaves it to the geometry.
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES ('M06-cbox22', 'auto|1|2|3|4|5|6|7|8|9|10|', 'auto|1|2|3|4|5|6|7|8|9|10|');
 
--- Modul08 form: captions, panel checks.
+-- Modul08 form: captions, panel checks; the screw boxes.
+-- The tree writes "L=240mm" / "d=8.0mm" into txt_lSr / txt_dSr: text boxes, like type and head form. The
+-- other module forms whose tree writes them the same way (set_SelectedTreeNodeIntoInfoBoxes) likewise.
+UPDATE Tab_M08_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+UPDATE Tab_M01_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+UPDATE Tab_M03_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+UPDATE Tab_M07_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+UPDATE Tab_M10_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+UPDATE Tab_M12_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+UPDATE Tab_M13_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+UPDATE Tab_M14_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
 
 -- Modul10 form: captions, panel checks.
 

@@ -51,6 +51,28 @@ Public Class HauptprogrammTests
         Assert.Equal({"Verbindungen", "Verstärkungen", "Bauteile"}, Baum.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
         Assert.Equal(11, Baum.Nodes.Cast(Of TreeNode)().Sum(Function(n) n.Nodes.Count))
 
+        ' Einstellungen > Schraubenparameter... opens the screw editor on the catalogue's types.
+        Dim Typen As String() = Nothing
+        Dim Schrauben As Integer
+        Dim Editor As New Timer With {.Interval = 200}
+        AddHandler Editor.Tick,
+            Sub()
+                For Each F As MainForms.frm_EditVM_DB In Application.OpenForms.OfType(Of MainForms.frm_EditVM_DB)().ToList()
+                    Dim Knoten = F.Controls.Find("Tree_VM", True).Cast(Of TreeView)().Single().Nodes.Cast(Of TreeNode)()
+                    Typen = Knoten.Select(Function(n) n.Text).ToArray()
+                    ' Type \ head form \ diameter \ length: one leaf per screw of the type in the catalogue.
+                    Schrauben = Knoten.Single(Function(t) t.Text = "DoTec/MZS plus").Nodes.Cast(Of TreeNode)().Sum(Function(k) k.Nodes.Cast(Of TreeNode)().Sum(Function(d) d.Nodes.Count))
+                    F.Close()
+                Next
+            End Sub
+        Uhr.Stop()
+        Editor.Start()
+        Haupt.MDIMenu.MenuItems.Cast(Of MenuItem)().SelectMany(Function(m) m.MenuItems.Cast(Of MenuItem)()).Single(Function(m) m.Text = "&Schraubenparameter...").PerformClick()
+        Editor.Stop()
+        Uhr.Start()
+        Assert.Equal({"ASSY VG", "Componelle", "DoTec MZS Duo", "DoTec/MZS plus", "VG", "WT-T"}, Typen)
+        Assert.Equal(5, Schrauben)
+
         ' Closed from the message loop, which ends as the program's does.
         Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
         Application.Run()

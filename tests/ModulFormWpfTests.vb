@@ -46,7 +46,7 @@ Public Class ModulFormWpfTests
     ''' <summary>
     ''' Module 06 without WPF draws its 2D sketch through the graphics object the factory creates, as
     ''' PicSystemImage_Paint does, here for the case of ModulM06M07Tests: GL24h main beam 16/32 cm cut
-    ''' through, secondary beam 12/24 cm at right angles, V_d = 10 kN, screws VGS 8x240.
+    ''' through, secondary beam 12/24 cm at right angles, V_d = 10 kN, screws DoTec/MZS plus 8x240.
     ''' </summary>
     <Fact>
     Public Sub Modul06_SkizzeOhneWpf()
@@ -61,7 +61,7 @@ Public Class ModulFormWpfTests
             .MatNt = .MatHt
             .MatHt.t = 16 : .MatHt.h = 32 : .MatNt.t = 12 : .MatNt.h = 24
         End With
-        Dim Sr = Schraube("VGS", 0.8, 24)
+        Dim Sr = Schraube("DoTec/MZS plus", 0.8, 24)
         B.Nachweis_M06_SelectedScrew(VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(Sr), M06)
         B.M06GeometrieRechnen(45, M06)
         Dim Bild As New Drawing.Bitmap(800, 600)

@@ -76,6 +76,12 @@ Public Class ModulFormularTests
         Haupt = Application.OpenForms.OfType(Of frm_MainMDI)().Single()
         Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
         Try
+            ' Modul08 (notch, C24 12/24, h_e 18, V_d 20 kN, permanent) rates no screw in this edition: the
+            ' result panel shows the section without reinforcement and the tension force.
+            Assert.Null(Rechnen(Haupt, "Modul08", New Dictionary(Of String, String)))
+            Assert.Equal("7.41", V("R_d"))
+            Assert.Equal("4.06", V("F_t90d"))
+
             ' C24 members 8 + 12 cm, V_d = 1 kN, medium-term load (k_mod 0.8 in service class 1).
             Dim Sr As TreeNode = Rechnen(Haupt, "Modul03", New Dictionary(Of String, String) From {{"opt_LED3", Nothing}, {"txt_t1", "8"}, {"txt_V_d", "1"}})
             Assert.IsType(Of frm_Modul03)(ModulInitialisierenClass.CurCalModul.CurForm)

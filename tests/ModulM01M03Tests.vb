@@ -46,7 +46,7 @@ Public Class ModulM01M03Tests
         ' By hand: x_i = 30, start 30 - 5·d1 = 25; tau = 1.5·(3000/h)/(16·40) must stay below
         ' f_vd = 0.8·0.25/1.3 = 0.1538, so h >= 45.7 -> 46 cm.
         Assert.Equal(46.0F, M.ParaM0303.erf_xM_eff)
-        ' VGS 8x240 governs: R_axd = 0.8/1.3·1.15·(380/350)²·0.8·21.4/1.25 = 11.43 kN;
+        ' DoTec/MZS plus 8x240 governs: R_axd = 0.8/1.3·1.15·(380/350)²·0.8·21.4/1.25 = 11.43 kN;
         ' F = 3000/46 = 65.2 kN, n = ceil(65.2 / (3·11.43)) = 2 on each plate.
         Assert.Equal(11.43, M.LF(0).ZD_PlatteInnen.F_axRd, 2)
         Assert.Equal(2, M.nZD_Innen)
@@ -96,24 +96,25 @@ Public Class ModulM01M03Tests
         Dim Ber = BerechnungM03()
         Dim M03 = EingabeM03(2)
         Ber.Nachweis_M03_ForAllScrews(M03)
-        Dim Sr = Schraube("VGS", 0.8, 16)
+        Dim Sr = Schraube("DoTec/MZS plus", 0.8, 16)
         Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
         ' By hand: f_hk = 0.082·(1 - 0.08)·350 = 26.4 N/mm², f_hd = 0.8·2.64/1.3 = 1.625 kN/cm²,
-        ' M_yd = 2.0/1.1 kNcm: R_d = sqrt(2·1.818·1.625·0.8) = 2.17 kN, 2/2.17 = 0.92.
-        ' DIN 1052 12.8 gives this screw group no withdrawal value, so there is no rope effect.
-        Assert.Equal(2.17, VM_TreeVerwaltenClass.SrListe(Sr).R_d, 2)
+        ' M_yd = 2.0/1.1 kNcm: R_d = sqrt(2·1.818·1.625·0.8) = 2.17 kN. Rope effect (DIN 1052 12.8,
+        ' VM_ID 681): the head side holds l_ef = 5 cm, R_axd = 0.8/1.3·1.15·0.8·5 = 2.83 kN, so
+        ' R_d = 2.17 + 0.25·2.83 = 2.88 kN and 2/2.88 = 0.69.
+        Assert.Equal(2.88, VM_TreeVerwaltenClass.SrListe(Sr).R_d, 2)
 
         Dim Aus As New StatikM03_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
         M03 = EingabeM03(2)
         Aus.set_OutputVariablesM03(M03, Sr)
         Dim V = AusgabeKonstruktor.OutputVariables
-        Assert.Equal("1 x VGS Senkkopf 8.0x160 gem.  (Art.-Nr. VGS08160SK)", V("Schraube"))
+        Assert.Equal("1 x DoTec/MZS plus Senkkopf 8.0x160 gem.  (Art.-Nr. DMZ08160)", V("Schraube"))
         Assert.Equal("2.64", V("f_h1k"))
         Assert.Equal("1.62", V("f_h1d"))
         Assert.Equal("2.17", V("R_6d"))
-        Assert.Equal("0.00", V("dR_d"))
-        Assert.Equal("2.17", V("R_d"))
-        Assert.Equal("0.92", V("FlaD_zu_RlaD"))
+        Assert.Equal("0.71", V("dR_d"))
+        Assert.Equal("2.88", V("R_d"))
+        Assert.Equal("0.69", V("FlaD_zu_RlaD"))
         Assert.Equal("6.0", V("t1"))
         Assert.Equal("Muster", V("NameSB"))
         Assert.Equal("DIN1052:2008-12", V("CodeTimber"))
@@ -122,9 +123,9 @@ Public Class ModulM01M03Tests
     <Fact>
     Public Sub M03_LastUeberTragfaehigkeit_SchraubeUngeeignet()
         Initialisieren("Modul03")
-        Dim M03 = EingabeM03(2.5)
+        Dim M03 = EingabeM03(3)
         BerechnungM03().Nachweis_M03_ForAllScrews(M03)
-        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 0.8, 16)).VM_Node.ImageIndex)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 16)).VM_Node.ImageIndex)
     End Sub
 
     ''' <summary>
@@ -173,9 +174,7 @@ Public Class ModulM01M03Tests
         Dim M01 = EingabeM01(12)
         Ber.Nachweis_M01_ForAllScrews(M01, 0, 0, "")
         Dim Sr = Schraube("DoTec MZS Duo", 0.8, 30)
-        ' VGS 10x300 is long enough but has no compression rating for a crossed pair.
         Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
-        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 1, 30)).VM_Node.ImageIndex)
         ' By hand, crossed pair at 60°: tension R_axd = 0.9/1.3·1.225/1.083·0.8·4.62 = 2.89 kN
         ' (k_mod 0.9, head thread in the 4 cm batten). Combination 0.9 g + 1.5 wind suction
         ' (q.p = 0.00209, q.s = -0.0073 kN/cm) loads the batten 60/40 (f_mk 24 N/mm²) with

@@ -43,9 +43,9 @@ Public Class ModulM06M07Tests
         Dim Ber = BerechnungM06()
         Dim M06 = EingabeM06(10)
         Ber.Nachweis_M06_ForAllScrews(M06)
-        Dim Sr240 = Schraube("VGS", 0.8, 24)
+        Dim Sr240 = Schraube("DoTec/MZS plus", 0.8, 24)
         Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Sr240).VM_Node.ImageIndex)
-        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 0.8, 16)).VM_Node.ImageIndex)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 16)).VM_Node.ImageIndex)
 
         Dim Aus As New StatikM06_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
         M06 = EingabeM06(10)
@@ -57,12 +57,15 @@ Public Class ModulM06M07Tests
         Assert.Equal(2, M06.nGrp)
         Assert.Equal(6.85, VM_TreeVerwaltenClass.SrListe(Sr240).R_axd, 2)
         Dim V = AusgabeKonstruktor.OutputVariables
-        Assert.Equal("2 x VGS Senkkopf 8.0x240 gem.  (Art.-Nr. VGS08240SK)", V("Schraube"))
+        Assert.Equal("2 x DoTec/MZS plus Senkkopf 8.0x240 gem.  (Art.-Nr. DMZ08240)", V("Schraube"))
         Assert.Equal("2", V("n_Sr"))
         Assert.Equal("8.5", V("m_HT"))
         Assert.Equal("45.0", V("ALFA_Sr_HT"))
         Assert.Equal("2.0", V("a2"))
         Assert.Equal("8.34", V("f_1HTd1"))
+        ' The report reckons the capacity per screw the same way, with the effective lengths of its type.
+        Assert.Equal("120", V("l_efNT1"))
+        Assert.Equal("6.85", V("R_axd"))
         Assert.Equal("0.86", V("k_axNT1"))
         Assert.Equal("16.00", V("maxR_td"))
         ' Tension perpendicular to grain in NT: h_1 = (21.92 - 11.98)·sin 45° = 7.0, a/h = 0.71.
@@ -78,7 +81,7 @@ Public Class ModulM06M07Tests
         Initialisieren("Modul06")
         Dim M06 = EingabeM06(10)
         ' The cylinder-head screw 8x200 sits low in NT (a/h < 0.7) and R_90d stays below V_d.
-        Assert.False(BerechnungM06().Nachweis_M06_SelectedScrew(VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 0.8, 20)), M06))
+        Assert.False(BerechnungM06().Nachweis_M06_SelectedScrew(VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 20)), M06))
         Assert.True(M06.QuerZugNW)
         Assert.InRange(M06.QuerZugNT.Eingabe.a_zu_h, 0, 0.7)
         Assert.InRange(M06.QuerZugNT.Einwirkung.R_90d, 0, 10)

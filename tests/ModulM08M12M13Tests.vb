@@ -64,6 +64,28 @@ Public Class ModulM08M12M13Tests
     End Sub
 
     ''' <summary>
+    ''' MELLENIA, whose notch check rates no screw: the calculation panel on the tree frm_Modul08 builds
+    ''' for every firm but TORDETRO (VM_TreeInitialisieren, the catalogue's older layout). C24 12/24 cm
+    ''' notched to h_e = 18 cm, c = 5 cm, V_d = 20 kN, permanent load.
+    ''' </summary>
+    <Fact>
+    Public Sub M08_MELLENIA_BaumDesFormulars_KeineSchraubeBemessen()
+        Initialisieren("")
+        Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisieren(New Windows.Forms.TreeView, "Modul08", "")
+        Dim Sr = Schraube("ASSY VG", 0.8, 24)
+        Assert.Equal("ASSY VG\Senkkopf\d=8mm\L=240mm", VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.FullPath)
+        Dim AK = EingabeM08(24)
+        AK.Eingabe.MatIndex = 1 : AK.Eingabe.MatGrpIndex = 0 : AK.Eingabe.MatName = "Nadelholz" : AK.Eingabe.MatFKL = "C24"
+        AK.Eingabe.LED = 1 : AK.Eingabe.LED_Text = "ständig"
+        BerechnungM08().Nachweis_Ausklinkung_ForAllScrews(AK)
+        ' By hand: k_90 = 5 / (√240 · (√(0.75·0.25) + 0.8·5/24·√(1/0.75 - 0.75²))) = 0.557,
+        ' R_d = 0.557 · 0.6/1.3 · 0.20 · 12 · 18 / 1.5 = 7.41 kN; F_t90d = 1.3 · 20 · 0.156 = 4.06 kN.
+        Assert.Equal(7.41, AK.NW_Querschnitt.R_d, 2)
+        Assert.Equal(4.06, AK.SchraubenVerstaerkung.F_t90d, 2)
+        Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
+    End Sub
+
+    ''' <summary>
     ''' As frm_Modul12.get_EingabeParameter fills it: GL24h 12/40 cm on a 12 x 10 cm intermediate
     ''' bearing (LagerTyp 2) with l_1 = 10 cm, NKL 1, LED 3.
     ''' </summary>

@@ -28,11 +28,9 @@ Public Class ModulM10M14M0601Tests
         Assert.Equal(21.98, M10.Einwirkung.R_90d, 2)
         ' ASSY VG 8x240 (unit strength 1 kN/cm², DIN branch of approval 514): 15 cm of thread on each
         ' side of the joint, R_axd = 1 · 0.8 · 15 · 0.8/1.3 = 7.38 kN, so ceil(10/7.38) = 2 screws,
-        ' one per row in the required two rows. VGS gets no axial rating under DIN 1052 (VM_ID 1
-        ' has no rule), so its reinforcement check fails.
+        ' one per row in the required two rows.
         Dim ASSY = Schraube("ASSY VG", 0.8, 24)
         Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(ASSY).VM_Node.ImageIndex)
-        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 1, 30)).VM_Node.ImageIndex)
 
         Dim Aus As New StatikM10_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
         Aus.set_OutputVariablesM10(M10, ASSY)

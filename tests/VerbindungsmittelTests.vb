@@ -25,8 +25,8 @@ Public Class VerbindungsmittelTests
                 Next
             Next
         Next
-        Assert.Equal("VGS\Senkkopf\d=8.0mm\L=160mm", Blaetter(0).FullPath)
-        Assert.Equal(4, Blaetter.Count)
+        Assert.Equal("DoTec/MZS plus\Senkkopf\d=8.0mm\L=160mm", Blaetter(0).FullPath)
+        Assert.Equal(5, Blaetter.Count)
         Assert.Equal(Blaetter.Count, VM_TreeVerwaltenClass.SrListe.Length)
         For Each Blatt In Blaetter
             With VM_TreeVerwaltenClass.SrListe(CInt(Blatt.Tag))

@@ -84,7 +84,7 @@ Public Class frm_EditVM_DB
 
     Private Sub frm_EditVM_DB_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Treeview 'Tree_VM' mit VM-Typen, Durchmessern, usw. füllen
-        VM_TreeVerwaltenObj.VM_TreeInitialisieren(Tree_VM, "SELECT * FROM Tab_SrTyp;", "")
+        VM_TreeVerwaltenObj.VM_TreeInitialisieren(Tree_VM, "", "SELECT * FROM Tab_SrTyp;")
 
         'Alle Textboxen initialisieren 
         Dim CurControl As Control

@@ -245,6 +245,9 @@ Partial Public Class frm_Modul06
         MaterialVerwObj.ListeMaterialItialisieren(dd_MatBauteil1, "Modul06-1")
         MaterialVerwObj.ListeMaterialItialisieren(dd_MatBauteil2, "Modul06-2")
 
+        ' Screw groups at most (the first entry leaves the number to the calculation)
+        ComboBoxVerwalten.set_ListContent(dd_nVMGrp, ComboBoxVerwaltenObj.ItemListForComboBox("M06-cbox22") & "0")
+
 
         ' DEFINE_LokalHandler (Initialisierung lokaler Handler) 
         ' WICHTIG: Bei teuren Ladevorgängen und Optimierungen auskommentieren

@@ -376,7 +376,10 @@ Public Class frm_Modul08
                     End If
 
                     'Get SelectedIndex of Traeger
-                    Dim SrIndex As Integer = CInt(Tree_VM.SelectedNode.Tag)
+                    ' As in PicSystemImage_Paint, a screw node is selected only while txt_lSr is filled;
+                    ' with no screw rated the first screw of the list stands in.
+                    Dim SrIndex As Integer
+                    If txt_lSr.Text <> "" Then SrIndex = CInt(Tree_VM.SelectedNode.Tag)
 
                     'Paint system
                     Call ModulGrafikInitialisieren(PrintArea)
@@ -798,7 +801,7 @@ Public Class frm_Modul08
         AusgabeTabulator.InitialisiereBITMAP(SoluBMP)
 
         'Zuweisungen der ÜBERGABEWERTE Ergebnisse/Nachweise/Eingabewerte zu den Ausgabevariablen
-        StatikM_Ausgabe_Obj.set_OutputVariablesM08(NachweisM08, CInt(Tree_VM.SelectedNode.Tag))
+        StatikM_Ausgabe_Obj.set_OutputVariablesM08(NachweisM08, CInt(If(txt_lSr.Text = "", 0, Tree_VM.SelectedNode.Tag)))
 
         'Go and get the appropriate Outputcode for the output- Textstring
         Dim CurTextCode As String

@@ -178,7 +178,9 @@ Public Class VM_TreeVerwaltenClass
 
         Select Case CurLev
             Case 2
-                Select Case FIRM
+                ' A caller's own type list (dAll, the screw editor) takes every head form of the
+                ' type, as level 3 then takes every diameter.
+                Select Case If(dAll, "", FIRM)
                     Case "TORDETRO", "ALDENIA", "MELLENIA", "VELRETIX"
                         ' GROUP BY with HAVING yields one row per head form for this type and
                         ' module, even when many diameters exist.
