@@ -8,7 +8,7 @@ Public Class ModulFormWpfTests
     ''' Both forms are created as ModulInitialisierenClass creates them (New, then the objects it
     ''' hands over, with the graphics object derived from the WPF 3D classes). Without 3D the 3D host
     ''' stays a plain control; 0303 then loads its six panels and, on its
-    ''' result panel, dimensions the frame corner from the inputs.
+    ''' result panel, dimensions the frame corner from the inputs (sizes in cm, moments in kNm).
     ''' </summary>
     <Fact>
     Public Sub Modul06Und0303_LadenOhneWpf_0303Rechnet()
@@ -20,26 +20,35 @@ Public Class ModulFormWpfTests
         Mat.GlobaleMateriallisteEinlesen()
         Dim B As New StatikM0303.StatikM0303_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF,
             .VM_IntitialisierenObj = New StatikVerbindungsmittelAllgemein.VerbindungsmittelInitialisieren(DBCom, Sprache)}
-        Dim F As New frm_Modul0303 With {.StatikM_Berechnung_Obj = B, .MaterialVerwObj = Mat, .frmMainMDI = New frm_MainMDI,
-            .StatikM_Grafik_Obj = New StatikM0303.StatikM0303_Grafik With {.StatikM_BerechnungObj = B},
-            .StatikM_Ausgabe_Obj = New StatikM0303.StatikM0303_Ausgabe With {.StatikM_Berechnung_Obj = B}}
+        ' The box check writes its CheckInput.txt into the working folder, here a folder of its own.
+        Dim Arbeitsordner As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        Dim TBox As New SteuerelementeVerwalten.TextBoxVerwaltung With {.DBCom = DBCom, .Sprache = Sprache, .DecimalChar = "."c}
+        Environment.CurrentDirectory = Arbeitsordner
+        Dim F As New frm_Modul0303 With {.StatikM_Berechnung_Obj = B, .MaterialVerwObj = Mat, .frmMainMDI = New frm_MainMDI With {.TextBoxVerwaltung_Obj = TBox},
+            .TextBoxVerwaltungObj = TBox, .StatikM_Grafik_Obj = New StatikM0303.StatikM0303_Grafik With {.StatikM_BerechnungObj = B},
+            .StatikM_Ausgabe_Obj = New StatikM0303.StatikM0303_Ausgabe With {.StatikM_Berechnung_Obj = B, .CurSachbearbeiter = Sachbearbeiter(),
+                .AusgabeFormelObj = New Ausgabe.AusgabeFormel With {.AusgabeKonstruktorObj = New Ausgabe.AusgabeKonstruktor With {.DBCom = DBCom, .Sprache = Sprache}}}}
         F.Show()
         Dim Feld = Function(Name As String) F.Controls.Find(Name, True).Single()
         Assert.Equal(GetType(Control), Feld("PicSystemImage3D").GetType())
         Assert.Equal(12, Feld("MainPanelM0303").Controls.Count)
-        ' First material of the lists (softwood C24); beam 16/40, column 16/30 (the form divides by 100), angles 0, NKL 1.
-        For Each Wert In {"txt_bBinder=1600", "txt_hBinder=4000", "txt_bStuetze=1600", "txt_hStuetze=3000", "txt_AlfaFaserBinder=0", "txt_AlfaInnenBinder=0",
+        ' First material of the lists (softwood C24); beam 12/40 cm at 15°, column 12/40 cm, corner A, NKL 1.
+        For Each Wert In {"txt_bBinder=12", "txt_hBinder=40", "txt_bStuetze=12", "txt_hStuetze=40", "txt_AlfaFaserBinder=15", "txt_AlfaInnenBinder=0",
                           "txt_AlfaAussenBinder=0", "txt_AlfaFaserStuetze=0", "txt_AlfaInnenStuetze=0", "txt_AlfaAussenStuetze=0"}
             Feld(Wert.Split("="c)(0)).Text = Wert.Split("="c)(1)
         Next
         CType(Feld("opt_NKL1"), RadioButton).Checked = True
         CType(Feld("opt11A"), RadioButton).Checked = True
-        ' Load case 1: moment 30 kNm on the left, LED of the first list entry; all other cells 0.
+        ' Load case 1 (permanent, the first list entry): N/V/M -50/30/120 left, -40/-30/-60 right (kN, kNm); cases 2-9 empty.
+        Dim LF1 = {"-50", "30", "120", "-40", "-30", "-60"}
         For Each Zelle In Feld("grp51").Controls.OfType(Of TabCell.TabCell)()
-            Zelle.MyText = If(Zelle.Name = "CELL_BEAM31", "30", "0")
+            Zelle.MyText = If(Zelle.Name.EndsWith("1"), LF1(CInt(Zelle.Name.Substring(9, 1)) - 1), "")
         Next
-        ' The result message: lever arm and screws on the inner and outer plate.
-        Assert.StartsWith("Hebelarm=77cm; Innen n=2Stk.; Aussen n=2", MitMeldung(Sub() CType(Feld("btn_P06"), RadioButton).PerformClick()))
+        ' The result panel shows the finished calculation: lever arm and screws of the inner and outer plate.
+        CType(Feld("btn_P06"), RadioButton).PerformClick()
+        Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
+        Assert.Equal({"302", "2", "5", "C24"}, {V("xM_eff"), V("nZD_Innen"), V("nZD_Aussen"), V("FKL1")})
         F.Close()
     End Sub
 

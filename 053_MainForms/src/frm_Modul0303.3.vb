@@ -127,6 +127,9 @@ Partial Public Class frm_Modul0303
         AddHandler opt11B.CheckedChanged, AddressOf optVairante_CheckedChanged
         AddHandler opt11C.CheckedChanged, AddressOf optVairante_CheckedChanged
         AddHandler opt11D.CheckedChanged, AddressOf optVairante_CheckedChanged
+        AddHandler opt_NKL1.CheckedChanged, AddressOf optNKL_CheckedChanged
+        AddHandler opt_NKL2.CheckedChanged, AddressOf optNKL_CheckedChanged
+        AddHandler opt_NKL3.CheckedChanged, AddressOf optNKL_CheckedChanged
 
         AddHandler dd_MatBauteil1.SelectedIndexChanged, AddressOf MatBauteil_Selected
         AddHandler dd_MatBauteil2.SelectedIndexChanged, AddressOf MatBauteil_Selected
@@ -213,6 +216,20 @@ Partial Public Class frm_Modul0303
             .Top = 0
             .Height = Me.ClientSize.Height - 270
         End With
+
+        ' Skizze für den Ausdruck (BMPCollection) und Bild der Ergebnisse
+        CurSysBMP = New Bitmap(PicSystemImage.Width, PicSystemImage.Height)
+        BMPCollection.Clear()
+        BMPCollection.Add(CurSysBMP)
+        PrintArea = Graphics.FromImage(CurSysBMP)
+        SoluBMP = New Bitmap(PicErgebnis.ClientSize.Width, PicErgebnis.ClientSize.Height)
+        PicErgebnis.Image = SoluBMP
+
+        ' Handler der Textboxen in den Eingabepanels P01 bis P04
+        ColOfMyControlInM0303 = New ArrayList
+        For j = 0 To 3
+            DEFINE_LokalHandler(DirectCast(ColOfPanels(j), Panel))
+        Next
 
         '---------------------------------------------------------------------------
         'WPF 3D-Grafik
@@ -339,6 +356,15 @@ Partial Public Class frm_Modul0303
             _StatikM_Berechnung_Obj.RahmenEckeDimensionieren(M0303)
             '####################################################################################
 
+            ' Skizze für den Ausdruck und Ergebnisse der fertigen Berechnung
+            GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
+            Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CType(CurSysBMP, Bitmap))
+            PrintArea.Clear(Color.White)
+            StatikM_Grafik_Obj.NachweisM0303 = M0303
+            StatikM_Grafik_Obj.NameOfCurTBox = ""
+            StatikM_Grafik_Obj.PaintGraphikM0303(PrintArea)
+            ShowSolutions()
+
         End If
 
         ' Menu items 0401 and 0402 are enabled only on panels 5 and 6.
@@ -387,8 +413,8 @@ Partial Public Class frm_Modul0303
         'Binder
         '##########################################################################################
         '##########################################################################################
-        M0303.Binder.GeoProp.b = Val(txt_bBinder.Text / 100)
-        M0303.Binder.GeoProp.h_Rand = Val(txt_hBinder.Text / 100)
+        M0303.Binder.GeoProp.b = Val(txt_bBinder.Text)
+        M0303.Binder.GeoProp.h_Rand = Val(txt_hBinder.Text)
 
         M0303.Binder.GeoProp.ALFA_GRAD_ACHSE = Val(txt_AlfaFaserBinder.Text)
         ' Degrees to radians, so 30 becomes about 0.5236.
@@ -420,8 +446,8 @@ Partial Public Class frm_Modul0303
         M0303.Stuetze.MatProp.FKL = MaterialVerwObj.Liste1FKL(dd_FKLBauteil2.SelectedIndex)
 
         'Geometrische Eigenschaften
-        M0303.Stuetze.GeoProp.b = Val(txt_bStuetze.Text / 100)
-        M0303.Stuetze.GeoProp.h_Rand = Val(txt_hStuetze.Text / 100)
+        M0303.Stuetze.GeoProp.b = Val(txt_bStuetze.Text)
+        M0303.Stuetze.GeoProp.h_Rand = Val(txt_hStuetze.Text)
 
         M0303.Stuetze.GeoProp.ALFA_GRAD_ACHSE = Val(txt_AlfaFaserStuetze.Text)
         M0303.Stuetze.GeoProp.ALFA_RAD_ACHSE = M0303.Stuetze.GeoProp.ALFA_GRAD_ACHSE / 180 * Math.PI
@@ -451,14 +477,12 @@ Partial Public Class frm_Modul0303
             With M0303.LF(i)
                 .N_Links = Val(CellMatrix(0, i).MyText)
                 .V_Links = Val(CellMatrix(1, i).MyText)
-                ' The moment is multiplied by 100 before Val runs, so the cell text must convert
-                ' to a number here. An empty cell is not turned into 0 the way it is for N and V.
-                ' For example, 1.5 becomes 150.
-                .M_Links = Val(CellMatrix(2, i).MyText * 100)
+                ' kNm from the table, kNcm for the calculation (sizes in cm): 1.5 becomes 150.
+                .M_Links = Val(CellMatrix(2, i).MyText) * 100
 
                 .N_Rechts = Val(CellMatrix(3, i).MyText)
                 .V_Rechts = Val(CellMatrix(4, i).MyText)
-                .M_Rechts = Val(CellMatrix(5, i).MyText * 100)
+                .M_Rechts = Val(CellMatrix(5, i).MyText) * 100
 
                 ' The combo index is 0-based, while KLED starts at 1. The first entry gives KLED
                 ' 1.
@@ -471,6 +495,89 @@ Partial Public Class frm_Modul0303
         Next
         M0303.d1_Binder = 1.0# 'notwendig zur Berechnung der Verbindungsmittel
 
+    End Sub
+
+    ''' <summary>
+    ''' Shows the results of the last calculation in PicErgebnis, through the output variables
+    ''' and the module's text code.
+    ''' </summary>
+    Private Sub ShowSolutions()
+        Dim gr3 As Graphics = Graphics.FromImage(SoluBMP)
+        Ausgabe.AusgabeTabulator.InitialisiereBITMAP(SoluBMP)
+
+        StatikM_Ausgabe_Obj.set_OutputVariablesM0303(M0303)
+
+        Dim StrSql As String
+        If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
+            StrSql = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M0303-D-DIN1052-08';"
+        Else
+            StrSql = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M0303-D-EC';"
+        End If
+        Dim OutputText As String = CStr(MyDBCom.DBCommands.getDataTableFromDB(StrSql, DBCom.ConProgrDB).Rows(0).Item("TextCode"))
+        gr3.Clear(PicErgebnis.BackColor)
+        AusgabeFormelObj.SendOutputToDisplay(gr3, OutputText, BMPCollection, LogoBMP)
+
+        PicErgebnis.Refresh()
+    End Sub
+
+    Private Sub DEFINE_LokalHandler(ByVal CurControl As Control)
+        'Rekursive DEFINE der Handler für Textboxen
+        For Each FormControl As Control In CurControl.Controls
+            DEFINE_LokalHandler(FormControl)
+        Next
+
+        If TypeOf CurControl Is MyControls.MyTextBox Then
+            AddHandler CurControl.Enter, AddressOf TBoxM0303Enter
+            AddHandler CurControl.TextChanged, AddressOf TBoxM0303TextChanged
+            AddHandler CurControl.Leave, AddressOf TBoxM0303Leave
+            ColOfMyControlInM0303.Add(CurControl)
+        End If
+    End Sub
+
+    Private Sub TBoxM0303Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim ipTextBox As MyControls.MyTextBox = CType(sender, MyControls.MyTextBox)
+        NameOfCurTBox = ipTextBox.Name
+        PicSystemImage.Invalidate()
+        TextBoxVerwaltungObj.TextBoxesEnter(ipTextBox)
+    End Sub
+
+    Private Sub TBoxM0303TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim ipTextBox As MyControls.MyTextBox = CType(sender, MyControls.MyTextBox)
+        TextBoxVerwaltungObj.TextBoxesChange(ipTextBox)
+        frmMainMDI.SET_ErrorProvider(ipTextBox, ipTextBox.ErrorNr)
+        ' GrpIndex 0 means the box belongs to no panel group.
+        If ipTextBox.GrpIndex <> 0 Then
+            Call continueCheck(ipTextBox.GrpIndex)
+        End If
+        PicSystemImage.Invalidate()
+    End Sub
+
+    Private Sub TBoxM0303Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim ipTextBox As MyControls.MyTextBox = CType(sender, MyControls.MyTextBox)
+        TextBoxVerwaltungObj.TextBoxesLeave(ipTextBox)
+        NameOfCurTBox = ""
+        PicSystemImage.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Marks the panel button of CurGrpindex with its error image (Tag + 1) while a box of that
+    ''' panel has an error, and enables each later panel button only while all panels before it
+    ''' are free of errors.
+    ''' </summary>
+    Private Sub continueCheck(ByVal CurGrpindex As Integer)
+        Dim CurPanelButton As RadioButton = CType(ColOfPanelButtons.Item(CurGrpindex - 1), RadioButton)
+        If TextBoxVerwaltungObj.check_IfIndexGrpIsOK(CurGrpindex, ColOfMyControlInM0303) Then
+            CurPanelButton.ImageIndex = CInt(Val(CurPanelButton.Tag))
+        Else
+            CurPanelButton.ImageIndex = CInt(Val(CurPanelButton.Tag) + 1)
+        End If
+
+        Dim Freigabe As Boolean = True
+        For i As Integer = 1 To ColOfPanelButtons.Count - 1
+            CurPanelButton = CType(ColOfPanelButtons.Item(i - 1), RadioButton)
+            If CurPanelButton.ImageIndex = Val(CurPanelButton.Tag) + 1 Then Freigabe = False
+            CType(ColOfPanelButtons.Item(i), RadioButton).Enabled = Freigabe
+        Next
     End Sub
 
     Private Sub ZellInhaltTabelle_Changed(ByVal CurTabCell As TabCell.TabCell)
@@ -560,6 +667,17 @@ Partial Public Class frm_Modul0303
         Else
             Me.PicSystemImage3D.Visible = False
             Me.PicSystemImage.Visible = True
+
+            '2D-Skizze aus den aktuellen Eingaben
+            GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(e.Graphics)
+            Ausgabe.AusgabeTabulator.InitialisiereDisplay(PicSystemImage)
+            e.Graphics.Clear(Color.FromName("Control"))
+            M0303.Binder.GeoProp.h_Rand = Val(txt_hBinder.Text)
+            M0303.Binder.GeoProp.ALFA_GRAD_ACHSE = Val(txt_AlfaFaserBinder.Text)
+            M0303.Stuetze.GeoProp.h_Rand = Val(txt_hStuetze.Text)
+            StatikM_Grafik_Obj.NachweisM0303 = M0303
+            StatikM_Grafik_Obj.NameOfCurTBox = NameOfCurTBox
+            StatikM_Grafik_Obj.PaintGraphikM0303(e.Graphics)
         End If
     End Sub
 
@@ -618,6 +736,8 @@ Partial Public Class frm_Modul0303
         If TypeOf sender Is RadioButton Then
 
             Dim ctrRadio As RadioButton = DirectCast(sender, RadioButton)
+            ' The hidden box keeps the chosen variant for the position.
+            If ctrRadio.Checked Then txt_Variante.Text = ctrRadio.Name
             ' The sender is drawn flat and every other option in grp11 is drawn standard.
             For Each ctr In Me.grp11.Controls
                 If TypeOf ctr Is RadioButton Then
@@ -630,6 +750,11 @@ Partial Public Class frm_Modul0303
                 End If
             Next
         End If
+    End Sub
+
+    Private Sub optNKL_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' The hidden box keeps the chosen service class for the position.
+        If DirectCast(sender, RadioButton).Checked Then txt_NKL.Text = DirectCast(sender, RadioButton).Name
     End Sub
 
 End Class

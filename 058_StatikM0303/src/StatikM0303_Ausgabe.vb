@@ -1,3 +1,6 @@
+Imports Ausgabe.AusgabeKonstruktor
+Imports NormEinstellungen.NormEinstellungenClass
+
 ''' <summary>
 ''' Output side of the corner calculation. It holds the calculation object and the settings
 ''' taken from it.
@@ -66,4 +69,40 @@ Public Class StatikM0303_Ausgabe
             _CurSachbearbeiter = Value
         End Set
     End Property
+
+    ''' <summary>
+    ''' Fills OutputVariables with the inputs of the corner and the results of the last
+    ''' RahmenEckeDimensionieren run: lever arm and screw counts of the inner and outer plate.
+    ''' </summary>
+    Public Sub set_OutputVariablesM0303(ByVal CurVar As StatikM0303_Berechnung.StatikM0303)
+        OutputVariables.Clear()
+
+        With OutputVariables
+            .Add("Variante", Chr(Asc("A") + CurVar.bRe_VarianteEcke))
+            'Binder
+            .Add("Mat1", CurVar.Binder.MatProp.Material.Name)
+            .Add("FKL1", CurVar.Binder.MatProp.FKL.Name)
+            .Add("b1", CurVar.Binder.GeoProp.b.ToString("0.0"))
+            .Add("h1", CurVar.Binder.GeoProp.h_Rand.ToString("0.0"))
+            .Add("Alfa1", CurVar.Binder.GeoProp.ALFA_GRAD_ACHSE.ToString("0.0"))
+            'Stütze
+            .Add("Mat2", CurVar.Stuetze.MatProp.Material.Name)
+            .Add("FKL2", CurVar.Stuetze.MatProp.FKL.Name)
+            .Add("b2", CurVar.Stuetze.GeoProp.b.ToString("0.0"))
+            .Add("h2", CurVar.Stuetze.GeoProp.h_Rand.ToString("0.0"))
+            .Add("NKL", CurVar.NKL_Text)
+            'Ergebnis
+            .Add("xM_eff", CurVar.ParaM0303.erf_xM_eff.ToString("0"))
+            .Add("nZD_Innen", CurVar.nZD_Innen.ToString("0"))
+            .Add("nZD_Aussen", CurVar.nZD_Aussen.ToString("0"))
+
+            'Sachbearbeiter, Datum, Norm
+            .Add("NameSB", CurSachbearbeiter.Name)
+            .Add("TelSB", IIf(CurSachbearbeiter.Tel = "", "", ", Tel " & CurSachbearbeiter.Tel))
+            .Add("FaxSB", IIf(CurSachbearbeiter.Fax = "", "", ", Fax " & CurSachbearbeiter.Fax))
+            .Add("Datum", Today.ToString("dd.MM.yyyy"))
+            .Add("CodeTimber", CurrentNorm.NormKennung_TIMBER)
+            .Add("CodeLoads", CurrentNorm.NormKennung_LOADS)
+        End With
+    End Sub
 End Class

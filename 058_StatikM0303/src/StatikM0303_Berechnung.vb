@@ -364,9 +364,6 @@ NeuBerechnung:
                 M0303.nZD_Aussen = M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteAussen.erf_n
             End If
         Next
-        ' The lever arm is rounded to whole units for display only; erf_xM_eff keeps its
-        ' value.
-        MsgBox("Hebelarm=" & M0303.ParaM0303.erf_xM_eff.ToString("0") & "cm; Innen n=" & M0303.nZD_Innen & "Stk.; Aussen n=" & M0303.nZD_Aussen & "Stk.", MsgBoxStyle.OkOnly, "Ergebnis")
 
     End Sub
 

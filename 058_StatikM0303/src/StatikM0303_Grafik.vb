@@ -3,6 +3,8 @@ Imports Wpf3DGrafik
 Imports System.Math
 Imports MyColorEinstellungen.ColorEinstellungen
 Imports VMTreeVerwalten.VM_TreeVerwaltenClass
+Imports GrafikGrundeinstellungen
+Imports GrafikGrundeinstellungen.GrafikGrundeinstellungenClass
 
 ''' <summary>
 ''' M0303: Grafik
@@ -160,6 +162,72 @@ Public Class StatikM0303_Grafik
     End Property
 
 
+#End Region
+
+#Region "2D-Grafik"
+    ''' <summary>
+    ''' 2D sketch of the corner from NachweisM0303 (sizes in cm) on a surface set up by
+    ''' AusgabeTabulator: the column, the beam lying on it at its axis angle, the chains of both
+    ''' heights and the beam angle; the chain of NameOfCurTBox is highlighted.
+    ''' </summary>
+    Public Sub PaintGraphikM0303(ByVal Display As Graphics)
+        Dim hB As Single = _NachweisM0303.Binder.GeoProp.h_Rand
+        Dim hS As Single = _NachweisM0303.Stuetze.GeoProp.h_Rand
+        Dim ALFA_GRAD As Single = _NachweisM0303.Binder.GeoProp.ALFA_GRAD_ACHSE
+        If hB <= 0 Or hS <= 0 Or Abs(ALFA_GRAD) >= 90 Then Exit Sub
+        Dim ALFA As Double = ALFA_GRAD / 180 * PI
+
+        'Modell in cm, y nach oben, Ursprung: Stützenachse an der Binderunterkante
+        Dim lB As Single = 4 * Max(hB, hS)
+        Dim lS As Single = 3 * Max(hB, hS)
+        Dim u As New PointF(CSng(Cos(ALFA)), CSng(Sin(ALFA)))
+        Dim n As New PointF(-u.Y, u.X)
+        Dim Binder() As PointF = {New PointF(-hS * u.X, -hS * u.Y), New PointF(lB * u.X, lB * u.Y), _
+                                  New PointF(lB * u.X + hB * n.X, lB * u.Y + hB * n.Y), New PointF(-hS * u.X + hB * n.X, -hS * u.Y + hB * n.Y)}
+        Dim Stuetze() As PointF = {New PointF(-hS / 2, CSng(-hS / 2 * Tan(ALFA))), New PointF(hS / 2, CSng(hS / 2 * Tan(ALFA))), _
+                                   New PointF(hS / 2, -lS), New PointF(-hS / 2, -lS)}
+
+        'Maßstab und Lage in der Zeichenfläche
+        Dim Alle = Binder.Concat(Stuetze)
+        Dim xMin As Single = Alle.Min(Function(p) p.X)
+        Dim yMax As Single = Alle.Max(Function(p) p.Y)
+        Dim LP_W As Single = Ausgabe.AusgabeTabulator.PageProperties.BruttoWidth - PicScale * 124
+        Dim LP_H As Single = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 86
+        Scale = Min(LP_W / (Alle.Max(Function(p) p.X) - xMin), LP_H / (yMax - Alle.Min(Function(p) p.Y)))
+        Dim Bild As Func(Of PointF, PointF) = Function(p) New PointF(PicScale * 62 + (p.X - xMin) * Scale, PicScale * 43 + (yMax - p.Y) * Scale)
+        Binder = Binder.Select(Bild).ToArray()
+        Stuetze = Stuetze.Select(Bild).ToArray()
+
+        GrafikGrundelementeBauteileTeil1.draw_Balkenabschnitt(Display, New PointF(0, 0), 0, Stuetze, "22S2", MyColorTimberSH, MyColorBlack)
+        GrafikGrundelementeBauteileTeil1.draw_Balkenabschnitt(Display, New PointF(0, 0), 0, Binder, "2S2S", MyColorTimberHH, MyColorBlack)
+
+        'Maßketten: Binderhöhe rechts am Binderende, Stützenhöhe unter dem Stützenfuß
+        ReDim BemKetten(1)
+        With BemKetten(0)
+            .NameOfTextBox = "txt_hBinder"
+            .BasePnt1 = Binder(2)
+            .BasePnt2 = Binder(1)
+            .Angle = ALFA_GRAD - 90
+            .Distance = -PicScale * 24
+            .BemText = hB.ToString("0.0")
+            .AltPos = "L"c
+        End With
+        With BemKetten(1)
+            .NameOfTextBox = "txt_hStuetze"
+            .BasePnt1 = Stuetze(3)
+            .BasePnt2 = Stuetze(2)
+            .Angle = 0
+            .Distance = PicScale * 24
+            .BemText = hS.ToString("0.0")
+            .AltPos = "L"c
+        End With
+        GrafikGrundelementeBauteileTeil3.draw_Bemassung(Display, NameOfCurTBox)
+
+        'Binderneigung an der Außenecke der Stütze, gegen die Waagerechte
+        Display.DrawLine(New System.Drawing.Pen(MyColorBlack), Stuetze(1), New PointF(Stuetze(1).X + 1.3F * hS * Scale, Stuetze(1).Y))
+        GrafikGrundelementeBauteileTeil3.WinkelBemassung(Display, Stuetze(1), 0, ALFA_GRAD, hS * Scale, ALFA_GRAD.ToString("0.0") & "°", _
+            IIf(NameOfCurTBox = "txt_AlfaFaserBinder", MyColorHighlight, MyColorBlack))
+    End Sub
 #End Region
 
 #Region "ContainerForWpf3DGrafik"
