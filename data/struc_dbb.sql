@@ -477,31 +477,28 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
 [/PARA]'),
 ('M10-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul10[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Träger|[VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm[/LINE]
-[LINE]Anschluss|[VAR]Anschluss[/VAR][/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
-[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
-[LINE]Anschlusskraft rechtwinklig zur Faser|[VAR]F_90d[/VAR] kN[/LINE]
-[LINE]Querzugkraft|[VAR]F_t90d[/VAR] kN[/LINE]
-[LINE]Querzugtragfähigkeit|[VAR]R_90d[/VAR] kN[/LINE]
-[LINE]Ausnutzungsgrad Querzug|[VAR]Eta_90[/VAR][/LINE]
-[LINE]Verstärkung|[VAR]Schraube[/VAR][/LINE]
-[LINE]Anzahl Schrauben|[VAR]n_Sr[/VAR][/LINE]
-[LINE]Ausnutzungsgrad Schrauben|[VAR]Eta_Sr[/VAR][/LINE]
+[TAB][COL]22/% L,78/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=8[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
+[LINE]Träger|[VAR]Mat[/VAR] [VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm[/LINE]
+[LINE]Belastung|F[TIEF]90,d[/TIEF] = [VAR]F_90d[/VAR] kN, Nutzungsklasse [VAR]NKL[/VAR], [VAR]LED[/VAR][/LINE]
+[LINE]Anschluss|[VAR]Anschluss[/VAR]: n = [VAR]n[/VAR], h[TIEF]1[/TIEF] = [VAR]h_1[/VAR] cm, a[TIEF]1[/TIEF] = [VAR]a_1[/VAR] cm, a[TIEF]r[/TIEF] = [VAR]a_r[/VAR] cm, a = [VAR]a_0[/VAR] cm, a[TIEF]1[/TIEF]/h = [VAR]a_ZU_h[/VAR][/LINE]
+[LINE]Festigkeit|f[TIEF]t,90,k[/TIEF] = [VAR]f__t90k[/VAR] kN/cm², k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]GAMMA_M[/VAR], f[TIEF]t,90,d[/TIEF] = [VAR]f__t90d[/VAR] kN/cm²[/LINE]
+[LINE]Beiwerte|k[TIEF]s[/TIEF] = [VAR]k_s[/VAR], k[TIEF]r[/TIEF] = [VAR]k_r[/VAR], k[TIEF]g[/TIEF] = [VAR]k_g[/VAR], t[TIEF]ef[/TIEF] = [VAR]t_ef[/VAR] cm[/LINE]
+[LINE]Querzug|F[TIEF]t,90,d[/TIEF] = [VAR]F_t90d[/VAR] kN, R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN, Ausnutzung [VAR]Eta_90[/VAR][/LINE]
+[LINE]Verstärkung|[VAR]n_Sr[/VAR] x [VAR]Schraube[/VAR][/LINE]
+[LINE]Schraube|d = [VAR]d_Sr[/VAR] mm, l = [VAR]l_Sr[/VAR] mm, l[TIEF]ef[/TIEF] = [VAR]l_ef[/VAR] mm, R[TIEF]ax,k[/TIEF] = [VAR]R_axk[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN, n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], Ausnutzung [VAR]Eta_Sr[/VAR][/LINE]
 [/PARA]'),
-('M12-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul12[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Träger|[VAR]FKL[/VAR], b/h = [VAR]b_T[/VAR]/[VAR]h_T[/VAR] cm[/LINE]
-[LINE]Auflager|[VAR]L_Typ[/VAR], b/l = [VAR]b_L[/VAR]/[VAR]L_L[/VAR] cm[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
-[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
-[LINE]Auflagerkraft (Bemessungswert)|[VAR]V_d[/VAR] kN[/LINE]
+('M12-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul12[/TXTID] ([VAR]CodeTimber[/VAR])[/LINE]
+[TAB][COL]22/% L,78/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=8[/FONT]Träger|[VAR]MAT[/VAR] [VAR]FKL[/VAR], [SYM]r[/SYM][TIEF]k[/TIEF] = [VAR]ROH[/VAR] kg/m³, b/h = [VAR]b_T[/VAR]/[VAR]h_T[/VAR] cm[/LINE]
+[LINE]Auflager|[VAR]L_Typ[/VAR], b[TIEF]A[/TIEF]/l[TIEF]A[/TIEF] = [VAR]b_L[/VAR]/[VAR]L_L[/VAR] cm, dl[TIEF]A[/TIEF] = [VAR]dL_L[/VAR] cm, l[TIEF]1[/TIEF] = [VAR]L_1[/VAR] cm[/LINE]
+[LINE]Belastung|V[TIEF]d[/TIEF] = [VAR]V_d[/VAR] kN, Nutzungsklasse [VAR]NKL[/VAR], [VAR]LED[/VAR]: k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]g_M[/VAR], f[TIEF]c,90,d[/TIEF] = [VAR]f_c90d[/VAR] N/mm², k[TIEF]c,90[/TIEF] = [VAR]k_c90[/VAR][/LINE]
 [LINE]Verstärkung|[VAR]Schraube[/VAR][/LINE]
-[LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
-[LINE]Querdrucktragfähigkeit|[VAR]R_90d[/VAR] kN[/LINE]
+[LINE]Anordnung|n[TIEF]0[/TIEF] · n[TIEF]90[/TIEF] = [VAR]n_0[/VAR] · [VAR]n_90[/VAR] = [VAR]n_Sr[/VAR], n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], a[TIEF]1[/TIEF]/a[TIEF]2[/TIEF]/a[TIEF]1,c[/TIEF]/a[TIEF]2,c[/TIEF] = [VAR]a_1[/VAR]/[VAR]a_2[/VAR]/[VAR]a_1c[/VAR]/[VAR]a_2c[/VAR] cm[/LINE]
+[LINE]Herausziehen|f[TIEF]ax,k[/TIEF] = [VAR]f_axk[/VAR] N/mm² ([SYM]r[/SYM][TIEF]a[/TIEF] = [VAR]ref_ROH_ax[/VAR] kg/m³), f[TIEF]1,k[/TIEF] = [VAR]Formel_f1k[/VAR] = [VAR]f_1k[/VAR] N/mm²[/LINE]
+[LINE]Je Schraube|d = [VAR]d_Sr[/VAR] mm, l[TIEF]ef[/TIEF] = [VAR]l_ef[/VAR] mm: min(R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR]; R[TIEF]ki,d[/TIEF] = [VAR]R_kid[/VAR]) = [VAR]R_Srd[/VAR] kN[/LINE]
+[LINE]Wirksame Längen|l[TIEF]ef,1[/TIEF] = [VAR]Formel_lef1[/VAR] = [VAR]l_ef1[/VAR] mm, l[TIEF]ef,2[/TIEF] = [VAR]Formel_lef2[/VAR] = [VAR]l_ef2[/VAR] mm[/LINE]
+[LINE]Querdruck|R[TIEF]1,90,d[/TIEF] = [VAR]R_190d[/VAR] kN, R[TIEF]2,90,d[/TIEF] = [VAR]R_290d[/VAR] kN, R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN[/LINE]
 [/PARA]'),
 ('M13-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul13[/TXTID][/LINE]
 [TAB][COL]40/% L,60/% L[/COL][/TAB]
@@ -936,9 +933,267 @@ UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager
 
 -- Modul08 form: captions, panel checks.
 
--- Modul10 form: captions, panel checks.
+-- Modul10 form: captions, panel checks. Symbols as in the calculation (DIN 1052 Queranschluss): b/h of the
+-- beam, n rows of fasteners, h_1 from the unloaded edge to the top row, a_r between the outer fasteners along
+-- the grain, a_1 between the rows, fastener d (mm) and penetration depth t, clear distance l_g to an adjacent
+-- connection, F_90,d. Index labels without an index are hidden. Boxes per panel (GrpIndex), all required.
+INSERT INTO Tab_M10_Labels VALUES
+ ('btn_P01','M10-Traeger','M10-P01-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P02','M10-Anschluss','M10-P02-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P03','M10-Belastung','M10-P03-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P04','M10-Verstaerkung','M10-P04-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P05','M10-Ergebnisse','M10-P05-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp_Traeger','M10-Traeger','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatTraeger','M10-Material','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLTraeger','M10-FKL','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11head','M10-b','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11symbol','M10-Sym-b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11index','M10-b','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11unit','M10-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12head','M10-h','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12symbol','M10-Sym-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12index','M10-h','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12unit','M10-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_AnzahlBauteil','M10-Anschlussart','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_1s','M10-einseitig','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_2s','M10-zweiseitig','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_VMBild','M10-VMBild','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t21head','M10-n','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t21symbol','M10-Sym-n','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21index','M10-n','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21unit','M10-n','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22head','M10-h1','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t22symbol','M10-Sym-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22index','M10-Idx-1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22unit','M10-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23head','M10-ar','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t23symbol','M10-Sym-a','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23index','M10-Idx-r','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23unit','M10-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24head','M10-a1','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t24symbol','M10-Sym-a','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24index','M10-Idx-1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24unit','M10-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_AnschlussTyp','M10-VM','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t25head','M10-dVM','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t25symbol','M10-Sym-d','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t25index','M10-dVM','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t25unit','M10-mm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t26head','M10-tVM','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t26symbol','M10-Sym-t','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t26index','M10-tVM','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t26unit','M10-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_VMGrp','M10-Nachbar','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t27head','M10-lg','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t27symbol','M10-Sym-l','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t27index','M10-Idx-g','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t27unit','M10-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_Belastung','M10-Belastung','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t31head','M10-F90d','M10-F90d-TT',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t31symbol','M10-Sym-F','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M10-Idx-90d','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M10-kN','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_NKL','M10-NKL','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_NKL1','M10-NKL1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL2','M10-NKL2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL3','M10-NKL3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_LED','M10-LED','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_LED1','optLED1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED2','optLED2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED3','optLED3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED4','optLED4','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED5','optLED5','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41head','M10-SrTyp','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42head','M10-Kopfform','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43head','M10-dSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t44head','M10-lSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M10-Traeger','Träger','Beam'),
+ ('M10-Anschluss','Anschluss','Connection'),
+ ('M10-Belastung','Belastung','Load'),
+ ('M10-Verstaerkung','Verstärkung','Reinforcement'),
+ ('M10-Ergebnisse','Ergebnisse','Results'),
+ ('M10-P01-TT','Material und Querschnitt des Trägers','Material and cross-section of the beam'),
+ ('M10-P02-TT','Verbindungsmittelbild und Verbindungsmittel des Queranschlusses','Fastener arrangement and fasteners of the connection'),
+ ('M10-P03-TT','Anschlusskraft, Nutzungsklasse und Lasteinwirkungsdauer','Connection force, service class and load duration'),
+ ('M10-P04-TT','Schraube der Querzugverstärkung wählen','Choose the reinforcing screw'),
+ ('M10-P05-TT','Nachweis der Querzugverstärkung','Design check of the reinforcement'),
+ ('M10-Material','Material :','Material:'),
+ ('M10-FKL','Festigkeitsklasse :','Strength class:'),
+ ('M10-b','Trägerbreite','Beam width'),
+ ('M10-h','Trägerhöhe','Beam depth'),
+ ('M10-Anschlussart','Anschlussart','Type of connection'),
+ ('M10-einseitig','einseitiger Anschluss','one-sided connection'),
+ ('M10-zweiseitig','beidseitiger Anschluss','two-sided connection'),
+ ('M10-VMBild','Verbindungsmittelbild','Fastener arrangement'),
+ ('M10-n','Anzahl der Verbindungsmittelreihen','Number of fastener rows'),
+ ('M10-h1','Abstand der obersten Reihe vom unbelasteten Rand','Distance of the top row from the unloaded edge'),
+ ('M10-ar','Abstand der äußeren VM in Faserrichtung','Distance of the outer fasteners along the grain'),
+ ('M10-a1','Abstand der Verbindungsmittelreihen','Spacing of the fastener rows'),
+ ('M10-VM','Verbindungsmittel','Fasteners'),
+ ('M10-dVM','Durchmesser','Diameter'),
+ ('M10-tVM','Einbindetiefe','Penetration depth'),
+ ('M10-Nachbar','Benachbarter Anschluss','Adjacent connection'),
+ ('M10-lg','Lichter Abstand','Clear distance'),
+ ('M10-F90d','Anschlusskraft','Connection force'),
+ ('M10-F90d-TT','Anschlusskraft rechtwinklig zur Faser (Bemessungswert)','Connection force perpendicular to the grain (design value)'),
+ ('M10-NKL','Nutzungsklasse','Service class'),
+ ('M10-NKL1','1','1'),
+ ('M10-NKL2','2','2'),
+ ('M10-NKL3','3','3'),
+ ('M10-LED','Lasteinwirkungsdauer','Load duration'),
+ ('M10-SrTyp','Schraubentyp','Screw type'),
+ ('M10-Kopfform','Kopfform','Head form'),
+ ('M10-dSr','Durchmesser','Diameter'),
+ ('M10-lSr','Länge','Length'),
+ ('M10-Sym-b','b','b'),
+ ('M10-Sym-h','h','h'),
+ ('M10-Sym-n','n','n'),
+ ('M10-Sym-a','a','a'),
+ ('M10-Sym-d','d','d'),
+ ('M10-Sym-t','t','t'),
+ ('M10-Sym-l','l','l'),
+ ('M10-Sym-F','F','F'),
+ ('M10-Idx-1','1','1'),
+ ('M10-Idx-r','r','r'),
+ ('M10-Idx-g','g','g'),
+ ('M10-Idx-90d','90,d','90,d'),
+ ('M10-cm','cm','cm'),
+ ('M10-mm','mm','mm'),
+ ('M10-kN','kN','kN');
+-- Messages of the form's own checks of the fastener rows and the penetration depth.
+INSERT INTO Tab_ErrProvider (TextIndex, D, GB) VALUES
+ (1001,'h1 muss kleiner als die Trägerhöhe h sein!','h1 must be less than the beam depth h!'),
+ (1002,'Die Verbindungsmittelreihen müssen im Träger liegen: h1 + (n - 1) · a1 < h!','The fastener rows must lie within the beam: h1 + (n - 1) · a1 < h!'),
+ (1004,'Für a/h ≥ 0,7 (a = h - h1) ist kein Querzugnachweis erforderlich!','For a/h ≥ 0.7 (a = h - h1) no check of tension perpendicular to the grain is required!'),
+ (1005,'Die Einbindetiefe t darf nicht größer als die Trägerbreite b sein!','The penetration depth t must not exceed the beam width b!');
+-- Nachweis_M10_ForAllScrews: the top row too close to the loaded edge for loads that are not short-term.
+INSERT INTO Tab_MessageBox VALUES (11001,1,'MSG-T-Hinweis',48,0,'MSG11001');
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('MSG11001','Anschlüsse mit a/h < 0,2 (a = h - h1) dürfen nur kurze Lasteinwirkung aufnehmen. Keine Schraube ist geeignet.','Connections with a/h < 0.2 (a = h - h1) may only carry short-term loads. No screw is suitable.');
+ALTER TABLE Tab_M10_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M10_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M10_Controls SET MustInput = 1, GrpIndex = CASE
+ WHEN ControlName IN ('txt_b','txt_h','txt_Mat','txt_FKL') THEN 1
+ WHEN ControlName IN ('txt_V_d','txt_LED','txt_NKL') THEN 3
+ WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN 4 ELSE 2 END;
+-- The screw's diameter and length boxes hold the tree's text ("d=8.0mm", "L=240mm").
+UPDATE Tab_M10_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_dSr','txt_lSr');
+-- A connection force of 0 leaves no screw to count (n_ef = 0).
+UPDATE Tab_M10_Controls SET MinDefInclude = 0 WHERE ControlName = 'txt_V_d';
 
--- Modul12 form: captions, panel checks.
+-- Modul12 form: captions, panel checks. Symbols as in the calculation and its report: beam b/h, support
+-- b_A/l_A, end support (LagerTyp 1, beam end dl_A beyond the support) or intermediate support (2), distance
+-- l_1 to the adjacent load, V_d (the form shows E,d under the Eurocode). Boxes per panel (GrpIndex); dl_A and
+-- l_1 may stay empty (the form clears dl_A of an intermediate support, an empty l_1 counts as no load).
+INSERT INTO Tab_M12_Labels VALUES
+ ('btn_P01','M12-Traeger','M12-P01-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P02','M12-Auflager','M12-P02-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P03','M12-Belastung','M12-P03-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P04','M12-Verstaerkung','M12-P04-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P05','M12-Ergebnisse','M12-P05-TT',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp11','M12-Traeger','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatBauteil1','M12-Material','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil1','M12-FKL','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11head','M12-bT','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11symbol','M12-Sym-b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11index','M12-bT','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11unit','M12-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12head','M12-hT','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12symbol','M12-Sym-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12index','M12-hT','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12unit','M12-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp21','M12-Auflager','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t21head','M12-bLager','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t21symbol','M12-Sym-b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21index','M12-Idx-A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21unit','M12-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22head','M12-lLager','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t22symbol','M12-Sym-l','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22index','M12-Idx-A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22unit','M12-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt21A','M12-Endauflager','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt21B','M12-Zwischenauflager','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23head','M12-dlLager','M12-dlLager-TT',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t23symbol','M12-Sym-dl','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23index','M12-Idx-A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23unit','M12-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp22','M12-Nachbarlast','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t24head','M12-l1','M12-l1-TT',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t24symbol','M12-Sym-l','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24index','M12-Idx-1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24unit','M12-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_Belastung','M12-Belastung','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t31head','M12-Vd','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t31symbol','M12-Sym-V','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M12-Idx-d','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M12-kN','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_NKL','M12-NKL','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_NKL1','M12-NKL1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL2','M12-NKL2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL3','M12-NKL3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_LED','M12-LED','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_LED1','optLED1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED2','optLED2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED3','optLED3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED4','optLED4','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED5','optLED5','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41head','M12-SrTyp','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42head','M12-Kopfform','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43head','M12-dSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t44head','M12-lSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M12-Traeger','Träger','Beam'),
+ ('M12-Auflager','Auflager','Support'),
+ ('M12-Belastung','Belastung','Load'),
+ ('M12-Verstaerkung','Verstärkung','Reinforcement'),
+ ('M12-Ergebnisse','Ergebnisse','Results'),
+ ('M12-P01-TT','Material und Querschnitt des Trägers','Material and cross-section of the beam'),
+ ('M12-P02-TT','Auflager und benachbarte Last','Support and adjacent load'),
+ ('M12-P03-TT','Auflagerkraft, Nutzungsklasse und Lasteinwirkungsdauer','Support force, service class and load duration'),
+ ('M12-P04-TT','Schraube der Auflagerverstärkung wählen','Choose the reinforcing screw'),
+ ('M12-P05-TT','Nachweis der Auflagerverstärkung','Design check of the reinforced support'),
+ ('M12-Material','Material :','Material:'),
+ ('M12-FKL','Festigkeitsklasse :','Strength class:'),
+ ('M12-bT','Trägerbreite','Beam width'),
+ ('M12-hT','Trägerhöhe','Beam depth'),
+ ('M12-bLager','Auflagerbreite','Support width'),
+ ('M12-lLager','Auflagerlänge','Support length'),
+ ('M12-Endauflager','Endauflager','End support'),
+ ('M12-Zwischenauflager','Zwischenauflager','Intermediate support'),
+ ('M12-dlLager','Trägerüberstand','Beam overhang'),
+ ('M12-dlLager-TT','Überstand des Trägerendes über das Endauflager','Length of the beam end beyond the end support'),
+ ('M12-Nachbarlast','Benachbarte Last','Adjacent load'),
+ ('M12-l1','Abstand zur nächsten Last','Distance to the next load'),
+ ('M12-l1-TT','Leer: keine benachbarte Last','Empty: no adjacent load'),
+ ('M12-Vd','Auflagerkraft','Support force'),
+ ('M12-NKL','Nutzungsklasse','Service class'),
+ ('M12-NKL1','1','1'),
+ ('M12-NKL2','2','2'),
+ ('M12-NKL3','3','3'),
+ ('M12-LED','Lasteinwirkungsdauer','Load duration'),
+ ('M12-SrTyp','Schraubentyp','Screw type'),
+ ('M12-Kopfform','Kopfform','Head form'),
+ ('M12-dSr','Durchmesser','Diameter'),
+ ('M12-lSr','Länge','Length'),
+ ('M12-Sym-b','b','b'),
+ ('M12-Sym-h','h','h'),
+ ('M12-Sym-l','l','l'),
+ ('M12-Sym-dl','dl','dl'),
+ ('M12-Sym-V','V','V'),
+ ('M12-Idx-A','A','A'),
+ ('M12-Idx-1','1','1'),
+ ('M12-Idx-d','d','d'),
+ ('M12-cm','cm','cm'),
+ ('M12-kN','kN','kN');
+ALTER TABLE Tab_M12_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M12_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M12_Controls SET MustInput = CASE WHEN ControlName IN ('txt_dl_Lager','txt_l1') THEN 0 ELSE 1 END, GrpIndex = CASE
+ WHEN ControlName IN ('txt_bT','txt_hT','txt_MatBauteil1','txt_FKLBauteil1') THEN 1
+ WHEN ControlName IN ('txt_V_d','txt_LED','txt_NKL') THEN 3
+ WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN 4 ELSE 2 END;
+-- The screw's diameter and length boxes hold the tree's text ("d=10.0mm", "L=200mm").
+UPDATE Tab_M12_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_dSr','txt_lSr');
 
 -- Modul13 form: captions, panel checks.
 

@@ -25,6 +25,11 @@ Public Class BerichtsvorlagenTests
             {"13", Sub() Call New ModulM08M12M13Tests().M13_Verbundtraeger_HandwertUndAusgabe()},
             {"14", Sub() Call New ModulM10M14M0601Tests().M14_Balkenverstaerkung_HandwertUndAusgabe()}}
         Dim Daten = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data")
+        ' The preview saves the module's sketches (BMPCollection) as pic0.bmp, ... in the program folder.
+        Dim Programm = AppDomain.CurrentDomain.BaseDirectory & "/"
+        Using Skizze As New Bitmap(40, 30)
+            Skizze.Save(Programm & "pic0.bmp", Imaging.ImageFormat.Bmp)
+        End Using
 
         For Each Fall In Faelle
             Fall.Value.Invoke()
@@ -44,7 +49,7 @@ Public Class BerichtsvorlagenTests
             Next
             ' PrintKey and PrintKeyEC of a MELLENIA module name the same report.
             Dim tc As New TXTextControl.TextControl
-            Dim Bericht As New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, Sprache) With {.OutputVariables = V}
+            Dim Bericht As New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, Sprache) With {.OutputVariables = V, .MyPath = Programm}
             For Each Name As Xml.XmlNode In Bericht.XmlDoc.SelectNodes("//VAR")
                 Assert.True(V.ContainsKey(Name.InnerText), Fall.Key & ": " & Name.InnerText)
             Next

@@ -103,6 +103,10 @@ Public Class ModulM08M12M13Tests
         Assert.Equal("450", V("l_ef2"))
         Assert.Equal("TRUE", V("Einzellast"))
         Assert.Equal("2xDoTec/MZS plus Senkkopf 10.0x200 gem.  (Art.-Nr. DMZ10200)", V("Schraube"))
+        ' 10x300: R_axd = min(25/1.25; 0.8/1.3 · 1.238 · 29 · 1.0) = 20 kN, so R_ki,d = 15.3 kN governs per screw.
+        Aus.set_OutputVariablesM12(M12, Schraube("DoTec/MZS plus", 1, 30))
+        Assert.Equal("20.00", V("R_axd"))
+        Assert.Equal("15.30", V("R_Srd"))
     End Sub
 
     <Fact>

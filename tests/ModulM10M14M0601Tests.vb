@@ -21,6 +21,7 @@ Public Class ModulM10M14M0601Tests
             .MatGrpIndex = 3 : .MatIndex = 4 : .MatName = "Brettschichtholz GL 24h" : .MatFKL = "GL24h"
             .NKL = 1 : .LED = 3 : .F_90d = 20
         End With
+        Dim Eingabe = M10.Eingabe
         Ber.Nachweis_M10_ForAllScrews(M10)
         ' By hand: a/h = 0.5 gives F_t90d = (1 - 3/4 + 2/8) · 20 = 10; k_r = 2 / (1 + (15/25)²) = 1.47,
         ' t_ef = min(12, 24, 28.8) = 12, f_t90d = 0.05 · 0.8/1.3, so
@@ -35,6 +36,7 @@ Public Class ModulM10M14M0601Tests
         Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("VGS", 1, 30)).VM_Node.ImageIndex)
 
         Dim Aus As New StatikM10_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        M10.Eingabe = Eingabe ' as the form's sketch reloads it on every paint before the results show
         Aus.set_OutputVariablesM10(M10, ASSY)
         Dim V = AusgabeKonstruktor.OutputVariables
         Assert.Equal("0.33", V("a_ZU_h"))

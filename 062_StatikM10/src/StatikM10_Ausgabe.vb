@@ -72,7 +72,9 @@ Public Class StatikM10_Ausgabe
             .Add("F_90d", CurVar.Eingabe.F_90d.ToString("0.00"))
 
             'Querzugbeanspruchung
-            .Add("a_ZU_h", CurVar.Eingabe.a_zu_h.ToString("0.00"))
+            ' As get_Statik_M10_Einwirkung works it out: the form's sketch reloads the input (and with it
+            ' a_zu_h) on every paint.
+            .Add("a_ZU_h", (CurVar.Eingabe.a_1 / CurVar.Eingabe.h).ToString("0.00"))
             .Add("h_1", CurVar.Eingabe.h_1.ToString("0.0"))
             .Add("a_0", CurVar.Einwirkung.a.ToString("0.0"))
             .Add("a_1", CurVar.Eingabe.a_1.ToString("0.0"))

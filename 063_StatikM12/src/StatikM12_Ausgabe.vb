@@ -115,6 +115,8 @@ Public Class StatikM12_Ausgabe
             'Einzelwerte
             .Add("R_axd", CurVar.Calcul.R_axd.ToString("0.00"))
             .Add("R_kid", CurVar.Calcul.R_kid.ToString("0.00"))
+            ' Each screw counts in R_190d with the lower of its axial and buckling resistance.
+            .Add("R_Srd", Math.Min(CurVar.Calcul.R_axd, CurVar.Calcul.R_kid).ToString("0.00"))
 
             .Add("Formel_f1k", (CurSr.f_axk / (CurSr.ref_ROH_ax ^ 2)).ToString("0.000000") & " · [SYM]r[/SYM][TIEF]k[/TIEF][HOCH]2[/HOCH]")
             .Add("f_1k", (10.0F * CurVar.Calcul.f_1Alfak).ToString("0.00"))
