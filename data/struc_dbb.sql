@@ -411,18 +411,23 @@ INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
 -- the same text. The print path reads the same content from <PrintKey>.xml.
 INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 ('M01-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul01[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Dachneigung|[VAR]DN[/VAR] °[/LINE]
-[LINE]Sparrenabstand|[VAR]eSp[/VAR] cm[/LINE]
-[LINE]Dämmung|[VAR]NameDae[/VAR], d = [VAR]dDae[/VAR] mm[/LINE]
-[LINE]Eindeckung|[VAR]g[/VAR] N/m²[/LINE]
-[LINE]Konterlatte|[VAR]GL_Text[/VAR] mm[/LINE]
-[LINE]Verbindungsmittel|[VAR]Schraube60[/VAR][/LINE]
-[LINE]Einschraubwinkel|[VAR]SrWinkel[/VAR] °[/LINE]
-[LINE]Schraubenabstand|[VAR]eSr[/VAR] cm[/LINE]
-[LINE]Anzahl Schrauben|[VAR]nSr[/VAR][/LINE]
-[LINE]Konterlatten gesamt|[VAR]lfdmGL[/VAR] m[/LINE]
+[TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=8,BOLD[/FONT][VAR]HeadLine1[/VAR], [VAR]HeadLine2[/VAR][/LINE]
+[TAB][COL]20/% L,30/% L,20/% L,30/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=8[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR]|Lastannahmen|[VAR]CodeLoads[/VAR][/LINE]
+[LINE]Dachform|[VAR]DachForm[/VAR]|Dachneigung|[VAR]DN[/VAR] °[/LINE]
+[LINE]Firsthöhe|[VAR]H[/VAR] m|Sparrenabstand|[VAR]eSp[/VAR] cm[/LINE]
+[LINE]Sparrenlänge|[VAR]lSp[/VAR] m|Dachfläche|[VAR]A[/VAR] m²[/LINE]
+[LINE][VAR]TEXT_WLZ[/VAR]|[VAR]WLZ[/VAR]|[VAR]TEXT_Standortsituation[/VAR]|[VAR]Standortsituation[/VAR][VAR]UNIT_WIND[/VAR][/LINE]
+[LINE]Schneelastzone|[VAR]DefSchnee[/VAR][VAR]ZusatzSchnee[/VAR]|Geländehöhe|[VAR]HuNN[/VAR] m[/LINE]
+[LINE]Schneelast|[VAR]s0[/VAR] N/m²|Eindeckung|[VAR]g[/VAR] N/m², [VAR]gText[/VAR][/LINE]
+[LINE]Dämmung|[VAR]NameDae[/VAR], d = [VAR]dDae[/VAR] mm|Schalung|[VAR]tUK[/VAR] mm[/LINE]
+[IF]Druckfest[IS]TRUE[THEN][LINE]E-Modul|[VAR]EDae[/VAR] N/mm²|Spannung bei 10 %|[VAR]Sig10Dae[/VAR] N/mm²[/LINE][/IF]
+[LINE]Konterlatte|[VAR]GL_Text[/VAR] mm[VAR]Mat_GL[/VAR]|Einschraubwinkel|[VAR]SrWinkel[/VAR] °[/LINE]
+[LINE]Schraubenabstand|[VAR]eSr[/VAR] cm|Anordnung|[VAR]VarID[/VAR][/LINE]
+[LINE]Schrauben geneigt|[VAR]nSr60[/VAR]|senkrecht|[VAR]nSr90[/VAR][/LINE]
+[LINE]Anzahl Schrauben|[VAR]nSr[/VAR]|Konterlatten gesamt|[VAR]lfdmGL[/VAR] m[/LINE]
+[TAB][COL]20/% L,80/% L[/COL][/TAB]
+[LINE]Verbindungsmittel|[VAR]Schraube60[/VAR] [VAR]ArtNr[/VAR] [VAR]ZulNr[/VAR][/LINE]
 [/PARA]'),
 ('M03-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul03[/TXTID][/LINE]
 [TAB][COL]40/% L,60/% L[/COL][/TAB]
@@ -765,8 +770,9 @@ UPDATE Tab_M08_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_h_e','txt_c','txt_l_eps','txt_eps') THEN 2
  WHEN ControlName IN ('txt_V_d','txt_LED','txt_NKL') THEN 3 ELSE 4 END;
 -- Modul01 input defaults (roof 30°, rafters 6 m at 80 cm, eaves 8 m, 300 m above sea level, ridge 10 m,
--- insulation 120 mm, boarding 24 mm, battens 60/40 mm, first arrangement); the load and option boxes follow
--- the option buttons the form checks on load. Linked and InputTyp as for the other modules.
+-- insulation 120 mm, boarding 24 mm, battens 60/40 mm, first arrangement); the option boxes name the buttons
+-- the form checks on load (roofing 300 N/m², roof area 2·6·8 m², screws at 65°). Linked and InputTyp as for
+-- the other modules.
 ALTER TABLE Tab_M01_Controls ADD COLUMN DefaultValue TEXT;
 ALTER TABLE Tab_M01_Controls ADD COLUMN InputTyp INT;
 INSERT INTO Tab_M01_Controls (ControlName, Linked, DefaultValue) VALUES
@@ -791,7 +797,25 @@ INSERT INTO Tab_M01_Controls (ControlName, Linked, DefaultValue) VALUES
  ('txt_Ort','txt_Ort',''),
  ('txt_Tel','txt_Tel',''),
  ('txt_Fax','txt_Fax',''),
- ('txt_Mail','txt_Mail','');
+ ('txt_Mail','txt_Mail',''),
+ ('txt_optDach','txt_optDach','opt24'),
+ ('txt_A','txt_A','96'),
+ ('txt_optWLZ','txt_optWLZ','opt_WLZ1'),
+ ('txt_ddOrt','txt_ddOrt','0'),
+ ('txt_qWind','txt_qWind',''),
+ ('txt_optg','txt_optg','opt_g1'),
+ ('txt_g','txt_g','300'),
+ ('txt_opts','txt_opts','opt_s1'),
+ ('txt_s','txt_s',''),
+ ('txt_chk','txt_chk','0'),
+ ('txt_opt4','txt_opt4','opt41'),
+ ('txt_E_Dae','txt_E_Dae',''),
+ ('txt_Sig10','txt_Sig10',''),
+ ('txt_optGLMat','txt_optGLMat','opt_Mat1GL'),
+ ('txt_optGL1','txt_optGL1','opt_GL11'),
+ ('txt_optGL2','txt_optGL2','opt_GL21'),
+ ('txt_AlfaSr','txt_AlfaSr','65'),
+ ('txt_DaeName','txt_DaeName','');
 UPDATE Tab_M01_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
 -- Modul03: one shear plane (the form now checks opt12A on load) carries 1 kN by default.
 UPDATE Tab_M03_Controls SET DefaultValue = '1' WHERE ControlName = 'txt_V_d';
@@ -927,6 +951,261 @@ UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager
 -- Main window: position panel and dialogs.
 
 -- Modul01 form: captions, panel checks, position data.
+-- Input boxes: the screw boxes take the tree's texts ("d=8.0mm", "L=300mm") and come back last when a
+-- position is opened, after the numbers and options (T10) that clear them; the insulation name is text.
+-- The list box and the check box keep their index (parameters). GrpIndex is the panel of each box
+-- (continueCheck reads panel button GrpIndex - 1); every number box but the wind pressure (the form sets
+-- its MustInput with the wind zone) and the four screw boxes must be filled, so the design panel waits
+-- for valid inputs and the results panel for a screw. Roofing and snow load in N/m², roof area in m².
+UPDATE Tab_M01_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+UPDATE Tab_M01_Controls SET Linked = 'T50-05', InputTyp = 1 WHERE ControlName = 'txt_DaeName';
+UPDATE Tab_M01_Controls SET InputTyp = 2 WHERE ControlName IN ('txt_ddOrt','txt_chk');
+UPDATE Tab_M01_Controls SET MaxDef = 20000 WHERE ControlName IN ('txt_s','txt_A');
+UPDATE Tab_M01_Controls SET MaxDef = 10000 WHERE ControlName = 'txt_g';
+ALTER TABLE Tab_M01_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M01_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M01_Controls SET GrpIndex = CASE
+ WHEN ControlName IN ('txt_Projekt','txt_Auftrag','txt_Strasse','txt_Ort','txt_Tel','txt_Fax','txt_Mail') THEN 1
+ WHEN ControlName IN ('txt_optHoehe','txt_DN','txt_eSp','txt_lSp','txt_lTraufe','txt_A','txt_optDach','txt_optWLZ','txt_ddOrt','txt_qWind') THEN 2
+ WHEN ControlName IN ('txt_optg','txt_g','txt_opts','txt_s','txt_HueNN','txt_chk') THEN 3
+ WHEN ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp','txt_opt51') THEN 5 ELSE 4 END,
+ MustInput = CASE WHEN InputTyp = 0 AND ControlName <> 'txt_qWind' OR ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp') THEN 1 ELSE 0 END;
+-- Captions (German and English) of the labels, group boxes, option buttons, check box and panel buttons
+-- the form shows: head, symbol, index and unit of each box as the calculation has them; the first 16
+-- characters of a roofing button are its load (the form takes the rest as the roofing's name). The two
+-- hidden headings are the result's headline for either insulation; the form hides the packs label. Last
+-- the wind texts of the results.
+INSERT INTO Tab_M01_Labels VALUES
+ ('btn_P01','M01-P01','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P02','M01-P02','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P03','M01-P03','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P04','M01-P04','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P05','M01-P05','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P06','M01-P06','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t11head','M01-P01','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12head','M01-t12','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13head','M01-t13','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14head','M01-t14','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t15head','M01-t15','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t16head','M01-t16','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t17head','M01-t17','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp21','M01-grp21','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,1,0),
+ ('lab_t25head','M01-t25','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t25symbol','M01-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t25index','M01-iFirst','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t25unit','M01-m','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp22','M01-grp22','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,1,0),
+ ('lab_t21head','M01-t21','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21symbol','M01-alpha','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t21index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t21unit','M01-Grad','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22head','M01-t22','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22symbol','M01-e','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t22index','M01-iSp','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t22unit','M01-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t26head','M01-t26','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt24','M01-opt24','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt25','M01-opt25','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23head','M01-t23','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23symbol','M01-l','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t23index','M01-iSp','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t23unit','M01-m','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t28head','M01-t28','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t28symbol','M01-l','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t28index','M01-iTr','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t28unit','M01-m','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24head','M01-t24','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24symbol','M01-A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t24index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t24unit','M01-m2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp24','M01-grp24','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,1,0),
+ ('opt_WLZ1','M01-Zone1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_WLZ2','M01-Zone2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_WLZ3','M01-Zone3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_WLZ4','M01-Zone4','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_WLZ0','M01-WLZ0','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t27head','M01-t27','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t27symbol','M01-q','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t27index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t27unit','M01-kNm2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp31','M01-grp31','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,1,0),
+ ('opt_g1','M01-g1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_g2','M01-g2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_g3','M01-g3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_g4','M01-g4','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31head','M01-t31','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31symbol','M01-g','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t31index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t31unit','M01-Nm2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp32','M01-grp32','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,1,0),
+ ('lab_t35h','M01-t35','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_s1','M01-Zone1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_s2','M01-Zone1a','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_s3','M01-Zone2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_s4','M01-Zone2a','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_s5','M01-Zone3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_s6','M01-s6','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('chk_31','01txt31F1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32head','M01-t32','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32symbol','M01-s','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t32index','M01-ik','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t32unit','M01-Nm2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33head','M01-t33','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33symbol','M01-A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t33index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t33unit','M01-m','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp41','M01-grp41','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,1,0),
+ ('opt41','M01-opt41','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt42','M01-opt42','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41head','M01-t41','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41symbol','M01-d','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t41index','M01-iDae','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t41unit','M01-mm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42head','M01-t42','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42symbol','M01-E','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t42index','M01-iDae','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t42unit','M01-Nmm2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43head','M01-t43','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43symbol','M01-sigma','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t43index','M01-i10','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t43unit','M01-Nmm2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t45head','M01-t45','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t46head','01lab46h','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t47head','01lab47h','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp42','M01-grp42','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,1,0),
+ ('lab_t44head','M01-t44','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t44symbol','M01-t','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t44index','M01-iUK','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t44unit','M01-mm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp43','M01-grp43','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,1,0),
+ ('opt_Mat1GL','M01-Mat1GL','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_GL11','M01-GL11','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_GL12','M01-GL12','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_GL13','M01-GL13','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_GL14','M01-GL14','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_GL15','M01-GL15','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t48_1','M01-t48','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t48_2','M01-mm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t48_3','M01-Strich','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t48_4','M01-mm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t49head','M01-t49','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t49symbol','M01-alpha','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,1),
+ ('lab_t49index','M01-iSr','TT-Keiner',1,1,'Microsoft Sans Serif',6.75,0,0),
+ ('lab_t49unit','M01-Grad','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t51head','M01-t51','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t52head','M01-t52','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t53head','M01-t53','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t54head','M01-t54','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt51A','M01-opt51A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt51B','M01-opt51B','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt51C','M01-opt51C','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t61head','M01-t61','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M01-P01','Projekt','Project'),
+ ('M01-P02','Dach und Wind','Roof and wind'),
+ ('M01-P03','Lasten','Loads'),
+ ('M01-P04','Dachaufbau','Roof build-up'),
+ ('M01-P05','Schraube','Screw'),
+ ('M01-P06','Ergebnisse','Results'),
+ ('M01-t12','Auftrag','Order'),
+ ('M01-t13','Straße','Street'),
+ ('M01-t14','PLZ, Ort','Postcode, town'),
+ ('M01-t15','Telefon','Phone'),
+ ('M01-t16','Fax','Fax'),
+ ('M01-t17','E-Mail','E-mail'),
+ ('M01-m','m','m'),
+ ('M01-cm','cm','cm'),
+ ('M01-mm','mm','mm'),
+ ('M01-Grad','°','°'),
+ ('M01-Nm2','N/m²','N/m²'),
+ ('M01-Nmm2','N/mm²','N/mm²'),
+ ('M01-iSp','Sp','Sp'),
+ ('M01-iDae','Dä','Dä'),
+ ('M01-grp21','Gebäude','Building'),
+ ('M01-t25','Firsthöhe','Ridge height'),
+ ('M01-h','h','h'),
+ ('M01-iFirst','First','ridge'),
+ ('M01-grp22','Dach','Roof'),
+ ('M01-t21','Dachneigung','Roof pitch'),
+ ('M01-alpha','α','α'),
+ ('M01-t22','Sparrenabstand','Rafter spacing'),
+ ('M01-e','e','e'),
+ ('M01-t26','Dachform','Roof form'),
+ ('M01-opt24','Satteldach','Gable roof'),
+ ('M01-opt25','Pultdach','Mono-pitch roof'),
+ ('M01-t23','Sparrenlänge','Rafter length'),
+ ('M01-l','l','l'),
+ ('M01-t28','Trauflänge','Eaves length'),
+ ('M01-iTr','Tr','ea'),
+ ('M01-t24','Dachfläche','Roof area'),
+ ('M01-A','A','A'),
+ ('M01-m2','m²','m²'),
+ ('M01-grp24','Windlast','Wind load'),
+ ('M01-Zone1','Zone 1','Zone 1'),
+ ('M01-Zone2','Zone 2','Zone 2'),
+ ('M01-Zone3','Zone 3','Zone 3'),
+ ('M01-Zone4','Zone 4','Zone 4'),
+ ('M01-WLZ0','Geschwindigkeitsdruck frei eingeben','Enter the velocity pressure'),
+ ('M01-t27','Geschwindigkeitsdruck','Velocity pressure'),
+ ('M01-q','q','q'),
+ ('M01-kNm2','kN/m²','kN/m²'),
+ ('M01-grp31','Eigenlast der Eindeckung','Dead load of the roofing'),
+ ('M01-g1','g = 300 N/m²: ' || char(13,10) || 'Leichte Eindeckung','g = 300 N/m²: ' || char(13,10) || 'Light roofing'),
+ ('M01-g2','g = 550 N/m²: ' || char(13,10) || 'Dachsteine, Dachziegel','g = 550 N/m²: ' || char(13,10) || 'Concrete or clay tiles'),
+ ('M01-g3','g = 750 N/m²: ' || char(13,10) || 'Biberschwanz-Doppeldeckung','g = 750 N/m²: ' || char(13,10) || 'Plain tiles, double lap'),
+ ('M01-g4','Eigenlast frei eingeben','Enter the dead load'),
+ ('M01-t31','Eindeckung','Roofing'),
+ ('M01-g','g','g'),
+ ('M01-grp32','Schneelast','Snow load'),
+ ('M01-t35','Schneelastzone','Snow load zone'),
+ ('M01-Zone1a','Zone 1a','Zone 1a'),
+ ('M01-Zone2a','Zone 2a','Zone 2a'),
+ ('M01-s6','Schneelast frei eingeben','Enter the snow load'),
+ ('01txt31F1','Norddeutsches Tiefland','North German lowland'),
+ ('M01-t32','Schneelast auf dem Boden','Ground snow load'),
+ ('M01-s','s','s'),
+ ('M01-ik','k','k'),
+ ('M01-t33','Geländehöhe über NN','Altitude above sea level'),
+ ('M01-grp41','Dämmung','Insulation'),
+ ('M01-opt41','nicht druckfeste Dämmung','Insulation not pressure-resistant'),
+ ('M01-opt42','druckfeste Dämmung','Pressure-resistant insulation'),
+ ('M01-t41','Dämmstoffdicke','Insulation thickness'),
+ ('M01-d','d','d'),
+ ('M01-t42','Elastizitätsmodul','Modulus of elasticity'),
+ ('M01-E','E','E'),
+ ('M01-t43','Druckspannung bei 10 % Stauchung','Compressive stress at 10 % strain'),
+ ('M01-sigma','σ','σ'),
+ ('M01-i10','10','10'),
+ ('M01-t45','Bezeichnung des Dämmstoffs','Insulation product'),
+ ('01lab46h','Befestigung nicht druckfester Aufsparrendämmung','Fastening of insulation over rafters, not pressure-resistant'),
+ ('01lab47h','Befestigung druckfester Aufsparrendämmung','Fastening of pressure-resistant insulation over rafters'),
+ ('M01-grp42','Schalung','Boarding'),
+ ('M01-t44','Dicke der Schalung','Boarding thickness'),
+ ('M01-t','t','t'),
+ ('M01-iUK','UK','UK'),
+ ('M01-grp43','Konterlatte','Counter batten'),
+ ('M01-Mat1GL','Nadelholz C24','Softwood C24'),
+ ('M01-GL11','40/60 mm','40/60 mm'),
+ ('M01-GL12','60/60 mm','60/60 mm'),
+ ('M01-GL13','40/80 mm','40/80 mm'),
+ ('M01-GL14','40/100 mm','40/100 mm'),
+ ('M01-GL15','Sondermaß','Custom size'),
+ ('M01-t48','b / h','b / h'),
+ ('M01-Strich','/','/'),
+ ('M01-t49','Einschraubwinkel','Screw angle'),
+ ('M01-iSr','Sr','Sr'),
+ ('M01-t51','Schraubentyp','Screw type'),
+ ('M01-t52','Kopfform','Head form'),
+ ('M01-t53','Durchmesser','Diameter'),
+ ('M01-t54','Länge','Length'),
+ ('M01-opt51A','optimierte Anordnung','Optimised arrangement'),
+ ('M01-opt51B','Anordnung 1','Arrangement 1'),
+ ('M01-opt51C','Anordnung 2','Arrangement 2'),
+ ('M01-t61','Anzahl Pakete','Number of packs'),
+ ('M01-P-0040','Windlastzone','Wind load zone'),
+ ('M01-P-0041','Standort','Site'),
+ ('M01-P-0040a','Windlast','Wind load'),
+ ('M01-P-0041a','Geschwindigkeitsdruck','Velocity pressure');
 
 -- Modul03 form: captions, panel checks.
 

@@ -25,6 +25,13 @@ Public Class BerichtsvorlagenTests
             {"13", Sub() Call New ModulM08M12M13Tests().M13_Verbundtraeger_HandwertUndAusgabe()},
             {"14", Sub() Call New ModulM10M14M0601Tests().M14_Balkenverstaerkung_HandwertUndAusgabe()}}
         Dim Daten = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data")
+        ' The sketches the print preview saves before it reads a template (pic<n>.bmp in MyPath), blank.
+        Dim Bilder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName & Path.DirectorySeparatorChar
+        For i = 0 To 5
+            Using b As New Bitmap(8, 8)
+                b.Save(Bilder & "pic" & i & ".bmp", Imaging.ImageFormat.Bmp)
+            End Using
+        Next
 
         For Each Fall In Faelle
             Fall.Value.Invoke()
@@ -44,7 +51,7 @@ Public Class BerichtsvorlagenTests
             Next
             ' PrintKey and PrintKeyEC of a MELLENIA module name the same report.
             Dim tc As New TXTextControl.TextControl
-            Dim Bericht As New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, Sprache) With {.OutputVariables = V}
+            Dim Bericht As New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, Sprache) With {.OutputVariables = V, .MyPath = Bilder}
             For Each Name As Xml.XmlNode In Bericht.XmlDoc.SelectNodes("//VAR")
                 Assert.True(V.ContainsKey(Name.InnerText), Fall.Key & ": " & Name.InnerText)
             Next

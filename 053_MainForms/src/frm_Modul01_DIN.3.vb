@@ -544,7 +544,8 @@ Partial Public Class frm_Modul01_DIN
 
     ''' <summary>
     ''' Text fields and snow load are read first, because the zone-0 override below reads
-    ''' Berechnung.Schnee.
+    ''' Berechnung.Schnee. The returned input starts from NachweisM01.Eingabe, so it keeps those
+    ''' texts.
     ''' </summary>
     Private Function get_EingabeParameter() As StatikM01.StatikM01_Berechnung.StatikEingabeM01
 
@@ -559,7 +560,7 @@ Partial Public Class frm_Modul01_DIN
         End If
 
 
-        Dim tmp_Eingabe As StatikM01.StatikM01_Berechnung.StatikEingabeM01
+        Dim tmp_Eingabe As StatikM01.StatikM01_Berechnung.StatikEingabeM01 = NachweisM01.Eingabe
 
         With tmp_Eingabe
 

@@ -2934,7 +2934,7 @@ Partial Class frm_Modul01_DIN
         'frm_Modul01_DIN
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1842, 844)
         Me.ControlBox = False
         Me.Controls.Add(Me.picbox_V1)
