@@ -1,5 +1,8 @@
 ' Modules 01 (insulation over rafters), 03 (timber shear joint) and 0303 (frame corner),
-' Calculation as the forms call it, and the report variables of the output classes.
+' Calculation as the forms call it, and the report variables of the output classes; the Modul01
+' form as the program opens it.
+Imports System.Windows.Forms
+Imports MainForms
 Imports VMTreeVerwalten
 Imports Ausgabe
 Imports StatikM0303
@@ -208,6 +211,80 @@ Public Class ModulM01M03Tests
         MitMeldung(Sub() BerechnungM01().Nachweis_M01_ForAllScrews(M01, 0, 0, ""))
         Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec MZS Duo", 0.8, 30)).VM_Node.ImageIndex)
         Assert.Equal("Schraubengeometrie", M01.Berechnung.VersagensUrsache)
+    End Sub
+
+    ''' <summary>
+    ''' frm_Modul01_DIN from the program's start, as a new position opens it: no caption is a control
+    ''' name; a ridge of 150 m (range 0..100) keeps the design panel shut; the results panel waits for
+    ''' a screw (a type node is none); the insulation name typed reaches the results, with the sketch.
+    ''' </summary>
+    <Fact>
+    Public Sub M01_Formular_PanelsSperrenUndDaemmstoffName()
+        Dim Uhr As New Timer With {.Interval = 200}
+        AddHandler Uhr.Tick, Sub()
+                                 For Each Fenster As Form In Application.OpenForms
+                                     If Fenster.Modal Then Fenster.Close() : Exit For
+                                 Next
+                             End Sub
+        MitMeldung(Sub()
+                       Uhr.Start()
+                       Dim Arbeitsordner As String = Environment.CurrentDirectory
+                       Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+                       Call New Initialisierung.FormInitialisierungClass().InitialisiereProject(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Initialisierung.exe"))
+                       Environment.CurrentDirectory = Arbeitsordner
+                       Uhr.Stop()
+                   End Sub)
+        Dim Haupt = Application.OpenForms.OfType(Of frm_MainMDI)().Single()
+        Try
+            ModulInitialisierenClass.CurCalModul.Key = ""
+            Haupt.ModulInitialisierenObj.ModulInitialisieren("Modul01", Haupt.frmPosVerwaltung, Haupt, Haupt.frmSTRUCTURE)
+            Haupt.ModulInitialisierenObj.set_MyTextBoxeOnDefault()
+            Dim F As Form = ModulInitialisierenClass.CurCalModul.CurForm
+            Dim Feld = Function(Name As String) F.Controls.Find(Name, True).Single()
+            Dim Knopf = Function(Nr As Integer) CType(Feld("btn_P0" & Nr), RadioButton)
+            Dim Namen As New List(Of String)
+            Dim Sammeln As Action(Of Control) = Nothing
+            Sammeln = Sub(c)
+                          If c.Visible AndAlso c.Name <> "" AndAlso c.Text = c.Name Then Namen.Add(c.Name)
+                          For Each k As Control In c.Controls
+                              Sammeln(k)
+                          Next
+                      End Sub
+            For Nr = 1 To 5
+                Knopf(Nr).PerformClick()
+                Application.DoEvents()
+                Sammeln(Feld("MainPanelM01"))
+            Next
+            Assert.Empty(Namen)
+            Assert.Equal("Firsthöhe", Feld("lab_t25head").Text)
+
+            Feld("txt_optHoehe").Text = "150"
+            Assert.False(Knopf(5).Enabled)
+            Feld("txt_optHoehe").Text = "10"
+            Assert.True(Knopf(5).Enabled)
+            Feld("txt_DaeName").Text = "Steinwolle 140"
+            Knopf(5).PerformClick()
+            ' The design panel's calculation takes its input with the texts.
+            Dim Nachweis As StatikM01_Berechnung.StatikM01 = F.GetType().GetField("NachweisM01", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)
+            Assert.Equal("Steinwolle 140", Nachweis.Eingabe.NameDae)
+            Dim Baum = CType(Feld("Tree_VM"), TreeView)
+            Assert.False(Knopf(6).Enabled)
+            Baum.SelectedNode = Baum.Nodes(0)
+            Assert.False(Knopf(6).Enabled)
+            ' DoTec MZS Duo 8x300 passes for the defaults (roof 30°, insulation 120 mm).
+            Baum.SelectedNode = Baum.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+            Assert.True(Knopf(6).Enabled)
+            MitMeldung(Sub() Knopf(6).PerformClick())
+            Dim V = AusgabeKonstruktor.OutputVariables
+            Assert.Equal("Steinwolle 140", V("NameDae"))
+            Assert.Equal("Satteldach", V("DachForm"))
+            Dim Skizze As Drawing.Bitmap = frm_MainMDI.BMPCollection(5)
+            Assert.True(Enumerable.Range(0, 600).Any(Function(y) Skizze.GetPixel(300, y).R < 100), "Skizze leer")
+        Finally
+            Haupt.ModulInitialisierenObj.AktuellesBerechnungsModulSchliessen()
+            Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
+            Application.Run()
+        End Try
     End Sub
 
 End Class

@@ -214,4 +214,33 @@ Public Class ProjektPositionTests
         Uhr.Stop()
     End Sub
 
+    ''' <summary>
+    ''' A Modul01 position: roof form, wind and snow zone, insulation type, batten and the insulation's
+    ''' name and values are saved with it and come back when it is reopened.
+    ''' </summary>
+    <Fact>
+    Public Sub Modul01OptionenSpeichernUndWiederOeffnen()
+        Einrichten()
+        Starten()
+        Menue("0101", Datei("Dach.pp"))
+        Menue("0201", Position("Pos 1", "Befestigung der Aufsparrendämmung"))
+        Dim Feld = Function(Name As String) SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, Name)
+        Dim Optionen = {"opt25", "opt_WLZ3", "opt_s4", "opt42", "opt_GL13"}
+        For Each Name In Optionen
+            CType(Feld(Name), RadioButton).Checked = True
+        Next
+        Feld("txt_E_Dae").Text = "2.5"
+        Feld("txt_DaeName").Text = "Holzfaser 160"
+        Menue("0203")
+        Menue("0207")
+        Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
+        Menue("0202")
+        Assert.Equal(Optionen, Optionen.Where(Function(o) CType(Feld(o), RadioButton).Checked))
+        Assert.Equal("2.5", Feld("txt_E_Dae").Text)
+        Assert.Equal("Holzfaser 160", Feld("txt_DaeName").Text)
+        Menue("0207")
+        Beenden()
+        Uhr.Stop()
+    End Sub
+
 End Class
