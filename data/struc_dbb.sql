@@ -425,16 +425,19 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE]Konterlatten gesamt|[VAR]lfdmGL[/VAR] m[/LINE]
 [/PARA]'),
 ('M03-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul03[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Bauteil 1|[VAR]FKL1[/VAR], t = [VAR]t1[/VAR] cm[/LINE]
-[LINE]Bauteil 2|[VAR]FKL2[/VAR], t = [VAR]t2[/VAR] cm[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
-[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
-[LINE]Querkraft (Bemessungswert)|[VAR]V_d[/VAR] kN[/LINE]
+[TAB][COL]25/% L,75/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=7[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR], Schnittigkeit [VAR]Schnittigkeit[/VAR], Winkel zwischen den Bauteilen [VAR]ALFA1[/VAR]°, Kraft zur Faser [VAR]ALFA2[/VAR]°[/LINE]
+[LINE][VAR]BT1_HL[/VAR]|[VAR]Mat1[/VAR] [VAR]FKL1[/VAR], t = [VAR]t1[/VAR] cm, Kraft-Faser-Winkel [VAR]KFW1[/VAR]°, k[TIEF]mod[/TIEF] = [VAR]k_mod1[/VAR][/LINE]
+[IF]Mat_BT2[IS]H[THEN][LINE][VAR]BT2_HL[/VAR]|[VAR]Mat2[/VAR] [VAR]FKL2[/VAR], t = [VAR]t2[/VAR] cm, Kraft-Faser-Winkel [VAR]KFW2[/VAR]°, k[TIEF]mod[/TIEF] = [VAR]k_mod2[/VAR][/LINE][ELSE][LINE][VAR]BT2_HL[/VAR]|[VAR]StGuete[/VAR], t = [VAR]tSt[/VAR] mm, f[TIEF]y,k[/TIEF] = [VAR]f_yk[/VAR] kN/cm², V[TIEF]l,R,d[/TIEF] = [VAR]V_lRd[/VAR] kN[/LINE][/IF]
+[LINE]Nutzung, Einwirkungen|Nutzungsklasse [VAR]NKL[/VAR], [VAR]LED[/VAR], k[TIEF]mod[/TIEF] = [VAR]k_mod_ges[/VAR]; F[TIEF]l,Ed[/TIEF] = [VAR]V_d[/VAR] kN, F[TIEF]ax,Ed[/TIEF] = [VAR]N_d[/VAR] kN[/LINE]
 [LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
-[LINE]Tragfähigkeit|[VAR]R_d[/VAR] kN[/LINE]
-[LINE]Ausnutzungsgrad|[VAR]Flad_ZU_Rlad[/VAR][/LINE]
+[LINE]Einbau|[VAR]Text_vorgebohrt[/VAR], Setztiefe [VAR]s_VM[/VAR] cm[/LINE]
+[LINE]Lochleibung|f[TIEF]h,1,k[/TIEF] = [VAR]f_h1k[/VAR], f[TIEF]h,1,d[/TIEF] = [VAR]f_h1d[/VAR][IF]Mat_BT2[IS]H[THEN], f[TIEF]h,2,k[/TIEF] = [VAR]f_h2k[/VAR], f[TIEF]h,2,d[/TIEF] = [VAR]f_h2d[/VAR][/IF] kN/cm²[/LINE]
+[LINE]Fließmoment, Ausziehen|M[TIEF]y,k[/TIEF] = [VAR]M_yk[/VAR] kNcm, M[TIEF]y,d[/TIEF] = [VAR]M_yd[/VAR] kNcm; R[TIEF]ax,k[/TIEF] = [VAR]R_axk_0[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN[/LINE]
+[LINE]Tragfähigkeit|R[TIEF]d[/TIEF] = [VAR]R_d[/VAR] kN (ΔR[TIEF]d[/TIEF] = [VAR]dR_d[/VAR] kN)[/LINE]
+[LINE]Ausnutzungsgrad|Abscheren [VAR]Flad_ZU_Rlad[/VAR][IF]N_d[IS]0.00[THEN][ELSE], Herausziehen [VAR]Faxd_ZU_Raxd[/VAR], kombiniert [VAR]F_ZU_R[/VAR][/IF][/LINE]
+[LINE]Abstände Bauteil 1|a[TIEF]1[/TIEF] = [VAR]a1H1[/VAR], a[TIEF]2[/TIEF] = [VAR]a2H1[/VAR], a[TIEF]1,t[/TIEF] = [VAR]a1tH1[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1cH1[/VAR], a[TIEF]2,t[/TIEF] = [VAR]a2tH1[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2cH1[/VAR] mm[/LINE]
+[IF]Mat_BT2[IS]H[THEN][LINE]Abstände Bauteil 2|a[TIEF]1[/TIEF] = [VAR]a1H2[/VAR], a[TIEF]2[/TIEF] = [VAR]a2H2[/VAR], a[TIEF]1,t[/TIEF] = [VAR]a1tH2[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1cH2[/VAR], a[TIEF]2,t[/TIEF] = [VAR]a2tH2[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2cH2[/VAR] mm[/LINE][/IF]
 [/PARA]'),
 ('M06-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul06[/TXTID][/LINE]
 [TAB][COL]40/% L,60/% L[/COL][/TAB]
@@ -450,18 +453,17 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
 [/PARA]'),
 ('M07-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul07[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Holz|[VAR]FKL_1[/VAR], t = [VAR]t_1[/VAR] mm[/LINE]
-[LINE]Stahlblech|[VAR]Stahl[/VAR], t = [VAR]t_S[/VAR] mm[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
-[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
-[LINE]Normalkraft (Bemessungswert)|[VAR]N_d[/VAR] kN[/LINE]
+[TAB][COL]25/% L,75/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=7[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR], Verbindung [VAR]V_Typ[/VAR][/LINE]
+[LINE][VAR]Holz1_Text[/VAR]|[VAR]Mat_1[/VAR] [VAR]FKL_1[/VAR], t = [VAR]t_1[/VAR] mm, ρ[TIEF]k[/TIEF] = [VAR]ROH_1[/VAR] kg/m³, k[TIEF]mod[/TIEF] = [VAR]k_mod_1[/VAR], γ[TIEF]M[/TIEF] = [VAR]GAMMA_M_1[/VAR][/LINE]
+[IF]t_S[IS]0[THEN][LINE][VAR]Holz2_Text[/VAR]|[VAR]Mat_2[/VAR] [VAR]FKL_2[/VAR], t = [VAR]t_2[/VAR] mm, ρ[TIEF]k[/TIEF] = [VAR]ROH_2[/VAR] kg/m³, k[TIEF]mod[/TIEF] = [VAR]k_mod_2[/VAR], γ[TIEF]M[/TIEF] = [VAR]GAMMA_M_2[/VAR][/LINE][ELSE][LINE][VAR]Stahl_Text[/VAR]|[VAR]Stahl[/VAR], t = [VAR]t_S[/VAR] mm[/LINE][/IF]
+[LINE]Nutzung, Einwirkung|[VAR]NKL[/VAR], [VAR]LED[/VAR]; N[TIEF]d[/TIEF] = [VAR]N_d[/VAR] kN[/LINE]
 [LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
-[LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
-[LINE]Tragfähigkeit des Anschlusses|[VAR]R_d[/VAR] kN[/LINE]
-[LINE]Ausnutzungsgrad|[VAR]Eta[/VAR][/LINE]
-[LINE]Ergebnis|[IF]NachweisOK[IS]True[THEN]Nachweis erfüllt[ELSE]Nachweis nicht erfüllt[/IF][/LINE]
+[LINE]Schrauben|n = [VAR]n_Sr[/VAR], d = [VAR]d_Sr[/VAR] mm, l = [VAR]l_Sr[/VAR] mm ([VAR]Min_L[/VAR] bis [VAR]Max_L[/VAR] mm), [IF]SrParallel[IS]True[THEN]parallel[ELSE]gekreuzt[/IF], Einschraubwinkel [VAR]ALFA_Sr[/VAR]°, Setztiefe [VAR]s_VM[/VAR] mm[/LINE]
+[LINE]Abstände|a[TIEF]1[/TIEF] = [VAR]a1[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1c[/VAR], a[TIEF]2[/TIEF] = [VAR]a2[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2c[/VAR] mm[/LINE]
+[LINE]Wirksame Längen|Kopf [VAR]l_efKopf[/VAR] mm ([VAR]Beta_Kopf[/VAR]°), Schaft [VAR]l_efSchaft[/VAR] mm ([VAR]Beta_Schaft[/VAR]°), Spitze [VAR]l_efSpitze[/VAR] mm ([VAR]Beta_Spitze[/VAR]°)[/LINE]
+[LINE]Tragfähigkeit|je Schraube R[TIEF]ax,k[/TIEF] = [VAR]R_axk[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN; Anschluss R[TIEF]d[/TIEF] = [VAR]R_d[/VAR] kN[/LINE]
+[LINE]Ausnutzungsgrad|[VAR]Eta[/VAR]: [IF]NachweisOK[IS]True[THEN]Nachweis erfüllt[ELSE]Nachweis nicht erfüllt[/IF][/LINE]
 [/PARA]'),
 ('M08-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul08[/TXTID][/LINE]
 [TAB][COL]40/% L,60/% L[/COL][/TAB]
@@ -929,8 +931,374 @@ UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager
 -- Modul01 form: captions, panel checks, position data.
 
 -- Modul03 form: captions, panel checks.
+-- Captions of frm_Modul03 as LabelInitialisieren sets them before the form loads; the hidden labels
+-- lab_t11head..lab_t14head and lab_t25head..lab_t210head hold the texts BauteileSetzen gives the layer
+-- options and the member groups. Symbols, indexes and units as the calculation reads the boxes: thicknesses
+-- t in cm (steel plate in mm), angles in degrees, forces F_l,Ed and F_ax,Ed in kN, setting depth in cm.
+INSERT INTO Tab_M03_Labels VALUES
+ ('btn_P01','M03-btn_P01','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P02','M03-btn_P02','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P03','M03-btn_P03','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P04','M03-btn_P04','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P05','M03-btn_P05','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('grp11','M03-grp11','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt11A','M03-opt11A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt11B','M03-opt11B','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp14','M03-grp14','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt12A','M03-opt12A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt12B','M03-opt12B','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp12','M03-grp12','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11head','M03-lab_t11head','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12head','M03-lab_t12head','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13head','M03-lab_t13head','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14head','M03-lab_t14head','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt13','M03-lab_t11head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt14','M03-lab_t12head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt15','M03-opt15','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp13','M03-grp13','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt16A','M03-opt16A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt16B','M03-opt16B','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t15head','M03-lab_t15head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t15symbol','M03-lab_t15symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t15index','M03-lab_t15index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t15unit','M03-lab_t15unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t16head','M03-lab_t16head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t16symbol','M03-lab_t16symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t16index','M03-lab_t16index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t16unit','M03-lab_t16unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t29head','M03-lab_t29head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t210head','M03-lab_t210head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t25head','M03-lab_t25head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t26head','M03-lab_t26head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t27head','M03-lab_t27head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t28head','M03-lab_t28head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('grp21','M03-lab_t29head','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('grp22','M03-lab_t25head','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('grp23','M03-lab_t27head','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('lab_MatBauteil1','M03-lab_MatBauteil1','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_FKLBauteil1','M03-lab_FKLBauteil1','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_MatBauteil2','M03-lab_MatBauteil1','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_FKLBauteil2','M03-lab_FKLBauteil1','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t21head','M03-lab_t21head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t21symbol','M03-lab_t21symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21index','M03-lab_t21index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21unit','M03-lab_t21unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22head','M03-lab_t21head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t22symbol','M03-lab_t21symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22index','M03-lab_t22index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22unit','M03-lab_t21unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt21','M03-opt21','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,0,0),
+ ('opt22','M03-opt22','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,0,0),
+ ('lab_t23head','M03-lab_t23head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t23symbol','M03-lab_t21symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23index','M03-lab_t23index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23unit','M03-lab_t23unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp24','M03-grp24','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24head','M03-lab_t24head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t24symbol','M03-lab_t24symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24index','M03-lab_t24index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24unit','M03-lab_t16unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_NKL','M03-grp_NKL','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL1','M03-opt_NKL1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL2','M03-opt_NKL2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL3','M03-opt_NKL3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_LED','M03-grp_LED','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED1','M03-opt_LED1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED2','M03-opt_LED2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED3','M03-opt_LED3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED4','M03-opt_LED4','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED5','M03-opt_LED5','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_Belastung','M03-grp_Belastung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31head','M03-lab_t31head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t31symbol','M03-lab_t31symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M03-lab_t31index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M03-lab_t31unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32head','M03-lab_t32head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t32symbol','M03-lab_t24symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32index','M03-lab_t32index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32unit','M03-lab_t16unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33head','M03-lab_t33head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t33symbol','M03-lab_t31symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33index','M03-lab_t33index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33unit','M03-lab_t31unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41head','M03-lab_t41head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42head','M03-lab_t42head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43head','M03-lab_t43head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t44head','M03-lab_t44head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M03-btn_P01','Verbindung','Connection'),
+ ('M03-btn_P02','Bauteile','Members'),
+ ('M03-btn_P03','Belastung','Loads'),
+ ('M03-btn_P04','Schrauben','Screws'),
+ ('M03-btn_P05','Ergebnisse','Results'),
+ ('M03-grp11','Schnittigkeit','Shear planes'),
+ ('M03-opt11A','einschnittig','single shear'),
+ ('M03-opt11B','zweischnittig','double shear'),
+ ('M03-grp14','Verschraubung','Screwing'),
+ ('M03-opt12A','von einer Seite','from one side'),
+ ('M03-opt12B','von beiden Seiten','from both sides'),
+ ('M03-grp12','Schichtfolge','Layer sequence'),
+ ('M03-lab_t11head','Holz - Holz','timber - timber'),
+ ('M03-lab_t12head','Stahlblech - Holz','steel plate - timber'),
+ ('M03-lab_t13head','Holz - Holz - Holz','timber - timber - timber'),
+ ('M03-lab_t14head','Holz - Stahlblech - Holz','timber - steel plate - timber'),
+ ('M03-opt15','Stahlblech außen','steel plate outside'),
+ ('M03-grp13','Schraube','Screw'),
+ ('M03-opt16A','nicht vorgebohrt','not pre-drilled'),
+ ('M03-opt16B','vorgebohrt','pre-drilled'),
+ ('M03-lab_t15head','Setztiefe des Kopfes','Setting depth of the head'),
+ ('M03-lab_t15symbol','s','s'),
+ ('M03-lab_t15index','VM','VM'),
+ ('M03-lab_t15unit','cm','cm'),
+ ('M03-lab_t16head','Einschraubwinkel','Screw angle'),
+ ('M03-lab_t16symbol','β','β'),
+ ('M03-lab_t16index','Sr','Sr'),
+ ('M03-lab_t16unit','°','°'),
+ ('M03-lab_t29head','Seitenholz','Side member'),
+ ('M03-lab_t210head','Mittelholz','Middle member'),
+ ('M03-lab_t25head','Hauptholz','Main member'),
+ ('M03-lab_t26head','Seitenhölzer','Side members'),
+ ('M03-lab_t27head','Stahlblech außen','Outer steel plate'),
+ ('M03-lab_t28head','Stahlblech innen','Slotted-in steel plate'),
+ ('M03-lab_MatBauteil1','Material :','Material :'),
+ ('M03-lab_FKLBauteil1','Festigkeitsklasse :','Strength class :'),
+ ('M03-lab_t21head','Dicke','Thickness'),
+ ('M03-lab_t21symbol','t','t'),
+ ('M03-lab_t21index','1','1'),
+ ('M03-lab_t21unit','cm','cm'),
+ ('M03-lab_t22index','2','2'),
+ ('M03-opt21','S 235','S 235'),
+ ('M03-opt22','S 355','S 355'),
+ ('M03-lab_t23head','Blechdicke','Plate thickness'),
+ ('M03-lab_t23index','S','S'),
+ ('M03-lab_t23unit','mm','mm'),
+ ('M03-grp24','Winkel','Angle'),
+ ('M03-lab_t24head','Winkel zwischen den Bauteilen','Angle between the members'),
+ ('M03-lab_t24symbol','α','α'),
+ ('M03-lab_t24index','B','B'),
+ ('M03-grp_NKL','Nutzungsklasse','Service class'),
+ ('M03-opt_NKL1','NKL 1','SC 1'),
+ ('M03-opt_NKL2','NKL 2','SC 2'),
+ ('M03-opt_NKL3','NKL 3','SC 3'),
+ ('M03-grp_LED','Lasteinwirkungsdauer','Load duration'),
+ ('M03-opt_LED1','ständig','permanent'),
+ ('M03-opt_LED2','lang','long-term'),
+ ('M03-opt_LED3','mittel','medium-term'),
+ ('M03-opt_LED4','kurz','short-term'),
+ ('M03-opt_LED5','sehr kurz','instantaneous'),
+ ('M03-grp_Belastung','Belastung (Bemessungswerte)','Loads (design values)'),
+ ('M03-lab_t31head','Abscherkraft','Lateral force'),
+ ('M03-lab_t31symbol','F','F'),
+ ('M03-lab_t31index','l,Ed','l,Ed'),
+ ('M03-lab_t31unit','kN','kN'),
+ ('M03-lab_t32head','Winkel Kraft - Faser','Angle force - grain'),
+ ('M03-lab_t32index','F','F'),
+ ('M03-lab_t33head','Axialkraft','Axial force'),
+ ('M03-lab_t33index','ax,Ed','ax,Ed'),
+ ('M03-lab_t41head','Schraubentyp','Screw type'),
+ ('M03-lab_t42head','Kopfform','Head'),
+ ('M03-lab_t43head','Durchmesser','Diameter'),
+ ('M03-lab_t44head','Länge','Length'),
+ ('M03-P-0028','Schraube in Vorbohrung eingedreht','Screw driven into a pre-drilled hole'),
+ ('M03-P-0029','Schraube ohne Vorbohrung eingedreht','Screw driven without pre-drilling');
+-- Panel of each input box (continueCheck reads panel button GrpIndex - 1: P04 opens when panels 1 to 3 hold
+-- no error, the results panel P05 when panel 4 holds none either); required boxes: the shear force, the
+-- thicknesses (BauteileSetzen clears the error of a hidden member) and the screw length, which stays empty
+-- until a screw is chosen in the tree, so the results panel waits for one. The screw's diameter and length
+-- boxes hold the tree's texts (d=8.0mm, L=160mm), not numbers.
+ALTER TABLE Tab_M03_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M03_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M03_Controls SET GrpIndex = CASE
+ WHEN ControlName IN ('txt_Schnittigkeit','txt_Scherfugen','txt_Schichtfolge','txt_Vorgebohrt','txt_sVM','txt_BetaSr') THEN 1
+ WHEN ControlName IN ('txt_t1','txt_t2','txt_tSt','txt_Stahlguete','txt_ALFA1','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2') THEN 2
+ WHEN ControlName IN ('txt_V_d','txt_N_d','txt_ALFA_XY','txt_LED','txt_NKL') THEN 3 ELSE 4 END,
+ MustInput = ControlName IN ('txt_V_d','txt_t1','txt_t2','txt_tSt','txt_lSr');
+UPDATE Tab_M03_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_dSr','txt_lSr');
 
 -- Modul07 form: captions, panel checks.
+-- Captions of frm_Modul07 as LabelInitialisieren sets them before the form loads (hidden labels as in
+-- Modul03); thicknesses t in cm (the steel plate too: the calculation takes txt_tSt in cm), angles in
+-- degrees, forces N_d and V_d in kN, setting depth in cm.
+INSERT INTO Tab_M07_Labels VALUES
+ ('btn_P01','M07-btn_P01','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P02','M07-btn_P02','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P03','M07-btn_P03','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P04','M07-btn_P04','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P05','M07-btn_P05','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('btn_P06','M07-btn_P06','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('grp11','M07-grp11','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt11A','M07-opt11A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt11B','M07-opt11B','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp14','M07-grp14','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt12A','M07-opt12A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt12B','M07-opt12B','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp12','M07-grp12','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11head','M07-lab_t11head','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12head','M07-lab_t12head','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13head','M07-lab_t13head','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14head','M07-lab_t14head','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt13','M07-lab_t11head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt14','M07-lab_t12head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt15','M07-opt15','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t29head','M07-lab_t29head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t210head','M07-lab_t210head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t25head','M07-lab_t25head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t26head','M07-lab_t26head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t27head','M07-lab_t27head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t28head','M07-lab_t28head','TT-Keiner',0,1,'Microsoft Sans Serif',8.0,0,0),
+ ('grp21','M07-lab_t29head','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('grp22','M07-lab_t25head','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('grp23','M07-lab_t27head','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,1,0),
+ ('lab_MatBauteil1','M07-lab_MatBauteil1','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_FKLBauteil1','M07-lab_FKLBauteil1','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_MatBauteil2','M07-lab_MatBauteil1','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_FKLBauteil2','M07-lab_FKLBauteil1','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t21head','M07-lab_t21head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t21symbol','M07-lab_t21symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21index','M07-lab_t21index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21unit','M07-lab_t21unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22head','M07-lab_t21head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t22symbol','M07-lab_t21symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22index','M07-lab_t22index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22unit','M07-lab_t21unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt21','M07-opt21','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,0,0),
+ ('opt22','M07-opt22','TT-Keiner',1,1,'Microsoft Sans Serif',9.0,0,0),
+ ('lab_t23head','M07-lab_t23head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t23symbol','M07-lab_t21symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23index','M07-lab_t23index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23unit','M07-lab_t21unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp24','M07-grp24','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24head','M07-lab_t24head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t24symbol','M07-lab_t24symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24index','M07-lab_t24index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24unit','M07-lab_t24unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp31','M07-grp31','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31A','M07-opt31A','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31B','M07-opt31B','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31head','M07-lab_t31head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t31symbol','M07-lab_t31symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M07-lab_t31index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M07-lab_t21unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32head','M07-lab_t32head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t32symbol','M07-lab_t32symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32index','M07-lab_t32index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32unit','M07-lab_t24unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_NKL','M07-grp_NKL','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL1','M07-opt_NKL1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL2','M07-opt_NKL2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL3','M07-opt_NKL3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_LED','M07-grp_LED','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED1','M07-opt_LED1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED2','M07-opt_LED2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED3','M07-opt_LED3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED4','M07-opt_LED4','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED5','M07-opt_LED5','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_Belastung','M07-grp_Belastung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41head','M07-lab_t41head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t41symbol','M07-lab_t41symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41index','M07-lab_t41index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41unit','M07-lab_t41unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42head','M07-lab_t42head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t42symbol','M07-lab_t24symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42index','M07-lab_t42index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42unit','M07-lab_t24unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43head','M07-lab_t43head','TT-Keiner',1,1,'Microsoft Sans Serif',8.0,0,0),
+ ('lab_t43symbol','M07-lab_t43symbol','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43index','M07-lab_t41index','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43unit','M07-lab_t41unit','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t51head','M07-lab_t51head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t52head','M07-lab_t52head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t53head','M07-lab_t53head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t54head','M07-lab_t54head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M07-btn_P01','Verbindung','Connection'),
+ ('M07-btn_P02','Bauteile','Members'),
+ ('M07-btn_P03','Anordnung','Arrangement'),
+ ('M07-btn_P04','Belastung','Loads'),
+ ('M07-btn_P05','Schrauben','Screws'),
+ ('M07-btn_P06','Ergebnisse','Results'),
+ ('M07-grp11','Schnittigkeit','Shear planes'),
+ ('M07-opt11A','einschnittig','single shear'),
+ ('M07-opt11B','zweischnittig','double shear'),
+ ('M07-grp14','Verschraubung','Screwing'),
+ ('M07-opt12A','von einer Seite','from one side'),
+ ('M07-opt12B','von beiden Seiten','from both sides'),
+ ('M07-grp12','Schichtfolge','Layer sequence'),
+ ('M07-lab_t11head','Holz - Holz','timber - timber'),
+ ('M07-lab_t12head','Stahlblech - Holz','steel plate - timber'),
+ ('M07-lab_t13head','Holz - Holz - Holz','timber - timber - timber'),
+ ('M07-lab_t14head','Holz - Stahlblech - Holz','timber - steel plate - timber'),
+ ('M07-opt15','Stahlblech außen','steel plate outside'),
+ ('M07-lab_t29head','Seitenholz','Side member'),
+ ('M07-lab_t210head','Mittelholz','Middle member'),
+ ('M07-lab_t25head','Hauptholz','Main member'),
+ ('M07-lab_t26head','Seitenhölzer','Side members'),
+ ('M07-lab_t27head','Stahlblech außen','Outer steel plate'),
+ ('M07-lab_t28head','Stahlblech innen','Slotted-in steel plate'),
+ ('M07-lab_MatBauteil1','Material :','Material :'),
+ ('M07-lab_FKLBauteil1','Festigkeitsklasse :','Strength class :'),
+ ('M07-lab_t21head','Dicke','Thickness'),
+ ('M07-lab_t21symbol','t','t'),
+ ('M07-lab_t21index','1','1'),
+ ('M07-lab_t21unit','cm','cm'),
+ ('M07-lab_t22index','2','2'),
+ ('M07-opt21','S 235','S 235'),
+ ('M07-opt22','S 355','S 355'),
+ ('M07-lab_t23head','Blechdicke','Plate thickness'),
+ ('M07-lab_t23index','S','S'),
+ ('M07-grp24','Winkel','Angle'),
+ ('M07-lab_t24head','zwischen den Bauteilen','between the members'),
+ ('M07-lab_t24symbol','α','α'),
+ ('M07-lab_t24index','B','B'),
+ ('M07-lab_t24unit','°','°'),
+ ('M07-grp31','Schraubenanordnung','Screw arrangement'),
+ ('M07-opt31A','parallel','parallel'),
+ ('M07-opt31B','gekreuzt','crossed'),
+ ('M07-lab_t31head','Setztiefe des Kopfes','Setting depth of the head'),
+ ('M07-lab_t31symbol','s','s'),
+ ('M07-lab_t31index','VM','VM'),
+ ('M07-lab_t32head','Einschraubwinkel','Screw angle'),
+ ('M07-lab_t32symbol','β','β'),
+ ('M07-lab_t32index','Sr','Sr'),
+ ('M07-grp_NKL','Nutzungsklasse','Service class'),
+ ('M07-opt_NKL1','NKL 1','SC 1'),
+ ('M07-opt_NKL2','NKL 2','SC 2'),
+ ('M07-opt_NKL3','NKL 3','SC 3'),
+ ('M07-grp_LED','Lasteinwirkungsdauer','Load duration'),
+ ('M07-opt_LED1','ständig','permanent'),
+ ('M07-opt_LED2','lang','long-term'),
+ ('M07-opt_LED3','mittel','medium-term'),
+ ('M07-opt_LED4','kurz','short-term'),
+ ('M07-opt_LED5','sehr kurz','instantaneous'),
+ ('M07-grp_Belastung','Belastung (Bemessungswerte)','Loads (design values)'),
+ ('M07-lab_t41head','Querkraft','Shear force'),
+ ('M07-lab_t41symbol','V','V'),
+ ('M07-lab_t41index','d','d'),
+ ('M07-lab_t41unit','kN','kN'),
+ ('M07-lab_t42head','Winkel Kraft - Faser','Angle force - grain'),
+ ('M07-lab_t42index','F','F'),
+ ('M07-lab_t43head','Normalkraft','Axial force'),
+ ('M07-lab_t43symbol','N','N'),
+ ('M07-lab_t51head','Schraubentyp','Screw type'),
+ ('M07-lab_t52head','Kopfform','Head'),
+ ('M07-lab_t53head','Durchmesser','Diameter'),
+ ('M07-lab_t54head','Länge','Length');
+-- Panel of each input box (continueCheck: P05 opens when panels 1 to 4 hold no error, the results panel P06
+-- when panel 5 holds none either); required boxes: the second member's thickness and the screw angle (the form
+-- itself requires t1 or the plate thickness by layer sequence) and the screw length, which stays empty until
+-- a screw is chosen in the tree; the screw's diameter and length boxes hold texts, as in Modul03.
+ALTER TABLE Tab_M07_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M07_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M07_Controls SET GrpIndex = CASE
+ WHEN ControlName IN ('txt_Schnittigkeit','txt_Scherfugen','txt_Schichtfolge') THEN 1
+ WHEN ControlName IN ('txt_t1','txt_t2','txt_tSt','txt_Stahlguete','txt_ALFA1','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2') THEN 2
+ WHEN ControlName IN ('txt_SrVar','txt_sVM','txt_BetaSr') THEN 3
+ WHEN ControlName IN ('txt_V_d','txt_N_d','txt_ALFA_XY','txt_LED','txt_NKL') THEN 4 ELSE 5 END,
+ MustInput = ControlName IN ('txt_t2','txt_BetaSr','txt_lSr');
+UPDATE Tab_M07_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_dSr','txt_lSr');
+-- Texts of the form's own error numbers (as 4-6 of Modul03): both forces 0, t1 below 0.8, t1 above 1.
+INSERT INTO Tab_ErrProvider (TextIndex, D, GB) VALUES (301,'V_d und N_d dürfen nicht beide 0 sein!','V_d and N_d must not both be 0!'),
+ (302,'Für dieses Material ist t1 mindestens 0.8!','For this material t1 is at least 0.8!'),(303,'Für dieses Material ist t1 höchstens 1!','For this material t1 is at most 1!');
 
 -- Modul06 form: captions, panel checks.
 

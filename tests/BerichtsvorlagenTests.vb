@@ -1,6 +1,7 @@
 ' Report templates of the MELLENIA modules: the result panel's text in Tab_TextCodeForOutput
 ' (drawn by AusgabeFormel) and the print template data/<PrintKey>.xml (read by
-' XmlZuTextControlClient) use only variables the module's output class sets for a sample case.
+' XmlZuTextControlClient) use only variables the module's output class sets for a sample case; a
+' report computed through the module's form prints the form's captions.
 Imports System.IO
 Imports System.Drawing
 Imports System.Text.RegularExpressions
@@ -25,6 +26,14 @@ Public Class BerichtsvorlagenTests
             {"13", Sub() Call New ModulM08M12M13Tests().M13_Verbundtraeger_HandwertUndAusgabe()},
             {"14", Sub() Call New ModulM10M14M0601Tests().M14_Balkenverstaerkung_HandwertUndAusgabe()}}
         Dim Daten = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data")
+        ' The preview writes the module's sketches (BMPCollection) as pic0.bmp, pic1.bmp, ... into the
+        ' folder the templates' PIC entries name.
+        Dim Bilder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName & Path.DirectorySeparatorChar
+        For i = 0 To 1
+            Using b As New Bitmap(40, 20)
+                b.Save(Bilder & "pic" & i & ".bmp", Imaging.ImageFormat.Bmp)
+            End Using
+        Next
 
         For Each Fall In Faelle
             Fall.Value.Invoke()
@@ -44,7 +53,7 @@ Public Class BerichtsvorlagenTests
             Next
             ' PrintKey and PrintKeyEC of a MELLENIA module name the same report.
             Dim tc As New TXTextControl.TextControl
-            Dim Bericht As New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, Sprache) With {.OutputVariables = V}
+            Dim Bericht As New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, Sprache) With {.OutputVariables = V, .MyPath = Bilder}
             For Each Name As Xml.XmlNode In Bericht.XmlDoc.SelectNodes("//VAR")
                 Assert.True(V.ContainsKey(Name.InnerText), Fall.Key & ": " & Name.InnerText)
             Next
@@ -53,6 +62,23 @@ Public Class BerichtsvorlagenTests
             Assert.StartsWith(Titel, tc.Selection.Text)
             Assert.Contains("Nachweis nach: DIN1052:2008-12", tc.Selection.Text)
         Next
+
+        ' Computed through its form, a module's report prints the captions the form hands over (member
+        ' group, load-duration option of the label table, without the mnemonic "&"), not control names.
+        Dim Haupt = ModulFormularTests.Starten()
+        Try
+            ModulFormularTests.Rechnen(Haupt, "Modul03", New Dictionary(Of String, String) From {{"opt_LED3", Nothing}})
+            For i = 0 To MainForms.frm_MainMDI.BMPCollection.Count - 1
+                CType(MainForms.frm_MainMDI.BMPCollection(i), Bitmap).Save(Bilder & "pic" & i & ".bmp", Imaging.ImageFormat.Bmp)
+            Next
+            Dim tc As New TXTextControl.TextControl
+            Call New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul03.xml"), DBCom, Sprache) With {.OutputVariables = AusgabeKonstruktor.OutputVariables, .MyPath = Bilder}.behandleRoot()
+            tc.SelectAll()
+            Assert.Contains("Seitenholz: Nadelholz", tc.Selection.Text)
+            Assert.Contains("Lasteinwirkungsdauer: mittel,", tc.Selection.Text)
+        Finally
+            ModulFormularTests.Beenden(Haupt)
+        End Try
     End Sub
 
 End Class

@@ -1,5 +1,6 @@
 ' MELLENIA module forms opened as the program opens them (start-up, then ModulInitialisieren as a
-' new position does), an input entered, and the result panel read, under Xvfb.
+' new position does), an input entered, and the result panel read, under Xvfb; their captions and the
+' panel checks of their inputs.
 Imports System.Windows.Forms
 Imports MainForms
 
@@ -23,17 +24,54 @@ Public Class ModulFormularTests
         Return Nothing
     End Function
 
+    ''' <summary>Module forms whose captions come from their label tables (one entry a module).</summary>
+    Private Shared ReadOnly ModuleMitBeschriftung As String() = {"Modul03", "Modul07"}
+
+    Private Shared Function Steuerelemente(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(Steuerelemente(k)))
+    End Function
+
+    ''' <summary>Starts the program as its Sub Main does (closing its start dialogs) and returns the main window.</summary>
+    Friend Shared Function Starten() As frm_MainMDI
+        Dim Uhr As New Timer With {.Interval = 200}
+        AddHandler Uhr.Tick, Sub()
+                                 For Each F As Form In Application.OpenForms
+                                     If F.Modal Then F.Close() : Exit For
+                                 Next
+                             End Sub
+        MitMeldung(Sub()
+                       Uhr.Start()
+                       Dim Arbeitsordner As String = Environment.CurrentDirectory
+                       Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+                       Call New Initialisierung.FormInitialisierungClass().InitialisiereProject(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Initialisierung.exe"))
+                       Environment.CurrentDirectory = Arbeitsordner
+                       Uhr.Stop()
+                   End Sub)
+        Return Application.OpenForms.OfType(Of frm_MainMDI)().Single()
+    End Function
+
+    Friend Shared Sub Beenden(ByVal Haupt As frm_MainMDI)
+        Haupt.ModulInitialisierenObj.AktuellesBerechnungsModulSchliessen()
+        Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
+        Application.Run()
+    End Sub
+
+    ''' <summary>Opens the module as a new position does: module form with its control table's defaults.</summary>
+    Private Shared Function Oeffnen(ByVal Haupt As frm_MainMDI, ByVal Modul As String) As Form
+        ModulInitialisierenClass.CurCalModul.Key = ""
+        Haupt.ModulInitialisierenObj.ModulInitialisieren(Modul, Haupt.frmPosVerwaltung, Haupt, Haupt.frmSTRUCTURE)
+        Haupt.ModulInitialisierenObj.set_MyTextBoxeOnDefault()
+        Application.DoEvents()
+        Return ModulInitialisierenClass.CurCalModul.CurForm
+    End Function
+
     ''' <summary>
     ''' Opens the module with its defaults, enters Eingabe (box name → text, option name → Nothing),
     ''' walks the panels to the design panel, selects the first screw that passes, shows the results
     ''' and returns the chosen screw's node.
     ''' </summary>
-    Private Shared Function Rechnen(ByVal Haupt As frm_MainMDI, ByVal Modul As String, ByVal Eingabe As Dictionary(Of String, String)) As TreeNode
-        ModulInitialisierenClass.CurCalModul.Key = ""
-        Haupt.ModulInitialisierenObj.ModulInitialisieren(Modul, Haupt.frmPosVerwaltung, Haupt, Haupt.frmSTRUCTURE)
-        Haupt.ModulInitialisierenObj.set_MyTextBoxeOnDefault()
-        Dim F As Form = ModulInitialisierenClass.CurCalModul.CurForm
-        Application.DoEvents()
+    Friend Shared Function Rechnen(ByVal Haupt As frm_MainMDI, ByVal Modul As String, ByVal Eingabe As Dictionary(Of String, String)) As TreeNode
+        Dim F As Form = Oeffnen(Haupt, Modul)
         For Each E In Eingabe
             Dim c As Control = Finde(F, E.Key)
             If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = True Else c.Text = E.Value
@@ -58,22 +96,7 @@ Public Class ModulFormularTests
     ''' </summary>
     <Fact>
     Public Sub ModuleOeffnenRechnenUndErgebnisZeigen()
-        Dim Uhr As New Timer With {.Interval = 200}
-        AddHandler Uhr.Tick, Sub()
-                                 For Each F As Form In Application.OpenForms
-                                     If F.Modal Then F.Close() : Exit For
-                                 Next
-                             End Sub
-        Dim Haupt As frm_MainMDI = Nothing
-        MitMeldung(Sub()
-                       Uhr.Start()
-                       Dim Arbeitsordner As String = Environment.CurrentDirectory
-                       Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
-                       Call New Initialisierung.FormInitialisierungClass().InitialisiereProject(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Initialisierung.exe"))
-                       Environment.CurrentDirectory = Arbeitsordner
-                       Uhr.Stop()
-                   End Sub)
-        Haupt = Application.OpenForms.OfType(Of frm_MainMDI)().Single()
+        Dim Haupt As frm_MainMDI = Starten()
         Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
         Try
             ' C24 members 8 + 12 cm, V_d = 1 kN, medium-term load (k_mod 0.8 in service class 1).
@@ -92,9 +115,59 @@ Public Class ModulFormularTests
             Assert.Equal("30.0", V("h"))
             Assert.Equal("C24", V("FKL"))
         Finally
-            Haupt.ModulInitialisierenObj.AktuellesBerechnungsModulSchliessen()
-            Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
-            Application.Run()
+            Beenden(Haupt)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Each module form of the edition, opened with its defaults, shows captions: no label, group box,
+    ''' option, panel button or box within its parent's area shows its own name.
+    ''' </summary>
+    <Fact>
+    Public Sub ModulFormulare_ZeigenBeschriftungenStattSteuerelementnamen()
+        Dim Haupt As frm_MainMDI = Starten()
+        Try
+            For Each Modul In ModuleMitBeschriftung
+                Dim Namen = Steuerelemente(Oeffnen(Haupt, Modul)).Where(Function(c) c.Name <> "" AndAlso c.Text = c.Name AndAlso c.Parent.ClientRectangle.IntersectsWith(c.Bounds)).Select(Function(c) c.Name).ToList()
+                Assert.True(Namen.Count = 0, Modul & ": " & String.Join(", ", Namen))
+            Next
+        Finally
+            Beenden(Haupt)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' continueCheck finds a box's panel through its GrpIndex: a value out of range (Modul07, screw angle
+    ''' 120°, allowed 0..90) and an empty required box (Modul03, V_d) are marked and keep the later panels
+    ''' disabled; the results panel waits for a screw (a type node selected in the tree is none).
+    ''' </summary>
+    <Fact>
+    Public Sub FalscheOderFehlendeEingabe_SperrtFolgendePanels()
+        Dim Haupt As frm_MainMDI = Starten()
+        Try
+            Dim F As Form = Oeffnen(Haupt, "Modul07")
+            Dim Winkel As Control = Finde(F, "txt_BetaSr")
+            Winkel.Text = "120"
+            Assert.NotEqual("", Haupt.MainErrProv.GetError(Winkel))
+            Assert.False(Finde(F, "btn_P05").Enabled Or Finde(F, "btn_P06").Enabled)
+            Winkel.Text = "45"
+            Assert.True(Finde(F, "btn_P05").Enabled)
+            Assert.False(Finde(F, "btn_P06").Enabled)
+
+            F = Oeffnen(Haupt, "Modul03")
+            Dim V_d As Control = Finde(F, "txt_V_d")
+            V_d.Text = ""
+            Assert.NotEqual("", Haupt.MainErrProv.GetError(V_d))
+            Assert.False(Finde(F, "btn_P04").Enabled Or Finde(F, "btn_P05").Enabled)
+            V_d.Text = "1"
+            CType(Finde(F, "btn_P04"), RadioButton).PerformClick()
+            Dim Baum As TreeView = Finde(F, "Tree_VM")
+            Baum.SelectedNode = Baum.Nodes(0)
+            Assert.False(Finde(F, "btn_P05").Enabled)
+            Baum.SelectedNode = ErsteGueltigeSchraube(Baum.Nodes)
+            Assert.True(Finde(F, "btn_P05").Enabled)
+        Finally
+            Beenden(Haupt)
         End Try
     End Sub
 

@@ -445,8 +445,8 @@ Partial Public Class frm_Modul03
                         Me.Cursor = Cursors.Default
                     End If
 
-                    ' This needs a selected node in Tree_VM whose Tag converts to an integer screw
-                    ' number. With no node selected this throws.
+                    ' The button is enabled only once a screw is chosen: txt_lSr, a required box of
+                    ' panel 4, stays empty until a screw node fills it, so the Tag is a screw number.
                     Dim ScrewViewNr As Integer = CInt(Tree_VM.SelectedNode.Tag)
 
                     'Ausdruck wird in die Zeichenfläche gedruckt

@@ -291,8 +291,8 @@ Partial Public Class frm_Modul07
                 End If
 
                 Dim Counter As Integer
-                ' The node Tag holds the index of the selected screw. This needs a selected node
-                ' in Tree_VM, because a Nothing SelectedNode throws a NullReferenceException.
+                ' The node Tag holds the index of the selected screw. The button is enabled only
+                ' once a screw is chosen: txt_lSr, a required box of panel 5, stays empty until then.
                 Counter = CInt(Tree_VM.SelectedNode.Tag)
 
                 Call GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)

@@ -577,8 +577,8 @@ Public Class StatikM03_Ausgabe
             .Add("a2cV", (CurVar.aVM_V.a2c * 10).ToString("0.0"))       '"a2c_V"
             .Add("NKL", Right(CurVar.NKL_Text, 1))
             .Add("LED", CurVar.LED_Text)
-            .Add("ALFA1", CurVar.Connection.ALFA_RAD.ToString("0.0"))
-            .Add("ALFA2", CurVar.Connection.ALFA_XY_RAD.ToString("0.0"))
+            .Add("ALFA1", (CurVar.Connection.ALFA_RAD * 180 / PI).ToString("0.0"))
+            .Add("ALFA2", (CurVar.Connection.ALFA_XY_RAD * 180 / PI).ToString("0.0"))
             .Add("k_mod_ges", CurVar.Connection.kModGes.ToString("0.00"))
             .Add("V_d", (CurVar.V_d * Rd_Multi).ToString(Rd_Format))
             .Add("N_d", (CurVar.N_d * Rd_Multi).ToString(Rd_Format))
