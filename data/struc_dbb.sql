@@ -800,7 +800,10 @@ UPDATE Tab_MessageBox SET Titel='MSG-T-Frage', IconNr=32, BtnNr=4 WHERE MsgIndex
 UPDATE Tab_Language SET D='Sollen die Änderungen an der Position übernommen werden?', GB='Apply the changes to the position?' WHERE TextIndex='MSG1006';
 -- Modul06 and Modul0601 inputs (T10-nn by row, T50-nn for texts; InputTyp 0 number, 1 text,
 -- 2 option button name). Modul06: V_d 10 kN, main beam 12/24, secondary beam 10/20 cm, beams at 90°.
--- Modul0601: the span, support and cross-section boxes come from the structure dialog (no default).
+-- Modul0601: single span 5 m on 10 cm supports, C24 beam 12/24 cm at e = 62.5 cm, 2.5 cm C24 boarding, 10 cm
+-- concrete, screws at 45° (opt22B); the load tables are memos (MEM-01..03: their rows outgrow 50 characters), the
+-- uniform loads start with the floor's self-weight, 3 kN/m² permanent (action 201) on the span (field 7, span 2 of
+-- system 010000); the screw boxes show the calculation's connector and are not kept (no Linked).
 ALTER TABLE Tab_M06_Controls ADD COLUMN DefaultValue TEXT;
 ALTER TABLE Tab_M06_Controls ADD COLUMN InputTyp INT;
 INSERT INTO Tab_M06_Controls (ControlName, Linked, DefaultValue) VALUES
@@ -811,14 +814,17 @@ INSERT INTO Tab_M06_Controls (ControlName, Linked, DefaultValue) VALUES
  ('txt_FKLBauteil1','','0'),('txt_MatBauteil1','','0'),('txt_FKLBauteil2','','0'),('txt_MatBauteil2','','0');
 ALTER TABLE Tab_M0601_Controls ADD COLUMN DefaultValue TEXT;
 ALTER TABLE Tab_M0601_Controls ADD COLUMN InputTyp INT;
-INSERT INTO Tab_M0601_Controls (ControlName, Linked) VALUES
- ('TBox_L1',''),('TBox_L2',''),('TBox_L3',''),('TBox_L4',''),('TBox_L5',''),('TBox_L6',''),
- ('TBox_LLager1',''),('TBox_LLager2',''),('TBox_LLager3',''),('TBox_LLager4',''),('TBox_LLager5',''),
- ('TBox_eM',''),('TBox_e_cL',''),('TBox_e_cR',''),('txt_bT1',''),('txt_hT1',''),('txt_bT2',''),('txt_hT2',''),('txt_hBeton',''),
- ('txt_FKLBauteil1',''),('txt_MatBauteil1',''),('txt_FKLBauteil2',''),('txt_MatBauteil2',''),
- ('txt_LastTyp11',''),('txt_LastTyp21',''),('txt_LastTyp31','');
+INSERT INTO Tab_M0601_Controls (ControlName, Linked, DefaultValue) VALUES
+ ('TBox_L1','',''),('TBox_L2','','5'),('TBox_L3','',''),('TBox_L4','',''),('TBox_L5','',''),('TBox_L6','',''),
+ ('TBox_LLager1','','10'),('TBox_LLager2','','10'),('TBox_LLager3','',''),('TBox_LLager4','',''),('TBox_LLager5','',''),
+ ('TBox_eM','','0'),('TBox_e_cL','','0'),('TBox_e_cR','','0'),('txt_bT1','','12'),('txt_hT1','','24'),('txt_bT2','','62.5'),('txt_hT2','','2.5'),('txt_hBeton','','10'),
+ ('txt_FKLBauteil1','','1'),('txt_MatBauteil1','','0'),('txt_FKLBauteil2','','1'),('txt_MatBauteil2','','0'),
+ ('txt_LastTyp11','','11##0##201##1##1######3.00##########1.00'),('txt_LastTyp21','',''),('txt_LastTyp31','',''),('txt_VerbundSys','','opt22B'),('txt_Konstruktion','','opt21A'),
+ ('txt_SrTyp','',''),('txt_Kopfform','',''),('txt_dSr','',''),('txt_lSr','','');
 UPDATE Tab_M06_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
-UPDATE Tab_M0601_Controls SET Linked = CASE WHEN ControlName LIKE 'txt_LastTyp%' THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = 0;
+UPDATE Tab_M0601_Controls SET Linked = CASE WHEN ControlName LIKE 'txt_LastTyp%' THEN 'MEM-0' || substr(ControlName, 12, 1)
+ WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN '' ELSE printf('T10-%02d', rowid) END,
+ InputTyp = CASE WHEN ControlName LIKE 'txt_LastTyp%' OR ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN 1 WHEN DefaultValue LIKE 'opt%' OR ControlName GLOB 'txt_[MF]*Bauteil?' THEN 2 ELSE 0 END;
 -- Modul01: the project address boxes keep text (T50); the screw's type and head form are text in every module.
 UPDATE Tab_M01_Controls SET Linked = printf('T50-%02d', rowid) WHERE ControlName IN ('txt_Projekt','txt_Auftrag','txt_Strasse','txt_Ort','txt_Tel','txt_Fax','txt_Mail');
 UPDATE Tab_M01_Controls SET InputTyp = 1 WHERE Linked LIKE 'T50%';
@@ -946,4 +952,163 @@ UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager
 
 -- Modul0303 form: captions, panel checks.
 
--- Modul0601 form: captions, panel checks.
+-- Modul0601 form: captions (labels, group boxes, option buttons, panel buttons, load tabs), the texts of its
+-- results panel (ShowSolutions, M0601-D-*) and of its report (Modul0601.xml).
+INSERT INTO Tab_M0601_Labels VALUES
+ ('btn_P01','M0601-btn_P01','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P02','M0601-btn_P02','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P03','M0601-btn_P03','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P04','M0601-btn_P04','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P05','M0601-btn_P05','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P06','M0601-btn_P06','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp12','M0601-grp12','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('btn_StSys','M0601-btn_StSys','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp11','M0601-grp11','TT-Keiner',1,0,'Microsoft Sans Serif',8.25,0,0),
+ ('opt101a','M0601-opt101a','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt101b','M0601-opt101b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('Label5','M0601-Masse','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp13','M0601-grp13','TT-Keiner',1,0,'Microsoft Sans Serif',8.25,0,0),
+ ('opt102a','M0601-opt102a','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt102b','M0601-opt102b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp14','M0601-grp14','TT-Keiner',1,0,'Microsoft Sans Serif',8.25,0,0),
+ ('opt103a','M0601-opt103a','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt103b','M0601-opt103b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('Label6','M0601-Masse','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp21','M0601-grp21','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt21A','M0601-opt21A','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt21B','M0601-opt21B','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt21C','M0601-opt21C','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt21D','M0601-opt21D','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp22','M0601-grp22','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt22A','M0601-opt22A','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt22B','M0601-opt22B','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt22C','M0601-opt22C','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt22D','M0601-opt22D','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp23','M0601-grp23','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('CHECKBOX_Wand','M0601-CHECKBOX_Wand','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp31','M0601-grp31','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatBauteil1','M0601-Material','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil1','M0601-FKL','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('grp32','M0601-grp32','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatBauteil2','M0601-Material','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil2','M0601-FKL','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('grp33','M0601-grp33','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('CHECK_Stoss','M0601-CHECK_Stoss','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t31head','M0601-b','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t31symbol','M0601-Sym-b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M0601-Sym-b','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M0601-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32head','M0601-h','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t32symbol','M0601-Sym-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32index','M0601-Sym-h','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32unit','M0601-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33head','M0601-e','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t33symbol','M0601-Sym-e','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33index','M0601-Sym-e','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33unit','M0601-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t34head','M0601-t','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t34symbol','M0601-Sym-t','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t34index','M0601-Sym-t','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t34unit','M0601-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t35head','M0601-h_c','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t35symbol','M0601-Sym-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t35index','M0601-Idx-c','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t35unit','M0601-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('TabPage1','M0601-TabPage1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('TabPage2','M0601-TabPage2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('TabPage3','M0601-TabPage3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t51head','M0601-SrTyp','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t52head','M0601-Kopfform','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t53head','M0601-dSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t54head','M0601-lSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M0601-btn_P01','Statisches System','Structural system'),
+ ('M0601-btn_P02','Konstruktion','Construction'),
+ ('M0601-btn_P03','Querschnitte','Cross-sections'),
+ ('M0601-btn_P04','Belastung','Loads'),
+ ('M0601-btn_P05','Schrauben','Screws'),
+ ('M0601-btn_P06','Ergebnisse','Results'),
+ ('M0601-grp12','Stützweite [m] und Auflagerbreiten [cm]','Span [m] and support widths [cm]'),
+ ('M0601-btn_StSys','Statisches System','Structural system'),
+ ('M0601-grp11','Betonplatte am Auflager','Concrete slab at support'),
+ ('M0601-opt101a','abgesetzt','set back'),
+ ('M0601-opt101b','durchlaufend','continuous'),
+ ('M0601-Masse','Maße [cm]','Size [cm]'),
+ ('M0601-grp13','Lagerung','Bearing'),
+ ('M0601-opt102a','direkt','direct'),
+ ('M0601-opt102b','indirekt','indirect'),
+ ('M0601-grp14','Aufgehende Wand','Wall above'),
+ ('M0601-opt103a','mit Wand','with wall'),
+ ('M0601-opt103b','ohne Wand','no wall'),
+ ('M0601-grp21','Deckenkonstruktion','Floor construction'),
+ ('M0601-opt21A','Balkendecke','Beam floor'),
+ ('M0601-opt21B','Rechteckquerschnitt','Rectangular section'),
+ ('M0601-opt21C','Halbrundholz','Half-round timber'),
+ ('M0601-opt21D','Verbunddiele','Composite plank'),
+ ('M0601-grp22','Verbindungsmittel','Shear connectors'),
+ ('M0601-opt22A','Schrauben 90°','Screws at 90°'),
+ ('M0601-opt22B','Schrauben 45°','Screws at 45°'),
+ ('M0601-opt22C','HBV 30','HBV 30'),
+ ('M0601-opt22D','HBV 30 FT','HBV 30 FT'),
+ ('M0601-grp23','Wandauflager','Wall support'),
+ ('M0601-CHECKBOX_Wand','Decke auf Wand aufgelagert','Floor supported on a wall'),
+ ('M0601-grp31','Holzbalken','Timber beam'),
+ ('M0601-grp32','Schalung','Boarding'),
+ ('M0601-grp33','Betonplatte','Concrete slab'),
+ ('M0601-CHECK_Stoss','Stoß in der Betonplatte','Joint in the concrete slab'),
+ ('M0601-Material','Material','Material'),
+ ('M0601-FKL','Festigkeitsklasse','Strength class'),
+ ('M0601-b','Breite','Width'),
+ ('M0601-h','Höhe','Depth'),
+ ('M0601-e','Balkenabstand','Beam spacing'),
+ ('M0601-t','Dicke','Thickness'),
+ ('M0601-h_c','Dicke','Thickness'),
+ ('M0601-Sym-b','b','b'),
+ ('M0601-Sym-h','h','h'),
+ ('M0601-Sym-e','e','e'),
+ ('M0601-Sym-t','t','t'),
+ ('M0601-Idx-c','c','c'),
+ ('M0601-cm','cm','cm'),
+ ('M0601-TabPage1','Gleichlasten [kN/m²]','Uniform loads [kN/m²]'),
+ ('M0601-TabPage2','Trapezlasten','Trapezoidal loads'),
+ ('M0601-TabPage3','Einzellasten','Point loads'),
+ ('M0601-SrTyp','Schraubentyp','Screw type'),
+ ('M0601-Kopfform','Kopfform','Head form'),
+ ('M0601-dSr','Durchmesser d [mm]','Diameter d [mm]'),
+ ('M0601-lSr','Länge l [mm]','Length l [mm]'),
+ ('M0601-Norm','Nachweis nach','Design to'),
+ ('M0601-L','Stützweite, Auflagerbreiten','Span, support widths'),
+ ('M0601-Querschnitt','Schalung / Betonplatte','Boarding / concrete slab'),
+ ('M0601-Lasten','Lasten je Balken','Loads per beam'),
+ ('M0601-ALFA','Einschraubwinkel','Screw angle'),
+ ('M0601-R_l_0','Tragfähigkeit je Schraube','Capacity per screw'),
+ ('M0601-n_Sr','Schrauben je Trägerhälfte','Screws per half beam'),
+ ('M0601-Reihen','Schraubenreihen (links)','Screw rows (left)'),
+ ('M0601-Nachweis','Nachweise Schrauben und Holz','Checks of screws and timber'),
+ ('M0601-Erfuellt','erfüllt','fulfilled'),
+ ('M0601-NichtErfuellt','nicht erfüllt','not fulfilled');
+INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
+('M0601-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul0601[/TXTID][/LINE]
+[TAB][COL]35/% L,65/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=9[/FONT][TXTID]M0601-Norm[/TXTID]|[VAR]CodeTimber[/VAR][/LINE]
+[LINE][TXTID]M0601-L[/TXTID]|[VAR]L[/VAR] m, [VAR]l_A1[/VAR] / [VAR]l_A2[/VAR] cm[/LINE]
+[LINE][TXTID]M0601-grp31[/TXTID]|[VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm, e = [VAR]e[/VAR] cm[/LINE]
+[LINE][TXTID]M0601-Querschnitt[/TXTID]|[VAR]FKLDiele[/VAR], t = [VAR]t_Diele[/VAR] cm / h = [VAR]h_c[/VAR] cm, b = [VAR]b_c[/VAR] cm[/LINE]
+[LINE][TXTID]M0601-Lasten[/TXTID]|[VAR]Lasten[/VAR][/LINE]
+[LINE][TXTID]M0601-grp22[/TXTID]|[VAR]Schraube[/VAR], [VAR]ALFA_Sr[/VAR]°[/LINE]
+[LINE][TXTID]M0601-R_l_0[/TXTID]|[VAR]R_l_0[/VAR] kN[/LINE]
+[LINE][TXTID]M0601-n_Sr[/TXTID]|[VAR]n_Sr[/VAR] ([VAR]Reihen[/VAR])[/LINE]
+[LINE][TXTID]M0601-Nachweis[/TXTID]|[VAR]Nachweis[/VAR][/LINE]
+[/PARA]'),
+('M0601-D-EC','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul0601[/TXTID][/LINE]
+[TAB][COL]35/% L,65/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=9[/FONT][TXTID]M0601-Norm[/TXTID]|[VAR]CodeTimber[/VAR][/LINE]
+[LINE][TXTID]M0601-L[/TXTID]|[VAR]L[/VAR] m, [VAR]l_A1[/VAR] / [VAR]l_A2[/VAR] cm[/LINE]
+[LINE][TXTID]M0601-grp31[/TXTID]|[VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm, e = [VAR]e[/VAR] cm[/LINE]
+[LINE][TXTID]M0601-Querschnitt[/TXTID]|[VAR]FKLDiele[/VAR], t = [VAR]t_Diele[/VAR] cm / h = [VAR]h_c[/VAR] cm, b = [VAR]b_c[/VAR] cm[/LINE]
+[LINE][TXTID]M0601-Lasten[/TXTID]|[VAR]Lasten[/VAR][/LINE]
+[LINE][TXTID]M0601-grp22[/TXTID]|[VAR]Schraube[/VAR], [VAR]ALFA_Sr[/VAR]°[/LINE]
+[LINE][TXTID]M0601-R_l_0[/TXTID]|[VAR]R_l_0[/VAR] kN[/LINE]
+[LINE][TXTID]M0601-n_Sr[/TXTID]|[VAR]n_Sr[/VAR] ([VAR]Reihen[/VAR])[/LINE]
+[LINE][TXTID]M0601-Nachweis[/TXTID]|[VAR]Nachweis[/VAR][/LINE]
+[/PARA]');

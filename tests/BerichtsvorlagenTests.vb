@@ -23,7 +23,8 @@ Public Class BerichtsvorlagenTests
             {"10", Sub() Call New ModulM10M14M0601Tests().M10_Querzug_HandwertUndAusgabe()},
             {"12", Sub() Call New ModulM08M12M13Tests().M12_Auflagerverstaerkung_HandwertUndAusgabe()},
             {"13", Sub() Call New ModulM08M12M13Tests().M13_Verbundtraeger_HandwertUndAusgabe()},
-            {"14", Sub() Call New ModulM10M14M0601Tests().M14_Balkenverstaerkung_HandwertUndAusgabe()}}
+            {"14", Sub() Call New ModulM10M14M0601Tests().M14_Balkenverstaerkung_HandwertUndAusgabe()},
+            {"0601", Sub() Call New ModulM0601Tests().M0601_Verbundbalken_Handwert()}}
         Dim Daten = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data")
 
         For Each Fall In Faelle

@@ -1,7 +1,9 @@
-' Names the callers use for the Integer TabCell.MyInputType (0 = number, 1 = text).
+' Names the callers use for the Integer TabCell.MyInputType (0 = number, 1 = text). The load
+' rows use Integer_positive for their description cell (tc_0, up to MyFormat = 15 characters,
+' the length TabCell checks for text), so it names the text type.
 Public Class cMyCell
     Public Enum InputTypes
-        Integer_positive = 0
+        Integer_positive = 1
         Decimal_all = 0
     End Enum
 End Class

@@ -61,6 +61,10 @@ Public Class StatikM0601_Berechnung
     Public a2c As Single
 
     Public nSchrauben As Integer
+    ''' <summary>
+    ''' True when the last run passed the checks of the screws and of the timber.
+    ''' </summary>
+    Public allesOkay As Boolean
 
     Public iSchraubenListe As New List(Of Single())
     Public kSchraubenListe As New List(Of Single())
@@ -95,6 +99,15 @@ Public Class StatikM0601_Berechnung
         End Get
     End Property
 
+    ''' <summary>
+    ''' The connector of the last run, rated for the load case its screw check ended on.
+    ''' </summary>
+    Public ReadOnly Property Connector As TypeConnector
+        Get
+            Return Me.CurConnector
+        End Get
+    End Property
+
 
     Public Sub New(ByVal MyFirm As String, ByVal MyKennungSpracheInput As String, ByVal MyKennungSpracheOutput As String, ByVal MyKennungKatalog As String, ByVal MyKennungTimberCode As String, ByVal MyKennungTimberNA As String, ByVal MyKennungLoadsCode As String, ByVal MyKennungLoadsNA As String)
         CurDBConnect = New MyDBCom.DBManagement(MyFirm, MyKennungSpracheInput, MyKennungSpracheOutput, MyKennungKatalog, MyKennungTimberCode, MyKennungTimberNA, MyKennungLoadsCode, MyKennungLoadsNA)
@@ -111,12 +124,19 @@ Public Class StatikM0601_Berechnung
     ''' after both capacity checks pass.
     ''' </summary>
     Public Sub StartCalculation()
-        Dim allesOkay As Boolean = True
         Dim myI As Integer
         Dim EI_eff, Sc_y As Single
         Dim V_Area As Single
 
         ' Initialisierung
+        ' Each run starts on new models and empty lists: a model takes its lists only once, and
+        ' the loads, k_mod values and vibration data of an earlier run would stay in this one.
+        HBViFaceBalken = New HBV.HBVSchnittstelle
+        HBViFaceSystem = New HBV.HBVSchnittstelle
+        SysLasten.Clear()
+        KLEDs.Clear()
+        SchwingungsNachweis = New Schwingungsnachweis
+        allesOkay = True
         CurConnector = MyConnectorList.ConnectorList(4)
         ' Order matters: cross-sections need the materials, MaximaleAnzahl reads the concrete
         ' depth, and pre-dimensioning uses the angle and a1c from MaximaleAnzahl.

@@ -448,7 +448,8 @@ Public Class LoadConfigControl
 
     ''' <summary>
     ''' Inserts a new row at LineNr (1-based); rows from LineNr on move down one index and 25 px.
-    ''' An empty RowString gives the default row of the current load type.
+    ''' An empty RowString gives the default row of the current load type. A row is 25 px high,
+    ''' its cells' height: the designer's 43 px would lay each row over the buttons of the next.
     ''' </summary>
     Private Sub AddNewLine(ByVal LineNr As Integer, ByVal RowString As String)
         Dim MyLoadControl As New LoadControl
@@ -466,6 +467,7 @@ Public Class LoadConfigControl
             .ID = LineNr
             .Top = (LineNr - 1) * 25
             .Left = 0
+            .Height = 25
             .Highlight = IsZahlGerade(LineNr)
             .MyErrList = MyErrorList
             .MyMaxL = _MyMaxL

@@ -1535,6 +1535,9 @@ Public Class ModulInitialisierenClass
             .VM_TreeVerwaltenObj = frmModulePropertiesClass.frmModProp.VM_TreeVerwaltenObj
             .TextBoxVerwaltungObj = frmModulePropertiesClass.frmModProp.TextBoxVerwaltungObj
             .ComboBoxVerwaltenObj = frmModulePropertiesClass.frmModProp.ComboBoxVerwaltenObj
+            Dim statikMAusgabeObj As New StatikM0601.StatikM0601_Ausgabe
+            StatikM0601Initialisieren(.StatikM0601_Berechnung_Obj, statikMAusgabeObj, frmMainMDI)
+            .StatikM0601_Ausgabe_Obj = statikMAusgabeObj
             ' Called after all properties are assigned, so the initialization sees the material,
             ' tree and control managers. Called earlier, it would run before they are set.
             .frm_Modul0601_Initialize()

@@ -1987,7 +1987,7 @@ Partial Class frm_Modul0601
         'frm_Modul0601
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(2413, 954)
         Me.ControlBox = False
         Me.Controls.Add(Me.PicSystemImage)

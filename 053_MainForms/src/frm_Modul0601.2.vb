@@ -170,8 +170,8 @@ Partial Public Class frm_Modul0601
             ' height.
             .TimberElement.Querschnittswerte.b_Fastener = CSng(Val(txt_bT1.Text))
             .TimberElement.Querschnittswerte.t_Fastener = CSng(Val(txt_hT1.Text))
-            .MatKeyBeam = CStr(dd_MatBauteil1.SelectedItem)
-            .FKLKeyBeam = CStr(dd_FKLBauteil1.SelectedItem)
+            .MatKeyBeam = CStr(MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Index)
+            .FKLKeyBeam = CStr(MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index)
 
 
             .e_Beam = Val(txt_bT2.Text)
@@ -185,8 +185,8 @@ Partial Public Class frm_Modul0601
             .InterlayerElement.Querschnittswerte.Set_RechteckQuerschnitt(.e_Beam, CSng(Val(txt_hT2.Text)))
             '############################### Definieren der Querschnittswerte für das
             '                   Druckbelastete Holzbauteil
-            .MatKeyBoarding = CStr(dd_MatBauteil2.SelectedItem)
-            .FKLKeyBoarding = CStr(dd_FKLBauteil2.SelectedItem)
+            .MatKeyBoarding = CStr(MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).Index)
+            .FKLKeyBoarding = CStr(MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index)
 
 
             .TextLastTyp11 = txt_LastTyp11.Text                               'Schreiben des Lasttextes
@@ -259,6 +259,7 @@ Partial Public Class frm_Modul0601
                                                    MaterialVerwObj.get_MaterialListIndex(CStr(myCurControl.SelectedItem)), 2)
             txt_MatBauteil2.Text = CStr(myCurControl.SelectedIndex)
         End If
+        CalculationDone = False
     End Sub
 
     Private Sub FKLBauteil_Selected(sender As Object, e As EventArgs)
@@ -270,6 +271,7 @@ Partial Public Class frm_Modul0601
         Else
             txt_FKLBauteil2.Text = CStr(myCurControl.SelectedIndex)
         End If
+        CalculationDone = False
     End Sub
 
     Private Sub LagerSituationBetonplatte(sender As Object, e As EventArgs)
@@ -301,6 +303,7 @@ Partial Public Class frm_Modul0601
         Dim myRadioButton As RadioButton = CType(sender, RadioButton)
 
         txt_VerbundSys.Text = myRadioButton.Name
+        CalculationDone = False
     End Sub
 
     ''' <summary>
@@ -379,6 +382,7 @@ Partial Public Class frm_Modul0601
         Dim CurTextBox As MyControls.MyTextBox = CType(sender, MyControls.MyTextBox)
 
         TextBoxVerwaltungObj.TextBoxesChange(CurTextBox)
+        CalculationDone = False
 
         ' A new static system is passed on to the load input before the fields are switched.
         If CurTextBox.Name = "txt_StSys" Then
@@ -528,7 +532,7 @@ Partial Public Class frm_Modul0601
         Next
 
         ' The calculation runs only while CalculationDone is false and is marked done after the
-        ' run, so later clicks only show the panel until the flag is cleared.
+        ' run, so later clicks only show the panel until an input clears the flag.
         If CurPanelNr = 5 Then
             If Not CalculationDone Then
                 Me.Cursor = Cursors.WaitCursor
@@ -536,13 +540,29 @@ Partial Public Class frm_Modul0601
                 MyStatikM0601_Berechnung_Obj.StartCalculation()
                 CalculationDone = True
                 VMTreeVerwalten.VM_TreeVerwaltenClass.CheckMainNodes(Tree_VM)
+                With MyStatikM0601_Berechnung_Obj.Connector
+                    txt_SrTyp.Text = .VM_Typ
+                    txt_Kopfform.Text = .Kopfform
+                    txt_dSr.Text = (.d_1 * 10).ToString("0.0")
+                    txt_lSr.Text = (.l_s * 10).ToString("0")
+                End With
                 Me.Cursor = Cursors.Default
             End If
         ElseIf CurPanelNr = 6 Then
             If Not CalculationDone Then
             Else
+                ShowSolutions()
             End If
 
+        End If
+
+        ' Auschecken der Button Druck und Ausgabe: the report prints what panel 6 shows.
+        If CurPanelNr = 6 And CalculationDone Then
+            frmMainMDI.MenuItem_0401.Enabled = True
+            frmMainMDI.MenuItem_0402.Enabled = True
+        Else
+            frmMainMDI.MenuItem_0401.Enabled = False
+            frmMainMDI.MenuItem_0402.Enabled = False
         End If
 
     End Sub
@@ -593,17 +613,20 @@ Partial Public Class frm_Modul0601
 #End Region
 
     Private Sub txt_LastTyp11_TextChanged(sender As Object, e As EventArgs) Handles txt_LastTyp11.TextChanged
+        CalculationDone = False
         ' Nothing is forwarded to the load control while its MyEchoOn is false.
         If Not MyLoadConfigControlGSL.MyEchoOn Then Exit Sub
         MyLoadConfigControlGSL.MyValueString = txt_LastTyp11.Text
     End Sub
 
     Private Sub txt_LastTyp21_TextChanged(sender As Object, e As EventArgs) Handles txt_LastTyp21.TextChanged
+        CalculationDone = False
         If Not MyLoadConfigControlTPL.MyEchoOn Then Exit Sub
         MyLoadConfigControlTPL.MyValueString = txt_LastTyp21.Text
     End Sub
 
     Private Sub txt_LastTyp31_TextChanged(sender As Object, e As EventArgs) Handles txt_LastTyp31.TextChanged
+        CalculationDone = False
         If Not MyLoadConfigControlEZL.MyEchoOn Then Exit Sub
         MyLoadConfigControlEZL.MyValueString = txt_LastTyp31.Text
     End Sub

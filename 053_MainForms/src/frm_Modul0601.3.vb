@@ -266,5 +266,32 @@ Partial Public Class frm_Modul0601
         PicBox_StatSys.Image = MySysBMP
     End Sub
 
+#Region "Ausgabe Ergebnisse"
+    ''' <summary>
+    ''' Writes the inputs and results of the last calculation into the output variables and
+    ''' draws their text code into PicErgebnis.
+    ''' </summary>
+    Private Sub ShowSolutions()
+        Dim SoluBMP As New Bitmap(PicErgebnis.ClientSize.Width, PicErgebnis.ClientSize.Height)
+        Dim gr3 As Graphics = Graphics.FromImage(SoluBMP)
+        InitialisiereBITMAP(SoluBMP)
+
+        StatikM0601_Ausgabe_Obj.set_OutputVariablesM0601(MyStatikM0601_Berechnung_Obj)
+
+        Dim StrSql As String
+        ' This is an exact string match; every other timber norm gets the EC text.
+        If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
+            StrSql = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M0601-D-DIN1052-08';"
+        Else
+            StrSql = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M0601-D-EC';"
+        End If
+        Dim OutputText As String = CStr(DBCom.getDataTableFromDB(StrSql, DBCom.DB_MainSystem).Rows(0).Item("TextCode"))
+
+        gr3.Clear(PicErgebnis.BackColor)
+        AusgabeFormelObj.SendOutputToDisplay(gr3, OutputText, BMPCollection, LogoBMP)
+        PicErgebnis.Image = SoluBMP
+    End Sub
+#End Region
+
 
 End Class

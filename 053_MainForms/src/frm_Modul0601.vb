@@ -156,12 +156,8 @@ Partial Public Class frm_Modul0601
 
         MyStatikM0601_Berechnung_Obj = New StatikM0601.StatikM0601_Berechnung(MyFirm, MyKennungSpracheInput, MyKennungSpracheOutput, MyKennungKatalog, MyKennungTimberCode, MyKennungTimberNA, MyKennungLoadsCode, MyKennungLoadsNA) 'Class muss als erstes aufgerufen werden
 
-
-
-        ' Runs only after the calculation object exists. The initializer reads DBCom, which
-        ' dereferences that object, so calling it any earlier throws a NullReferenceException.
-        Call frm_Modul0601_Initialize()
-
+        ' frm_Modul0601_Initialize runs once, from ModulInitialisierenClass.getNewFrmMod0601 once
+        ' the properties are set: each run adds another row to each load table.
 
     End Sub
 
