@@ -504,30 +504,33 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE]Querdrucktragfähigkeit|[VAR]R_90d[/VAR] kN[/LINE]
 [/PARA]'),
 ('M13-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul13[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Bauteil 1|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[/LINE]
-[LINE]Bauteil 2|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
-[LINE]Stützweite|[VAR]LSys[/VAR] m[/LINE]
-[LINE]Lasten|g = [VAR]gLast[/VAR] kN/m, p = [VAR]p1Last[/VAR] kN/m[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
-[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[TAB][COL]25/% L,25/% L,25/% L,25/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=9[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR]|Lasten nach|[VAR]CodeLoads[/VAR][/LINE]
+[LINE]Bauteil 2 (oben)|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm|Bauteil 1 (unten)|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
+[LINE]Stützweite|L = [VAR]LSys[/VAR] m|Lasten|g = [VAR]gLast[/VAR], q = [VAR]p1Last[/VAR] kN/m[/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR]|Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[TAB][COL]25/% L,75/% L[/COL][/TAB]
 [LINE]Verbindungsmittel|[VAR]Schrauben[/VAR][/LINE]
-[LINE]Tragfähigkeit je Schraube|[VAR]R_hord1_t0[/VAR] kN[/LINE]
-[LINE]Ausnutzungsgrad Biegung|[VAR]mue_M1_t0[/VAR] / [VAR]mue_M2_t0[/VAR][/LINE]
-[LINE]Durchbiegung|[VAR]w_Qinst_1[/VAR] cm (zulässig [VAR]zul_w1[/VAR] cm)[/LINE]
+[TAB][COL]25/% L,25/% L,25/% L,25/% L[/COL][/TAB]
+[LINE]Einschraubwinkel|[SYM]a[/SYM] = [VAR]ALFA_SR[/VAR]°|Setztiefe|s = [VAR]s_VM[/VAR] cm[/LINE]
+[LINE]Tragfähigkeit je Schraube|R[TIEF]d[/TIEF] = [VAR]R_hord1_t0[/VAR] kN|Herausziehen|R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN[/LINE]
+[LINE]Ausnutzung Biegung|[VAR]mue_M1_t0[/VAR] (oben), [VAR]mue_M2_t0[/VAR] (unten)|Ausnutzung Schub|[VAR]mue_V1_t0[/VAR] (oben), [VAR]mue_V2_t0[/VAR] (unten)[/LINE]
+[LINE]Ausnutzung Schrauben|[VAR]mue_VM1_t0[/VAR]|Biegesteifigkeit|EI[TIEF]ef[/TIEF] = [VAR]EI_TFK_t0[/VAR] kNcm²[/LINE]
+[LINE]Durchbiegung w[TIEF]Q,inst[/TIEF]|[VAR]w_Qinst_1[/VAR] cm ≤ [VAR]zul_w1[/VAR] cm|w[TIEF]fin[/TIEF] - w[TIEF]G,inst[/TIEF]|[VAR]w_Qinst_2[/VAR] cm ≤ [VAR]zul_w2[/VAR] cm[/LINE]
 [/PARA]'),
 ('M14-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul14[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Träger|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
-[LINE]Verstärkung|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[/LINE]
-[LINE]Stützweite|[VAR]LSys[/VAR] cm[/LINE]
+[TAB][COL]25/% L,25/% L,25/% L,25/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=9[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR]|Lasten nach|[VAR]CodeLoads[/VAR][/LINE]
+[LINE]Träger|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm|Verstärkung ([VAR]nBauteile[/VAR])|[IF]IsStahl[IS]TRUE[THEN]f[TIEF]y,k[/TIEF] = [VAR]FKL1[/VAR], t/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[ELSE][VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[/IF][/LINE]
+[LINE]Stützweite|L = [VAR]LSys[/VAR] cm|Lasten|g = [VAR]g[/VAR], q = [VAR]q1[/VAR] kN/m[/LINE]
+[LINE]Nutzungsklasse|[VAR]NKL[/VAR]|Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[TAB][COL]25/% L,75/% L[/COL][/TAB]
 [LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
-[LINE]Schraubenabstand|[VAR]eVM[/VAR] cm[/LINE]
-[LINE]Kraft je Schraube|[VAR]F_90d[/VAR] kN[/LINE]
-[LINE]Tragfähigkeit je Schraube|[VAR]R_90d[/VAR] kN[/LINE]
-[LINE]Ausnutzungsgrad Biegung / Schub|[VAR]Eta_M1[/VAR] / [VAR]Eta_V1[/VAR][/LINE]
+[TAB][COL]25/% L,25/% L,25/% L,25/% L[/COL][/TAB]
+[LINE]Schraubenabstand|e = [VAR]eVM[/VAR] cm|Einschraubwinkel|[SYM]a[/SYM] = [VAR]ALFA_Sr[/VAR]°[/LINE]
+[LINE]Kraft je Schraube|F[TIEF]90,d[/TIEF] = [VAR]F_90d[/VAR] kN|Tragfähigkeit je Schraube|R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN[/LINE]
+[LINE]Ausnutzung Träger|Biegung [VAR]Eta_M2[/VAR], Schub [VAR]Eta_V2[/VAR]|Ausnutzung Verstärkung|Biegung [VAR]Eta_M1[/VAR], Schub [VAR]Eta_V1[/VAR][/LINE]
+[LINE]Durchbiegung|w[TIEF]inst[/TIEF] = [VAR]w_inst[/VAR] cm|Enddurchbiegung|w[TIEF]fin[/TIEF] = [VAR]w_fin[/VAR] cm[/LINE]
 [/PARA]');
 INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT replace(TextKey, '-DIN1052-08', '-EC'), TextCode
  FROM Tab_TextCodeForOutput WHERE TextKey IN ('M03-D-DIN1052-08', 'M06-D-DIN1052-08', 'M07-D-DIN1052-08', 'M08-D-DIN1052-08', 'M10-D-DIN1052-08', 'M12-D-DIN1052-08', 'M13-D-DIN1052-08', 'M14-D-DIN1052-08');
@@ -694,7 +697,7 @@ INSERT INTO Tab_M13_Controls (ControlName, Linked, DefaultValue) VALUES
  ('txt_eSr','txt_eSr','20'),
  ('txt_eSrVar','txt_eSrVar','opt23A'),
  ('txt_AlfaSr','txt_AlfaSr','90'),
- ('txt_AlfaSrVar','txt_AlfaSrVar','opt22A'),
+ ('txt_AlfaSrVar','txt_AlfaSrVar','opt22B'),
  ('txt_sSrVar','txt_sSrVar','opt21A'),
  ('txt_sSr','txt_sSr','0'),
  ('txt_tSchalung','txt_tSchalung','0'),
@@ -726,7 +729,20 @@ INSERT INTO Tab_M14_Controls (ControlName, Linked, DefaultValue) VALUES
  ('txt_FKLBauteil1','txt_FKLBauteil1','0'),
  ('txt_MatBauteil1','txt_MatBauteil1','0'),
  ('txt_FKLBauteil2','txt_FKLBauteil2','0'),
- ('txt_MatBauteil2','txt_MatBauteil2','0');
+ ('txt_MatBauteil2','txt_MatBauteil2','0'),
+ ('txt_aGrp1','txt_aGrp1','0'),
+ ('txt_ALFA_Sr_GRAD','txt_ALFA_Sr_GRAD','45'),
+ ('txt_VMAnordnung','txt_VMAnordnung','opt32A'),
+ ('txt_vorgebohrt','txt_vorgebohrt','0'),
+ ('txt_VM','txt_VM','opt31E'),
+ ('txt_Richtung','txt_Richtung','opt33A'),
+ ('txt_nVerstaerkung','txt_nVerstaerkung','opt21A'),
+ ('txt_MatVerstaerkung','txt_MatVerstaerkung','opt22A'),
+ ('txt_VarStahlQuerschnitt','txt_VarStahlQuerschnitt','opt23A'),
+ ('txt_StahlGuete','txt_StahlGuete','opt24A'),
+ ('txt_SelProfilStahl','txt_SelProfilStahl','-1'),
+ ('txt_bStahl','txt_bStahl',''),
+ ('txt_hStahl','txt_hStahl','');
 -- Modul10: fastener types of the connection (one-/two-member), "item|" lists, the form appends the index.
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('10cbox21-0','Nägel|Holzschrauben|Stabdübel, Passbolzen|Dübel besonderer Bauart|ohne Verbindungsmittel|','Nails|Screws|Dowels, fitted bolts|Connectors|No fasteners|'),
@@ -941,8 +957,419 @@ UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager
 -- Modul12 form: captions, panel checks.
 
 -- Modul13 form: captions, panel checks.
+-- Captions of the composite beam form (member 1 below, member 2 on top, as the sketch draws them) in German
+-- and English; the load captions name the load cases of the report. M13-P-0037 follows the number of screw
+-- rows in the report.
+INSERT INTO Tab_M13_Labels (ControlName, TextIndex, TextIndexToolTip, Visible, Enable, Font, Size, Bold, Italic) VALUES
+ ('btn_P01','M13-btn_P01','M13-btn_P01',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P02','M13-btn_P02','M13-btn_P02',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P03','M13-btn_P03','M13-btn_P03',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P04','M13-btn_P04','M13-btn_P04',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P05','M13-btn_P05','M13-btn_P05',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp11','M13-grp11','M13-grp11',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp12','M13-grp12','M13-grp12',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatBauteil1','M13-lab_Mat','M13-lab_Mat',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_MatBauteil2','M13-lab_Mat','M13-lab_Mat',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil1','M13-lab_FKL','M13-lab_FKL',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil2','M13-lab_FKL','M13-lab_FKL',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11head','M13-Breite','M13-Breite',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t13head','M13-Breite','M13-Breite',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12head','M13-Hoehe','M13-Hoehe',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t14head','M13-Hoehe','M13-Hoehe',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11symbol','M13-sym-b','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13symbol','M13-sym-b','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12symbol','M13-sym-h','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14symbol','M13-sym-h','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11index','M13-idx-1','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12index','M13-idx-1','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13index','M13-idx-2','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14index','M13-idx-2','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11unit','M13-cm','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12unit','M13-cm','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13unit','M13-cm','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14unit','M13-cm','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t15unit','M13-cm','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21unit','M13-cm','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23unit','M13-cm','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp13','M13-grp13','M13-grp13',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t15head','M13-lab_t15head','M13-lab_t15head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t15symbol','M13-sym-t','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t15index','M13-idx-S','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp21','M13-grp21','M13-grp21',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt21A','M13-opt21A','M13-opt21A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt21B','M13-opt21B','M13-opt21B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt21C','M13-opt21C','M13-opt21C',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21head','M13-lab_t21head','M13-lab_t21head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t21symbol','M13-sym-s','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21index','M13-leer','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22index','M13-leer','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M13-leer','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32index','M13-leer','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33index','M13-leer','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp22','M13-grp22','M13-grp22',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt22A','M13-opt22A','M13-opt22A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt22B','M13-opt22B','M13-opt22B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt22C','M13-opt22C','M13-opt22C',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22head','M13-lab_t22head','M13-lab_t22head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t22symbol','M13-sym-alpha','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22unit','M13-grad','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp23','M13-grp23','M13-grp23',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt23A','M13-opt23A','M13-opt23A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt23B','M13-opt23B','M13-opt23B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23head','M13-lab_t23head','M13-lab_t23head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t23symbol','M13-sym-e','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23index','M13-idx-0','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp24','M13-grp24','M13-grp24',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt24A','M13-opt24A','M13-opt24A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt24B','M13-opt24B','M13-opt24B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp31','M13-grp31','M13-grp31',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt31A','M13-opt31A','M13-opt31A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31B','M13-opt31B','M13-opt31B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31C','M13-opt31C','M13-opt31C',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31head','M13-lab_t31head','M13-lab_t31head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t31symbol','M13-sym-g','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t38symbol','M13-sym-g','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M13-kNm1','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32unit','M13-kNm1','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t38unit','M13-kNm1','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32head','M13-lab_t32head','M13-lab_t32head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t32symbol','M13-sym-q','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33head','M13-lab_t33head','M13-lab_t33head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t33symbol','M13-sym-L','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t33unit','M13-m','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t37unit','M13-m','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t38head','M13-lab_t38head','M13-lab_t38head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t38index','M13-idx-Rest','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t34head','M13-lab_t34head','M13-lab_t34head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t34symbol','M13-sym-M','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t34index','M13-idx-d','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t35index','M13-idx-d','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t36index','M13-idx-d','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t34unit','M13-kNm','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t35head','M13-lab_t35head','M13-lab_t35head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t35symbol','M13-sym-V','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t35unit','M13-kN','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t36unit','M13-kN','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t36head','M13-lab_t36head','M13-lab_t36head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t36symbol','M13-sym-N','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t37head','M13-lab_t37head','M13-lab_t37head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t37symbol','M13-sym-l','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t37index','M13-idx-ef','M13-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_NKL','M13-grp_NKL','M13-grp_NKL',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_NKL1','M13-opt_NKL1','M13-opt_NKL1',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL2','M13-opt_NKL2','M13-opt_NKL2',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL3','M13-opt_NKL3','M13-opt_NKL3',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_LED','M13-grp_LED','M13-grp_LED',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_LED1','optLED1','optLED1',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED2','optLED2','optLED2',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED3','optLED3','optLED3',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED4','optLED4','optLED4',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED5','optLED5','optLED5',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41head','M13-lab_t41head','M13-lab_t41head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t42head','M13-lab_t42head','M13-lab_t42head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t43head','M13-lab_t43head','M13-lab_t43head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t44head','M13-lab_t44head','M13-lab_t44head',1,1,'Microsoft Sans Serif',8,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M13-btn_P01','Querschnitt','Cross-section'),
+ ('M13-btn_P02','Anordnung','Layout'),
+ ('M13-btn_P03','Belastung','Loads'),
+ ('M13-btn_P04','Schraubenwahl','Screw choice'),
+ ('M13-btn_P05','Ergebnis','Results'),
+ ('M13-grp11','Bauteil 1 (unten)','Member 1 (bottom)'),
+ ('M13-grp12','Bauteil 2 (oben)','Member 2 (top)'),
+ ('M13-lab_Mat','Material :','Material:'),
+ ('M13-lab_FKL','Festigkeitsklasse :','Strength class:'),
+ ('M13-Breite','Breite','Width'),
+ ('M13-Hoehe','Höhe','Depth'),
+ ('M13-sym-b','b','b'),
+ ('M13-sym-h','h','h'),
+ ('M13-idx-1','1','1'),
+ ('M13-idx-2','2','2'),
+ ('M13-cm','cm','cm'),
+ ('M13-grp13','Schalung zwischen den Bauteilen','Sheathing between the members'),
+ ('M13-lab_t15head','Dicke der Schalung','Sheathing thickness'),
+ ('M13-sym-t','t','t'),
+ ('M13-idx-S','S','S'),
+ ('M13-grp21','Einschraubtiefe','Screw embedment'),
+ ('M13-opt21A','Einbindelängen gleich','Equal embedment lengths'),
+ ('M13-opt21B','Einbindelängen nach Rohdichte','Embedment lengths by density'),
+ ('M13-opt21C','Setztiefe vorgegeben','Given setting depth'),
+ ('M13-lab_t21head','Setztiefe des Schraubenkopfs','Setting depth of the head'),
+ ('M13-sym-s','s','s'),
+ ('M13-leer','',''),
+ ('M13-grp22','Einschraubwinkel','Screw angle'),
+ ('M13-opt22A','45° zur Faser','45° to the grain'),
+ ('M13-opt22B','90° zur Faser','90° to the grain'),
+ ('M13-opt22C','Winkel frei wählen','Free angle'),
+ ('M13-lab_t22head','Winkel Schraube - Faser','Angle screw - grain'),
+ ('M13-sym-alpha','α','α'),
+ ('M13-grad','°','°'),
+ ('M13-grp23','Schraubenabstand','Screw spacing'),
+ ('M13-opt23A','konstant','constant'),
+ ('M13-opt23B','abgestuft','graded'),
+ ('M13-lab_t23head','Anfangswert','Start value'),
+ ('M13-sym-e','e','e'),
+ ('M13-idx-0','0','0'),
+ ('M13-grp24','Einschraubrichtung','Screwing direction'),
+ ('M13-opt24A','von oben (Kopf in Bauteil 2)','From the top (head in member 2)'),
+ ('M13-opt24B','von unten (Kopf in Bauteil 1)','From below (head in member 1)'),
+ ('M13-grp31','Bemessung','Design'),
+ ('M13-opt31A','aus Lasten','From loads'),
+ ('M13-opt31B','aus Schnittgrößen','From internal forces'),
+ ('M13-opt31C','nur Geometrie','Geometry only'),
+ ('M13-lab_t31head','ständige Last','Permanent load'),
+ ('M13-sym-g','g','g'),
+ ('M13-kNm1','kN/m','kN/m'),
+ ('M13-lab_t32head','veränderliche Last','Variable load'),
+ ('M13-sym-q','q','q'),
+ ('M13-lab_t33head','Stützweite','Span'),
+ ('M13-sym-L','L','L'),
+ ('M13-m','m','m'),
+ ('M13-lab_t38head','Restlast','Residual load'),
+ ('M13-idx-Rest','R','r'),
+ ('M13-lab_t34head','Biegemoment','Bending moment'),
+ ('M13-sym-M','M','M'),
+ ('M13-idx-d','d','d'),
+ ('M13-kNm','kNm','kNm'),
+ ('M13-lab_t35head','Querkraft','Shear force'),
+ ('M13-sym-V','V','V'),
+ ('M13-kN','kN','kN'),
+ ('M13-lab_t36head','Normalkraft','Axial force'),
+ ('M13-sym-N','N','N'),
+ ('M13-lab_t37head','wirksame Stützweite','Effective span'),
+ ('M13-sym-l','l','l'),
+ ('M13-idx-ef','ef','ef'),
+ ('M13-grp_NKL','Nutzungsklasse','Service class'),
+ ('M13-opt_NKL1','Nutzungsklasse 1','Service class 1'),
+ ('M13-opt_NKL2','Nutzungsklasse 2','Service class 2'),
+ ('M13-opt_NKL3','Nutzungsklasse 3','Service class 3'),
+ ('M13-grp_LED','Klasse der Lasteinwirkungsdauer','Load-duration class'),
+ ('M13-lab_t41head','Schraubentyp','Screw type'),
+ ('M13-lab_t42head','Kopfform','Head'),
+ ('M13-lab_t43head','Durchmesser','Diameter'),
+ ('M13-lab_t44head','Länge','Length'),
+ ('M13-P-0037',' Reihen',' rows');
+-- Panel of each input box (continueCheck reads the panel button GrpIndex - 1): members, screw layout, loads, screw.
+-- A required box (MustInput) left empty is an error; the load variant switches g, q, L and M, V, N, l_ef itself.
+ALTER TABLE Tab_M13_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M13_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M13_Controls SET GrpIndex = CASE
+ WHEN ControlName IN ('txt_bT1','txt_hT1','txt_bT2','txt_hT2','txt_tSchalung','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2') THEN 1
+ WHEN ControlName IN ('txt_sSr','txt_sSrVar','txt_AlfaSr','txt_AlfaSrVar','txt_eSr','txt_eSrVar','txt_oprSrRichtung') THEN 2
+ WHEN ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp') THEN 4 ELSE 3 END,
+ MustInput = ControlName IN ('txt_bT1','txt_hT1','txt_bT2','txt_hT2','txt_AlfaSr','txt_eSr','txt_g','txt_q','txt_LSys','txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp');
+-- The screw boxes hold the texts of the tree nodes ("d=10.0mm", "L=200mm").
+UPDATE Tab_M13_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp');
+UPDATE Tab_M13_Controls SET MinDefInclude = 0 WHERE ControlName IN ('txt_LSys','txt_L_ef','txt_AlfaSr');
 
 -- Modul14 form: captions, panel checks.
+-- Captions of the beam reinforcement form in German and English; the load captions name the load cases.
+INSERT INTO Tab_M14_Labels (ControlName, TextIndex, TextIndexToolTip, Visible, Enable, Font, Size, Bold, Italic) VALUES
+ ('btn_P01','M14-btn_P01','M14-btn_P01',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P02','M14-btn_P02','M14-btn_P02',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P03','M14-btn_P03','M14-btn_P03',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P04','M14-btn_P04','M14-btn_P04',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P05','M14-btn_P05','M14-btn_P05',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P06','M14-btn_P06','M14-btn_P06',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp11','M14-grp11','M14-grp11',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatBauteil1','M14-lab_Mat','M14-lab_Mat',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_MatBauteil2','M14-lab_Mat','M14-lab_Mat',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil1','M14-lab_FKL','M14-lab_FKL',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil2','M14-lab_FKL','M14-lab_FKL',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11head','M14-Breite','M14-Breite',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t21head','M14-Breite','M14-Breite',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12head','M14-Hoehe','M14-Hoehe',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t22head','M14-Hoehe','M14-Hoehe',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t24head','M14-Hoehe','M14-Hoehe',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11symbol','M14-sym-b','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21symbol','M14-sym-b','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12symbol','M14-sym-h','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22symbol','M14-sym-h','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24symbol','M14-sym-h','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11index','M14-leer','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12index','M14-leer','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M14-leer','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32index','M14-leer','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41index','M14-leer','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42index','M14-leer','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11unit','M14-cm','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12unit','M14-cm','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21unit','M14-cm','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22unit','M14-cm','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23unit','M14-cm','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24unit','M14-cm','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M14-cm','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32unit','M14-cm','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp12','M14-grp12','M14-grp12',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t13head','M14-lab_t13head','M14-lab_t13head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t13symbol','M14-sym-L','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13index','M14-idx-Sys','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13unit','M14-m','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14head','M14-leer','M14-leer',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14symbol','M14-leer','M14-leer',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14index','M14-leer','M14-leer',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14unit','M14-leer','M14-leer',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp21','M14-grp21','M14-grp21',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt21A','M14-opt21A','M14-opt21A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt21B','M14-opt21B','M14-opt21B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp22','M14-grp22','M14-grp22',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt22A','M14-opt22A','M14-opt22A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt22B','M14-opt22B','M14-opt22B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp23','M14-grp23','M14-grp23',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt23A','M14-opt23A','M14-opt23A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt23B','M14-opt23B','M14-opt23B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp24','M14-grp24','M14-grp24',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t21index','M14-idx-V','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22index','M14-idx-V','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp25','M14-grp25','M14-grp25',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt24A','M14-opt24A','M14-opt24A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt24B','M14-opt24B','M14-opt24B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t26head','M14-lab_t26head','M14-lab_t26head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t23head','M14-lab_t23head','M14-lab_t23head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t23symbol','M14-sym-t','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23index','M14-idx-S','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24index','M14-idx-S','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp31','M14-grp31','M14-grp31',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt31A','M14-opt31A','M14-opt31A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31B','M14-opt31B','M14-opt31B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31C','M14-opt31C','M14-opt31C',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31D','M14-opt31D','M14-opt31D',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31E','M14-opt31E','M14-opt31E',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt31F','M14-opt31F','M14-opt31F',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp32','M14-grp32','M14-grp32',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt32A','M14-opt32A','M14-opt32A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt32B','M14-opt32B','M14-opt32B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt32C','M14-opt32C','M14-opt32C',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('cbox_31','M14-cbox_31','M14-cbox_31',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t32head','M14-lab_t32head','M14-lab_t32head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t32symbol','M14-sym-s','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp33','M14-grp33','M14-grp33',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t31head','M14-lab_t31head','M14-lab_t31head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t31symbol','M14-sym-a','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp34','M14-grp34','M14-grp34',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt33A','M14-opt33A','M14-opt33A',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt33B','M14-opt33B','M14-opt33B',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_NKL','M14-grp_NKL','M14-grp_NKL',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_NKL1','M14-opt_NKL1','M14-opt_NKL1',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL2','M14-opt_NKL2','M14-opt_NKL2',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL3','M14-opt_NKL3','M14-opt_NKL3',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_LED','M14-grp_LED','M14-grp_LED',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt_LED1','optLED1','optLED1',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED2','optLED2','optLED2',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED3','optLED3','optLED3',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED4','optLED4','optLED4',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED5','optLED5','optLED5',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_Belastung_g','M14-grp_Belastung_g','M14-grp_Belastung_g',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t41head','M14-lab_t41head','M14-lab_t41head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t41symbol','M14-sym-g','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43symbol','M14-sym-g','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41unit','M14-kNm1','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42unit','M14-kNm1','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43unit','M14-kNm1','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43head','M14-lab_t43head','M14-lab_t43head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t43index','M14-idx-Rest','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_Belastung_q','M14-grp_Belastung_q','M14-grp_Belastung_q',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t42head','M14-lab_t42head','M14-lab_t42head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t42symbol','M14-sym-q','M14-leer',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t51head','M14-lab_t51head','M14-lab_t51head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t52head','M14-lab_t52head','M14-lab_t52head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t53head','M14-lab_t53head','M14-lab_t53head',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t54head','M14-lab_t54head','M14-lab_t54head',1,1,'Microsoft Sans Serif',8,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M14-btn_P01','Träger','Beam'),
+ ('M14-btn_P02','Verstärkung','Reinforcement'),
+ ('M14-btn_P03','Anordnung','Layout'),
+ ('M14-btn_P04','Belastung','Loads'),
+ ('M14-btn_P05','Schraubenwahl','Screw choice'),
+ ('M14-btn_P06','Ergebnis','Results'),
+ ('M14-grp11','Träger','Beam'),
+ ('M14-lab_Mat','Material :','Material:'),
+ ('M14-lab_FKL','Festigkeitsklasse :','Strength class:'),
+ ('M14-Breite','Breite','Width'),
+ ('M14-Hoehe','Höhe','Depth'),
+ ('M14-sym-b','b','b'),
+ ('M14-sym-h','h','h'),
+ ('M14-leer','',''),
+ ('M14-cm','cm','cm'),
+ ('M14-grp12','System','System'),
+ ('M14-lab_t13head','Stützweite','Span'),
+ ('M14-sym-L','L','L'),
+ ('M14-idx-Sys','Sys','sys'),
+ ('M14-m','m','m'),
+ ('M14-grp21','Anzahl der Verstärkungen','Number of reinforcements'),
+ ('M14-opt21A','eine (einseitig)','One (one side)'),
+ ('M14-opt21B','zwei (beidseitig)','Two (both sides)'),
+ ('M14-grp22','Material der Verstärkung','Reinforcement material'),
+ ('M14-opt22A','Holz','Timber'),
+ ('M14-opt22B','Stahl','Steel'),
+ ('M14-grp23','Stahlquerschnitt','Steel section'),
+ ('M14-opt23A','Walzprofil','Rolled section'),
+ ('M14-opt23B','Flachstahl','Flat bar'),
+ ('M14-grp24','Verstärkung aus Holz','Timber reinforcement'),
+ ('M14-idx-V','V','R'),
+ ('M14-grp25','Verstärkung aus Stahl','Steel reinforcement'),
+ ('M14-opt24A','S 235','S 235'),
+ ('M14-opt24B','S 355','S 355'),
+ ('M14-lab_t26head','Profil :','Section:'),
+ ('M14-lab_t23head','Dicke','Thickness'),
+ ('M14-sym-t','t','t'),
+ ('M14-idx-S','S','S'),
+ ('M14-grp31','Verbindungsmittel','Fasteners'),
+ ('M14-opt31A','Stabdübel','Dowels'),
+ ('M14-opt31B','Passbolzen','Fitted bolts'),
+ ('M14-opt31C','Bolzen','Bolts'),
+ ('M14-opt31D','Nägel','Nails'),
+ ('M14-opt31E','Schrauben','Screws'),
+ ('M14-opt31F','Klammern','Staples'),
+ ('M14-grp32','Schraubenanordnung','Screw arrangement'),
+ ('M14-opt32A','gekreuzt unter 45°','Crossed at 45°'),
+ ('M14-opt32B','geneigt unter 45°','Inclined at 45°'),
+ ('M14-opt32C','rechtwinklig (90°)','Perpendicular (90°)'),
+ ('M14-cbox_31','vorgebohrt','Predrilled'),
+ ('M14-lab_t32head','Setztiefe des Schraubenkopfs','Setting depth of the head'),
+ ('M14-sym-s','s','s'),
+ ('M14-grp33','Verstärkter Bereich','Reinforced zone'),
+ ('M14-lab_t31head','Abstand vom Auflager','Distance from the support'),
+ ('M14-sym-a','a','a'),
+ ('M14-grp34','Einschraubrichtung','Screwing direction'),
+ ('M14-opt33A','von der Verstärkung in den Träger','From the reinforcement into the beam'),
+ ('M14-opt33B','vom Träger in die Verstärkung','From the beam into the reinforcement'),
+ ('M14-grp_NKL','Nutzungsklasse','Service class'),
+ ('M14-opt_NKL1','Nutzungsklasse 1','Service class 1'),
+ ('M14-opt_NKL2','Nutzungsklasse 2','Service class 2'),
+ ('M14-opt_NKL3','Nutzungsklasse 3','Service class 3'),
+ ('M14-grp_LED','Klasse der Lasteinwirkungsdauer','Load-duration class'),
+ ('M14-grp_Belastung_g','Ständige Einwirkung','Permanent action'),
+ ('M14-lab_t41head','ständige Last','Permanent load'),
+ ('M14-sym-g','g','g'),
+ ('M14-kNm1','kN/m','kN/m'),
+ ('M14-lab_t43head','Restlast','Residual load'),
+ ('M14-idx-Rest','R','r'),
+ ('M14-grp_Belastung_q','Veränderliche Einwirkung','Variable action'),
+ ('M14-lab_t42head','veränderliche Last','Variable load'),
+ ('M14-sym-q','q','q'),
+ ('M14-lab_t51head','Schraubentyp','Screw type'),
+ ('M14-lab_t52head','Kopfform','Head'),
+ ('M14-lab_t53head','Durchmesser','Diameter'),
+ ('M14-lab_t54head','Länge','Length');
+-- Panel of each input box: beam and span, reinforcement, fasteners, loads, screw. The reinforcement material
+-- switches b/h of the timber and of the steel reinforcement between required and free; span, steel sizes and the
+-- permanent load above 0 (without any load the calculation finds no governing load duration).
+ALTER TABLE Tab_M14_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M14_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M14_Controls SET GrpIndex = CASE
+ WHEN ControlName IN ('txt_b1','txt_h1','txt_LSys','txt_MatBauteil1','txt_FKLBauteil1') THEN 1
+ WHEN ControlName IN ('txt_nVerstaerkung','txt_MatVerstaerkung','txt_VarStahlQuerschnitt','txt_StahlGuete','txt_MatBauteil2','txt_FKLBauteil2',
+  'txt_b2','txt_h2','txt_bStahl','txt_hStahl','txt_SelProfilStahl') THEN 2
+ WHEN ControlName IN ('txt_VM','txt_VMAnordnung','txt_ALFA_Sr_GRAD','txt_vorgebohrt','txt_sVM','txt_aGrp1','txt_Richtung') THEN 3
+ WHEN ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp') THEN 5 ELSE 4 END,
+ MustInput = ControlName IN ('txt_b1','txt_h1','txt_LSys','txt_b2','txt_h2','txt_aGrp1','txt_g','txt_q','txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp');
+-- The screw boxes hold the texts of the tree nodes ("d=10.0mm", "L=200mm").
+UPDATE Tab_M14_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp');
+UPDATE Tab_M14_Controls SET MinDefInclude = 0 WHERE ControlName IN ('txt_LSys','txt_bStahl','txt_hStahl','txt_g');
+UPDATE Tab_M14_Controls SET InputTyp = 2 WHERE ControlName IN ('txt_vorgebohrt','txt_SelProfilStahl');
+-- A steel reinforcement leaves the timber reinforcement's material and strength class lists without a choice (-1).
+UPDATE Tab_M14_Controls SET MinDef = -1 WHERE ControlName IN ('txt_MatBauteil2','txt_FKLBauteil2');
 
 -- Modul0303 form: captions, panel checks.
 

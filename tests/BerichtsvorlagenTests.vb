@@ -25,6 +25,11 @@ Public Class BerichtsvorlagenTests
             {"13", Sub() Call New ModulM08M12M13Tests().M13_Verbundtraeger_HandwertUndAusgabe()},
             {"14", Sub() Call New ModulM10M14M0601Tests().M14_Balkenverstaerkung_HandwertUndAusgabe()}}
         Dim Daten = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data")
+        ' The preview writes the sketches of BMPCollection as pic<i>.bmp into MyPath before it reads the report.
+        Dim Bilder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName & Path.DirectorySeparatorChar
+        Using Skizze As New Bitmap(80, 45)
+            Skizze.Save(Bilder & "pic0.bmp", Imaging.ImageFormat.Bmp)
+        End Using
 
         For Each Fall In Faelle
             Fall.Value.Invoke()
@@ -44,7 +49,7 @@ Public Class BerichtsvorlagenTests
             Next
             ' PrintKey and PrintKeyEC of a MELLENIA module name the same report.
             Dim tc As New TXTextControl.TextControl
-            Dim Bericht As New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, Sprache) With {.OutputVariables = V}
+            Dim Bericht As New XmlZuTextControlClient(tc, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, Sprache) With {.OutputVariables = V, .MyPath = Bilder}
             For Each Name As Xml.XmlNode In Bericht.XmlDoc.SelectNodes("//VAR")
                 Assert.True(V.ContainsKey(Name.InnerText), Fall.Key & ": " & Name.InnerText)
             Next

@@ -1,5 +1,5 @@
 ' Modules 08 (notch reinforcement), 12 (bearing reinforcement) and 13 (screwed composite beam),
-' Calculation as the forms call it, and the report variables of the output classes.
+' Calculation as the forms call it, the report variables of the output classes and the screw panel check of Modul13.
 Imports VMTreeVerwalten
 Imports Ausgabe
 
@@ -202,6 +202,44 @@ Public Class ModulM08M12M13Tests
         Dim M13 = EingabeM13(Ber.LastfallKombinationObj, 20)
         Ber.Nachweis_M13_ForAllScrews(M13, "Modul13")
         Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
+    End Sub
+
+    ''' <summary>
+    ''' The screw boxes of frm_Modul13 as SteuerelementeInitialisierenClass sets them up from Tab_M13_Controls:
+    ''' the result panel (continueCheck of panel 4) stays disabled until a screw node fills all four.
+    ''' </summary>
+    <Fact>
+    Public Sub M13_Schraubenfelder_GebenErgebnisErstMitSchraubeFrei()
+        Initialisieren("")
+        Dim Vorher = MainForms.ModulInitialisierenClass.CurModul
+        Dim F As New System.Windows.Forms.Form
+        Dim Felder = {"txt_SrTyp", "txt_Kopfform", "txt_dSr", "txt_lSr"}
+        For Each Name In Felder
+            F.Controls.Add(New MyControls.MyTextBox With {.Name = Name})
+        Next
+        Try
+            MainForms.ModulInitialisierenClass.CurModul.CurForm = F
+            MainForms.ModulInitialisierenClass.CurModul.TabName_Labels = ""
+            MainForms.ModulInitialisierenClass.CurModul.TabName_Controls = "Tab_M13_Controls"
+            Dim Init As New MainForms.SteuerelementeInitialisierenClass With {.DBCom = DBCom, .Sprache = Sprache}
+            Init.SteuerelementeInitialisieren(Nothing)
+            Dim Pruefung As New SteuerelementeVerwalten.TextBoxVerwaltung
+            Dim Frei = Function(Texte As String()) As Boolean
+                           For i As Integer = 0 To 3
+                               Dim Feld As MyControls.MyTextBox = F.Controls(Felder(i))
+                               Feld.Text = Texte(i)
+                               Pruefung.Check_InputTextBox(Feld)
+                           Next
+                           Return Pruefung.check_IfIndexGrpIsOK(4, Init.ColOfmyTextBoxes)
+                       End Function
+            Assert.Equal(4, Init.ColOfmyTextBoxes.Count)
+            Assert.False(Frei({"", "", "", ""}))
+            ' A type node fills the type alone.
+            Assert.False(Frei({"DoTec/MZS plus", "", "", ""}))
+            Assert.True(Frei({"DoTec/MZS plus", "Senkkopf", "d=10.0mm", "L=200mm"}))
+        Finally
+            MainForms.ModulInitialisierenClass.CurModul = Vorher
+        End Try
     End Sub
 
 End Class

@@ -93,6 +93,8 @@ Public Class ModulM10M14M0601Tests
             .n_VM_Grp = 4
             .Nutzung.NKL = 1
             .Nutzung.LED = 3
+            .Nutzung.NKL_Text = "1"
+            .Nutzung.LED_Text = "mittel"
             .g = 0.02
             .q1 = q
         End With
@@ -132,6 +134,11 @@ Public Class ModulM10M14M0601Tests
         Assert.Equal("9.00", V("V_d1"))
         Assert.Equal("0.50", V("Eta_M1"))
         Assert.Equal("VG Senkkopf 10.0x300 gem.  (Art.-Nr. VG10300SK)", V("Schraube"))
+        ' The report prints the loads as entered (kN/m), the service class and the load duration.
+        Assert.Equal("2.00", V("g"))
+        Assert.Equal("3.00", V("q1"))
+        Assert.Equal("1", V("NKL"))
+        Assert.Equal("mittel", V("LED"))
         Assert.Equal("DIN1052:2008-12", V("CodeTimber"))
     End Sub
 

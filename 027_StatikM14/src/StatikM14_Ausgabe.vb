@@ -56,9 +56,12 @@ Public Class StatikM14_Ausgabe
         With OutputVariables
             'System und Lasten
             .Add("LSys", CurVar.Eingabe.LSys.ToString("0.0"))
-            .Add("g", CurVar.Eingabe.g.ToString("0.00"))
-            .Add("q1", CurVar.Eingabe.q1.ToString("0.00"))
-            .Add("q2", CurVar.Eingabe.q2.ToString("0.00"))
+            ' The loads in kN/cm as the form stores them, printed in kN/m as entered.
+            .Add("g", (CurVar.Eingabe.g * 100).ToString("0.00"))
+            .Add("q1", (CurVar.Eingabe.q1 * 100).ToString("0.00"))
+            .Add("q2", (CurVar.Eingabe.q2 * 100).ToString("0.00"))
+            .Add("NKL", CurVar.Eingabe.Nutzung.NKL_Text)
+            .Add("LED", CurVar.Eingabe.Nutzung.LED_Text)
             .Add("nBauteile", CurVar.Eingabe.nBauteile.ToString("0"))
             .Add("IsStahl", IIf(CurVar.Eingabe.VerstaerkungHolz, "FALSE", "TRUE"))
             .Add("ALFA_Sr", CurVar.Eingabe.ALFA_Sr_GRAD.ToString("0.0"))
