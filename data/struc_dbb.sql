@@ -437,17 +437,41 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE]Ausnutzungsgrad|[VAR]Flad_ZU_Rlad[/VAR][/LINE]
 [/PARA]'),
 ('M06-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul06[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Hauptträger|[VAR]FKL_HT[/VAR], b/h = [VAR]b_HT[/VAR]/[VAR]h_HT[/VAR] cm[/LINE]
-[LINE]Nebenträger|[VAR]FKL_NT[/VAR], b/h = [VAR]b_NT[/VAR]/[VAR]h_NT[/VAR] cm[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
-[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
-[LINE]Querkraft (Bemessungswert)|[VAR]V_d[/VAR] kN[/LINE]
-[LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
-[LINE]Einschraubwinkel HT/NT|[VAR]SrWinkel[/VAR] °[/LINE]
-[LINE]Anzahl Schrauben|[VAR]n_Sr[/VAR][/LINE]
-[LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
+[TAB][COL]30/% L,70/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=8[/FONT][TXTID]M06-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR], [VAR]CodeLoads[/VAR][/LINE]
+[LINE][VAR]HT_Text[/VAR]|[VAR]Mat_HT[/VAR] [VAR]FKL_HT[/VAR], b/h = [VAR]b_HT[/VAR]/[VAR]h_HT[/VAR] cm[/LINE]
+[LINE][VAR]NT_Text[/VAR]|[VAR]Mat_NT[/VAR] [VAR]FKL_NT[/VAR], b/h = [VAR]b_NT[/VAR]/[VAR]h_NT[/VAR] cm[/LINE]
+[LINE][TXTID]M06-grp_NKL[/TXTID]|[VAR]NKL[/VAR][/LINE]
+[LINE][TXTID]M06-grp_LED[/TXTID]|[VAR]LED[/VAR][/LINE]
+[LINE][TXTID]M06-lab_t31head[/TXTID]|[VAR]V_d[/VAR] kN[/LINE]
+[LINE][TXTID]M06-R-Verbindungsmittel[/TXTID]|[VAR]Schraube[/VAR][/LINE]
+[LINE][TXTID]M06-grp23[/TXTID]|[IF]Paare[IS]True[THEN][TXTID]M06-opt21B[/TXTID][ELSE][TXTID]M06-opt21A[/TXTID][/IF], n = [VAR]n_Sr[/VAR], n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR][/LINE]
+[LINE][TXTID]M06-R-Rd[/TXTID]|R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN[/LINE]
+[LINE][TXTID]M06-R-VRd[/TXTID]|[VAR]V_Ed[/VAR] kN[/LINE]
+[LINE][TXTID]M06-R-Querzug[/TXTID]|[IF]QuerZug[IS]True[THEN][TXTID]M06-R-QZja[/TXTID][ELSE][TXTID]M06-R-QZnein[/TXTID][/IF][/LINE]
+[LINE][TXTID]M06-lab_t22head[/TXTID]|α[TIEF]H[/TIEF] = [VAR]ALFA_H[/VAR] °, α[TIEF]V[/TIEF] = [VAR]ALFA_V[/VAR] °[/LINE]
+[LINE][VAR]HT_Text[/VAR]|ρ[TIEF]k[/TIEF] = [VAR]ROH_HT[/VAR] kg/m³ (ρ = [VAR]Cal_ROH_HT[/VAR] kg/m³), k[TIEF]mod[/TIEF] = [VAR]k_mod_HT[/VAR], γ[TIEF]M[/TIEF] = [VAR]GAMMA_M_HT[/VAR][/LINE]
+[LINE][VAR]NT_Text[/VAR]|ρ[TIEF]k[/TIEF] = [VAR]ROH_NT[/VAR] kg/m³ (ρ = [VAR]Cal_ROH_NT[/VAR] kg/m³), k[TIEF]mod[/TIEF] = [VAR]k_mod_NT[/VAR], γ[TIEF]M[/TIEF] = [VAR]GAMMA_M_NT[/VAR][/LINE]
+[LINE][TXTID]M06-R-Einschraubwinkel[/TXTID]|[VAR]SrWinkel[/VAR] °[/LINE]
+[LINE][TXTID]M06-R-LageHT[/TXTID]|m = [VAR]m_HT[/VAR] cm, s = [VAR]s_HT[/VAR] cm, α = [VAR]ALFA_Sr_HT[/VAR] °[/LINE]
+[LINE][TXTID]M06-R-LageNT[/TXTID]|m = [VAR]m_NT[/VAR] cm, s = [VAR]s_NT[/VAR] cm, α = [VAR]ALFA_Sr_NT[/VAR] °[/LINE]
+[LINE][TXTID]M06-R-Abstaende[/TXTID]|a[TIEF]2[/TIEF] = [VAR]a2[/VAR] cm, a[TIEF]2,c[/TIEF] = [VAR]a2c[/VAR] cm, ε = [VAR]eps_Schnitt[/VAR] °[/LINE]
+[LINE][TXTID]M06-R-Kennwerte[/TXTID]|d = [VAR]d_Sr[/VAR] mm, x[TIEF]f1k[/TIEF] = [VAR]xf1k[/VAR][/LINE]
+[LINE]|f[TIEF]ax,k[/TIEF] = [VAR]f_axk[/VAR] kN/cm² (ρ[TIEF]k[/TIEF] = [VAR]ref_ROH_ax[/VAR] kg/m³), f[TIEF]head,k[/TIEF] = [VAR]f_headk[/VAR] kN/cm² (ρ[TIEF]k[/TIEF] = [VAR]ref_ROH_head[/VAR] kg/m³)[/LINE]
+[LINE][TXTID]M06-R-Stahl[/TXTID]|R[TIEF]t,k[/TIEF] = [VAR]maxR_tk[/VAR] kN, R[TIEF]t,d[/TIEF] = [VAR]maxR_td[/VAR] kN, R[TIEF]c,d[/TIEF] = [VAR]maxR_cd[/VAR] kN[/LINE]
+[LINE][TXTID]M06-R-Schraube1[/TXTID]|f[TIEF]1,d[/TIEF] = [VAR]f_1HTd1[/VAR] / [VAR]f_1NTd1[/VAR] N/mm², l[TIEF]ef[/TIEF] = [VAR]l_efHT1[/VAR] / [VAR]l_efNT1[/VAR] mm[/LINE]
+[LINE]|α = [VAR]Alfa_HT1[/VAR] / [VAR]Alfa_NT1[/VAR] °, β = [VAR]Beta_HT1[/VAR] / [VAR]Beta_NT1[/VAR] °, k[TIEF]ax[/TIEF] = [VAR]k_axHT1[/VAR] / [VAR]k_axNT1[/VAR][/LINE]
+[LINE]|R[TIEF]ax,d[/TIEF] = [VAR]R_axHTd1[/VAR] / [VAR]R_axNTd1[/VAR] kN, min R[TIEF]ax,d[/TIEF] = [VAR]R_axd1[/VAR] kN[/LINE]
+[IF]Paare[IS]True[THEN][LINE][TXTID]M06-R-Schraube2[/TXTID]|f[TIEF]1,d[/TIEF] = [VAR]f_1HTd2[/VAR] / [VAR]f_1NTd2[/VAR] N/mm², l[TIEF]ef[/TIEF] = [VAR]l_efHT2[/VAR] / [VAR]l_efNT2[/VAR] mm[/LINE]
+[LINE]|α = [VAR]Alfa_HT2[/VAR] / [VAR]Alfa_NT2[/VAR] °, β = [VAR]Beta_HT2[/VAR] / [VAR]Beta_NT2[/VAR] °, k[TIEF]ax[/TIEF] = [VAR]k_axHT2[/VAR] / [VAR]k_axNT2[/VAR][/LINE]
+[LINE]|R[TIEF]ax,d[/TIEF] = [VAR]R_axHTd2[/VAR] / [VAR]R_axNTd2[/VAR] kN, min R[TIEF]ax,d[/TIEF] = [VAR]R_axd2[/VAR] kN[/LINE][/IF]
+[LINE][TXTID]M06-R-QuerzugNT[/TXTID]|a/h = [VAR]a_ZU_h_NT[/VAR], h[TIEF]1[/TIEF] = [VAR]h_1_NT[/VAR] cm, a[TIEF]0[/TIEF] = [VAR]a_0_NT[/VAR] cm, a[TIEF]1[/TIEF] = [VAR]a_1_NT[/VAR] cm, a[TIEF]r[/TIEF] = [VAR]a_r_NT[/VAR] cm[/LINE]
+[IF]QUERZUG_NT[IS]True[THEN][LINE]|f[TIEF]t,90,k[/TIEF] = [VAR]f__t90k_NT[/VAR], f[TIEF]t,90,d[/TIEF] = [VAR]f__t90d_NT[/VAR] kN/cm², t[TIEF]ef[/TIEF] = min([VAR]Formel_tef_NT[/VAR]) = [VAR]t_ef_NT[/VAR] cm[/LINE]
+[LINE]|k[TIEF]s[/TIEF] = [VAR]k_s_NT[/VAR], k[TIEF]r[/TIEF] = [VAR]k_r_NT[/VAR], k[TIEF]g[/TIEF] = [VAR]k_g_NT[/VAR], R[TIEF]90,d[/TIEF] = [VAR]R_90d_NT[/VAR] kN[/LINE][/IF]
+[LINE][TXTID]M06-R-QuerzugHT[/TXTID]|a/h = [VAR]a_ZU_h_HT[/VAR], h[TIEF]1[/TIEF] = [VAR]h_1_HT[/VAR] cm, a[TIEF]0[/TIEF] = [VAR]a_0_HT[/VAR] cm, a[TIEF]1[/TIEF] = [VAR]a_1_HT[/VAR] cm, a[TIEF]r[/TIEF] = [VAR]a_r_HT[/VAR] cm[/LINE]
+[IF]QUERZUG_HT[IS]True[THEN][LINE]|f[TIEF]t,90,k[/TIEF] = [VAR]f__t90k_HT[/VAR], f[TIEF]t,90,d[/TIEF] = [VAR]f__t90d_HT[/VAR] kN/cm², t[TIEF]ef[/TIEF] = min([VAR]Formel_tef_HT[/VAR]) = [VAR]t_ef_HT[/VAR] cm[/LINE]
+[LINE]|k[TIEF]s[/TIEF] = [VAR]k_s_HT[/VAR], k[TIEF]r[/TIEF] = [VAR]k_r_HT[/VAR], k[TIEF]g[/TIEF] = [VAR]k_g_HT[/VAR], R[TIEF]90,d[/TIEF] = [VAR]R_90d_HT[/VAR] kN[/LINE][/IF]
+[LINE][TXTID]M06-R-Bearbeiter[/TXTID]|[VAR]NameSB[/VAR][VAR]TelSB[/VAR][VAR]FaxSB[/VAR], [VAR]Datum[/VAR][/LINE]
 [/PARA]'),
 ('M07-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul07[/TXTID][/LINE]
 [TAB][COL]40/% L,60/% L[/COL][/TAB]
@@ -464,17 +488,21 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE]Ergebnis|[IF]NachweisOK[IS]True[THEN]Nachweis erfüllt[ELSE]Nachweis nicht erfüllt[/IF][/LINE]
 [/PARA]'),
 ('M08-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul08[/TXTID][/LINE]
-[TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Träger|[VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm[/LINE]
-[LINE]Ausklinkung|h_e = [VAR]h_e[/VAR] cm, c = [VAR]c[/VAR] cm[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
-[LINE]Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
-[LINE]Querkraft (Bemessungswert)|[VAR]V_d[/VAR] kN[/LINE]
-[LINE]Tragfähigkeit ohne Verstärkung|[VAR]R_d[/VAR] kN[/LINE]
-[LINE]Querzugkraft|[VAR]F_t90d[/VAR] kN[/LINE]
-[LINE]Verstärkung|[VAR]Schraube[/VAR][/LINE]
-[LINE]Tragfähigkeit je Schraube|[VAR]R_axd[/VAR] kN[/LINE]
+[TAB][COL]30/% L,70/% L[/COL][/TAB]
+[LINE][FONT]NAME=Arial,SIZE=8[/FONT][TXTID]M06-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR], [VAR]CodeLoads[/VAR][/LINE]
+[LINE][TXTID]M08-btn_P01[/TXTID]|[VAR]MAT[/VAR] [VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm[/LINE]
+[LINE][TXTID]M08-btn_P02[/TXTID]|h[TIEF]e[/TIEF] = [VAR]h_e[/VAR] cm, c = [VAR]c[/VAR] cm, ε = [VAR]eps[/VAR] °, α = h[TIEF]e[/TIEF]/h = [VAR]alfa[/VAR][/LINE]
+[LINE][TXTID]M06-grp_NKL[/TXTID]|[VAR]NKL[/VAR][/LINE]
+[LINE][TXTID]M06-grp_LED[/TXTID]|[VAR]LED[/VAR][/LINE]
+[LINE][TXTID]M08-lab_t31head[/TXTID]|[VAR]V_d[/VAR] kN[/LINE]
+[LINE][TXTID]M08-R-Rd[/TXTID]|R[TIEF]d[/TIEF] = [VAR]R_d[/VAR] kN[/LINE]
+[LINE][TXTID]M08-R-Ft90[/TXTID]|F[TIEF]t,90,d[/TIEF] = [VAR]F_t90d[/VAR] kN[/LINE]
+[LINE][TXTID]M08-btn_P04[/TXTID]|[VAR]Schraube[/VAR][/LINE]
+[LINE][TXTID]M06-R-Rd[/TXTID]|R[TIEF]ax,k[/TIEF] = [VAR]R_axk[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN, n = [VAR]n_Sr[/VAR], n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], l[TIEF]ef[/TIEF] = [VAR]l_ef[/VAR] mm[/LINE]
+[LINE][TXTID]M08-R-Querschnitt[/TXTID]|k[TIEF]n[/TIEF] = [VAR]k_n[/VAR], k[TIEF]90[/TIEF] = [VAR]k_90[/VAR], k[TIEF]ε[/TIEF] = [VAR]k_eps[/VAR], k[TIEF]v[/TIEF] = [VAR]k_v[/VAR], k[TIEF]cr[/TIEF] = [VAR]k_cr[/VAR], b[TIEF]ef[/TIEF] = [VAR]b_ef[/VAR] cm[/LINE]
+[LINE]|f[TIEF]v,k[/TIEF] = [VAR]f_vk[/VAR] kN/cm², k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], γ[TIEF]M[/TIEF] = [VAR]g_M[/VAR], f[TIEF]v,d[/TIEF] = [VAR]f_vd[/VAR] kN/cm²[/LINE]
+[LINE][TXTID]M08-R-maxRd[/TXTID]|R[TIEF]d[/TIEF] = [VAR]max_R_d[/VAR] kN (k[TIEF]v[/TIEF] = 1)[/LINE]
+[LINE][TXTID]M06-R-Bearbeiter[/TXTID]|[VAR]NameSB[/VAR][VAR]TelSB[/VAR][VAR]FaxSB[/VAR], [VAR]Datum[/VAR][/LINE]
 [/PARA]'),
 ('M10-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul10[/TXTID][/LINE]
 [TAB][COL]22/% L,78/% L[/COL][/TAB]
@@ -942,6 +970,166 @@ UPDATE MELLENIA_Tab_MenuLanguage SET Enabled = 0 WHERE MenuItem IN ('MenuItem_04
 UPDATE Tab_M06_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
 -- dd_nVMGrp: the most screw groups the calculation may use; "auto" (value 0) leaves it to the geometry.
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES ('M06-cbox22', 'auto|1|2|3|4|5|6|7|8|9|10|', 'auto|1|2|3|4|5|6|7|8|9|10|');
+-- Captions of frm_Modul06 (LabelInitialisieren): panels 1 members, 2 geometry and screw arrangement, 3 load,
+-- 4 screw, 5 results. The slope of the secondary beam (txt_AlfaV) and the screw alignment (Panel21) are
+-- hidden in this edition, so are the labels of txt_AlfaV; btn_P06 is no panel of the form.
+INSERT INTO Tab_M06_Labels VALUES
+ ('lab_t01head','M06-lab_t01head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('btn_P01','M06-btn_P01','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P02','M06-btn_P02','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P03','M06-btn_P03','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P04','M06-btn_P04','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P05','M06-btn_P05','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P06','TT-Keiner','TT-Keiner',0,0,'Microsoft Sans Serif',9,1,0),
+ ('grp11','M06-grp11','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt11A','M06-opt11A','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt11B','M06-opt11B','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatBauteil1','M06-lab_MatBauteil','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil1','M06-lab_FKLBauteil','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11head','M06-Breite','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11symbol','M06-b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11index','M06-HT','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t11unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12head','M06-Hoehe','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12symbol','M06-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12index','M06-HT','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t12unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp12','M06-grp12','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatBauteil2','M06-lab_MatBauteil','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLBauteil2','M06-lab_FKLBauteil','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t13head','M06-Breite','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t13symbol','M06-b','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13index','M06-NT','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t13unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14head','M06-Hoehe','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t14symbol','M06-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14index','M06-NT','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t14unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp21','M06-grp21','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t21head','M06-lab_t21head','TT-Keiner',0,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t21symbol','M06-alpha','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21index','M06-V','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21unit','M06-Grad','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22head','M06-lab_t22head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t22symbol','M06-alpha','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22index','M06-H','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22unit','M06-Grad','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt23A','M06-opt23A','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt23B','M06-opt23B','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp22','M06-grp22','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t23head','M06-lab_t23head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t23symbol','M06-n','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23index','M06-Grp','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23unit','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp23','M06-grp23','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt21A','M06-opt21A','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt21B','M06-opt21B','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp24','M06-grp24','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt22A','M06-opt22A','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('opt22B','M06-opt22B','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('grp_NKL','M06-grp_NKL','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL1','M06-opt_NKL1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL2','M06-opt_NKL2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL3','M06-opt_NKL3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_LED','M06-grp_LED','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED1','optLED1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED2','optLED2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED3','optLED3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED4','optLED4','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED5','optLED5','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_Belastung','M06-grp_Belastung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31head','M06-lab_t31head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t31symbol','M06-F','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M06-d','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M06-kN','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41head','M06-lab_t41head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42head','M06-lab_t42head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43head','M06-lab_t43head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t44head','M06-lab_t44head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+-- Texts of the captions, and of the lines of the report (M06-R-..., also used by Modul08).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M06-lab_t01head','* in Faserrichtung des Nebenträgers gemessen','* measured along the grain of the secondary beam'),
+ ('M06-btn_P01','Bauteile','Members'),
+ ('M06-btn_P02','Geometrie','Geometry'),
+ ('M06-btn_P03','Belastung','Load'),
+ ('M06-btn_P04','Schrauben','Screws'),
+ ('M06-btn_P05','Ergebnisse','Results'),
+ ('M06-grp11','Hauptträger','Main beam'),
+ ('M06-opt11A','Träger','Beam'),
+ ('M06-opt11B','Stütze','Column'),
+ ('M06-grp12','Nebenträger','Secondary beam'),
+ ('M06-lab_MatBauteil','Material :','Material:'),
+ ('M06-lab_FKLBauteil','Festigkeitsklasse :','Strength class:'),
+ ('M06-Breite','Breite','Width'),
+ ('M06-Hoehe','Höhe','Height'),
+ ('M06-b','b','b'),
+ ('M06-h','h','h'),
+ ('M06-HT','HT','MB'),
+ ('M06-NT','NT','SB'),
+ ('M06-cm','cm','cm'),
+ ('M06-grp21','Anschlussgeometrie','Joint geometry'),
+ ('M06-lab_t21head','Neigung Nebenträger','Slope of secondary beam'),
+ ('M06-lab_t22head','Winkel Haupt-/Nebenträger','Angle main/secondary beam'),
+ ('M06-alpha','α','α'),
+ ('M06-V','V','V'),
+ ('M06-H','H','H'),
+ ('M06-Grad','°','°'),
+ ('M06-opt23A','parallel zum NT','parallel to SB'),
+ ('M06-opt23B','rechtwinklig zum HT','perpendicular to MB'),
+ ('M06-grp22','Schraubengruppen','Screw groups'),
+ ('M06-lab_t23head','Anzahl höchstens','Number at most'),
+ ('M06-n','n','n'),
+ ('M06-Grp','Grp','grp'),
+ ('M06-grp23','Schraubenbild','Screw arrangement'),
+ ('M06-opt21A','einzeln','single'),
+ ('M06-opt21B','gekreuzt','crossed'),
+ ('M06-grp24','Lagerung Hauptträger','Main beam support'),
+ ('M06-opt22A','torsionssteif','torsionally rigid'),
+ ('M06-opt22B','nicht torsionssteif','not torsionally rigid'),
+ ('M06-grp_NKL','Nutzungsklasse','Service class'),
+ ('M06-opt_NKL1','NKL 1','SC 1'),
+ ('M06-opt_NKL2','NKL 2','SC 2'),
+ ('M06-opt_NKL3','NKL 3','SC 3'),
+ ('M06-grp_LED','Lasteinwirkungsdauer','Load duration'),
+ ('M06-grp_Belastung','Belastung','Load'),
+ ('M06-lab_t31head','Auflagerkraft','Support reaction'),
+ ('M06-F','F','F'),
+ ('M06-d','d','d'),
+ ('M06-kN','kN','kN'),
+ ('M06-lab_t41head','Schraubentyp','Screw type'),
+ ('M06-lab_t42head','Kopfform','Head shape'),
+ ('M06-lab_t43head','Durchmesser','Diameter'),
+ ('M06-lab_t44head','Länge','Length'),
+ ('M06-R-Norm','Nachweis nach','Design code'),
+ ('M06-R-Verbindungsmittel','Verbindungsmittel','Fasteners'),
+ ('M06-R-Einschraubwinkel','Einschraubwinkel HT/NT','Screw angle MB/SB'),
+ ('M06-R-LageHT','Schraube im Hauptträger','Screw in main beam'),
+ ('M06-R-LageNT','Schraube im Nebenträger','Screw in secondary beam'),
+ ('M06-R-Abstaende','Abstände','Spacings'),
+ ('M06-R-Kennwerte','Kennwerte der Schraube','Screw properties'),
+ ('M06-R-Stahl','Stahltragfähigkeit','Steel capacity'),
+ ('M06-R-Schraube1','Schraube HT-NT','Screw MB-SB'),
+ ('M06-R-Schraube2','Schraube NT-HT','Screw SB-MB'),
+ ('M06-R-Rd','Tragfähigkeit je Schraube','Capacity per screw'),
+ ('M06-R-VRd','Tragfähigkeit des Anschlusses','Capacity of the joint'),
+ ('M06-R-Querzug','Querzug','Tension perpendicular to grain'),
+ ('M06-R-QZja','Nachweis erforderlich','check required'),
+ ('M06-R-QZnein','kein Nachweis erforderlich','no check required'),
+ ('M06-R-QuerzugHT','Querzug Hauptträger','Tension perp. main beam'),
+ ('M06-R-QuerzugNT','Querzug Nebenträger','Tension perp. secondary beam'),
+ ('M06-R-Bearbeiter','Bearbeiter','Engineer');
+-- Panel of each input box (continueCheck reads the panel button GrpIndex - 1; panel 4 is the screw): an
+-- empty size, angle or load marks its box and keeps panels 4 and 5 disabled, an empty screw length (no screw
+-- chosen in the tree) panel 5. Beams meet at an angle strictly between 0° and 180°.
+ALTER TABLE Tab_M06_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M06_Controls ADD COLUMN MustInput BOOLEAN;
+INSERT INTO Tab_M06_Controls (ControlName, Linked, DefaultValue, InputTyp) VALUES ('txt_nVMGrp', NULL, '', 0);
+UPDATE Tab_M06_Controls SET GrpIndex = CASE
+ WHEN ControlName IN ('txt_VarHT','txt_bHT','txt_hHT','txt_bNT','txt_hNT','txt_FKLBauteil1','txt_MatBauteil1','txt_FKLBauteil2','txt_MatBauteil2') THEN 1
+ WHEN ControlName IN ('txt_AlfaV','txt_AlfaH','txt_AlfaSr','txt_SrBild','txt_HTLager','txt_nVMGrp') THEN 2
+ WHEN ControlName IN ('txt_V_d','txt_LED','txt_NKL') THEN 3 ELSE 4 END,
+ MustInput = ControlName IN ('txt_bHT','txt_hHT','txt_bNT','txt_hNT','txt_AlfaV','txt_AlfaH','txt_V_d','txt_lSr');
+UPDATE Tab_M06_Controls SET MinDefInclude = 0, MaxDefInclude = 0 WHERE ControlName = 'txt_AlfaH';
 
 -- Modul08 form: captions, panel checks; the screw boxes.
 -- The tree writes "L=240mm" / "d=8.0mm" into txt_lSr / txt_dSr: text boxes, like type and head form. The
@@ -954,6 +1142,92 @@ UPDATE Tab_M10_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHE
 UPDATE Tab_M12_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
 UPDATE Tab_M13_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
 UPDATE Tab_M14_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
+-- Captions of frm_Modul08 (LabelInitialisieren): panels 1 beam, 2 notch, 3 load, 4 screws, 5 results. The
+-- designer's captions stand where they name the box they head; the notch labels carry those of an opening (h_d,
+-- a, h_ru) and a second "Trägerbreite" heads the height, so they name h_e, c, l_ε and ε here (under Eurocode the
+-- form itself writes h_ef and x). Index labels without an index are hidden; btn_P06 is no panel of the form.
+INSERT INTO Tab_M08_Labels VALUES
+ ('btn_P01','M08-btn_P01','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P02','M08-btn_P02','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P03','M06-btn_P03','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P04','M08-btn_P04','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P05','M06-btn_P05','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('btn_P06','TT-Keiner','TT-Keiner',0,0,'Microsoft Sans Serif',9,1,0),
+ ('grp_Traeger','M08-btn_P01','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_MatTraeger','M06-lab_MatBauteil','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_FKLTraeger','M06-lab_FKLBauteil','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11head','M08-lab_t11head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11symbol','M06-b','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t11unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12head','M08-lab_t12head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12symbol','M06-h','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t12unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('grp_GeoAK','M08-btn_P02','TT-Keiner',1,1,'Microsoft Sans Serif',9,1,0),
+ ('lab_t21head','M08-lab_t21head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t21symbol','M06-h','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21index','M08-e','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t21unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22head','M08-lab_t22head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t22symbol','M08-c','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t22unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23head','M08-lab_t23head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t23symbol','M08-l','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23index','M08-eps','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t23unit','M06-cm','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24head','M08-lab_t24head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t24symbol','M08-eps','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24index','TT-Keiner','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t24unit','M06-Grad','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_NKL','M06-grp_NKL','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL1','M06-opt_NKL1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL2','M06-opt_NKL2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_NKL3','M06-opt_NKL3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_LED','M06-grp_LED','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED1','optLED1','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED2','optLED2','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED3','optLED3','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED4','optLED4','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('opt_LED5','optLED5','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('grp_Belastung','M06-grp_Belastung','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31head','M08-lab_t31head','TT-Keiner',1,1,'Microsoft Sans Serif',8,0,0),
+ ('lab_t31symbol','M06-V','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31index','M08-Ed','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t31unit','M06-kN','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t41head','M06-lab_t41head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t42head','M06-lab_t42head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t43head','M06-lab_t43head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
+ ('lab_t44head','M06-lab_t44head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M08-btn_P01','Träger','Beam'),
+ ('M08-btn_P02','Ausklinkung','Notch'),
+ ('M08-btn_P04','Verstärkung','Reinforcement'),
+ ('M08-lab_t11head','Trägerbreite','Beam width'),
+ ('M08-lab_t12head','Trägerhöhe','Beam height'),
+ ('M08-lab_t21head','Höhe am Auflager','Height at support'),
+ ('M08-lab_t22head','Abstand Auflager - Ecke','Distance support - corner'),
+ ('M08-lab_t23head','Länge des Anschnitts','Length of taper'),
+ ('M08-lab_t24head','Neigung des Anschnitts','Angle of taper'),
+ ('M08-e','e','e'),
+ ('M08-c','c','c'),
+ ('M08-l','l','l'),
+ ('M08-eps','ε','ε'),
+ ('M08-lab_t31head','Querkraft','Shear force'),
+ ('M08-Ed','Ed','Ed'),
+ ('M08-R-Querschnitt','Restquerschnitt','Residual section'),
+ ('M08-R-Rd','Tragfähigkeit ohne Verstärkung','Capacity without reinforcement'),
+ ('M08-R-maxRd','Tragfähigkeit mit Verstärkung','Capacity with reinforcement'),
+ ('M08-R-Ft90','Querzugkraft','Tension perpendicular to grain');
+-- The form's own checks of the notch height (TBoxM08TextChanged): their texts for the box's mark.
+INSERT INTO Tab_ErrProvider (TextIndex, D, GB) VALUES
+ (801,'Die Höhe am Auflager muss mindestens 0.3 h sein!','The height at the support must be at least 0.3 h!'),
+ (802,'Die Höhe am Auflager muss kleiner als h sein!','The height at the support must be less than h!');
+-- An empty size or load marks its box and keeps the later panels disabled; the result panel shows the
+-- section without a screw as well (no screw is rated for every notch).
+ALTER TABLE Tab_M08_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M08_Controls SET MustInput = ControlName IN ('txt_b','txt_h','txt_h_e','txt_c','txt_eps','txt_V_d');
 
 -- Modul10 form: captions, panel checks. Symbols as in the calculation (DIN 1052 Queranschluss): b/h of the
 -- beam, n rows of fasteners, h_1 from the unloaded edge to the top row, a_r between the outer fasteners along
