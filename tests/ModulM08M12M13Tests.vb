@@ -86,6 +86,19 @@ Public Class ModulM08M12M13Tests
     End Sub
 
     ''' <summary>
+    ''' The same tree with the input language English and the output language German: the nodes name the
+    ''' head form in English, the screw list (read by the report) in German.
+    ''' </summary>
+    <Fact>
+    Public Sub M08_MELLENIA_Baum_EingabeEnglischAusgabeDeutsch()
+        Initialisieren("")
+        Call New VM_TreeVerwaltenClass(DBCom, New MyDBCom.Spracheinstellungen(DBCom, "GB", "D", "D")).VM_TreeInitialisieren(New Windows.Forms.TreeView, "Modul08", "")
+        Dim Sr = Schraube("ASSY VG", 0.8, 24)
+        Assert.Equal("ASSY VG\Countersunk head\d=8mm\L=240mm", VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.FullPath)
+        Assert.Equal("Senkkopf", VM_TreeVerwaltenClass.SrListe(Sr).Kopfform)
+    End Sub
+
+    ''' <summary>
     ''' As frm_Modul12.get_EingabeParameter fills it: GL24h 12/40 cm on a 12 x 10 cm intermediate
     ''' bearing (LagerTyp 2) with l_1 = 10 cm, NKL 1, LED 3.
     ''' </summary>
