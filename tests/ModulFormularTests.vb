@@ -6,7 +6,7 @@ Imports MainForms
 
 Public Class ModulFormularTests
 
-    Private Shared Function Finde(ByVal c As Control, ByVal Name As String) As Control
+    Friend Shared Function Finde(ByVal c As Control, ByVal Name As String) As Control
         If c.Name = Name Then Return c
         For Each k As Control In c.Controls
             Dim r As Control = Finde(k, Name)
@@ -25,7 +25,7 @@ Public Class ModulFormularTests
     End Function
 
     ''' <summary>Module forms whose captions come from their label tables (one entry a module).</summary>
-    Private Shared ReadOnly ModuleMitBeschriftung As String() = {"Modul03", "Modul07"}
+    Private Shared ReadOnly ModuleMitBeschriftung As String() = {"Modul01", "Modul03", "Modul0303", "Modul06", "Modul0601", "Modul07", "Modul08", "Modul10", "Modul12", "Modul13", "Modul14"}
 
     Private Shared Function Steuerelemente(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(Steuerelemente(k)))
@@ -57,7 +57,7 @@ Public Class ModulFormularTests
     End Sub
 
     ''' <summary>Opens the module as a new position does: module form with its control table's defaults.</summary>
-    Private Shared Function Oeffnen(ByVal Haupt As frm_MainMDI, ByVal Modul As String) As Form
+    Friend Shared Function Oeffnen(ByVal Haupt As frm_MainMDI, ByVal Modul As String) As Form
         ModulInitialisierenClass.CurCalModul.Key = ""
         Haupt.ModulInitialisierenObj.ModulInitialisieren(Modul, Haupt.frmPosVerwaltung, Haupt, Haupt.frmSTRUCTURE)
         Haupt.ModulInitialisierenObj.set_MyTextBoxeOnDefault()
@@ -126,15 +126,22 @@ Public Class ModulFormularTests
     End Sub
 
     ''' <summary>
-    ''' Each module form of the edition, opened with its defaults, shows captions: no label, group box,
-    ''' option, panel button or box within its parent's area shows its own name.
+    ''' Each module form of the edition, opened with its defaults, shows captions: on each panel it
+    ''' opens, no label, group box, option, panel button or box in view shows its own name (panels and
+    ''' pictures show no text).
     ''' </summary>
     <Fact>
     Public Sub ModulFormulare_ZeigenBeschriftungenStattSteuerelementnamen()
         Dim Haupt As frm_MainMDI = Starten()
         Try
             For Each Modul In ModuleMitBeschriftung
-                Dim Namen = Steuerelemente(Oeffnen(Haupt, Modul)).Where(Function(c) c.Name <> "" AndAlso c.Text = c.Name AndAlso c.Parent.ClientRectangle.IntersectsWith(c.Bounds)).Select(Function(c) c.Name).ToList()
+                Dim F As Form = Oeffnen(Haupt, Modul)
+                Dim Namen As New HashSet(Of String)
+                For Each Knopf In Steuerelemente(F).OfType(Of RadioButton)().Where(Function(k) k.Name Like "btn_P0#" AndAlso k.Enabled).ToList()
+                    Knopf.PerformClick()
+                    Application.DoEvents()
+                    Namen.UnionWith(Steuerelemente(F).Where(Function(c) c.Visible AndAlso Not TypeOf c Is Panel AndAlso Not TypeOf c Is PictureBox AndAlso c.Name <> "" AndAlso c.Text = c.Name AndAlso c.Parent.ClientRectangle.IntersectsWith(c.Bounds)).Select(Function(c) c.Name))
+                Next
                 Assert.True(Namen.Count = 0, Modul & ": " & String.Join(", ", Namen))
             Next
         Finally

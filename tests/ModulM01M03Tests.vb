@@ -213,48 +213,17 @@ Public Class ModulM01M03Tests
     End Sub
 
     ''' <summary>
-    ''' frm_Modul01_DIN from the program's start, as a new position opens it: no caption is a control
-    ''' name; a ridge of 150 m (range 0..100) keeps the design panel shut; the results panel waits for
-    ''' a screw (a type node is none); the insulation name typed reaches the results, with the sketch.
+    ''' frm_Modul01_DIN from the program's start, as a new position opens it: a ridge of 150 m
+    ''' (range 0..100) keeps the design panel shut; the results panel waits for a screw (a type node
+    ''' is none); the insulation name typed reaches the results, with the sketch.
     ''' </summary>
     <Fact>
     Public Sub M01_Formular_PanelsSperrenUndDaemmstoffName()
-        Dim Uhr As New Timer With {.Interval = 200}
-        AddHandler Uhr.Tick, Sub()
-                                 For Each Fenster As Form In Application.OpenForms
-                                     If Fenster.Modal Then Fenster.Close() : Exit For
-                                 Next
-                             End Sub
-        MitMeldung(Sub()
-                       Uhr.Start()
-                       Dim Arbeitsordner As String = Environment.CurrentDirectory
-                       Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
-                       Call New Initialisierung.FormInitialisierungClass().InitialisiereProject(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Initialisierung.exe"))
-                       Environment.CurrentDirectory = Arbeitsordner
-                       Uhr.Stop()
-                   End Sub)
-        Dim Haupt = Application.OpenForms.OfType(Of frm_MainMDI)().Single()
+        Dim Haupt = ModulFormularTests.Starten()
         Try
-            ModulInitialisierenClass.CurCalModul.Key = ""
-            Haupt.ModulInitialisierenObj.ModulInitialisieren("Modul01", Haupt.frmPosVerwaltung, Haupt, Haupt.frmSTRUCTURE)
-            Haupt.ModulInitialisierenObj.set_MyTextBoxeOnDefault()
-            Dim F As Form = ModulInitialisierenClass.CurCalModul.CurForm
+            Dim F As Form = ModulFormularTests.Oeffnen(Haupt, "Modul01")
             Dim Feld = Function(Name As String) F.Controls.Find(Name, True).Single()
             Dim Knopf = Function(Nr As Integer) CType(Feld("btn_P0" & Nr), RadioButton)
-            Dim Namen As New List(Of String)
-            Dim Sammeln As Action(Of Control) = Nothing
-            Sammeln = Sub(c)
-                          If c.Visible AndAlso c.Name <> "" AndAlso c.Text = c.Name Then Namen.Add(c.Name)
-                          For Each k As Control In c.Controls
-                              Sammeln(k)
-                          Next
-                      End Sub
-            For Nr = 1 To 5
-                Knopf(Nr).PerformClick()
-                Application.DoEvents()
-                Sammeln(Feld("MainPanelM01"))
-            Next
-            Assert.Empty(Namen)
             Assert.Equal("Firsthöhe", Feld("lab_t25head").Text)
 
             Feld("txt_optHoehe").Text = "150"
@@ -280,9 +249,7 @@ Public Class ModulM01M03Tests
             Dim Skizze As Drawing.Bitmap = frm_MainMDI.BMPCollection(5)
             Assert.True(Enumerable.Range(0, 600).Any(Function(y) Skizze.GetPixel(300, y).R < 100), "Skizze leer")
         Finally
-            Haupt.ModulInitialisierenObj.AktuellesBerechnungsModulSchliessen()
-            Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
-            Application.Run()
+            ModulFormularTests.Beenden(Haupt)
         End Try
     End Sub
 

@@ -76,23 +76,8 @@ Public Class ModulM0601Tests
         Assert.Equal(1800000.0F, Ber.SchwingungsNachweis.EA_1)
     End Sub
 
-    Private Shared Function Finde(ByVal c As Control, ByVal Name As String) As Control
-        If c.Name = Name Then Return c
-        For Each k As Control In c.Controls
-            Dim r As Control = Finde(k, Name)
-            If r IsNot Nothing Then Return r
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Function Feld(ByVal Obj As Object, ByVal Name As String) As Object
         Return Obj.GetType().GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(Obj)
-    End Function
-
-    ''' <summary>Captions of the form's labels, buttons, group boxes and tabs that are their own control names.</summary>
-    Private Shared Function Namensbeschriftungen(ByVal c As Control) As IEnumerable(Of String)
-        Dim Eigene = If(TypeOf c Is Label Or TypeOf c Is ButtonBase Or TypeOf c Is GroupBox Or TypeOf c Is TabPage, {c.Name}.Where(Function(n) c.Text = n), {})
-        Return Eigene.Concat(c.Controls.Cast(Of Control)().SelectMany(AddressOf Namensbeschriftungen))
     End Function
 
     ''' <summary>
@@ -143,19 +128,18 @@ Public Class ModulM0601Tests
             CType(Feld(Haupt, "MenuItem_0201"), MenuItem).PerformClick()
             Application.DoEvents()
             Dim F As frm_Modul0601 = ModulInitialisierenClass.CurCalModul.CurForm
-            Assert.Empty(Namensbeschriftungen(F))
             ' The position is saved with the form's defaults, the load table in its memo column.
             Dim Spalte As String = MyDBCom.DBCommands.getDataTableFromDB("SELECT Linked FROM Tab_M0601_Controls WHERE ControlName='txt_LastTyp11'", Haupt.DBCom.ConProgrDB).Rows(0)(0)
-            Assert.Equal(Finde(F, "txt_LastTyp11").Text, MyDBCom.DBCommands.getDataTableFromDB("SELECT """ & Spalte & """ FROM Tab_PosDaten WHERE PositionName='Decke 1'", Haupt.DBCom.ConProjectDB).Rows(0)(0).ToString())
+            Assert.Equal(ModulFormularTests.Finde(F, "txt_LastTyp11").Text, MyDBCom.DBCommands.getDataTableFromDB("SELECT """ & Spalte & """ FROM Tab_PosDaten WHERE PositionName='Decke 1'", Haupt.DBCom.ConProjectDB).Rows(0)(0).ToString())
 
             ' One row per load table: the floor's self-weight, 3 kN/m² permanent. A second row; the
             ' table's rows are 25 px apart, so its load-duration button is the one clicked there.
-            Dim Lasten As LoadConfig.LoadConfigControl = Finde(F, "TabPage1").Controls.OfType(Of LoadConfig.LoadConfigControl)().Single()
+            Dim Lasten As LoadConfig.LoadConfigControl = ModulFormularTests.Finde(F, "TabPage1").Controls.OfType(Of LoadConfig.LoadConfigControl)().Single()
             Assert.Equal(1, Lasten.MyRowsCounter)
-            CType(Finde(F, "btn_P04"), RadioButton).PerformClick()
-            CType(Finde(Lasten, "btn_LineAddAfter"), Button).PerformClick()
+            CType(ModulFormularTests.Finde(F, "btn_P04"), RadioButton).PerformClick()
+            CType(ModulFormularTests.Finde(Lasten, "btn_LineAddAfter"), Button).PerformClick()
             Dim Zeile = Lasten.getMyTabLoadRows(2)
-            Dim KLED As Button = Finde(Zeile, "btn_KLED")
+            Dim KLED As Button = ModulFormularTests.Finde(Zeile, "btn_KLED")
             Assert.Same(Zeile, Zeile.Parent.GetChildAtPoint(Zeile.Location + KLED.Location + New Drawing.Size(KLED.Width \ 2, KLED.Height \ 2)))
             ' The menus the row's buttons open: imposed load cat. A (medium-term), group 2.
             Dim MenueKLED As ContextMenu = CType(Feld(Lasten, "MyContextMenu_KLED"), Control).ContextMenu
@@ -164,8 +148,8 @@ Public Class ModulM0601Tests
             Zeile.T(2) = "2"
             Assert.Equal("mittel", KLED.Text)
 
-            CType(Finde(F, "btn_P05"), RadioButton).PerformClick()
-            CType(Finde(F, "btn_P06"), RadioButton).PerformClick()
+            CType(ModulFormularTests.Finde(F, "btn_P05"), RadioButton).PerformClick()
+            CType(ModulFormularTests.Finde(F, "btn_P06"), RadioButton).PerformClick()
             Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
             ' Per beam at e = 62.5 cm: 3 · 0.625 and 2 · 0.625 kN/m. The medium-term load governs
             ' the screw's capacity (k_mod 0.8): 12.59 kN as in the hand value above.
@@ -173,7 +157,7 @@ Public Class ModulM0601Tests
             Assert.Equal("12.59", V("R_l_0"))
             Assert.Equal("5.00", V("L"))
             Assert.Equal("C24", V("FKL"))
-            Assert.Equal("ASSY VG", Finde(F, "txt_SrTyp").Text)
+            Assert.Equal("ASSY VG", ModulFormularTests.Finde(F, "txt_SrTyp").Text)
             Assert.True(Haupt.MenuItem_0402.Enabled)
         Finally
             Haupt.ModulInitialisierenObj.AktuellesBerechnungsModulSchliessen()
