@@ -1446,7 +1446,6 @@ UPDATE Tab_M03_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_t1','txt_t2','txt_tSt','txt_Stahlguete','txt_ALFA1','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2') THEN 2
  WHEN ControlName IN ('txt_V_d','txt_N_d','txt_ALFA_XY','txt_LED','txt_NKL') THEN 3 ELSE 4 END,
  MustInput = ControlName IN ('txt_V_d','txt_t1','txt_t2','txt_tSt','txt_lSr');
-UPDATE Tab_M03_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_dSr','txt_lSr');
 
 -- Modul07 form: captions, panel checks.
 -- Captions of frm_Modul07 as LabelInitialisieren sets them before the form loads (hidden labels as in
@@ -1628,7 +1627,6 @@ UPDATE Tab_M07_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_SrVar','txt_sVM','txt_BetaSr') THEN 3
  WHEN ControlName IN ('txt_V_d','txt_N_d','txt_ALFA_XY','txt_LED','txt_NKL') THEN 4 ELSE 5 END,
  MustInput = ControlName IN ('txt_t2','txt_BetaSr','txt_lSr');
-UPDATE Tab_M07_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_dSr','txt_lSr');
 -- Texts of the form's own error numbers (as 4-6 of Modul03): both forces 0, t1 below 0.8, t1 above 1.
 INSERT INTO Tab_ErrProvider (TextIndex, D, GB) VALUES (301,'V_d und N_d dürfen nicht beide 0 sein!','V_d and N_d must not both be 0!'),
  (302,'Für dieses Material ist t1 mindestens 0.8!','For this material t1 is at least 0.8!'),(303,'Für dieses Material ist t1 höchstens 1!','For this material t1 is at most 1!');
@@ -1803,7 +1801,6 @@ UPDATE Tab_M06_Controls SET MinDefInclude = 0, MaxDefInclude = 0 WHERE ControlNa
 -- The tree writes "L=240mm" / "d=8.0mm" into txt_lSr / txt_dSr: text boxes, like type and head form. The
 -- other module forms whose tree writes them the same way (set_SelectedTreeNodeIntoInfoBoxes) likewise.
 UPDATE Tab_M08_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
-UPDATE Tab_M01_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
 UPDATE Tab_M03_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
 UPDATE Tab_M07_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
 UPDATE Tab_M10_Controls SET Linked = printf('T50-%02d', rowid), InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr');
@@ -2041,8 +2038,6 @@ UPDATE Tab_M10_Controls SET MustInput = 1, GrpIndex = CASE
  WHEN ControlName IN ('txt_b','txt_h','txt_Mat','txt_FKL') THEN 1
  WHEN ControlName IN ('txt_V_d','txt_LED','txt_NKL') THEN 3
  WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN 4 ELSE 2 END;
--- The screw's diameter and length boxes hold the tree's text ("d=8.0mm", "L=240mm").
-UPDATE Tab_M10_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_dSr','txt_lSr');
 -- A connection force of 0 leaves no screw to count (n_ef = 0).
 UPDATE Tab_M10_Controls SET MinDefInclude = 0 WHERE ControlName = 'txt_V_d';
 
@@ -2156,8 +2151,6 @@ UPDATE Tab_M12_Controls SET MustInput = CASE WHEN ControlName IN ('txt_dl_Lager'
  WHEN ControlName IN ('txt_bT','txt_hT','txt_MatBauteil1','txt_FKLBauteil1') THEN 1
  WHEN ControlName IN ('txt_V_d','txt_LED','txt_NKL') THEN 3
  WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN 4 ELSE 2 END;
--- The screw's diameter and length boxes hold the tree's text ("d=10.0mm", "L=200mm").
-UPDATE Tab_M12_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_dSr','txt_lSr');
 
 -- Modul13 form: captions, panel checks.
 -- Captions of the composite beam form (member 1 below, member 2 on top, as the sketch draws them) in German
@@ -2361,8 +2354,6 @@ UPDATE Tab_M13_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_sSr','txt_sSrVar','txt_AlfaSr','txt_AlfaSrVar','txt_eSr','txt_eSrVar','txt_oprSrRichtung') THEN 2
  WHEN ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp') THEN 4 ELSE 3 END,
  MustInput = ControlName IN ('txt_bT1','txt_hT1','txt_bT2','txt_hT2','txt_AlfaSr','txt_eSr','txt_g','txt_q','txt_LSys','txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp');
--- The screw boxes hold the texts of the tree nodes ("d=10.0mm", "L=200mm").
-UPDATE Tab_M13_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp');
 UPDATE Tab_M13_Controls SET MinDefInclude = 0 WHERE ControlName IN ('txt_LSys','txt_L_ef','txt_AlfaSr');
 
 -- Modul14 form: captions, panel checks.
@@ -2567,8 +2558,6 @@ UPDATE Tab_M14_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_VM','txt_VMAnordnung','txt_ALFA_Sr_GRAD','txt_vorgebohrt','txt_sVM','txt_aGrp1','txt_Richtung') THEN 3
  WHEN ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp') THEN 5 ELSE 4 END,
  MustInput = ControlName IN ('txt_b1','txt_h1','txt_LSys','txt_b2','txt_h2','txt_aGrp1','txt_g','txt_q','txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp');
--- The screw boxes hold the texts of the tree nodes ("d=10.0mm", "L=200mm").
-UPDATE Tab_M14_Controls SET InputTyp = 1 WHERE ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp');
 UPDATE Tab_M14_Controls SET MinDefInclude = 0 WHERE ControlName IN ('txt_LSys','txt_bStahl','txt_hStahl','txt_g');
 UPDATE Tab_M14_Controls SET InputTyp = 2 WHERE ControlName IN ('txt_vorgebohrt','txt_SelProfilStahl');
 -- A steel reinforcement leaves the timber reinforcement's material and strength class lists without a choice (-1).
