@@ -225,6 +225,14 @@ Public Class ProjektPositionTests
         Uhr.Stop()
     End Sub
 
+    ''' <summary>Saves and closes the open position, then opens the project's first position again.</summary>
+    Private Sub SpeichernSchliessenUndWiederOeffnen()
+        Menue("0203")
+        Menue("0207")
+        Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
+        Menue("0202")
+    End Sub
+
     ''' <summary>
     ''' A Modul06 position (its control table): the load typed into its box passes the input
     ''' check within its range, a negative one does not; saved, the position reopens with it.
@@ -240,10 +248,7 @@ Public Class ProjektPositionTests
         Assert.Equal(2, V_d.ErrorNr)
         V_d.Text = "25"
         Assert.Equal(0, V_d.ErrorNr)
-        Menue("0203")
-        Menue("0207")
-        Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
-        Menue("0202")
+        SpeichernSchliessenUndWiederOeffnen()
         Assert.Equal("25", SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "txt_V_d").Text)
         Menue("0207")
         Beenden()
@@ -267,10 +272,7 @@ Public Class ProjektPositionTests
         Next
         Feld("txt_E_Dae").Text = "2.5"
         Feld("txt_DaeName").Text = "Holzfaser 160"
-        Menue("0203")
-        Menue("0207")
-        Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
-        Menue("0202")
+        SpeichernSchliessenUndWiederOeffnen()
         Assert.Equal(Optionen, Optionen.Where(Function(o) CType(Feld(o), RadioButton).Checked))
         Assert.Equal("2.5", Feld("txt_E_Dae").Text)
         Assert.Equal("Holzfaser 160", Feld("txt_DaeName").Text)
