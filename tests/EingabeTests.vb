@@ -10,7 +10,7 @@ Public Class EingabeTests
 
     <Fact>
     Public Sub TextBoxVerwaltung_PrueftZahlUndBereich()
-        Dim Pruefung As New SteuerelementeVerwalten.TextBoxVerwaltung
+        Dim Pruefung As SteuerelementeVerwalten.TextBoxVerwaltung = NeueTextBoxVerwaltung()
         Dim TB As New MyControls.MyTextBox With {.Format = "0.00", .MinDef = 0, .MaxDef = 10, .MinDefInclude = True, .MaxDefInclude = True}
         For Each Fall In {("2.5", "2.50", 0), ("12", "12.00", 2), ("abc", "abc", 1)}
             TB.Text = Fall.Item1

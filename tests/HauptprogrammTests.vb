@@ -21,19 +21,11 @@ Public Class HauptprogrammTests
                     If F.Modal Then F.Close() : Exit For
                 Next
             End Sub
-        Uhr.Start()
         ' Under Mono a quit message left by an earlier Application.Exit ends the next modal loop at
-        ' once: empty dialogs take them until one is really shown.
-        Dim Gezeigt As Boolean
-        Do Until Gezeigt
-            Using Leer As New Form With {.ShowInTaskbar = False}
-                AddHandler Leer.Shown, Sub()
-                                           Gezeigt = True
-                                           Leer.Close()
-                                       End Sub
-                Leer.ShowDialog()
-            End Using
-        Loop
+        ' once: MitMeldung's empty dialogs take them first.
+        MitMeldung(Sub()
+                   End Sub)
+        Uhr.Start()
         ' The start-up's TextBoxVerwaltung keeps its trace file CheckInput.txt open in the working
         ' directory, which is therefore a folder of its own.
         Dim Arbeitsordner As String = Environment.CurrentDirectory

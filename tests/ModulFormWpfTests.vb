@@ -20,11 +20,8 @@ Public Class ModulFormWpfTests
         Mat.GlobaleMateriallisteEinlesen()
         Dim B As New StatikM0303.StatikM0303_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF,
             .VM_IntitialisierenObj = New StatikVerbindungsmittelAllgemein.VerbindungsmittelInitialisieren(DBCom, Sprache)}
-        ' The box check writes its CheckInput.txt into the working folder, here a folder of its own.
-        Dim Arbeitsordner As String = Environment.CurrentDirectory
-        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
-        Dim TBox As New SteuerelementeVerwalten.TextBoxVerwaltung With {.DBCom = DBCom, .Sprache = Sprache, .DecimalChar = "."c}
-        Environment.CurrentDirectory = Arbeitsordner
+        Dim TBox As SteuerelementeVerwalten.TextBoxVerwaltung = NeueTextBoxVerwaltung()
+        TBox.DBCom = DBCom : TBox.Sprache = Sprache : TBox.DecimalChar = "."c
         Dim F As New frm_Modul0303 With {.StatikM_Berechnung_Obj = B, .MaterialVerwObj = Mat, .frmMainMDI = New frm_MainMDI With {.TextBoxVerwaltung_Obj = TBox},
             .TextBoxVerwaltungObj = TBox, .StatikM_Grafik_Obj = New StatikM0303.StatikM0303_Grafik With {.StatikM_BerechnungObj = B},
             .StatikM_Ausgabe_Obj = New StatikM0303.StatikM0303_Ausgabe With {.StatikM_Berechnung_Obj = B, .CurSachbearbeiter = Sachbearbeiter(),

@@ -33,6 +33,8 @@ Public Class ModulFormularTests
 
     ''' <summary>Starts the program as its Sub Main does (closing its start dialogs) and returns the main window.</summary>
     Friend Shared Function Starten() As frm_MainMDI
+        ' 051_HBV (Modul0601) writes its model files to the Desktop folder, which a fresh machine may lack.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Dim Uhr As New Timer With {.Interval = 200}
         AddHandler Uhr.Tick, Sub()
                                  For Each F As Form In Application.OpenForms

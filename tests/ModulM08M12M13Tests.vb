@@ -262,7 +262,7 @@ Public Class ModulM08M12M13Tests
             MainForms.ModulInitialisierenClass.CurModul.TabName_Controls = "Tab_M13_Controls"
             Dim Init As New MainForms.SteuerelementeInitialisierenClass With {.DBCom = DBCom, .Sprache = Sprache}
             Init.SteuerelementeInitialisieren(Nothing)
-            Dim Pruefung As New SteuerelementeVerwalten.TextBoxVerwaltung
+            Dim Pruefung As SteuerelementeVerwalten.TextBoxVerwaltung = NeueTextBoxVerwaltung()
             Dim Frei = Function(Texte As String()) As Boolean
                            For i As Integer = 0 To 3
                                Dim Feld As MyControls.MyTextBox = F.Controls(Felder(i))

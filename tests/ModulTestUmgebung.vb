@@ -37,6 +37,17 @@ Public Module ModulTestUmgebung
         If Modul <> "" Then Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New TreeView, Modul)
     End Sub
 
+    ''' <summary>TextBoxVerwaltung keeps its trace file CheckInput.txt open in the working directory: each in a folder of its own.</summary>
+    Public Function NeueTextBoxVerwaltung() As SteuerelementeVerwalten.TextBoxVerwaltung
+        Dim Arbeitsordner As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        Try
+            Return New SteuerelementeVerwalten.TextBoxVerwaltung
+        Finally
+            Environment.CurrentDirectory = Arbeitsordner
+        End Try
+    End Function
+
     Public Function Schraube(ByVal Typ As String, ByVal d As Single, ByVal l As Single) As Integer
         Return Array.FindIndex(VM_TreeVerwaltenClass.SrListe, Function(s) s.VM_Typ = Typ And Math.Abs(s.d_1 - d) < 0.001 And Math.Abs(s.l_s - l) < 0.001)
     End Function
