@@ -185,9 +185,10 @@ Public Class VM_TreeVerwaltenClass
                         ' GROUP BY with HAVING yields one row per head form for this type and
                         ' module, even when many diameters exist. The output-language name is read
                         ' below as well.
-                        CurSQL = "SELECT Tab_Kombi_ModulTypDurchmesser.ModulIndex, Tab_Kombi_ModulTypDurchmesser.SrTyp, Tab_Kombi_ModulTypDurchmesser.Kopfform, Tab_Kopfform." & Sprache.LandesKennungInput & IIf(Sprache.LandesKennungOutput = Sprache.LandesKennungInput, "", ", Tab_Kopfform." & Sprache.LandesKennungOutput) & " " & _
+                        Dim KopfformSpalten As String = "Tab_Kopfform." & Sprache.LandesKennungInput & IIf(Sprache.LandesKennungOutput = Sprache.LandesKennungInput, "", ", Tab_Kopfform." & Sprache.LandesKennungOutput)
+                        CurSQL = "SELECT Tab_Kombi_ModulTypDurchmesser.ModulIndex, Tab_Kombi_ModulTypDurchmesser.SrTyp, Tab_Kombi_ModulTypDurchmesser.Kopfform, " & KopfformSpalten & " " & _
                         "FROM Tab_Kombi_ModulTypDurchmesser INNER JOIN Tab_Kopfform ON Tab_Kombi_ModulTypDurchmesser.Kopfform = Tab_Kopfform.Form " & " " & _
-                        "GROUP BY Tab_Kombi_ModulTypDurchmesser.ModulIndex, Tab_Kombi_ModulTypDurchmesser.SrTyp, Tab_Kombi_ModulTypDurchmesser.Kopfform, Tab_Kopfform." & Sprache.LandesKennungInput & IIf(Sprache.LandesKennungOutput = Sprache.LandesKennungInput, "", ", Tab_Kopfform." & Sprache.LandesKennungOutput) & " " & _
+                        "GROUP BY Tab_Kombi_ModulTypDurchmesser.ModulIndex, Tab_Kombi_ModulTypDurchmesser.SrTyp, Tab_Kombi_ModulTypDurchmesser.Kopfform, " & KopfformSpalten & " " & _
                         "HAVING (((Tab_Kombi_ModulTypDurchmesser.ModulIndex)='" & SqlText(CurCalModul_Key) & "') AND ((Tab_Kombi_ModulTypDurchmesser.SrTyp)='" & SqlText(ParentNode.Tag) & "'));"
                     Case Else
                         ' This query filters by type only, so head forms are not limited to
