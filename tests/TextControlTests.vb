@@ -56,4 +56,47 @@ Public Class TextControlTests
         End Using
     End Sub
 
+    <System.Runtime.InteropServices.DllImport("gdiplus", CharSet:=System.Runtime.InteropServices.CharSet.Ansi)>
+    Private Shared Function GdipGetPostScriptGraphicsContext(file As String, width As Integer, height As Integer, dpiX As Double, dpiY As Double, ByRef graphics As IntPtr) As Integer
+    End Function
+
+    ''' <summary>
+    ''' A page as printed, on the PostScript graphics that Mono prints on (made here without a printer): the text,
+    ''' a table border and a 1 inch wide image at the left margin of 1 inch all start at 72 pt, the text set in 10 pt.
+    ''' </summary>
+    <Fact>
+    Public Sub DruckSetztTextLinieUndBildInEinemMassstab()
+        Dim Bilddatei = Path.GetTempFileName()
+        Using Bild As New System.Drawing.Bitmap(96, 48)
+            Bild.SetResolution(96, 96)
+            Bild.Save(Bilddatei, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim tc As New TXTextControl.TextControl
+        tc.Selection.Text = "Seite" & vbLf & vbLf
+        tc.Images.Add(New TXTextControl.Image With {.FileName = Bilddatei}, TXTextControl.HorizontalAlignment.Left, 6, TXTextControl.ImageInsertionMode.AsCharacter)
+        tc.Select(tc.Selection.Start + 1, 0)
+        tc.Tables.Add(1, 1, 10)
+        tc.Tables.GetItem(10).Cells.GetItem(1, 1).CellFormat.BottomBorderWidth = 20
+        File.Delete(Bilddatei)
+
+        Dim Datei = Path.GetTempFileName()
+        Dim Kontext As IntPtr
+        System.Drawing.Graphics.FromImage(New System.Drawing.Bitmap(1, 1)).Dispose() ' GDI+ is started
+        Assert.Equal(0, GdipGetPostScriptGraphicsContext(Datei, 595, 842, 300, 300, Kontext))
+        Using g = System.Drawing.Graphics.FromHdc(Kontext)
+            tc.SeiteDrucken(g, 0)
+        End Using
+        Dim Seite = File.ReadAllText(Datei)
+        File.Delete(Datei)
+        Dim Zahl = "(-?[\d.]+)"
+        Dim Text = System.Text.RegularExpressions.Regex.Match(Seite, $"{Zahl} 0 0 {Zahl} {Zahl} {Zahl} Tm")
+        Dim Linie = System.Text.RegularExpressions.Regex.Match(Seite, $"{Zahl} {Zahl} m {Zahl} {Zahl} l S")
+        Dim Grafik = System.Text.RegularExpressions.Regex.Match(Seite, $"\[ {Zahl} 0 0 {Zahl} {Zahl} {Zahl} \] concat")
+        Assert.Equal(10, Val(Text.Groups(1).Value), 1)
+        Assert.Equal(72, Val(Text.Groups(3).Value), 1)
+        Assert.Equal(72, Val(Linie.Groups(1).Value), 1)
+        Assert.Equal(72, Val(Grafik.Groups(1).Value), 1)
+        Assert.Equal(72, Val(Grafik.Groups(3).Value), 1)
+    End Sub
+
 End Class

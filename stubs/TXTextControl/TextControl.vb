@@ -5,6 +5,8 @@ Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Windows.Forms
 
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")>
+
 Public Enum StreamType
     InternalUnicodeFormat = 0
     RichTextFormat = 1
@@ -208,8 +210,12 @@ Public Class TextControl
         End Select
     End Sub
 
-    ''' <summary>Prints the pages after the print dialog has been confirmed.</summary>
+    ''' <summary>Prints the pages after the print dialog has been confirmed; without a printer it says so and prints nothing.</summary>
     Public Sub Print(documentName As String)
+        If PrinterSettings.InstalledPrinters.Count = 0 Then
+            MessageBox.Show("No printers are installed.")
+            Return
+        End If
         Using pd As New PrintDocument, dlg As New PrintDialog
             pd.DocumentName = documentName
             pd.DefaultPageSettings.PaperSize = New PaperSize("TX", PageSize.Width, PageSize.Height)
@@ -219,14 +225,19 @@ Public Class TextControl
             Dim nr = 0
             AddHandler pd.PrintPage,
                 Sub(sender As Object, e As PrintPageEventArgs)
-                    e.Graphics.PageUnit = GraphicsUnit.Display
-                    e.Graphics.ScaleTransform(100 / 1440.0F, 100 / 1440.0F)
-                    s.Zeichnen(e.Graphics, nr, False)
+                    SeiteDrucken(e.Graphics, nr)
                     nr += 1
                     e.HasMorePages = nr < s.Seiten.Count
                 End Sub
             pd.Print()
         End Using
+    End Sub
+
+    ''' <summary>Draws page nr (from 0) on a printer's Graphics in points, where text, lines and images have one scale.</summary>
+    Friend Sub SeiteDrucken(g As Graphics, nr As Integer)
+        g.PageUnit = GraphicsUnit.Point
+        g.ScaleTransform(1 / 20.0F, 1 / 20.0F)
+        Gesetzt().Zeichnen(g, nr, False)
     End Sub
 #End Region
 End Class
