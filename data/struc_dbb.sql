@@ -1005,6 +1005,8 @@ ALTER TABLE Tab_PosVer01_Controls ADD COLUMN DefaultValue TEXT DEFAULT '';
 ALTER TABLE Tab_Dialog03_Controls ADD COLUMN DefaultValue TEXT DEFAULT '';
 -- Drucken and Druckvorschau start disabled; a module form enables them once it has results.
 UPDATE MELLENIA_Tab_MenuLanguage SET Enabled = 0 WHERE MenuItem IN ('MenuItem_0401','MenuItem_0402');
+-- Position > Speichern, Speichern unter and Schließen start disabled, as closing a position leaves them.
+UPDATE MELLENIA_Tab_MenuLanguage SET Enabled = 0 WHERE MenuItem IN ('MenuItem_0203','MenuItem_0204','MenuItem_0207');
 
 -- Modul01 form: captions, panel checks, position data.
 -- Input boxes: the screw boxes take the tree's texts ("d=8.0mm", "L=300mm") and come back last when a

@@ -134,10 +134,11 @@ Public Class ProjektPositionTests
 
     ''' <summary>
     ''' The first start's project (new-project dialog) made with its name and description, shown in
-    ''' the title and reopened at the next start; a new project (file dialog, copy of file_temp),
-    ''' two Modul07 positions with their loads saved (the module form placed beside the tree), the
-    ''' name check, the project saved as a copy; the first opened, then reopened at the next start
-    ''' with both positions, whose inputs come back into the module form.
+    ''' the title, made again under its name after the question, and reopened at the next start; a
+    ''' new project (file dialog, copy of file_temp), two Modul07 positions with their loads saved
+    ''' (the module form placed beside the tree), the name check, the project saved as a copy; the
+    ''' first opened, then reopened at the next start with both positions, whose inputs come back
+    ''' into the module form.
     ''' </summary>
     <Fact>
     Public Sub ProjektMitZweiPositionenAnlegenUndWiederOeffnen()
@@ -145,6 +146,11 @@ Public Class ProjektPositionTests
         Starten(NeuesProjekt("Halle Nord", "Lagerhalle"))
         Assert.Equal("MELLENIA DoTec-Rechner (V2.00 - 14.09.2011) - Halle Nord.pp [---]", Haupt.Text)
         Assert.Equal("", Haupt.frmPosVerwaltung.txt_CurPosName.Text)
+        Beenden()
+        ' Its file gone, the next start asks for a project again, and the name is in the list.
+        IO.File.Delete(IO.Path.Combine(Ordner, "Halle Nord.pp"))
+        Starten(NeuesProjekt("Halle Nord", "Lagerhalle"))
+        Assert.Equal("Das Projekt existiert bereits. Soll es überschrieben werden?", Meldungen.Last())
         Beenden()
         Starten()
         Assert.Equal("MELLENIA DoTec-Rechner (V2.00 - 14.09.2011) - Halle Nord(Halle Nord.pp)", Haupt.Text)
@@ -188,12 +194,16 @@ Public Class ProjektPositionTests
     ''' <summary>
     ''' A position saved under another name (Dialog05, another module in the hidden combo: the
     ''' module form keeps its inputs), renamed on the position panel, the empty name refused,
-    ''' and a position deleted after the question.
+    ''' and a position deleted after the question; Speichern, Speichern unter and Schließen of the
+    ''' Position menu disabled at the start as after closing; the project from Neu reopened at the
+    ''' next start.
     ''' </summary>
     <Fact>
     Public Sub PositionSpeichernUnterUmbenennenUndLoeschen()
         Einrichten()
         Starten()
+        Dim Positionsmenue = Function() {Haupt.MenuItem_0203, Haupt.MenuItem_0204, Haupt.MenuItem_0205, Haupt.MenuItem_0206, Haupt.MenuItem_0207}.Select(Function(m) m.Enabled)
+        Assert.Equal({False, False, True, True, False}, Positionsmenue())
         Menue("0101", Datei("Stall.pp"))
         Menue("0201", Position("Pos 1"))
         Eingabe().Text = "12"
@@ -221,6 +231,11 @@ Public Class ProjektPositionTests
         Assert.Equal(1, Baum().Length)
         Menue("0207")
         Assert.Null(ModulInitialisierenClass.CurCalModul.CurForm)
+        Assert.Equal({False, False, True, True, False}, Positionsmenue())
+        Dim Positionen = Baum()
+        Beenden()
+        Starten()
+        Assert.Equal(Positionen, Baum())
         Beenden()
         Uhr.Stop()
     End Sub

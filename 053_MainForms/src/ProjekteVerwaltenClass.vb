@@ -100,6 +100,9 @@ Inherits ProjekteVerwaltenOberklasse
         End If
         ' Handed over only after the database is created and its properties are written.
         DBCom.CurProject = CurProject
+        ' Entered in the project list under its name and marked, so the next start opens it.
+        DBCom.ProjektFlagEntfernen()
+        DBCom.ProjektFlagSetzen(CurProject.ProjectName)
     End Sub
 
     Public Overrides Sub ProjektSpeichernUnter(ByVal konvertiereDatenFormat As Boolean, ByRef ProjekteVerwaltenManagerObj As MainForms.ProjekteUndPositionenVerwaltenManager, Optional ByVal warXml As Boolean = True)

@@ -172,7 +172,7 @@ Public MustInherit Class ProjekteVerwaltenOberklasse
 
         ' Single quotes in ProjectName are doubled to keep the SQL literal intact. Any matching
         ' row gives True.
-        Strcommand = "SELECT * FROM Tab_ProjektListe WHERE ProjektName='" & Replace(ProjectName, "'", "''") & " ';"
+        Strcommand = "SELECT * FROM Tab_ProjektListe WHERE ProjektName='" & Replace(ProjectName, "'", "''") & "';"
         dtProjekte = DBCommands.getDataTableFromDB(Strcommand, DBCom.ConProgrDB)
         If dtProjekte.Rows.Count = 0 Then
             Return False
