@@ -43,27 +43,54 @@ Public Class HauptprogrammTests
         Assert.Equal({"Verbindungen", "Verstärkungen", "Bauteile"}, Baum.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
         Assert.Equal(11, Baum.Nodes.Cast(Of TreeNode)().Sum(Function(n) n.Nodes.Count))
 
-        ' Einstellungen > Schraubenparameter... opens the screw editor on the catalogue's types.
+        ' Einstellungen > Schraubenparameter... opens the screw editor on the catalogue's types. With
+        ' English output, a head diameter changed and saved (Yes to the question) lands in the screw's
+        ' row, whose head form is stored by its German name.
         Dim Typen As String() = Nothing
         Dim Schrauben As Integer
         Dim Editor As New Timer With {.Interval = 200}
         AddHandler Editor.Tick,
             Sub()
+                For Each F As Form In Application.OpenForms
+                    Dim Ja = F.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                    If Ja IsNot Nothing Then Ja.PerformClick() : Exit Sub
+                Next
                 For Each F As MainForms.frm_EditVM_DB In Application.OpenForms.OfType(Of MainForms.frm_EditVM_DB)().ToList()
-                    Dim Knoten = F.Controls.Find("Tree_VM", True).Cast(Of TreeView)().Single().Nodes.Cast(Of TreeNode)()
+                    If Typen IsNot Nothing Then Exit Sub
+                    Dim VM = F.Controls.Find("Tree_VM", True).Cast(Of TreeView)().Single()
+                    Dim Knoten = VM.Nodes.Cast(Of TreeNode)()
                     Typen = Knoten.Select(Function(n) n.Text).ToArray()
                     ' Type \ head form \ diameter \ length: one leaf per screw of the type in the catalogue.
-                    Schrauben = Knoten.Single(Function(t) t.Text = "DoTec/MZS plus").Nodes.Cast(Of TreeNode)().Sum(Function(k) k.Nodes.Cast(Of TreeNode)().Sum(Function(d) d.Nodes.Count))
-                    F.Close()
+                    Dim Blaetter = Knoten.Single(Function(t) t.Text = "DoTec/MZS plus").Nodes.Cast(Of TreeNode)().SelectMany(Function(k) k.Nodes.Cast(Of TreeNode)()).SelectMany(Function(d) d.Nodes.Cast(Of TreeNode)()).ToList()
+                    Schrauben = Blaetter.Count
+                    VM.SelectedNode = Blaetter.Single(Function(l) VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(CInt(l.Tag)).ArtNr = "DMZ08160")
+                    F.Controls.Find("txt_dk", True).Single().Text = "16"
+                    ' Saved from the editor's message loop: a timer doesn't tick while its own handler runs.
+                    Dim Speichern = CType(F.Controls.Find("btn_11", True).Single(), Button)
+                    F.BeginInvoke(Sub()
+                                      Speichern.PerformClick()
+                                      F.Close()
+                                  End Sub)
                 Next
             End Sub
         Uhr.Stop()
+        Haupt.MenuItem_05010202.PerformClick()
         Editor.Start()
         Haupt.MDIMenu.MenuItems.Cast(Of MenuItem)().SelectMany(Function(m) m.MenuItems.Cast(Of MenuItem)()).Single(Function(m) m.Text = "&Schraubenparameter...").PerformClick()
         Editor.Stop()
+        Haupt.MenuItem_05010201.PerformClick()
+        Dim Zeilen = MyDBCom.DBCommands.getDataTableFromDB("SELECT Kopfform, d_k FROM Tab_Schrauben WHERE ArtNr='DMZ08160';", Haupt.DBCom.ConVM_DB).Rows.Cast(Of Data.DataRow)().Select(Function(r) r("Kopfform") & " " & r("d_k")).ToArray()
+        ' The catalogue as built, for the tests after this one.
+        Dim Befehl As New OleDb.OleDbCommand("DELETE FROM Tab_Schrauben WHERE ArtNr='DMZ08160' AND Kopfform<>'Senkkopf'", Haupt.DBCom.ConVM_DB)
+        Haupt.DBCom.ConVM_DB.Open()
+        Befehl.ExecuteNonQuery()
+        Befehl.CommandText = "UPDATE Tab_Schrauben SET d_k=15 WHERE ArtNr='DMZ08160'"
+        Befehl.ExecuteNonQuery()
+        Haupt.DBCom.ConVM_DB.Close()
         Uhr.Start()
         Assert.Equal({"ASSY VG", "Componelle", "DoTec MZS Duo", "DoTec/MZS plus", "VG", "WT-T"}, Typen)
         Assert.Equal(5, Schrauben)
+        Assert.Equal({"Senkkopf 16"}, Zeilen)
 
         ' Closed from the message loop, which ends as the program's does.
         Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))

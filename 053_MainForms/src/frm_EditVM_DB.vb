@@ -156,7 +156,9 @@ Public Class frm_EditVM_DB
         ' display. For example, a stored d_1 of 0.8 shows as 8. CStr follows the current culture,
         ' so the text goes through KommaInPunkt.
         txt_d1.Text = KommaInPunkt(CStr(VM_TreeVerwaltenClass.SrListe(TagVal).d_1 * 10))
-        txt_KopfForm.Text = VM_TreeVerwaltenClass.SrListe(TagVal).Kopfform
+        ' The head form as Tab_Schrauben stores it: the head-form node's Tag, not the output-language
+        ' name the list holds.
+        txt_KopfForm.Text = Tree_VM.SelectedNode.Parent.Parent.Tag
         txt_ls.Text = KommaInPunkt(CStr(VM_TreeVerwaltenClass.SrListe(TagVal).l_s * 10))
         txt_dk.Text = KommaInPunkt(CStr(VM_TreeVerwaltenClass.SrListe(TagVal).d_k * 10))
         txt_k.Text = KommaInPunkt(CStr(VM_TreeVerwaltenClass.SrListe(TagVal).k * 10))
