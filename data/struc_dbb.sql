@@ -978,6 +978,13 @@ UPDATE Tab_M0601_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CAS
  WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
  WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
 UPDATE Tab_M0601_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+-- Modul0601: panel of each input box (continueCheck reads the panel button GrpIndex - 1): system, connection,
+-- members, loads, screw; an empty or zero member size marks its box and keeps panels 5 and 6 disabled.
+ALTER TABLE Tab_M0601_Controls ADD COLUMN GrpIndex INTEGER;
+ALTER TABLE Tab_M0601_Controls ADD COLUMN MustInput BOOLEAN;
+UPDATE Tab_M0601_Controls SET GrpIndex = CASE WHEN ControlName LIKE 'TBox%' THEN 1 WHEN ControlName IN ('txt_VerbundSys','txt_Konstruktion') THEN 2
+ WHEN ControlName LIKE 'txt_LastTyp%' THEN 4 WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN 5 ELSE 3 END,
+ MustInput = ControlName IN ('txt_bT1','txt_hT1','txt_bT2','txt_hT2','txt_hBeton');
 -- Modul0303 (frame corner): girder 12/40 at 15° roof pitch and column 12/40 (axis angles in degrees, edges parallel
 -- to the axis), sizes in cm; corner variant A and service class 1 through the option boxes (InputTyp 2).
 ALTER TABLE Tab_M0303_Controls ADD COLUMN DefaultValue TEXT;

@@ -13,8 +13,9 @@ Public Class ModulM0601Tests
 
     ''' <summary>
     ''' As frm_Modul0601.get_EingabeParameter fills it: single span 5 m on 10 cm supports (record
-    ''' "A##0.0##0.0##A##A"), C24 12/24 cm at e = 62.5 cm, 2.5 cm boarding, 10 cm concrete, screws
-    ''' at 45° (opt22B); dead load g and imposed load q in kN/m².
+    ''' "A##0.0##0.0##A##A": a wall on both, dxWall before the first row at each end), C24 12/24 cm at
+    ''' e = 62.5 cm, 2.5 cm boarding, 10 cm concrete, screws at 45° (opt22B); dead load g and imposed
+    ''' load q in kN/m².
     ''' </summary>
     Private Function Berechnung(ByVal g As String, ByVal q As String) As StatikM0601.StatikM0601_Berechnung
         Initialisieren("")
@@ -22,7 +23,7 @@ Public Class ModulM0601Tests
         Dim Ber As New StatikM0601.StatikM0601_Berechnung("MELLENIA", "D", "D", "D", N.NormKennung_TIMBER, N.KennungNAD_EC5, N.NormKennung_LOADS, N.KennungNAD_EC1)
         With Ber
             .LBeam(1) = 500 : .LSup(0) = 10 : .LSup(1) = 10
-            .SupDirekt(0) = True : .dX_Con_le(0) = .dxWall : .dX_Con_le(1) = .dxWall
+            .SupDirekt(0) = True : .dX_Con_le(1) = .dxWall : .dX_Con_ri(1) = .dxWall
             .TimberElement.Querschnittswerte.b = 12 : .TimberElement.Querschnittswerte.h = 24
             .TimberElement.Querschnittswerte.b_Fastener = 12 : .TimberElement.Querschnittswerte.t_Fastener = 24
             .MatKeyBeam = "0" : .FKLKeyBeam = "1" : .MatKeyBoarding = "0" : .FKLKeyBoarding = "1"
@@ -40,11 +41,19 @@ Public Class ModulM0601Tests
     Public Sub M0601_Verbundbalken_Handwert()
         Dim Ber = Berechnung("1", "0.5")
         ' The fifth connector of Modul0601_FT, ASSY VG 10x240: R_l_0 = (cos 45° + π/4 · sin 45°) ·
-        ' 0.8/1.3 · k_ax 0.857 · 1.05 · 18 cm of thread in the beam = 12.59 kN, one screw per side.
-        ' Its first row lies at LSup/2 + dxWall + l_s · cos 45° = 5 + 30 + 16.97 cm.
-        Assert.Equal(1, Ber.nSchrauben)
+        ' 0.8/1.3 · k_ax 0.857 · 1.05 · 18 cm of thread in the beam = 12.59 kN. The shear to carry on
+        ' each half, M_d · S/I = 408 kNcm · 12187.5 / 366200.6 = 13.6 kN, needs ceil(1.08) = 2 screws.
+        ' The first row lies at LSup/2 + dxWall + l_s · cos 45° = 5 + 30 + 16.97 cm from each end. The
+        ' first screw is owed once the shear summed from the support reaches half of the half's (at
+        ' the element from 76.6 cm): it goes into the first row, and the row position moves on to 77;
+        ' the second, owed at midspan, is left over for that position.
+        Assert.Equal(2, Ber.nSchrauben)
         Assert.Equal(51.97, Ber.iSchraubenListe(0)(0), 2)
         Assert.Equal({1.0F, 45.0F}, Ber.iSchraubenListe(0).Skip(1))
+        Assert.Equal({77.0F, 1.0F, 45.0F}, Ber.iSchraubenListe(1))
+        Assert.Equal(2, Ber.iSchraubenListe.Count)
+        Assert.Equal(448.03, Ber.kSchraubenListe(0)(0), 2)
+        Assert.Equal({1.0F, -45.0F}, Ber.kSchraubenListe(0).Skip(1))
         ' Both checks pass, so the vibration data is filled: concrete flange 12 + 2 · min(0.2 · 25.25
         ' + 50, 100, 25.25) = 62.5 cm wide, EA = 2880 · 62.5 · 10.
         Assert.Equal(1800000.0F, Ber.SchwingungsNachweis.EA_1)
@@ -55,7 +64,7 @@ Public Class ModulM0601Tests
         Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
         Assert.Equal("0.63 kN/m (ständig, 00); 0.31 kN/m (mittel, 01)", V("Lasten"))
         Assert.Equal("12.59", V("R_l_0"))
-        Assert.Equal("x = 52.0 cm: 1", V("Reihen"))
+        Assert.Equal("x = 52.0 cm: 1; x = 77.0 cm: 1", V("Reihen"))
         Assert.Equal("ASSY VG Senkkopf 10.0x240 gem. Z-9.1-514", V("Schraube"))
         Assert.Equal("62.5", V("b_c"))
         Assert.Equal("erfüllt", V("Nachweis"))
@@ -63,16 +72,30 @@ Public Class ModulM0601Tests
 
     <Fact>
     Public Sub M0601_SchraubeUeberlastet_KeinSchwingungsnachweis()
-        ' g = 3, q = 2 kN/m²: three screws are needed, but a row holds at most 1 + floor((12 - 2 · 2.5)
-        ' / 2.5) - 1 = 2, and its 15.9 kN exceed R_ax,d = 9.97 kN: the check fails and ends the run.
+        ' A floor of g = 2 + 1 kN/m², q = 2 kN/m² (category A, medium-term): q_d = 1.35 · 1.875 + 1.5
+        ' · 1.25 = 4.41 kN/m a beam, M_d = 1371 kNcm, M_d · S/I = 45.6 kN a half: ceil(45.6 / 12.59) =
+        ' ceil(3.62) = 4 screws. A row holds at most 1 + floor((12 - 2 · 2.5) / 2.5) - 1 = 2. At the
+        ' first row the shear summed up to x = 51.6 cm owes 4 · 37 % = 1.5 screws: 2 there; the third,
+        ' owed from 75 % on (the element from 126.6 cm), goes into the next row position 51.97 + 8 and
+        ' moves it on to 127; the fourth, owed at midspan, is left over for 127. The truss gives the first row 25.2 kN, 12.6 kN a screw above
+        ' R_ax,d = 9.97 kN: the check fails and ends the run.
         Dim Ber = Berechnung("3", "2")
-        Assert.Equal(3, Ber.nSchrauben)
+        Assert.Equal(4, Ber.nSchrauben)
+        Assert.Equal(3, Ber.iSchraubenListe.Count)
+        Assert.Equal({2.0F, 45.0F}, Ber.iSchraubenListe(0).Skip(1))
+        Assert.Equal(59.97, Ber.iSchraubenListe(1)(0), 2)
+        Assert.Equal({127.0F, 1.0F, 45.0F}, Ber.iSchraubenListe(2))
+        Assert.Equal(448.03, Ber.kSchraubenListe(0)(0), 2)
+        Assert.Equal({2.0F, -45.0F}, Ber.kSchraubenListe(0).Skip(1))
         Assert.False(Ber.allesOkay)
         Assert.Equal(0.0F, Ber.SchwingungsNachweis.EA_1)
-        ' The next run starts on new models and lists: the light loads pass again.
-        Ber.TextLastTyp11 = "1##0##201##0##0##Eigengewicht##0##1##0##0##0##0##1§§1##0##301##1##0##Nutzlast##0##0.5##0##0##0##0##1"
+        ' The next run starts on new models and lists. g = 2, q = 1: 3 screws, rows of 2 and 1; the
+        ' first row's 17.2 kN are shared by its two screws, 8.6 kN each, within 9.97 kN: it passes.
+        Ber.TextLastTyp11 = "1##0##201##0##0##Eigengewicht##0##2##0##0##0##0##1§§1##0##301##1##0##Nutzlast##0##1##0##0##0##0##1"
         Ber.StartCalculation()
-        Assert.Equal(1, Ber.nSchrauben)
+        Assert.Equal(3, Ber.nSchrauben)
+        Assert.Equal({2.0F, 45.0F}, Ber.iSchraubenListe(0).Skip(1))
+        Assert.True(Ber.allesOkay)
         Assert.Equal(1800000.0F, Ber.SchwingungsNachweis.EA_1)
     End Sub
 
@@ -81,10 +104,11 @@ Public Class ModulM0601Tests
     End Function
 
     ''' <summary>
-    ''' From the program's start in a folder of its own: a project, a new position "Decke 1" of
-    ''' Modul0601 with the form's defaults (saved into the project at once), a row added to the load
-    ''' table with its load duration and group picked from the row's menus and a value typed in,
-    ''' the calculation (panel 5) and the results (panel 6).
+    ''' From the program's start in a folder of its own, with a Desktop folder that does not exist
+    ''' yet: a project, a new position "Decke 1" of Modul0601 with the form's defaults (saved into
+    ''' the project at once), a row added to the load table with its load duration and group picked
+    ''' from the row's menus and a value typed in, the calculation (panel 5) and the results (panel
+    ''' 6); a beam width of 0, a row added and removed again.
     ''' </summary>
     <Fact>
     Public Sub M0601_NeuePositionMitVorgabenUndLastRechnen()
@@ -115,6 +139,8 @@ Public Class ModulM0601Tests
                     Exit For
                 Next
             End Sub
+        ' A home without a Desktop folder: the start makes the folder that the calculation writes to.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Path.Combine(Ordner, "Desktop"))
         MitMeldung(Sub()
                        Uhr.Start()
                        Dim Arbeitsordner As String = Environment.CurrentDirectory
@@ -152,14 +178,50 @@ Public Class ModulM0601Tests
             CType(ModulFormularTests.Finde(F, "btn_P06"), RadioButton).PerformClick()
             Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
             ' Per beam at e = 62.5 cm: 3 · 0.625 and 2 · 0.625 kN/m. The medium-term load governs
-            ' the screw's capacity (k_mod 0.8): 12.59 kN as in the hand value above.
+            ' the screw's capacity (k_mod 0.8): 12.59 kN as in the hand value above. The floor of
+            ' M0601_SchraubeUeberlastet_KeinSchwingungsnachweis: 4 screws a half in its rows, not
+            ' fulfilled; the walls of both supports keep the first rows 51.97 cm from each end.
             Assert.Equal("1.88 kN/m (ständig, 01); 1.25 kN/m (mittel, 02)", V("Lasten"))
             Assert.Equal("12.59", V("R_l_0"))
+            Assert.Equal("4", V("n_Sr"))
+            Assert.Equal("x = 52.0 cm: 2; x = 60.0 cm: 1; x = 127.0 cm: 1", V("Reihen"))
+            Assert.Equal("nicht erfüllt", V("Nachweis"))
+            Dim Ber As StatikM0601.StatikM0601_Berechnung = GetType(frm_Modul0601).GetField("MyStatikM0601_Berechnung_Obj", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)
+            Assert.Equal(448.03, Ber.kSchraubenListe(0)(0), 2)
+            Assert.True(IO.File.Exists(IO.Path.Combine(Ordner, "Desktop", "stab2d.ssy")))
             Assert.Equal("5.00", V("L"))
             Assert.Equal("C24", V("FKL"))
             Assert.Equal("ASSY VG", ModulFormularTests.Finde(F, "txt_SrTyp").Text)
             Assert.True(Haupt.MenuItem_0402.Enabled)
+
+            ' A beam width of 0 is marked and keeps the calculation and the results closed.
+            Dim Breite As Control = ModulFormularTests.Finde(F, "txt_bT1")
+            Breite.Text = "0"
+            Assert.False(ModulFormularTests.Finde(F, "btn_P05").Enabled)
+            Assert.False(ModulFormularTests.Finde(F, "btn_P06").Enabled)
+            Breite.Text = "12"
+            Assert.True(ModulFormularTests.Finde(F, "btn_P06").Enabled)
+
+            ' A row added with a value and removed again: gone from the load text, the results and the
+            ' saved position.
+            Dim Lasttext As String = ModulFormularTests.Finde(F, "txt_LastTyp11").Text
+            CType(ModulFormularTests.Finde(F, "btn_P04"), RadioButton).PerformClick()
+            CType(ModulFormularTests.Finde(Lasten, "btn_LineAddAfter"), Button).PerformClick()
+            Lasten.getMyTabLoadRows(3).T(2) = "1"
+            Assert.Equal(3, Split(ModulFormularTests.Finde(F, "txt_LastTyp11").Text, "§§").Length)
+            ' As a click does, the button takes the focus from the row before it removes the row.
+            Dim Entfernen As Button = ModulFormularTests.Finde(Lasten, "btn_LineRemove")
+            Entfernen.Select()
+            Entfernen.PerformClick()
+            Assert.Equal(Lasttext, ModulFormularTests.Finde(F, "txt_LastTyp11").Text)
+            CType(ModulFormularTests.Finde(F, "btn_P05"), RadioButton).PerformClick()
+            CType(ModulFormularTests.Finde(F, "btn_P06"), RadioButton).PerformClick()
+            Assert.Equal("1.88 kN/m (ständig, 01); 1.25 kN/m (mittel, 02)", Ausgabe.AusgabeKonstruktor.OutputVariables("Lasten"))
+            CType(Feld(Haupt, "MenuItem_0203"), MenuItem).PerformClick()
+            Application.DoEvents()
+            Assert.Equal(Lasttext, MyDBCom.DBCommands.getDataTableFromDB("SELECT """ & Spalte & """ FROM Tab_PosDaten WHERE PositionName='Decke 1'", Haupt.DBCom.ConProjectDB).Rows(0)(0).ToString())
         Finally
+            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
             Haupt.ModulInitialisierenObj.AktuellesBerechnungsModulSchliessen()
             Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
             Application.Run()

@@ -905,6 +905,9 @@ Public Class FormInitialisierungClass
 		Dezimalzeichen()
 		DatenbanknamenInitialisieren()
 		getPath(ExeName)
+		' The composite floor's model and the load combinations write their files to the Desktop
+		' folder, which a home may lack.
+		Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
 		AllgemeineInitialisierungen()
 		DatenbankObjectInitialisieren()
 		' Spracheinstellungen is built from DBCom, so this needs the databases initialised on the

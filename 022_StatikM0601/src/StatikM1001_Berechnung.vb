@@ -170,8 +170,8 @@ Public Class StatikM0601_Berechnung
         CurConnector.get_R_ax(My_NKL_ID, KombinationsMatrix(UBound(KombinationsMatrix, 1), HBViFaceBalken.erg_UG.AreaMaxLoadCaseNr))
 
         ' Screw count from the shear flow divided by the capacity of one screw. It is rounded
-        ' down and then capped by how many fit at spacing min_a0.
-        nSchrauben = Math.Floor(V_Area / CurConnector.ShearLoadCapacity.R_l_0)
+        ' up and then capped by how many fit at spacing min_a0.
+        nSchrauben = Math.Ceiling(V_Area / CurConnector.ShearLoadCapacity.R_l_0)
 
         ' maxmale Anzahl der Verbindungsmittel in dem Plattenbalken
         max_n0i = Math.Floor(HBViFaceBalken.erg_UG.xi / min_a0) + 1
@@ -366,12 +366,14 @@ Public Class StatikM0601_Berechnung
 
     Private Function TragfaehigkeitDerSchraubenNachweisen() As Boolean
         Dim myJ, myI As Integer
+        ' Screws per connector member, in the order of the truss: left rows, then right rows by x.
+        Dim nReihe As List(Of Single) = iSchraubenListe.Concat(Enumerable.Reverse(kSchraubenListe)).Select(Function(r) r(1)).ToList()
         For myJ = 0 To UBound(KombinationsMatrix, 2)
             CurConnector.get_R_ax(My_NKL_ID, KombinationsMatrix(UBound(KombinationsMatrix, 1), myJ))
             For myI = 0 To HBViFaceSystem.erg_D.Count - 1
-                ' Only the axial force at the start of each connector member is compared, and
-                ' only against the tensile capacity R_ax_td.
-                If HBViFaceSystem.erg_D.InternalForces(myI).iN_x(myJ) > CurConnector.AxialLoadCapacity.R_ax_td Then
+                ' Each connector member stands for its row: the axial force at its start, shared
+                ' by the row's screws, is compared with one screw's tensile capacity R_ax_td.
+                If HBViFaceSystem.erg_D.InternalForces(myI).iN_x(myJ) / nReihe(myI) > CurConnector.AxialLoadCapacity.R_ax_td Then
                     Return False
                 End If
             Next
@@ -480,7 +482,7 @@ Public Class StatikM0601_Berechnung
             End If
             ' The shear is added after the row test, so a row is sized from the shear summed
             ' over the elements before it. krI scales each part against V_AreaMax.
-            sumVariable = sumVariable + krI * HBViFaceBalken.erg_UG.InternalForces(indexI).V_AreaNeg(HBViFaceBalken.erg_UG.AreaMaxLoadCaseNr)
+            sumVariable = sumVariable + krI * HBViFaceBalken.erg_UG.InternalForces(indexI).V_AreaPos(HBViFaceBalken.erg_UG.AreaMaxLoadCaseNr)
             indexI = indexI + 1
         End While
 
@@ -514,13 +516,13 @@ Public Class StatikM0601_Berechnung
                     Else
                         ' zu nahe am Querklraftmaximum => mehr als zwei Schraubenreihen werden benötigt
                         ' a2 wirkt nicht
-                        If abstandSchraubeiorK > max_n90 Then
+                        If Math.Ceiling(abstandSchraubeiorK) > max_n90 Then
 
                             kSchraubenListe.Add({abstandListK, max_n90, -ALFA_ConnectorGrad})
                             countT = countT + max_n90
                         Else
-                            kSchraubenListe.Add({abstandListK, abstandSchraubeiorK, -ALFA_ConnectorGrad})
-                            countT = countT + abstandSchraubeiorK
+                            kSchraubenListe.Add({abstandListK, Math.Ceiling(abstandSchraubeiorK), -ALFA_ConnectorGrad})
+                            countT = countT + Math.Ceiling(abstandSchraubeiorK)
                         End If
 
                     End If
@@ -532,7 +534,7 @@ Public Class StatikM0601_Berechnung
                     overshoot = True
                 End If
             End If
-            sumVariable = sumVariable + krK * HBViFaceBalken.erg_UG.InternalForces(indexK).V_AreaPos(HBViFaceBalken.erg_UG.AreaMaxLoadCaseNr)
+            sumVariable = sumVariable + krK * HBViFaceBalken.erg_UG.InternalForces(indexK).V_AreaNeg(HBViFaceBalken.erg_UG.AreaMaxLoadCaseNr)
             indexK = indexK - 1
         End While
 

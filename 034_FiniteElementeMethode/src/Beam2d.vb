@@ -429,7 +429,8 @@ Public Class InternalForceCollection
     End Sub
     ''' <summary>
     ''' The forward and backward scans each stop at the first entry whose shear area changes sign.
-    ''' xi and xk are taken from that entry, and xi_V_Area and xk_V_Area sum the entries before it.
+    ''' xi and xk are taken from that entry, and xi_V_Area and xk_V_Area sum the entries before it:
+    ''' the shear is positive on the left half (the support pushes up) and negative on the right.
     ''' The parameter KLEDs is used here, not the field of the same name.
     ''' </summary>
     Public Sub AuswertungenSchubkraftdeckungsLinie(ByVal KLEDs As List(Of Single))
@@ -447,7 +448,7 @@ Public Class InternalForceCollection
                 My_xi = InternalForces(I1).x0
                 Found_xi = True
             ElseIf Not Found_xi And InternalForces(I1).V_AreaSignEqual Then
-                My_xi_V_Area = My_xi_V_Area + InternalForces(I1).V_AreaNegMin
+                My_xi_V_Area = My_xi_V_Area + InternalForces(I1).V_AreaPosMax
             End If
         Next
         ' If no entry changes sign, xk keeps its earlier value and xk_V_Area sums the whole list;
@@ -458,7 +459,7 @@ Public Class InternalForceCollection
                 My_xk = InternalForces(I1).x1
                 Exit For
             Else
-                My_xk_V_Area = My_xk_V_Area + InternalForces(I1).V_AreaPosMax
+                My_xk_V_Area = My_xk_V_Area + InternalForces(I1).V_AreaNegMin
             End If
         Next
         Dim V_dia As Single

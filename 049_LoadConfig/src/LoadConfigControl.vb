@@ -526,6 +526,7 @@ Public Class LoadConfigControl
         If LineNr = M1 Then
             _MyCurRow = _MyCurRow - 1
         End If
+        SetMyValueString()
     End Sub
 
     Private Sub MoveLine(ByVal Delta As Integer)
@@ -559,6 +560,7 @@ Public Class LoadConfigControl
             End If
         End With
         _MyCurRow = _MyCurRow + Delta
+        SetMyValueString()
     End Sub
 
     Private Sub btn_LineAddBefor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_LineAddBefor.Click

@@ -235,10 +235,10 @@ Partial Public Class frm_Modul0601
             End If
 
             If MytempArray(4) = "A" Then
-                .dX_Con_le(MyLagerIndex) = .dxWall
+                .dX_Con_ri(MyLagerIndex) = .dxWall
                 .dX_Con_le(MyLagerIndex + 1) = .dxWall
             Else
-                .dX_Con_le(MyLagerIndex) = 0
+                .dX_Con_ri(MyLagerIndex) = 0
                 .dX_Con_le(MyLagerIndex + 1) = 0
             End If
         End With
