@@ -517,7 +517,7 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE]Belastung|F[TIEF]90,d[/TIEF] = [VAR]F_90d[/VAR] kN, Nutzungsklasse [VAR]NKL[/VAR], [VAR]LED[/VAR][/LINE]
 [LINE]Anschluss|[VAR]Anschluss[/VAR]: n = [VAR]n[/VAR], h[TIEF]1[/TIEF] = [VAR]h_1[/VAR] cm, a[TIEF]1[/TIEF] = [VAR]a_1[/VAR] cm, a[TIEF]r[/TIEF] = [VAR]a_r[/VAR] cm, a = [VAR]a_0[/VAR] cm, a[TIEF]1[/TIEF]/h = [VAR]a_ZU_h[/VAR][/LINE]
 [LINE]Festigkeit|f[TIEF]t,90,k[/TIEF] = [VAR]f__t90k[/VAR] kN/cm², k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]GAMMA_M[/VAR], f[TIEF]t,90,d[/TIEF] = [VAR]f__t90d[/VAR] kN/cm²[/LINE]
-[LINE]Beiwerte|k[TIEF]s[/TIEF] = [VAR]k_s[/VAR], k[TIEF]r[/TIEF] = [VAR]k_r[/VAR], k[TIEF]g[/TIEF] = [VAR]k_g[/VAR], t[TIEF]ef[/TIEF] = [VAR]t_ef[/VAR] cm[/LINE]
+[LINE]Beiwerte|k[TIEF]s[/TIEF] = [VAR]k_s[/VAR], k[TIEF]r[/TIEF] = [VAR]k_r[/VAR], k[TIEF]g[/TIEF] = [VAR]k_g[/VAR], k[TIEF]g2[/TIEF] = [VAR]k_g2[/VAR], t[TIEF]ef[/TIEF] = [VAR]t_ef[/VAR] cm[/LINE]
 [LINE]Querzug|F[TIEF]t,90,d[/TIEF] = [VAR]F_t90d[/VAR] kN, R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN, Ausnutzung [VAR]Eta_90[/VAR][/LINE]
 [LINE]Verstärkung|[VAR]n_Sr[/VAR] x [VAR]Schraube[/VAR][/LINE]
 [LINE]Schraube|d = [VAR]d_Sr[/VAR] mm, l = [VAR]l_Sr[/VAR] mm, l[TIEF]ef[/TIEF] = [VAR]l_ef[/VAR] mm, R[TIEF]ax,k[/TIEF] = [VAR]R_axk[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN, n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], Ausnutzung [VAR]Eta_Sr[/VAR][/LINE]
@@ -2803,7 +2803,10 @@ INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M0303-LF6','LF 6','LC 6'),
  ('M0303-LF7','LF 7','LC 7'),
  ('M0303-LF8','LF 8','LC 8'),
- ('M0303-LF9','LF 9','LC 9');
+ ('M0303-LF9','LF 9','LC 9'),
+ ('M0303-ZD-Schraube','Schraube der Zug-/Druckplatten','Screw of the tension/compression plates'),
+ ('M0303-ZD-LinksRechts','links / rechts','left / right'),
+ ('M0303-ZD-InnenAussen','innen / außen','inner / outer');
 -- Panel of each input box (continueCheck reads the panel button GrpIndex - 1); every number box must be filled.
 ALTER TABLE Tab_M0303_Controls ADD COLUMN GrpIndex INTEGER;
 ALTER TABLE Tab_M0303_Controls ADD COLUMN MustInput BOOLEAN;
@@ -2811,8 +2814,9 @@ UPDATE Tab_M0303_Controls SET MustInput = (InputTyp = 0), GrpIndex = CASE
  WHEN ControlName IN ('txt_Variante','txt_sVM','txt_BetaSr') THEN 1
  WHEN ControlName LIKE '%Binder%' OR ControlName LIKE '%Bauteil1' OR ControlName LIKE '%Kragarm' THEN 2
  WHEN ControlName LIKE '%Stuetze%' OR ControlName LIKE '%Bauteil2' OR ControlName IN ('txt_nd','txt_L_ef') THEN 3 ELSE 4 END;
--- Result panel and report of the corner: inputs, lever arm and screws of the inner and outer plate
--- (StatikM0303_Ausgabe.set_OutputVariablesM0303); the print path reads the same content from Modul0303.xml.
+-- Result panel and report of the corner: inputs, lever arm and screws of the inner and outer plate, the screw and
+-- the results of each load case with an entry (StatikM0303_Ausgabe.set_OutputVariablesM0303); the print path reads
+-- the same content from Modul0303.xml, with the internal forces of each load case.
 INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT column1, '[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul0303[/TXTID][/LINE]
 [TAB][COL]40/% L,60/% L[/COL][/TAB]
 [LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
@@ -2823,6 +2827,16 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT column1, '[PARA][TA
 [LINE]Erforderlicher Hebelarm|[VAR]xM_eff[/VAR] cm[/LINE]
 [LINE]Schrauben Zug-/Druckplatte innen|[VAR]nZD_Innen[/VAR][/LINE]
 [LINE]Schrauben Zug-/Druckplatte außen|[VAR]nZD_Aussen[/VAR][/LINE]
+[LINE][TXTID]M0303-ZD-Schraube[/TXTID]|[VAR]Schraube[/VAR][/LINE]
+[IF]LF1[IS]TRUE[THEN][LINE][TXTID]M0303-LF1[/TXTID], [VAR]KLED1[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i1[/VAR] / [VAR]F_lEd_a1[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd1[/VAR] kN, n = [VAR]n_i1[/VAR] / [VAR]n_a1[/VAR][/LINE][/IF]
+[IF]LF2[IS]TRUE[THEN][LINE][TXTID]M0303-LF2[/TXTID], [VAR]KLED2[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i2[/VAR] / [VAR]F_lEd_a2[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd2[/VAR] kN, n = [VAR]n_i2[/VAR] / [VAR]n_a2[/VAR][/LINE][/IF]
+[IF]LF3[IS]TRUE[THEN][LINE][TXTID]M0303-LF3[/TXTID], [VAR]KLED3[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i3[/VAR] / [VAR]F_lEd_a3[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd3[/VAR] kN, n = [VAR]n_i3[/VAR] / [VAR]n_a3[/VAR][/LINE][/IF]
+[IF]LF4[IS]TRUE[THEN][LINE][TXTID]M0303-LF4[/TXTID], [VAR]KLED4[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i4[/VAR] / [VAR]F_lEd_a4[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd4[/VAR] kN, n = [VAR]n_i4[/VAR] / [VAR]n_a4[/VAR][/LINE][/IF]
+[IF]LF5[IS]TRUE[THEN][LINE][TXTID]M0303-LF5[/TXTID], [VAR]KLED5[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i5[/VAR] / [VAR]F_lEd_a5[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd5[/VAR] kN, n = [VAR]n_i5[/VAR] / [VAR]n_a5[/VAR][/LINE][/IF]
+[IF]LF6[IS]TRUE[THEN][LINE][TXTID]M0303-LF6[/TXTID], [VAR]KLED6[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i6[/VAR] / [VAR]F_lEd_a6[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd6[/VAR] kN, n = [VAR]n_i6[/VAR] / [VAR]n_a6[/VAR][/LINE][/IF]
+[IF]LF7[IS]TRUE[THEN][LINE][TXTID]M0303-LF7[/TXTID], [VAR]KLED7[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i7[/VAR] / [VAR]F_lEd_a7[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd7[/VAR] kN, n = [VAR]n_i7[/VAR] / [VAR]n_a7[/VAR][/LINE][/IF]
+[IF]LF8[IS]TRUE[THEN][LINE][TXTID]M0303-LF8[/TXTID], [VAR]KLED8[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i8[/VAR] / [VAR]F_lEd_a8[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd8[/VAR] kN, n = [VAR]n_i8[/VAR] / [VAR]n_a8[/VAR][/LINE][/IF]
+[IF]LF9[IS]TRUE[THEN][LINE][TXTID]M0303-LF9[/TXTID], [VAR]KLED9[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i9[/VAR] / [VAR]F_lEd_a9[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd9[/VAR] kN, n = [VAR]n_i9[/VAR] / [VAR]n_a9[/VAR][/LINE][/IF]
 [/PARA]' FROM (VALUES ('M0303-D-DIN1052-08'), ('M0303-D-EC'));
 
 -- Modul0601 form: captions (labels, group boxes, option buttons, panel buttons, load tabs), the texts of its

@@ -25,7 +25,8 @@ Public Class BerichtsvorlagenTests
             {"12", Sub() Call New ModulM08M12M13Tests().M12_Auflagerverstaerkung_HandwertUndAusgabe()},
             {"13", Sub() Call New ModulM08M12M13Tests().M13_Verbundtraeger_HandwertUndAusgabe()},
             {"14", Sub() Call New ModulM10M14M0601Tests().M14_Balkenverstaerkung_HandwertUndAusgabe()},
-            {"0601", Sub() Call New ModulM0601Tests().M0601_Verbundbalken_Handwert()}}
+            {"0601", Sub() Call New ModulM0601Tests().M0601_Verbundbalken_Handwert()},
+            {"0303", Sub() Call New ModulFormWpfTests().Modul06Und0303_LadenOhneWpf_0303Rechnet()}}
         Dim Daten = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data")
         ' The sketches the print preview saves before it reads a template (pic<n>.bmp in MyPath), blank.
         Dim Bilder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName & Path.DirectorySeparatorChar

@@ -8,7 +8,8 @@ Public Class ModulFormWpfTests
     ''' Both forms are created as ModulInitialisierenClass creates them (New, then the objects it
     ''' hands over, with the graphics object derived from the WPF 3D classes). Without 3D the 3D host
     ''' stays a plain control; 0303 then loads its six panels and, on its
-    ''' result panel, dimensions the frame corner from the inputs (sizes in cm, moments in kNm).
+    ''' result panel, dimensions the frame corner from the inputs (sizes in cm, moments in kNm):
+    ''' a GL24h beam on a column left at softwood C24, corner variant B.
     ''' </summary>
     <Fact>
     Public Sub Modul06Und0303_LadenOhneWpf_0303Rechnet()
@@ -30,22 +31,33 @@ Public Class ModulFormWpfTests
         Dim Feld = Function(Name As String) F.Controls.Find(Name, True).Single()
         Assert.Equal(GetType(Control), Feld("PicSystemImage3D").GetType())
         Assert.Equal(12, Feld("MainPanelM0303").Controls.Count)
-        ' First material of the lists (softwood C24); beam 12/40 cm at 15°, column 12/40 cm, corner A, NKL 1.
+        ' Beam glulam GL24h (fourth material of the list), column at the first (softwood C24); beam 12/40 cm
+        ' at 15°, column 12/40 cm, corner B, NKL 1.
+        CType(Feld("dd_MatBauteil1"), ComboBox).SelectedIndex = 3
         For Each Wert In {"txt_bBinder=12", "txt_hBinder=40", "txt_bStuetze=12", "txt_hStuetze=40", "txt_AlfaFaserBinder=15", "txt_AlfaInnenBinder=0",
                           "txt_AlfaAussenBinder=0", "txt_AlfaFaserStuetze=0", "txt_AlfaInnenStuetze=0", "txt_AlfaAussenStuetze=0"}
             Feld(Wert.Split("="c)(0)).Text = Wert.Split("="c)(1)
         Next
         CType(Feld("opt_NKL1"), RadioButton).Checked = True
-        CType(Feld("opt11A"), RadioButton).Checked = True
+        CType(Feld("opt11B"), RadioButton).Checked = True
         ' Load case 1 (permanent, the first list entry): N/V/M -50/30/120 left, -40/-30/-60 right (kN, kNm); cases 2-9 empty.
         Dim LF1 = {"-50", "30", "120", "-40", "-30", "-60"}
         For Each Zelle In Feld("grp51").Controls.OfType(Of TabCell.TabCell)()
             Zelle.MyText = If(Zelle.Name.EndsWith("1"), LF1(CInt(Zelle.Name.Substring(9, 1)) - 1), "")
         Next
-        ' The result panel shows the finished calculation: lever arm and screws of the inner and outer plate.
+        ' The result panel shows the finished calculation: lever arm, screw and screws of the inner and
+        ' outer plate, and the load case. By hand: x_i = 40/cos 15° = 41.41, start 41.41 - 5 = 36.41;
+        ' the beam's f_vd = 0.6 · 0.25/1.3 = 0.1154 needs 1.5 · (18000/h - 60/2)/(12 · 40) <= f_vd, so
+        ' h >= 268.97 -> 36.41 + 233 = 269.41 cm. DoTec/MZS plus 8x240 in the column (k_mod 0.6) with the
+        ' beam's density 380: F_ax,Rd = 0.6/1.3 · 1.15 · (380/350)² · 0.8 · 21.4/1.25 = 8.57 kN;
+        ' F = 18000/269.41 -/+ 30 = 36.81 / 96.81 kN, n = ceil(F/(3 · 8.57)) = 2 / 4.
         CType(Feld("btn_P06"), RadioButton).PerformClick()
         Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
-        Assert.Equal({"302", "2", "5", "C24"}, {V("xM_eff"), V("nZD_Innen"), V("nZD_Aussen"), V("FKL1")})
+        Assert.Equal({"B", "GL24h", "C24"}, {V("Variante"), V("FKL1"), V("FKL2")})
+        Assert.Equal({"269", "2", "4"}, {V("xM_eff"), V("nZD_Innen"), V("nZD_Aussen")})
+        Assert.Equal("DoTec/MZS plus Senkkopf 8.0x240 (DMZ08240)", V("Schraube"))
+        Assert.Equal({"TRUE", "120.00", "-60.00", "8.57", "36.81", "96.81", "2", "4", "FALSE"},
+                     {V("LF1"), V("M_l1"), V("M_r1"), V("F_axRd1"), V("F_lEd_i1"), V("F_lEd_a1"), V("n_i1"), V("n_a1"), V("LF2")})
         F.Close()
     End Sub
 

@@ -157,6 +157,46 @@ Public Class ModulM08M12M13Tests
     End Sub
 
     ''' <summary>
+    ''' End bearing (LagerTyp 1) far from the beam end, l_1 = 150 cm >= l_A + 2·h: GL24h 14/60 cm on a
+    ''' 12 x 20 cm bearing 5 cm from the end, V_d = 80 kN, screw DoTec/MZS plus 10x200. The form keeps its
+    ''' record between runs, so the same input must give the same result on a fresh record as after a run
+    ''' of softwood C24, whose group gets the raised k_c90.
+    ''' </summary>
+    <Fact>
+    Public Sub M12_Endauflager_GL24h_ErgebnisUnabhaengigVomVorigenLauf()
+        Initialisieren("Modul12")
+        Dim Ber As New StatikM12.StatikM12_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = "MELLENIA", .Statik_DIN_AnhangF_Obj = AnhangF}
+        Dim Sr = VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 1, 20))
+        Dim GL24h = EingabeM12(80).Input
+        With GL24h
+            .bT = 14 : .hT = 60 : .bLager = 12 : .lLager = 20 : .dl_Lager = 5 : .L1 = 150
+            .LagerTyp = 1 : .LagerText = "Endauflager"
+        End With
+        Dim Frisch As StatikM12.StatikM12_Berechnung.Statik_M12
+        Frisch.Input = GL24h
+        Ber.Nachweis_M12_SelectedScrew(Sr, Frisch)
+        ' By hand: GL24h is no group the Select raises, so k_c90 = 1 on the full bearing length 20;
+        ' f_c90d = 0.8/1.3 · 0.27 = 0.1662, timber 1 · 12 · (20 + 3 + 3) · 0.1662 = 51.84 kN, one screw
+        ' R_axd = 0.8/1.3 · 1.05·(380/350)² · 19 · 1.0 = 14.47 kN; two rows a_1 = 15 cm apart:
+        ' 51.84 + 2 · 14.47 = 80.78 kN > 80 (tip plane 14 · (20 + 15 + 7.5) · 0.1662 = 98.86 kN).
+        Assert.Equal(1, Frisch.Calcul.k_c90)
+        Assert.Equal(20, Frisch.Calcul.cal_lLager)
+        Assert.Equal(2, Frisch.Calcul.n)
+        Assert.Equal(80.78, Frisch.Calcul.R_90d, 2)
+
+        ' The same record after a run of softwood C24 (raised to k_c90 = 1.5), then the GL24h input again.
+        Dim Nachher As StatikM12.StatikM12_Berechnung.Statik_M12
+        Nachher.Input = GL24h
+        Nachher.Input.MatFKLIndex = 1 : Nachher.Input.MatGrpIndex = 0 : Nachher.Input.MatName = "Nadelholz" : Nachher.Input.MatFKL = "C24"
+        Ber.Nachweis_M12_SelectedScrew(Sr, Nachher)
+        Assert.Equal(1.5, Nachher.Calcul.k_c90)
+        Nachher.Input = GL24h
+        Ber.Nachweis_M12_SelectedScrew(Sr, Nachher)
+        Assert.Equal({Frisch.Calcul.k_c90, Frisch.Calcul.cal_lLager, Frisch.Calcul.R_90d}, {Nachher.Calcul.k_c90, Nachher.Calcul.cal_lLager, Nachher.Calcul.R_90d})
+        Assert.Equal(Frisch.Calcul.n, Nachher.Calcul.n)
+    End Sub
+
+    ''' <summary>
     ''' As frm_Modul13.get_EingabeParameter fills it: GL24h 12/12 cm (part 0, screw heads) on GL24h
     ''' 12/24 cm (part 1), screws at 90°, span 4 m, g = 1 and q kN/m (Var_Bem 0), NKL 1, LED 3.
     ''' </summary>
@@ -171,8 +211,8 @@ Public Class ModulM08M12M13Tests
                 .QGeo.h = If(qs = 0, 12, 24)
                 .QGeo.QuerschnittsID = 1
                 .z0i = If(qs = 0, 24 + .QGeo.h / 2, .QGeo.h / 2)
-                .SelMat.Mat.Index = 0 : .SelMat.Mat.IndexTabM1 = 1 : .SelMat.Mat.IndexTabM2 = 1 : .SelMat.Mat.Name = "Nadelholz (Fichte, Tanne)"
-                .SelMat.FKL_ID = 1 : .SelMat.NameFKL = "C24"
+                .SelMat.Mat.Index = 3 : .SelMat.Mat.IndexTabM1 = 1 : .SelMat.Mat.IndexTabM2 = 1 : .SelMat.Mat.Name = "Brettschichtholz GL 24h"
+                .SelMat.FKL_ID = 4 : .SelMat.NameFKL = "GL24h"
                 .VM.VM_ParaM03.ALFA_VM_GRAD = 90
                 .VM.VM_ParaM03.ALFA_VM_RAD = CSng(Math.PI / 2)
                 .VM.VM_ParaM03.VM_Grp = 5
@@ -216,14 +256,16 @@ Public Class ModulM08M12M13Tests
         Dim Aus As New StatikM13.StatikM13_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
         Aus.set_OutputVariablesM13(M13, Sr, "Modul13")
         ' By hand: M_d = 1.35 · 1 · 4²/8 + 1.5 · 2 · 4²/8 = 8.70 kNm (k_mod 0.8).
-        ' Per screw (DIN 1052, not predrilled): f_hk = 0.082 · 350 · 10^-0.3 = 14.38 N/mm²,
-        ' R_d = √(2 · 3.6/1.1 · 0.8 · 1.438/1.3 · 1.0) + 0.25 · R_axd = 2.41 + 0.25 · 5.82 = 3.86 kN,
-        ' with R_axd = 0.8/1.3 · 1.05 · 1.0 · 9 cm: the screw sits sVM = 12 - 20/2 = 2 cm deep, and the
-        ' shear calculation gets that setting depth (8 cm in the lower part without it).
+        ' Per screw (DIN 1052, not predrilled, glulam embedded as solid timber): f_hk = 0.082 · 380 ·
+        ' 10^-0.3 = 15.62 N/mm², R_d = √(2 · 3.6/1.1 · 0.8 · 1.562/1.3 · 1.0) + 0.25 · R_axd = 2.51 +
+        ' 0.25 · 6.86 = 4.22 kN, with f_1k = 1.05 · (380/350)² = 1.24 kN/cm² and the head side
+        ' R_axk = 1.24 · 1.0 · 9 cm = 11.14 kN (the tip's 10 cm give 12.38), R_axd = 0.8/1.3 · 11.14
+        ' = 6.86 kN: the screw sits sVM = 12 - 20/2 = 2 cm deep, and the shear calculation gets that
+        ' setting depth (8 cm in the lower part without it). A full thread has no head pull-through.
         Assert.Equal(870, M13.Spannungen_t0(0).Md, 0)
         Dim V = AusgabeKonstruktor.OutputVariables
-        Assert.Equal("3.86", V("R_hord1_t0"))
-        Assert.Equal("5.82", V("R_axd"))
+        Assert.Equal("4.22", V("R_hord1_t0"))
+        Assert.Equal({"1.24", "0.00", "11.14", "6.86"}, {V("f_1k"), V("f_2k"), V("R_axk"), V("R_axd")})
         Assert.Equal("0.80", V("k_mod_M1_t0"))
         Assert.Equal("1", V("n90"))
         Assert.Equal("100.0", V("eVM1")) ' start spacing L/4, enough here

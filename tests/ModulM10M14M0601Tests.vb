@@ -48,6 +48,12 @@ Public Class ModulM10M14M0601Tests
         Assert.Equal("0.68", V("Eta_Sr"))
         Assert.Equal("ASSY VG Senkkopf 8.0x240 gem. Z-9.1-514 (Art.-Nr. AVG08240)", V("Schraube"))
         Assert.Equal(", Tel 123", V("TelSB"))
+        ' A connection l_g = 12 cm <= h/2 long halves the capacity with k_g2 = 0.5 (k_g stays 1); the
+        ' report prints both factors of R_90d = 1 · 0.5 · 21.98 = 10.99 kN.
+        M10.Eingabe.l_g = 12
+        Ber.get_Statik_M10_Einwirkung(M10)
+        Aus.set_OutputVariablesM10(M10, ASSY)
+        Assert.Equal({"1.00", "0.50", "10.99"}, {V("k_g"), V("k_g2"), V("R_90d")})
     End Sub
 
     ''' <summary>As ModulInitialisierenClass.StatikM14Initialisieren joins them; the form fills two load cases.</summary>

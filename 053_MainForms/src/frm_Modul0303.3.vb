@@ -443,7 +443,7 @@ Partial Public Class frm_Modul0303
         Else
             M0303.Stuetze.MatProp.FKL.Name = dd_FKLBauteil2.SelectedItem
         End If
-        M0303.Stuetze.MatProp.FKL = MaterialVerwObj.Liste1FKL(dd_FKLBauteil2.SelectedIndex)
+        M0303.Stuetze.MatProp.FKL = MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex)
 
         'Geometrische Eigenschaften
         M0303.Stuetze.GeoProp.b = Val(txt_bStuetze.Text)

@@ -75,7 +75,7 @@ Public Class Statik_DIN1052_Abs12
                 Select Case t_
                     Case 0, 1, 2, 3
                         Select Case ParaHolz.MatProp.Material.Index
-                            Case 0, 1, 2, 6, 12, 13
+                            Case 0, 1, 2, 3, 4, 6, 12, 13, 15
                                 ParaHolz.MatProp.Lockleibung.f_h0k = 0.082 * (1 - 0.01 * d_VM) * ParaHolz.MatProp.charWerte.ROH
                                 If d_VM <= 8 Then
                                     ParaHolz.MatProp.Lockleibung.k_90 = 1
@@ -99,7 +99,7 @@ Public Class Statik_DIN1052_Abs12
 
                     Case 4
                         Select Case ParaHolz.MatProp.Material.Index
-                            Case 0, 1, 2, 6, 12, 13
+                            Case 0, 1, 2, 3, 4, 6, 12, 13, 15
                                 If VM_vorgebohrt Then
                                     ParaHolz.MatProp.Lockleibung.f_hALFAk = 0.082 * (1 - 0.01 * d_VM) * ParaHolz.MatProp.charWerte.ROH
                                 Else
@@ -138,7 +138,7 @@ Public Class Statik_DIN1052_Abs12
                 Select Case t_
                     Case 0, 1, 2, 3
                         Select Case ParaHolz.MatProp.Material.Index
-                            Case 0, 1, 12, 13
+                            Case 0, 1, 3, 4, 12, 13, 15
                                 ParaHolz.MatProp.Lockleibung.f_h0k = 0.082 * (1 - 0.01 * d_VM) * ParaHolz.MatProp.charWerte.ROH
                                 ParaHolz.MatProp.Lockleibung.k_90 = 1.35 + 0.015 * d_VM
 
@@ -160,7 +160,7 @@ Public Class Statik_DIN1052_Abs12
 
                     Case 4
                         Select Case ParaHolz.MatProp.Material.Index
-                            Case 0, 1, 2, 6, 12, 13
+                            Case 0, 1, 2, 3, 4, 6, 12, 13, 15
                                 If VM_vorgebohrt Then
                                     ParaHolz.MatProp.Lockleibung.f_hALFAk = 0.082 * (1 - 0.01 * d_VM) * ParaHolz.MatProp.charWerte.ROH
                                 Else

@@ -675,6 +675,7 @@ Public Class Statik_DIN1052_Abs12_8
                         CurSr.MainParas.R_axk = 0
                         CurSr.MainParas.R_axd = Math.Min(CurSr.VMKopf.R_axd + CurSr.VMSpitze.R_axd, CurSr.VMSchaft.R_axd)
                     Else
+                        CurSr.MainParas.R_axk = Math.Min(CurSr.VMKopf.R_axk, CurSr.VMSpitze.R_axk)
                         CurSr.MainParas.R_axd = Math.Min(CurSr.VMKopf.R_axd, CurSr.VMSpitze.R_axd)
                     End If
                 Else

@@ -72,7 +72,8 @@ Public Class StatikM0303_Ausgabe
 
     ''' <summary>
     ''' Fills OutputVariables with the inputs of the corner and the results of the last
-    ''' RahmenEckeDimensionieren run: lever arm and screw counts of the inner and outer plate.
+    ''' RahmenEckeDimensionieren run: lever arm, screw and screw counts of the inner and outer plate,
+    ''' and the load cases.
     ''' </summary>
     Public Sub set_OutputVariablesM0303(ByVal CurVar As StatikM0303_Berechnung.StatikM0303)
         OutputVariables.Clear()
@@ -95,6 +96,28 @@ Public Class StatikM0303_Ausgabe
             .Add("xM_eff", CurVar.ParaM0303.erf_xM_eff.ToString("0"))
             .Add("nZD_Innen", CurVar.nZD_Innen.ToString("0"))
             .Add("nZD_Aussen", CurVar.nZD_Aussen.ToString("0"))
+            With CurVar.SrZDPlatte
+                OutputVariables.Add("Schraube", .VM_Typ & " " & .Kopfform & " " & (.d_1 * 10).ToString("0.0") & "x" & (.l_s * 10).ToString("0") & " (" & .ArtNr & ")")
+            End With
+            ' Load cases with an entry, as the table holds them (moments in kNm), and the plate forces,
+            ' capacity per screw and screw counts of each.
+            For i As Integer = 0 To UBound(CurVar.LF)
+                With CurVar.LF(i)
+                    OutputVariables.Add("LF" & i + 1, IIf(.M_Links <> 0 Or .V_Links <> 0 Or .N_Links <> 0 Or .M_Rechts <> 0 Or .V_Rechts <> 0 Or .N_Rechts <> 0, "TRUE", "FALSE"))
+                    OutputVariables.Add("N_l" & i + 1, .N_Links.ToString("0.00"))
+                    OutputVariables.Add("V_l" & i + 1, .V_Links.ToString("0.00"))
+                    OutputVariables.Add("M_l" & i + 1, (.M_Links / 100).ToString("0.00"))
+                    OutputVariables.Add("N_r" & i + 1, .N_Rechts.ToString("0.00"))
+                    OutputVariables.Add("V_r" & i + 1, .V_Rechts.ToString("0.00"))
+                    OutputVariables.Add("M_r" & i + 1, (.M_Rechts / 100).ToString("0.00"))
+                    OutputVariables.Add("KLED" & i + 1, Statik_DIN.Statik_DIN_AnhangF.ListeKLED(.KLED))
+                    OutputVariables.Add("F_lEd_i" & i + 1, .ZD_PlatteInnen.F_lEd.ToString("0.00"))
+                    OutputVariables.Add("F_lEd_a" & i + 1, .ZD_PlatteAussen.F_lEd.ToString("0.00"))
+                    OutputVariables.Add("F_axRd" & i + 1, .ZD_PlatteInnen.F_axRd.ToString("0.00"))
+                    OutputVariables.Add("n_i" & i + 1, .ZD_PlatteInnen.erf_n.ToString("0"))
+                    OutputVariables.Add("n_a" & i + 1, .ZD_PlatteAussen.erf_n.ToString("0"))
+                End With
+            Next
 
             'Sachbearbeiter, Datum, Norm
             .Add("NameSB", CurSachbearbeiter.Name)

@@ -237,11 +237,9 @@ Public Class StatikM0303_Berechnung
         M0303.ParaM0303.x_i = CSng(M0303.Stuetze.GeoProp.h_Rand * Cos(M0303.Stuetze.GeoProp.ALFA_RAD_ACHSE) / Cos(M0303.Binder.GeoProp.ALFA_RAD_ACHSE + M0303.Binder.GeoProp.ALFA_RAD_INNEN + M0303.Stuetze.GeoProp.ALFA_RAD_ACHSE))
     End Sub
     Private Sub get_MaterialParameterM0303(ByRef M0303 As StatikM0303)
-        ' For other corner variants the beam strengths are not loaded here and keep the values
-        ' the caller set.
-        If M0303.bRe_VarianteEcke = 0 Then
-            M0303.Binder.MatProp.charWerte = Statik_DIN_AnhangF_Obj.get_charFestigkeiten(M0303.Binder.MatProp.FKL.Index, M0303.Binder.GeoProp.h_Rand)
-        End If
+        ' Every corner variant takes the beam's strengths from the beam's strength class, as the
+        ' column's from its own.
+        M0303.Binder.MatProp.charWerte = Statik_DIN_AnhangF_Obj.get_charFestigkeiten(M0303.Binder.MatProp.FKL.Index, M0303.Binder.GeoProp.h_Rand)
         M0303.Stuetze.MatProp.charWerte = Statik_DIN_AnhangF_Obj.get_charFestigkeiten(M0303.Stuetze.MatProp.FKL.Index, M0303.Stuetze.GeoProp.h_Rand)
     End Sub
     Private Sub get_xM_eff(ByRef M0303 As StatikM0303)                   '' Windrichtung von innen nach aussen
@@ -347,6 +345,7 @@ NeuBerechnung:
                     If F_axRdStuetze > M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteAussen.F_axRd Then
                         M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteInnen.F_axRd = F_axRdStuetze
                         M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteAussen.F_axRd = F_axRdStuetze
+                        M0303.SrZDPlatte = VMListeStuetze(n0_ZD_Binder_Aussen)
                     End If
                 End If
             Next

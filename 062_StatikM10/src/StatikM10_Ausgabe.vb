@@ -87,6 +87,7 @@ Public Class StatikM10_Ausgabe
             .Add("k_s", CurVar.Einwirkung.k_s.ToString("0.00"))
             .Add("k_r", CurVar.Einwirkung.k_r.ToString("0.00"))
             .Add("k_g", CurVar.Einwirkung.k_g.ToString("0.00"))
+            .Add("k_g2", CurVar.Einwirkung.k_g2.ToString("0.00"))
             .Add("t_ef", CurVar.Einwirkung.t_ef.ToString("0.00"))
             .Add("R_90d", CurVar.Einwirkung.R_90d.ToString("0.00"))
             .Add("F_t90d", CurVar.Einwirkung.F_t90d.ToString("0.00"))

@@ -184,8 +184,10 @@ Public Class StatikM12_Berechnung
         End If
 
         ' k_c90 is raised only when LV is negative or at least 2 * hT; otherwise k_c90 is 1
-        ' with the full bearing length. For material groups 2 to 12 and unlisted groups in
-        ' this branch, k_c90 and cal_lLager keep whatever values they held before.
+        ' with the full bearing length. Material groups the Select below does not raise keep
+        ' these values too.
+        M12.Calcul.cal_lLager = M12.Input.lLager
+        M12.Calcul.k_c90 = 1
         If LV < 0 Or LV >= 2 * M12.Input.hT Then ' lb,end <0
             If NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
                 Select Case M12.Input.MatGrpIndex

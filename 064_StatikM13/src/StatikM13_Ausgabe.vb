@@ -141,11 +141,15 @@ Public Class StatikM13_Ausgabe
             .Add("l_effSpitze", CurVar.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.VMSpitze.L_ef.ToString("0.0"))
             .Add("s_VM", CurVar.Eingabe.sVM.ToString("0.0"))
 
-            .Add("f_1k", CurSr.f_1k.ToString("0.00"))
-            .Add("f_2k", CurSr.f_2k.ToString("0.00"))
+            ' A screw at 90° is rated in shear: its axial values are those of the shear calculation's
+            ' fastener; at other angles the withdrawal check left them in the list entry.
+            Dim SrAxial As StatikStrukturenDefinieren.StatikStructurenDefInterface.PrivateVM_Parameter = CurSr
+            If CurVar.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD = 90 Then SrAxial = CurVar.ScherVerbindung.Connection.VM.MainParas
+            .Add("f_1k", SrAxial.f_1k.ToString("0.00"))
+            .Add("f_2k", SrAxial.f_2k.ToString("0.00"))
             .Add("M_yk", CurSr.M_yk.ToString("0.00"))
             .Add("M_yd", (CurSr.M_yk / GAMMA_SteelBend).ToString("0.00"))
-            .Add("R_axk", CurSr.R_axk.ToString("0.00"))
+            .Add("R_axk", SrAxial.R_axk.ToString("0.00"))
             .Add("g_M_VM", CurSr.g_Max.ToString("0.00"))
             .Add("R_axd", CurSr.R_axd.ToString("0.00"))
             .Add("vorgebohrt", IIf(CurVar.ScherVerbindung.Connection.VM.Vorgebohrt, "TRUE", "FALSE"))
