@@ -998,6 +998,29 @@ UPDATE Tab_M0303_Controls SET Linked = printf('T10-%02d', rowid), InputTyp = CAS
 UPDATE Tab_M07_Controls SET DefaultValue = '13' WHERE ControlName = 'txt_t1';
 UPDATE Tab_M07_Controls SET DefaultValue = '4' WHERE ControlName = 'txt_N_d';
 UPDATE Tab_M12_Controls SET DefaultValue = '5' WHERE ControlName = 'txt_dl_Lager';
+-- Material and strength class boxes keep their list's index (InputTyp 2: a reopened position selects it again);
+-- the material comes back first (Linked order), as choosing a material refills the class list with its default
+-- class: Nadelholz C24, index 1. Modul0303's load cases: one row box each (six cells, then the load duration).
+UPDATE Tab_M03_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+UPDATE Tab_M0303_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+UPDATE Tab_M06_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+UPDATE Tab_M07_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+UPDATE Tab_M08_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+UPDATE Tab_M10_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+UPDATE Tab_M12_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+UPDATE Tab_M13_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+UPDATE Tab_M14_Controls SET InputTyp = 2, DefaultValue = CASE WHEN ControlName LIKE 'txt_FKL%' THEN '1' ELSE DefaultValue END,
+ Linked = printf('T10-%02d', substr(Linked, 5) + CASE WHEN ControlName LIKE 'txt_FKL%' THEN 1 ELSE -1 END) WHERE ControlName IN ('txt_Mat','txt_FKL','txt_MatBauteil1','txt_FKLBauteil1','txt_MatBauteil2','txt_FKLBauteil2');
+INSERT INTO Tab_M0303_Controls (ControlName, Linked, DefaultValue, InputTyp) SELECT 'txt_51_' || column1, 'T50-0' || column1, '||||||0', 1
+ FROM (VALUES (1),(2),(3),(4),(5),(6),(7),(8),(9));
 
 -- Main window: position panel and dialogs.
 -- The position panel and the new-position dialog open with empty boxes (their rows' DefaultValue).
@@ -1026,6 +1049,8 @@ UPDATE Tab_M01_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_optg','txt_g','txt_opts','txt_s','txt_HueNN','txt_chk') THEN 3
  WHEN ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp','txt_opt51') THEN 5 ELSE 4 END,
  MustInput = CASE WHEN InputTyp = 0 AND ControlName <> 'txt_qWind' OR ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp') THEN 1 ELSE 0 END;
+-- The roofing's name is text (the roofing buttons write it).
+INSERT INTO Tab_M01_Controls (ControlName, InputTyp) VALUES ('txt_gText', 1);
 -- Captions (German and English) of the labels, group boxes, option buttons, check box and panel buttons
 -- the form shows: head, symbol, index and unit of each box as the calculation has them; the first 16
 -- characters of a roofing button are its load (the form takes the rest as the roofing's name). The two

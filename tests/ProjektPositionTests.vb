@@ -225,10 +225,13 @@ Public Class ProjektPositionTests
         Uhr.Stop()
     End Sub
 
-    ''' <summary>Saves and closes the open position, then opens the project's first position again.</summary>
-    Private Sub SpeichernSchliessenUndWiederOeffnen()
+    ''' <summary>
+    ''' Saves and closes the open position, then opens the project's first position again (without
+    ''' Schliessen, into the open module form).
+    ''' </summary>
+    Private Sub SpeichernSchliessenUndWiederOeffnen(Optional ByVal Schliessen As Boolean = True)
         Menue("0203")
-        Menue("0207")
+        If Schliessen Then Menue("0207")
         Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
         Menue("0202")
     End Sub
@@ -256,8 +259,9 @@ Public Class ProjektPositionTests
     End Sub
 
     ''' <summary>
-    ''' A Modul01 position: roof form, wind and snow zone, insulation type, batten and the insulation's
-    ''' name and values are saved with it and come back when it is reopened.
+    ''' A Modul01 position: roof form, wind and snow zone, roofing (its name a text), insulation type,
+    ''' batten and the insulation's name and values are saved with it and come back when it is
+    ''' reopened; so does the screw arrangement, which the insulation of the first kind lets choose.
     ''' </summary>
     <Fact>
     Public Sub Modul01OptionenSpeichernUndWiederOeffnen()
@@ -266,16 +270,77 @@ Public Class ProjektPositionTests
         Menue("0101", Datei("Dach.pp"))
         Menue("0201", Position("Pos 1", "Befestigung der Aufsparrendämmung"))
         Dim Feld = Function(Name As String) SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, Name)
-        Dim Optionen = {"opt25", "opt_WLZ3", "opt_s4", "opt42", "opt_GL13"}
+        Dim Optionen = {"opt25", "opt_WLZ3", "opt_g2", "opt_s4", "opt42", "opt_GL13"}
         For Each Name In Optionen
             CType(Feld(Name), RadioButton).Checked = True
         Next
+        Assert.Equal(0, CType(Feld("txt_gText"), MyControls.MyTextBox).ErrorNr)
         Feld("txt_E_Dae").Text = "2.5"
         Feld("txt_DaeName").Text = "Holzfaser 160"
         SpeichernSchliessenUndWiederOeffnen()
         Assert.Equal(Optionen, Optionen.Where(Function(o) CType(Feld(o), RadioButton).Checked))
+        Assert.Equal("Dachsteine, Dachziegel", Feld("txt_gText").Text)
         Assert.Equal("2.5", Feld("txt_E_Dae").Text)
         Assert.Equal("Holzfaser 160", Feld("txt_DaeName").Text)
+        CType(Feld("opt41"), RadioButton).Checked = True
+        CType(Feld("opt51B"), RadioButton).Checked = True
+        SpeichernSchliessenUndWiederOeffnen()
+        Assert.True(CType(Feld("opt51B"), RadioButton).Checked)
+        Menue("0207")
+        Beenden()
+        Uhr.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' A Modul0303 position: the girder of glulam, the column of C30 and two load cases (the first one's
+    ''' load duration chosen after its forces) come back, opened into the module form another
+    ''' position has left with a glulam column, and opened anew.
+    ''' </summary>
+    <Fact>
+    Public Sub Modul0303MaterialUndLastfaelleSpeichernUndWiederOeffnen()
+        Einrichten()
+        Starten()
+        Menue("0101", Datei("Rahmen.pp"))
+        Menue("0201", Position("Pos 1", "Rahmenecke"))
+        Dim Feld = Function(Name As String) SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, Name)
+        Dim Liste = Function(Name As String) CType(Feld(Name), ComboBox)
+        Dim Zelle = Function(Spalte As Integer, Nr As Integer) CType(Feld("CELL_BEAM" & Spalte & Nr), TabCell.TabCell)
+        Dim Zeile = Function(Nr As Integer) Enumerable.Range(1, 6).Select(Function(j) Zelle(j, Nr).MyText).Concat({CStr(Liste("dd_51_" & Nr).SelectedIndex)})
+        Liste("dd_MatBauteil1").SelectedIndex = 3
+        Liste("dd_FKLBauteil2").SelectedIndex = 2
+        Dim Lastfaelle = {({"20", "15", "30", "15", "20", "30", "2"}), ({"10", "8", "12", "8", "10", "12", "0"})}
+        For i = 0 To 1
+            For j = 1 To 6
+                Zelle(j, i + 1).MyText = Lastfaelle(i)(j - 1)
+            Next
+            Liste("dd_51_" & i + 1).SelectedIndex = CInt(Lastfaelle(i)(6))
+        Next
+        Menue("0203")
+        Menue("0201", Position("Pos 2", "Rahmenecke"))
+        Liste("dd_MatBauteil2").SelectedIndex = 3
+        For Each Schliessen In {False, True}
+            SpeichernSchliessenUndWiederOeffnen(Schliessen)
+            Assert.Equal({"Brettschichtholz GL 24h", "GL24h", "Nadelholz (Fichte, Tanne)", "C30"}, {"dd_MatBauteil1", "dd_FKLBauteil1", "dd_MatBauteil2", "dd_FKLBauteil2"}.Select(Function(n) CStr(Liste(n).SelectedItem)))
+            Assert.Equal(Lastfaelle(0), Zeile(1))
+            Assert.Equal(Lastfaelle(1), Zeile(2))
+            Assert.Equal({"", "", "", "", "", "", "0"}, Zeile(3))
+        Next
+        Menue("0207")
+        Beenden()
+        Uhr.Stop()
+    End Sub
+
+    ''' <summary>A Modul13 position with the embedment lengths by density reopens with them.</summary>
+    <Fact>
+    Public Sub Modul13EinbindelaengeSpeichernUndWiederOeffnen()
+        Einrichten()
+        Starten()
+        Menue("0101", Datei("Decke.pp"))
+        Menue("0201", Position("Pos 1", "Verbundquerschnitt"))
+        Dim Rohdichte = Function() CType(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "opt21B"), RadioButton)
+        Rohdichte().Checked = True
+        SpeichernSchliessenUndWiederOeffnen()
+        Assert.True(Rohdichte().Checked)
         Menue("0207")
         Beenden()
         Uhr.Stop()

@@ -10,7 +10,8 @@ namespace SteuerelementeIdentifizieren
 		/// </summary>
 		public static Control Get_Control(Control Container, string ControlName)
 		{
-			Control[] Found = Container.Controls.Find(ControlName, true);
+			// Controls.Find refuses an empty name; no control has one.
+			Control[] Found = string.IsNullOrEmpty(ControlName) ? new Control[0] : Container.Controls.Find(ControlName, true);
 			return Found.Length == 0 ? null : Found[0];
 		}
 	}

@@ -700,10 +700,14 @@ Partial Public Class frm_Modul01_DIN
     End Sub
 
     ''' <summary>
-    ''' The system image depends on opt41, not on which variant is chosen, and only changes for
-    ''' MELLENIA.
+    ''' The checked arrangement's name goes into txt_opt51. The system image depends on opt41, not
+    ''' on which variant is chosen, and only changes for MELLENIA.
     ''' </summary>
     Private Sub optVar_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim CurRadioButton As RadioButton = CType(sender, RadioButton)
+        If CurRadioButton.Checked = True And txt_opt51.Text <> CurRadioButton.Name Then
+            txt_opt51.Text = CurRadioButton.Name
+        End If
 
         If Me.opt41.Checked Then
             If FIRM = "MELLENIA" Then Me.PicSystemImage.Image = Me.picbox_V1B.Image

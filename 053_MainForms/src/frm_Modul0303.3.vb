@@ -119,6 +119,7 @@ Partial Public Class frm_Modul0303
             End With
             TabComboBoxMatrix(i - 1) = NewComboBox
             grp51.Controls.Add(NewComboBox)
+            AddHandler NewComboBox.SelectedIndexChanged, AddressOf KLEDTabelle_Changed
         Next
 
         Me.BackColor = GlobalBackroundColor
@@ -584,6 +585,15 @@ Partial Public Class frm_Modul0303
         DatenAusTabellenZeileLesen(CurTabCell)
     End Sub
 
+    Private Sub KLEDTabelle_Changed(ByVal sender As Object, ByVal e As System.EventArgs)
+        DatenAusTabellenZeileLesen(CellMatrix(0, Array.IndexOf(TabComboBoxMatrix, sender)))
+    End Sub
+
+    ''' <summary>A row box's text (a saved position's load case) goes back into its table row.</summary>
+    Private Sub TabellenZeile_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_51_1.TextChanged, txt_51_2.TextChanged, txt_51_3.TextChanged, txt_51_4.TextChanged, txt_51_5.TextChanged, txt_51_6.TextChanged, txt_51_7.TextChanged, txt_51_8.TextChanged, txt_51_9.TextChanged
+        DatenInTabellenZeileSchreiben(CType(sender, MyControls.MyTextBox))
+    End Sub
+
     Private Sub DatenAusTabellenZeileLesen(ByVal CurTabCell As TabCell.TabCell)
         Dim c As Integer
         Dim i As Integer
@@ -608,9 +618,10 @@ Partial Public Class frm_Modul0303
         Dim i As Integer
         Dim strWerte() As String
 
-        ' The text must hold at least seven fields joined by "|": six cell values, then the combo
-        ' index. Fewer fields raise an index error below.
+        ' The text holds seven fields joined by "|": six cell values, then the combo index. Missing
+        ' fields (an empty box) leave the cells empty and select the first load duration.
         strWerte = Split(CurLineTextBox.Text, "|")
+        ReDim Preserve strWerte(6)
 
         'Zeile ermitteln
         i = Mid(CurLineTextBox.Name, Len(CurLineTextBox.Name), 1) - 1

@@ -476,7 +476,7 @@ Partial Public Class frm_Modul13
             'Graphik neu zeichnen...
             If opt21C.Checked Then
             Else
-                Me.txt_sSrVar.Text = ""
+                Me.txt_sSr.Text = ""
                 Me.txt_sSr.Enabled = False
             End If
             ' Forces the system sketch to repaint with the new screw-depth choice.
