@@ -883,7 +883,7 @@ INSERT INTO Tab_M0601_Controls (ControlName, Linked, DefaultValue) VALUES
  ('TBox_L1','',''),('TBox_L2','','5'),('TBox_L3','',''),('TBox_L4','',''),('TBox_L5','',''),('TBox_L6','',''),
  ('TBox_LLager1','','10'),('TBox_LLager2','','10'),('TBox_LLager3','',''),('TBox_LLager4','',''),('TBox_LLager5','',''),
  ('TBox_eM','','0'),('TBox_e_cL','','0'),('TBox_e_cR','','0'),('txt_bT1','','12'),('txt_hT1','','24'),('txt_bT2','','62.5'),('txt_hT2','','2.5'),('txt_hBeton','','10'),
- ('txt_FKLBauteil1','','1'),('txt_MatBauteil1','','0'),('txt_FKLBauteil2','','1'),('txt_MatBauteil2','','0'),
+ ('txt_MatBauteil1','','0'),('txt_FKLBauteil1','','1'),('txt_MatBauteil2','','0'),('txt_FKLBauteil2','','1'),
  ('txt_LastTyp11','','11##0##201##1##1######3.00##########1.00'),('txt_LastTyp21','',''),('txt_LastTyp31','',''),('txt_VerbundSys','','opt22B'),('txt_Konstruktion','','opt21A'),
  ('txt_SrTyp','',''),('txt_Kopfform','',''),('txt_dSr','',''),('txt_lSr','','');
 UPDATE Tab_M06_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;

@@ -52,6 +52,8 @@ Public Class ModulM10M14M0601Tests
         ' report prints both factors of R_90d = 1 · 0.5 · 21.98 = 10.99 kN.
         M10.Eingabe.l_g = 12
         Ber.get_Statik_M10_Einwirkung(M10)
+        ' The results page runs it again for the chosen screw: the same input gives the same k_s.
+        Ber.get_Statik_M10_Einwirkung(M10)
         Aus.set_OutputVariablesM10(M10, ASSY)
         Assert.Equal({"1.00", "0.50", "10.99"}, {V("k_g"), V("k_g2"), V("R_90d")})
     End Sub

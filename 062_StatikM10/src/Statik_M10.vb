@@ -87,6 +87,7 @@ Public Class StatikM10_Berechnung
         Dim F90d_ZU_R90d As Single
         Dim charWerte As StatikCharakteristischeWerte
         Dim f__t90d As Single
+        Dim a_r As Single
     End Structure
 
     Public Structure Statik_M10_SchraubenVerstaerkung
@@ -176,6 +177,7 @@ Public Class StatikM10_Berechnung
 
         'Querzugspannung
         M10.Einwirkung.k_s = Max(1, 0.7 + 1.4 * M10.Eingabe.a_r / M10.Eingabe.h)
+        M10.Einwirkung.a_r = M10.Eingabe.a_r
         M10.Einwirkung.k_r = 0
 
         For i As Integer = 1 To M10.Eingabe.n
@@ -228,10 +230,9 @@ Public Class StatikM10_Berechnung
         Else
             If M10.Eingabe.l_g > 0 Then
                 If M10.Eingabe.l_g <= 0.5 * M10.Eingabe.h Then
-                    ' This overwrites the caller's a_r. k_s above was already worked out from the
-                    ' value before the change, while the row count in the screw check uses the
-                    ' changed one. A second call applies the doubling again.
-                    M10.Eingabe.a_r = 2 * M10.Eingabe.a_r + M10.Eingabe.l_g
+                    ' k_s above was worked out from the entered a_r, while the row count in the
+                    ' screw check uses this one.
+                    M10.Einwirkung.a_r = 2 * M10.Eingabe.a_r + M10.Eingabe.l_g
                     M10.Einwirkung.k_g = 1
                     M10.Einwirkung.k_g2 = 0.5
                 ElseIf M10.Eingabe.l_g < 2 * M10.Eingabe.h Then
@@ -383,13 +384,13 @@ Public Class StatikM10_Berechnung
             AbstandsTabelle = get_aVM_M10(CurSr.VM_Typ)
 
             'min Reihe im Stab
-            If M10.Eingabe.a_r = 0 Then
+            If M10.Einwirkung.a_r = 0 Then
                 Anz2 = 2
 
             Else
                 ' Example: a_r = 20, d_VM = 1.6, d_1 = 0.8, a1 = 5 gives floor(17.6 / 4) + 3 = 7
-                ' rows. a_r here may already have been changed by get_Statik_M10_Einwirkung.
-                Anz2 = Math.Floor((M10.Eingabe.a_r - M10.Eingabe.d_VM - CurSr.d_1) / (AbstandsTabelle.a1 * CurSr.d_1)) + 3
+                ' rows. a_r here is the one get_Statik_M10_Einwirkung worked out.
+                Anz2 = Math.Floor((M10.Einwirkung.a_r - M10.Eingabe.d_VM - CurSr.d_1) / (AbstandsTabelle.a1 * CurSr.d_1)) + 3
             End If
 
 
@@ -414,7 +415,7 @@ Public Class StatikM10_Berechnung
                 If Anzahlreihen = 1 And Anz1 > 1 Then Anzahlreihen = 2 'DIN 10
 
                 'Prüfung, falls keine Randverstärkung gefordert wird
-                If M10.Eingabe.a_r = 0 And Anzahlreihen = 1 Then Anzahlreihen = 2 'DIN 10
+                If M10.Einwirkung.a_r = 0 And Anzahlreihen = 1 Then Anzahlreihen = 2 'DIN 10
 
                 'Anzahl für alle Reihen
                 Anzahlstif = Math.Ceiling(Anz1 / Anzahlreihen)
