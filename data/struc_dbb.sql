@@ -412,36 +412,36 @@ INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
 INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 ('M01-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=10,BOLD[/FONT][LDIS]2[/LDIS][VAR]HeadLine1[/VAR], [VAR]HeadLine2[/VAR][/LINE]
 [TAB][COL]20/% L,30/% L,20/% L,30/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=8[/FONT][LDIS]0[/LDIS]Nachweis nach|[VAR]CodeTimber[/VAR]|Lastannahmen|[VAR]CodeLoads[/VAR][/LINE]
-[LINE]Dachform|[VAR]DachForm[/VAR]|Dachneigung|[VAR]DN[/VAR] °[/LINE]
-[LINE]Firsthöhe|[VAR]H[/VAR] m|Sparrenabstand|[VAR]eSp[/VAR] cm[/LINE]
-[LINE]Sparrenlänge|[VAR]lSp[/VAR] m|Dachfläche|[VAR]A[/VAR] m²[/LINE]
+[LINE][FONT]NAME=Arial,SIZE=8[/FONT][LDIS]0[/LDIS][TXTID]M01-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR]|[TXTID]M01-R-Lasten[/TXTID]|[VAR]CodeLoads[/VAR][/LINE]
+[LINE][TXTID]M01-t26[/TXTID]|[VAR]DachForm[/VAR]|[TXTID]M01-t21[/TXTID]|[VAR]DN[/VAR] °[/LINE]
+[LINE][TXTID]M01-t25[/TXTID]|[VAR]H[/VAR] m|[TXTID]M01-t22[/TXTID]|[VAR]eSp[/VAR] cm[/LINE]
+[LINE][TXTID]M01-t23[/TXTID]|[VAR]lSp[/VAR] m|[TXTID]M01-t24[/TXTID]|[VAR]A[/VAR] m²[/LINE]
 [LINE][VAR]TEXT_WLZ[/VAR]|[VAR]WLZ[/VAR]|[VAR]TEXT_Standortsituation[/VAR]|[VAR]Standortsituation[/VAR][VAR]UNIT_WIND[/VAR][/LINE]
-[LINE]Schneelastzone|[VAR]DefSchnee[/VAR][VAR]ZusatzSchnee[/VAR]|Geländehöhe|[VAR]HuNN[/VAR] m[/LINE]
-[LINE]Schneelast|[VAR]s0[/VAR] N/m²|Eindeckung|[VAR]g[/VAR] N/m², [VAR]gText[/VAR][/LINE]
-[LINE]Konterlatte|[VAR]GL_Text[/VAR] mm[VAR]Mat_GL[/VAR]|Schalung|[VAR]tUK[/VAR] mm[/LINE]
-[IF]Druckfest[IS]TRUE[THEN][LINE]E-Modul|[VAR]EDae[/VAR] N/mm²|Spannung bei 10 %|[VAR]Sig10Dae[/VAR] N/mm²[/LINE][/IF]
-[LINE]Einschraubwinkel|[VAR]SrWinkel[/VAR] °|Anordnung|[VAR]VarID[/VAR][/LINE]
-[LINE]Schraubenabstand|[VAR]eSr[/VAR] cm|geneigt / senkrecht|[VAR]nSr60[/VAR] / [VAR]nSr90[/VAR][/LINE]
-[LINE]Anzahl Schrauben|[VAR]nSr[/VAR]|Konterlatten gesamt|[VAR]lfdmGL[/VAR] m[/LINE]
+[LINE][TXTID]M01-t35[/TXTID]|[VAR]DefSchnee[/VAR][VAR]ZusatzSchnee[/VAR]|[TXTID]M01-R-Gelaende[/TXTID]|[VAR]HuNN[/VAR] m[/LINE]
+[LINE][TXTID]M01-grp32[/TXTID]|[VAR]s0[/VAR] N/m²|[TXTID]M01-t31[/TXTID]|[VAR]g[/VAR] N/m², [VAR]gText[/VAR][/LINE]
+[LINE][TXTID]M01-grp43[/TXTID]|[VAR]GL_Text[/VAR] mm[VAR]Mat_GL[/VAR]|[TXTID]M01-grp42[/TXTID]|[VAR]tUK[/VAR] mm[/LINE]
+[IF]Druckfest[IS]TRUE[THEN][LINE][TXTID]M01-R-EModul[/TXTID]|[VAR]EDae[/VAR] N/mm²|[TXTID]M01-R-Spannung10[/TXTID]|[VAR]Sig10Dae[/VAR] N/mm²[/LINE][/IF]
+[LINE][TXTID]M01-t49[/TXTID]|[VAR]SrWinkel[/VAR] °|[TXTID]M01-R-Anordnung[/TXTID]|[VAR]VarID[/VAR][/LINE]
+[LINE][TXTID]M01-R-eSr[/TXTID]|[VAR]eSr[/VAR] cm|[TXTID]M01-R-GeneigtSenkrecht[/TXTID]|[VAR]nSr60[/VAR] / [VAR]nSr90[/VAR][/LINE]
+[LINE][TXTID]M01-R-nSr[/TXTID]|[VAR]nSr[/VAR]|[TXTID]M01-R-GL[/TXTID]|[VAR]lfdmGL[/VAR] m[/LINE]
 [TAB][COL]20/% L,80/% L[/COL][/TAB]
-[LINE]Dämmung|[VAR]NameDae[/VAR], d = [VAR]dDae[/VAR] mm[/LINE]
-[LINE]Verbindungsmittel|[VAR]Schraube60[/VAR] [VAR]ArtNr[/VAR] [VAR]ZulNr[/VAR][/LINE]
+[LINE][TXTID]M01-grp41[/TXTID]|[VAR]NameDae[/VAR], d = [VAR]dDae[/VAR] mm[/LINE]
+[LINE][TXTID]M01-R-VM[/TXTID]|[VAR]Schraube60[/VAR] [VAR]ArtNr[/VAR] [VAR]ZulNr[/VAR][/LINE]
 [/PARA]'),
 ('M03-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul03[/TXTID][/LINE]
 [TAB][COL]25/% L,75/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=7[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR], Schnittigkeit [VAR]Schnittigkeit[/VAR], Winkel zwischen den Bauteilen [VAR]ALFA1[/VAR]°, Kraft zur Faser [VAR]ALFA2[/VAR]°[/LINE]
-[LINE][VAR]BT1_HL[/VAR]|[VAR]Mat1[/VAR] [VAR]FKL1[/VAR], t = [VAR]t1[/VAR] cm, Kraft-Faser-Winkel [VAR]KFW1[/VAR]°, k[TIEF]mod[/TIEF] = [VAR]k_mod1[/VAR][/LINE]
-[IF]Mat_BT2[IS]H[THEN][LINE][VAR]BT2_HL[/VAR]|[VAR]Mat2[/VAR] [VAR]FKL2[/VAR], t = [VAR]t2[/VAR] cm, Kraft-Faser-Winkel [VAR]KFW2[/VAR]°, k[TIEF]mod[/TIEF] = [VAR]k_mod2[/VAR][/LINE][ELSE][LINE][VAR]BT2_HL[/VAR]|[VAR]StGuete[/VAR], t = [VAR]tSt[/VAR] mm, f[TIEF]y,k[/TIEF] = [VAR]f_yk[/VAR] kN/cm², V[TIEF]l,R,d[/TIEF] = [VAR]V_lRd[/VAR] kN[/LINE][/IF]
-[LINE]Nutzung, Einwirkungen|Nutzungsklasse [VAR]NKL[/VAR], [VAR]LED[/VAR], k[TIEF]mod[/TIEF] = [VAR]k_mod_ges[/VAR]; F[TIEF]l,Ed[/TIEF] = [VAR]V_d[/VAR] kN, F[TIEF]ax,Ed[/TIEF] = [VAR]N_d[/VAR] kN[/LINE]
-[LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
-[LINE]Einbau|[VAR]Text_vorgebohrt[/VAR], Setztiefe [VAR]s_VM[/VAR] cm[/LINE]
-[LINE]Lochleibung|f[TIEF]h,1,k[/TIEF] = [VAR]f_h1k[/VAR], f[TIEF]h,1,d[/TIEF] = [VAR]f_h1d[/VAR][IF]Mat_BT2[IS]H[THEN], f[TIEF]h,2,k[/TIEF] = [VAR]f_h2k[/VAR], f[TIEF]h,2,d[/TIEF] = [VAR]f_h2d[/VAR][/IF] kN/cm²[/LINE]
-[LINE]Fließmoment, Ausziehen|M[TIEF]y,k[/TIEF] = [VAR]M_yk[/VAR] kNcm, M[TIEF]y,d[/TIEF] = [VAR]M_yd[/VAR] kNcm; R[TIEF]ax,k[/TIEF] = [VAR]R_axk_0[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN[/LINE]
-[LINE]Tragfähigkeit|R[TIEF]d[/TIEF] = [VAR]R_d[/VAR] kN (ΔR[TIEF]d[/TIEF] = [VAR]dR_d[/VAR] kN)[/LINE]
-[LINE]Ausnutzungsgrad|Abscheren [VAR]Flad_ZU_Rlad[/VAR][IF]N_d[IS]0.00[THEN][ELSE], Herausziehen [VAR]Faxd_ZU_Raxd[/VAR], kombiniert [VAR]F_ZU_R[/VAR][/IF][/LINE]
-[LINE]Abstände Bauteil 1|a[TIEF]1[/TIEF] = [VAR]a1H1[/VAR], a[TIEF]2[/TIEF] = [VAR]a2H1[/VAR], a[TIEF]1,t[/TIEF] = [VAR]a1tH1[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1cH1[/VAR], a[TIEF]2,t[/TIEF] = [VAR]a2tH1[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2cH1[/VAR] mm[/LINE]
-[IF]Mat_BT2[IS]H[THEN][LINE]Abstände Bauteil 2|a[TIEF]1[/TIEF] = [VAR]a1H2[/VAR], a[TIEF]2[/TIEF] = [VAR]a2H2[/VAR], a[TIEF]1,t[/TIEF] = [VAR]a1tH2[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1cH2[/VAR], a[TIEF]2,t[/TIEF] = [VAR]a2tH2[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2cH2[/VAR] mm[/LINE][/IF]
+[LINE][FONT]NAME=Arial,SIZE=7[/FONT][TXTID]M03-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR], [TXTID]M03-grp11[/TXTID] [VAR]Schnittigkeit[/VAR], [TXTID]M03-lab_t24head[/TXTID] [VAR]ALFA1[/VAR]°, [TXTID]M03-R-KraftZurFaser[/TXTID] [VAR]ALFA2[/VAR]°[/LINE]
+[LINE][VAR]BT1_HL[/VAR]|[VAR]Mat1[/VAR] [VAR]FKL1[/VAR], t = [VAR]t1[/VAR] cm, [TXTID]M03-R-KFW[/TXTID] [VAR]KFW1[/VAR]°, k[TIEF]mod[/TIEF] = [VAR]k_mod1[/VAR][/LINE]
+[IF]Mat_BT2[IS]H[THEN][LINE][VAR]BT2_HL[/VAR]|[VAR]Mat2[/VAR] [VAR]FKL2[/VAR], t = [VAR]t2[/VAR] cm, [TXTID]M03-R-KFW[/TXTID] [VAR]KFW2[/VAR]°, k[TIEF]mod[/TIEF] = [VAR]k_mod2[/VAR][/LINE][ELSE][LINE][VAR]BT2_HL[/VAR]|[VAR]StGuete[/VAR], t = [VAR]tSt[/VAR] mm, f[TIEF]y,k[/TIEF] = [VAR]f_yk[/VAR] kN/cm², V[TIEF]l,R,d[/TIEF] = [VAR]V_lRd[/VAR] kN[/LINE][/IF]
+[LINE][TXTID]M03-R-NutzungEinwirkungen[/TXTID]|[TXTID]M03-grp_NKL[/TXTID] [VAR]NKL[/VAR], [VAR]LED[/VAR], k[TIEF]mod[/TIEF] = [VAR]k_mod_ges[/VAR]; F[TIEF]l,Ed[/TIEF] = [VAR]V_d[/VAR] kN, F[TIEF]ax,Ed[/TIEF] = [VAR]N_d[/VAR] kN[/LINE]
+[LINE][TXTID]M03-R-VM[/TXTID]|[VAR]Schraube[/VAR][/LINE]
+[LINE][TXTID]M03-R-Einbau[/TXTID]|[VAR]Text_vorgebohrt[/VAR], [TXTID]M03-R-Setztiefe[/TXTID] [VAR]s_VM[/VAR] cm[/LINE]
+[LINE][TXTID]M03-R-Lochleibung[/TXTID]|f[TIEF]h,1,k[/TIEF] = [VAR]f_h1k[/VAR], f[TIEF]h,1,d[/TIEF] = [VAR]f_h1d[/VAR][IF]Mat_BT2[IS]H[THEN], f[TIEF]h,2,k[/TIEF] = [VAR]f_h2k[/VAR], f[TIEF]h,2,d[/TIEF] = [VAR]f_h2d[/VAR][/IF] kN/cm²[/LINE]
+[LINE][TXTID]M03-R-MyAx[/TXTID]|M[TIEF]y,k[/TIEF] = [VAR]M_yk[/VAR] kNcm, M[TIEF]y,d[/TIEF] = [VAR]M_yd[/VAR] kNcm; R[TIEF]ax,k[/TIEF] = [VAR]R_axk_0[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN[/LINE]
+[LINE][TXTID]M03-R-Rd[/TXTID]|R[TIEF]d[/TIEF] = [VAR]R_d[/VAR] kN (ΔR[TIEF]d[/TIEF] = [VAR]dR_d[/VAR] kN)[/LINE]
+[LINE][TXTID]M03-R-Eta[/TXTID]|[TXTID]M03-R-Abscheren[/TXTID] [VAR]Flad_ZU_Rlad[/VAR][IF]N_d[IS]0.00[THEN][ELSE], [TXTID]M03-R-Herausziehen[/TXTID] [VAR]Faxd_ZU_Raxd[/VAR], [TXTID]M03-R-kombiniert[/TXTID] [VAR]F_ZU_R[/VAR][/IF][/LINE]
+[LINE][TXTID]M03-R-Abstaende1[/TXTID]|a[TIEF]1[/TIEF] = [VAR]a1H1[/VAR], a[TIEF]2[/TIEF] = [VAR]a2H1[/VAR], a[TIEF]1,t[/TIEF] = [VAR]a1tH1[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1cH1[/VAR], a[TIEF]2,t[/TIEF] = [VAR]a2tH1[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2cH1[/VAR] mm[/LINE]
+[IF]Mat_BT2[IS]H[THEN][LINE][TXTID]M03-R-Abstaende2[/TXTID]|a[TIEF]1[/TIEF] = [VAR]a1H2[/VAR], a[TIEF]2[/TIEF] = [VAR]a2H2[/VAR], a[TIEF]1,t[/TIEF] = [VAR]a1tH2[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1cH2[/VAR], a[TIEF]2,t[/TIEF] = [VAR]a2tH2[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2cH2[/VAR] mm[/LINE][/IF]
 [/PARA]'),
 ('M06-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul06[/TXTID][/LINE]
 [TAB][COL]30/% L,70/% L[/COL][/TAB]
@@ -482,16 +482,16 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [/PARA]'),
 ('M07-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul07[/TXTID][/LINE]
 [TAB][COL]25/% L,75/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=7[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR], Verbindung [VAR]V_Typ[/VAR][/LINE]
+[LINE][FONT]NAME=Arial,SIZE=7[/FONT][TXTID]M07-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR], [TXTID]M07-btn_P01[/TXTID] [VAR]V_Typ[/VAR][/LINE]
 [LINE][VAR]Holz1_Text[/VAR]|[VAR]Mat_1[/VAR] [VAR]FKL_1[/VAR], t = [VAR]t_1[/VAR] mm, ρ[TIEF]k[/TIEF] = [VAR]ROH_1[/VAR] kg/m³, k[TIEF]mod[/TIEF] = [VAR]k_mod_1[/VAR], γ[TIEF]M[/TIEF] = [VAR]GAMMA_M_1[/VAR][/LINE]
 [IF]t_S[IS]0[THEN][LINE][VAR]Holz2_Text[/VAR]|[VAR]Mat_2[/VAR] [VAR]FKL_2[/VAR], t = [VAR]t_2[/VAR] mm, ρ[TIEF]k[/TIEF] = [VAR]ROH_2[/VAR] kg/m³, k[TIEF]mod[/TIEF] = [VAR]k_mod_2[/VAR], γ[TIEF]M[/TIEF] = [VAR]GAMMA_M_2[/VAR][/LINE][ELSE][LINE][VAR]Stahl_Text[/VAR]|[VAR]Stahl[/VAR], t = [VAR]t_S[/VAR] mm[/LINE][/IF]
-[LINE]Nutzung, Einwirkung|[VAR]NKL[/VAR], [VAR]LED[/VAR]; N[TIEF]d[/TIEF] = [VAR]N_d[/VAR] kN[/LINE]
-[LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
-[LINE]Schrauben|n = [VAR]n_Sr[/VAR], d = [VAR]d_Sr[/VAR] mm, l = [VAR]l_Sr[/VAR] mm ([VAR]Min_L[/VAR] bis [VAR]Max_L[/VAR] mm), [IF]SrParallel[IS]True[THEN]parallel[ELSE]gekreuzt[/IF], Einschraubwinkel [VAR]ALFA_Sr[/VAR]°, Setztiefe [VAR]s_VM[/VAR] mm[/LINE]
-[LINE]Abstände|a[TIEF]1[/TIEF] = [VAR]a1[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1c[/VAR], a[TIEF]2[/TIEF] = [VAR]a2[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2c[/VAR] mm[/LINE]
-[LINE]Wirksame Längen|Kopf [VAR]l_efKopf[/VAR] mm ([VAR]Beta_Kopf[/VAR]°), Schaft [VAR]l_efSchaft[/VAR] mm ([VAR]Beta_Schaft[/VAR]°), Spitze [VAR]l_efSpitze[/VAR] mm ([VAR]Beta_Spitze[/VAR]°)[/LINE]
-[LINE]Tragfähigkeit|je Schraube R[TIEF]ax,k[/TIEF] = [VAR]R_axk[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN; Anschluss R[TIEF]d[/TIEF] = [VAR]R_d[/VAR] kN[/LINE]
-[LINE]Ausnutzungsgrad|[VAR]Eta[/VAR]: [IF]NachweisOK[IS]True[THEN]Nachweis erfüllt[ELSE]Nachweis nicht erfüllt[/IF][/LINE]
+[LINE][TXTID]M07-R-NutzungEinwirkung[/TXTID]|[VAR]NKL[/VAR], [VAR]LED[/VAR]; N[TIEF]d[/TIEF] = [VAR]N_d[/VAR] kN[/LINE]
+[LINE][TXTID]M07-R-VM[/TXTID]|[VAR]Schraube[/VAR][/LINE]
+[LINE][TXTID]M07-btn_P05[/TXTID]|n = [VAR]n_Sr[/VAR], d = [VAR]d_Sr[/VAR] mm, l = [VAR]l_Sr[/VAR] mm ([VAR]Min_L[/VAR] [TXTID]M07-R-bis[/TXTID] [VAR]Max_L[/VAR] mm), [IF]SrParallel[IS]True[THEN][TXTID]M07-opt31A[/TXTID][ELSE][TXTID]M07-opt31B[/TXTID][/IF], [TXTID]M07-lab_t32head[/TXTID] [VAR]ALFA_Sr[/VAR]°, [TXTID]M07-R-Setztiefe[/TXTID] [VAR]s_VM[/VAR] mm[/LINE]
+[LINE][TXTID]M07-R-Abstaende[/TXTID]|a[TIEF]1[/TIEF] = [VAR]a1[/VAR], a[TIEF]1,c[/TIEF] = [VAR]a1c[/VAR], a[TIEF]2[/TIEF] = [VAR]a2[/VAR], a[TIEF]2,c[/TIEF] = [VAR]a2c[/VAR] mm[/LINE]
+[LINE][TXTID]M07-R-lef[/TXTID]|[TXTID]M07-R-Kopf[/TXTID] [VAR]l_efKopf[/VAR] mm ([VAR]Beta_Kopf[/VAR]°), [TXTID]M07-R-Schaft[/TXTID] [VAR]l_efSchaft[/VAR] mm ([VAR]Beta_Schaft[/VAR]°), [TXTID]M07-R-Spitze[/TXTID] [VAR]l_efSpitze[/VAR] mm ([VAR]Beta_Spitze[/VAR]°)[/LINE]
+[LINE][TXTID]M07-R-Rd[/TXTID]|[TXTID]M07-R-jeSr[/TXTID] R[TIEF]ax,k[/TIEF] = [VAR]R_axk[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN; [TXTID]M07-R-Anschluss[/TXTID] R[TIEF]d[/TIEF] = [VAR]R_d[/VAR] kN[/LINE]
+[LINE][TXTID]M07-R-Eta[/TXTID]|[VAR]Eta[/VAR]: [IF]NachweisOK[IS]True[THEN][TXTID]M07-R-OK[/TXTID][ELSE][TXTID]M07-R-nichtOK[/TXTID][/IF][/LINE]
 [/PARA]'),
 ('M08-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul08[/TXTID][/LINE]
 [TAB][COL]30/% L,70/% L[/COL][/TAB]
@@ -512,56 +512,56 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [/PARA]'),
 ('M10-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul10[/TXTID][/LINE]
 [TAB][COL]22/% L,78/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=8[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Träger|[VAR]Mat[/VAR] [VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm[/LINE]
-[LINE]Belastung|F[TIEF]90,d[/TIEF] = [VAR]F_90d[/VAR] kN, Nutzungsklasse [VAR]NKL[/VAR], [VAR]LED[/VAR][/LINE]
-[LINE]Anschluss|[VAR]Anschluss[/VAR]: n = [VAR]n[/VAR], h[TIEF]1[/TIEF] = [VAR]h_1[/VAR] cm, a[TIEF]1[/TIEF] = [VAR]a_1[/VAR] cm, a[TIEF]r[/TIEF] = [VAR]a_r[/VAR] cm, a = [VAR]a_0[/VAR] cm, a[TIEF]1[/TIEF]/h = [VAR]a_ZU_h[/VAR][/LINE]
-[LINE]Festigkeit|f[TIEF]t,90,k[/TIEF] = [VAR]f__t90k[/VAR] kN/cm², k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]GAMMA_M[/VAR], f[TIEF]t,90,d[/TIEF] = [VAR]f__t90d[/VAR] kN/cm²[/LINE]
-[LINE]Beiwerte|k[TIEF]s[/TIEF] = [VAR]k_s[/VAR], k[TIEF]r[/TIEF] = [VAR]k_r[/VAR], k[TIEF]g[/TIEF] = [VAR]k_g[/VAR], t[TIEF]ef[/TIEF] = [VAR]t_ef[/VAR] cm[/LINE]
-[LINE]Querzug|F[TIEF]t,90,d[/TIEF] = [VAR]F_t90d[/VAR] kN, R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN, Ausnutzung [VAR]Eta_90[/VAR][/LINE]
-[LINE]Verstärkung|[VAR]n_Sr[/VAR] x [VAR]Schraube[/VAR][/LINE]
-[LINE]Schraube|d = [VAR]d_Sr[/VAR] mm, l = [VAR]l_Sr[/VAR] mm, l[TIEF]ef[/TIEF] = [VAR]l_ef[/VAR] mm, R[TIEF]ax,k[/TIEF] = [VAR]R_axk[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN, n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], Ausnutzung [VAR]Eta_Sr[/VAR][/LINE]
+[LINE][FONT]NAME=Arial,SIZE=8[/FONT][TXTID]M10-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR][/LINE]
+[LINE][TXTID]M10-Traeger[/TXTID]|[VAR]Mat[/VAR] [VAR]FKL[/VAR], b/h = [VAR]b[/VAR]/[VAR]h[/VAR] cm[/LINE]
+[LINE][TXTID]M10-Belastung[/TXTID]|F[TIEF]90,d[/TIEF] = [VAR]F_90d[/VAR] kN, [TXTID]M10-NKL[/TXTID] [VAR]NKL[/VAR], [VAR]LED[/VAR][/LINE]
+[LINE][TXTID]M10-Anschluss[/TXTID]|[VAR]Anschluss[/VAR]: n = [VAR]n[/VAR], h[TIEF]1[/TIEF] = [VAR]h_1[/VAR] cm, a[TIEF]1[/TIEF] = [VAR]a_1[/VAR] cm, a[TIEF]r[/TIEF] = [VAR]a_r[/VAR] cm, a = [VAR]a_0[/VAR] cm, a[TIEF]1[/TIEF]/h = [VAR]a_ZU_h[/VAR][/LINE]
+[LINE][TXTID]M10-R-Festigkeit[/TXTID]|f[TIEF]t,90,k[/TIEF] = [VAR]f__t90k[/VAR] kN/cm², k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]GAMMA_M[/VAR], f[TIEF]t,90,d[/TIEF] = [VAR]f__t90d[/VAR] kN/cm²[/LINE]
+[LINE][TXTID]M10-R-Beiwerte[/TXTID]|k[TIEF]s[/TIEF] = [VAR]k_s[/VAR], k[TIEF]r[/TIEF] = [VAR]k_r[/VAR], k[TIEF]g[/TIEF] = [VAR]k_g[/VAR], t[TIEF]ef[/TIEF] = [VAR]t_ef[/VAR] cm[/LINE]
+[LINE][TXTID]M10-R-Querzug[/TXTID]|F[TIEF]t,90,d[/TIEF] = [VAR]F_t90d[/VAR] kN, R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN, [TXTID]M10-R-Ausnutzung[/TXTID] [VAR]Eta_90[/VAR][/LINE]
+[LINE][TXTID]M10-Verstaerkung[/TXTID]|[VAR]n_Sr[/VAR] x [VAR]Schraube[/VAR][/LINE]
+[LINE][TXTID]M10-R-Schraube[/TXTID]|d = [VAR]d_Sr[/VAR] mm, l = [VAR]l_Sr[/VAR] mm, l[TIEF]ef[/TIEF] = [VAR]l_ef[/VAR] mm, R[TIEF]ax,k[/TIEF] = [VAR]R_axk[/VAR] kN, R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN, n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], [TXTID]M10-R-Ausnutzung[/TXTID] [VAR]Eta_Sr[/VAR][/LINE]
 [/PARA]'),
 ('M12-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul12[/TXTID] ([VAR]CodeTimber[/VAR])[/LINE]
 [TAB][COL]22/% L,78/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=8[/FONT]Träger|[VAR]MAT[/VAR] [VAR]FKL[/VAR], [SYM]r[/SYM][TIEF]k[/TIEF] = [VAR]ROH[/VAR] kg/m³, b/h = [VAR]b_T[/VAR]/[VAR]h_T[/VAR] cm[/LINE]
-[LINE]Auflager|[VAR]L_Typ[/VAR], b[TIEF]A[/TIEF]/l[TIEF]A[/TIEF] = [VAR]b_L[/VAR]/[VAR]L_L[/VAR] cm, dl[TIEF]A[/TIEF] = [VAR]dL_L[/VAR] cm, l[TIEF]1[/TIEF] = [VAR]L_1[/VAR] cm[/LINE]
-[LINE]Belastung|V[TIEF]d[/TIEF] = [VAR]V_d[/VAR] kN, Nutzungsklasse [VAR]NKL[/VAR], [VAR]LED[/VAR]: k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]g_M[/VAR], f[TIEF]c,90,d[/TIEF] = [VAR]f_c90d[/VAR] N/mm², k[TIEF]c,90[/TIEF] = [VAR]k_c90[/VAR][/LINE]
-[LINE]Verstärkung|[VAR]Schraube[/VAR][/LINE]
-[LINE]Anordnung|n[TIEF]0[/TIEF] · n[TIEF]90[/TIEF] = [VAR]n_0[/VAR] · [VAR]n_90[/VAR] = [VAR]n_Sr[/VAR], n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], a[TIEF]1[/TIEF]/a[TIEF]2[/TIEF]/a[TIEF]1,c[/TIEF]/a[TIEF]2,c[/TIEF] = [VAR]a_1[/VAR]/[VAR]a_2[/VAR]/[VAR]a_1c[/VAR]/[VAR]a_2c[/VAR] cm[/LINE]
-[LINE]Herausziehen|f[TIEF]ax,k[/TIEF] = [VAR]f_axk[/VAR] N/mm² ([SYM]r[/SYM][TIEF]a[/TIEF] = [VAR]ref_ROH_ax[/VAR] kg/m³), f[TIEF]1,k[/TIEF] = [VAR]Formel_f1k[/VAR] = [VAR]f_1k[/VAR] N/mm²[/LINE]
-[LINE]Je Schraube|d = [VAR]d_Sr[/VAR] mm, l[TIEF]ef[/TIEF] = [VAR]l_ef[/VAR] mm: min(R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR]; R[TIEF]ki,d[/TIEF] = [VAR]R_kid[/VAR]) = [VAR]R_Srd[/VAR] kN[/LINE]
-[LINE]Wirksame Längen|l[TIEF]ef,1[/TIEF] = [VAR]Formel_lef1[/VAR] = [VAR]l_ef1[/VAR] mm, l[TIEF]ef,2[/TIEF] = [VAR]Formel_lef2[/VAR] = [VAR]l_ef2[/VAR] mm[/LINE]
-[LINE]Querdruck|R[TIEF]1,90,d[/TIEF] = [VAR]R_190d[/VAR] kN, R[TIEF]2,90,d[/TIEF] = [VAR]R_290d[/VAR] kN, R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN[/LINE]
+[LINE][FONT]NAME=Arial,SIZE=8[/FONT][TXTID]M12-Traeger[/TXTID]|[VAR]MAT[/VAR] [VAR]FKL[/VAR], [SYM]r[/SYM][TIEF]k[/TIEF] = [VAR]ROH[/VAR] kg/m³, b/h = [VAR]b_T[/VAR]/[VAR]h_T[/VAR] cm[/LINE]
+[LINE][TXTID]M12-Auflager[/TXTID]|[VAR]L_Typ[/VAR], b[TIEF]A[/TIEF]/l[TIEF]A[/TIEF] = [VAR]b_L[/VAR]/[VAR]L_L[/VAR] cm, dl[TIEF]A[/TIEF] = [VAR]dL_L[/VAR] cm, l[TIEF]1[/TIEF] = [VAR]L_1[/VAR] cm[/LINE]
+[LINE][TXTID]M12-Belastung[/TXTID]|V[TIEF]d[/TIEF] = [VAR]V_d[/VAR] kN, [TXTID]M12-NKL[/TXTID] [VAR]NKL[/VAR], [VAR]LED[/VAR]: k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]g_M[/VAR], f[TIEF]c,90,d[/TIEF] = [VAR]f_c90d[/VAR] N/mm², k[TIEF]c,90[/TIEF] = [VAR]k_c90[/VAR][/LINE]
+[LINE][TXTID]M12-Verstaerkung[/TXTID]|[VAR]Schraube[/VAR][/LINE]
+[LINE][TXTID]M12-R-Anordnung[/TXTID]|n[TIEF]0[/TIEF] · n[TIEF]90[/TIEF] = [VAR]n_0[/VAR] · [VAR]n_90[/VAR] = [VAR]n_Sr[/VAR], n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], a[TIEF]1[/TIEF]/a[TIEF]2[/TIEF]/a[TIEF]1,c[/TIEF]/a[TIEF]2,c[/TIEF] = [VAR]a_1[/VAR]/[VAR]a_2[/VAR]/[VAR]a_1c[/VAR]/[VAR]a_2c[/VAR] cm[/LINE]
+[LINE][TXTID]M12-R-Herausziehen[/TXTID]|f[TIEF]ax,k[/TIEF] = [VAR]f_axk[/VAR] N/mm² ([SYM]r[/SYM][TIEF]a[/TIEF] = [VAR]ref_ROH_ax[/VAR] kg/m³), f[TIEF]1,k[/TIEF] = [VAR]Formel_f1k[/VAR] = [VAR]f_1k[/VAR] N/mm²[/LINE]
+[LINE][TXTID]M12-R-JeSr[/TXTID]|d = [VAR]d_Sr[/VAR] mm, l[TIEF]ef[/TIEF] = [VAR]l_ef[/VAR] mm: min(R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR]; R[TIEF]ki,d[/TIEF] = [VAR]R_kid[/VAR]) = [VAR]R_Srd[/VAR] kN[/LINE]
+[LINE][TXTID]M12-R-lef[/TXTID]|l[TIEF]ef,1[/TIEF] = [VAR]Formel_lef1[/VAR] = [VAR]l_ef1[/VAR] mm, l[TIEF]ef,2[/TIEF] = [VAR]Formel_lef2[/VAR] = [VAR]l_ef2[/VAR] mm[/LINE]
+[LINE][TXTID]M12-R-Querdruck[/TXTID]|R[TIEF]1,90,d[/TIEF] = [VAR]R_190d[/VAR] kN, R[TIEF]2,90,d[/TIEF] = [VAR]R_290d[/VAR] kN, R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN[/LINE]
 [/PARA]'),
 ('M13-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul13[/TXTID][/LINE]
 [TAB][COL]25/% L,25/% L,25/% L,25/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=9[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR]|Lasten nach|[VAR]CodeLoads[/VAR][/LINE]
-[LINE]Bauteil 2 (oben)|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm|Bauteil 1 (unten)|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
-[LINE]Stützweite|L = [VAR]LSys[/VAR] m|Lasten|g = [VAR]gLast[/VAR], q = [VAR]p1Last[/VAR] kN/m[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR]|Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE][FONT]NAME=Arial,SIZE=9[/FONT][TXTID]M13-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR]|[TXTID]M13-R-Lastnorm[/TXTID]|[VAR]CodeLoads[/VAR][/LINE]
+[LINE][TXTID]M13-grp12[/TXTID]|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm|[TXTID]M13-grp11[/TXTID]|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
+[LINE][TXTID]M13-lab_t33head[/TXTID]|L = [VAR]LSys[/VAR] m|[TXTID]M13-R-Lasten[/TXTID]|g = [VAR]gLast[/VAR], q = [VAR]p1Last[/VAR] kN/m[/LINE]
+[LINE][TXTID]M13-grp_NKL[/TXTID]|[VAR]NKL[/VAR]|[TXTID]M13-R-LED[/TXTID]|[VAR]LED[/VAR][/LINE]
 [TAB][COL]25/% L,75/% L[/COL][/TAB]
-[LINE]Verbindungsmittel|[VAR]Schrauben[/VAR][/LINE]
+[LINE][TXTID]M13-R-VM[/TXTID]|[VAR]Schrauben[/VAR][/LINE]
 [TAB][COL]25/% L,25/% L,25/% L,25/% L[/COL][/TAB]
-[LINE]Einschraubwinkel|[SYM]a[/SYM] = [VAR]ALFA_SR[/VAR]°|Setztiefe|s = [VAR]s_VM[/VAR] cm[/LINE]
-[LINE]Tragfähigkeit je Schraube|R[TIEF]d[/TIEF] = [VAR]R_hord1_t0[/VAR] kN|Herausziehen|R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN[/LINE]
-[LINE]Ausnutzung Biegung|[VAR]mue_M1_t0[/VAR] (oben), [VAR]mue_M2_t0[/VAR] (unten)|Ausnutzung Schub|[VAR]mue_V1_t0[/VAR] (oben), [VAR]mue_V2_t0[/VAR] (unten)[/LINE]
-[LINE]Ausnutzung Schrauben|[VAR]mue_VM1_t0[/VAR]|Biegesteifigkeit|EI[TIEF]ef[/TIEF] = [VAR]EI_TFK_t0[/VAR] kNcm²[/LINE]
-[LINE]Durchbiegung w[TIEF]Q,inst[/TIEF]|[VAR]w_Qinst_1[/VAR] cm ≤ [VAR]zul_w1[/VAR] cm|w[TIEF]fin[/TIEF] - w[TIEF]G,inst[/TIEF]|[VAR]w_Qinst_2[/VAR] cm ≤ [VAR]zul_w2[/VAR] cm[/LINE]
+[LINE][TXTID]M13-grp22[/TXTID]|[SYM]a[/SYM] = [VAR]ALFA_SR[/VAR]°|[TXTID]M13-R-sVM[/TXTID]|s = [VAR]s_VM[/VAR] cm[/LINE]
+[LINE][TXTID]M13-R-RSr[/TXTID]|R[TIEF]d[/TIEF] = [VAR]R_hord1_t0[/VAR] kN|[TXTID]M13-R-Herausziehen[/TXTID]|R[TIEF]ax,d[/TIEF] = [VAR]R_axd[/VAR] kN[/LINE]
+[LINE][TXTID]M13-R-EtaM[/TXTID]|[VAR]mue_M1_t0[/VAR] ([TXTID]M13-R-oben[/TXTID]), [VAR]mue_M2_t0[/VAR] ([TXTID]M13-R-unten[/TXTID])|[TXTID]M13-R-EtaV[/TXTID]|[VAR]mue_V1_t0[/VAR] ([TXTID]M13-R-oben[/TXTID]), [VAR]mue_V2_t0[/VAR] ([TXTID]M13-R-unten[/TXTID])[/LINE]
+[LINE][TXTID]M13-R-EtaVM[/TXTID]|[VAR]mue_VM1_t0[/VAR]|[TXTID]M13-R-EI[/TXTID]|EI[TIEF]ef[/TIEF] = [VAR]EI_TFK_t0[/VAR] kNcm²[/LINE]
+[LINE][TXTID]M13-R-Durchbiegung[/TXTID] w[TIEF]Q,inst[/TIEF]|[VAR]w_Qinst_1[/VAR] cm ≤ [VAR]zul_w1[/VAR] cm|w[TIEF]fin[/TIEF] - w[TIEF]G,inst[/TIEF]|[VAR]w_Qinst_2[/VAR] cm ≤ [VAR]zul_w2[/VAR] cm[/LINE]
 [/PARA]'),
 ('M14-D-DIN1052-08','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul14[/TXTID][/LINE]
 [TAB][COL]25/% L,25/% L,25/% L,25/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=9[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR]|Lasten nach|[VAR]CodeLoads[/VAR][/LINE]
-[LINE]Träger|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm|Verstärkung ([VAR]nBauteile[/VAR])|[IF]IsStahl[IS]TRUE[THEN]f[TIEF]y,k[/TIEF] = [VAR]FKL1[/VAR], t/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[ELSE][VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[/IF][/LINE]
-[LINE]Stützweite|L = [VAR]LSys[/VAR] cm|Lasten|g = [VAR]g[/VAR], q = [VAR]q1[/VAR] kN/m[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR]|Lasteinwirkungsdauer|[VAR]LED[/VAR][/LINE]
+[LINE][FONT]NAME=Arial,SIZE=9[/FONT][TXTID]M14-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR]|[TXTID]M14-R-Lastnorm[/TXTID]|[VAR]CodeLoads[/VAR][/LINE]
+[LINE][TXTID]M14-btn_P01[/TXTID]|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm|[TXTID]M14-btn_P02[/TXTID] ([VAR]nBauteile[/VAR])|[IF]IsStahl[IS]TRUE[THEN]f[TIEF]y,k[/TIEF] = [VAR]FKL1[/VAR], t/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[ELSE][VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm[/IF][/LINE]
+[LINE][TXTID]M14-lab_t13head[/TXTID]|L = [VAR]LSys[/VAR] cm|[TXTID]M14-R-Lasten[/TXTID]|g = [VAR]g[/VAR], q = [VAR]q1[/VAR] kN/m[/LINE]
+[LINE][TXTID]M14-grp_NKL[/TXTID]|[VAR]NKL[/VAR]|[TXTID]M14-R-LED[/TXTID]|[VAR]LED[/VAR][/LINE]
 [TAB][COL]25/% L,75/% L[/COL][/TAB]
-[LINE]Verbindungsmittel|[VAR]Schraube[/VAR][/LINE]
+[LINE][TXTID]M14-grp31[/TXTID]|[VAR]Schraube[/VAR][/LINE]
 [TAB][COL]25/% L,25/% L,25/% L,25/% L[/COL][/TAB]
-[LINE]Schraubenabstand|e = [VAR]eVM[/VAR] cm|Einschraubwinkel|[SYM]a[/SYM] = [VAR]ALFA_Sr[/VAR]°[/LINE]
-[LINE]Kraft je Schraube|F[TIEF]90,d[/TIEF] = [VAR]F_90d[/VAR] kN|Tragfähigkeit je Schraube|R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN[/LINE]
-[LINE]Ausnutzung Träger|Biegung [VAR]Eta_M2[/VAR], Schub [VAR]Eta_V2[/VAR]|Ausnutzung Verstärkung|Biegung [VAR]Eta_M1[/VAR], Schub [VAR]Eta_V1[/VAR][/LINE]
-[LINE]Durchbiegung|w[TIEF]inst[/TIEF] = [VAR]w_inst[/VAR] cm|Enddurchbiegung|w[TIEF]fin[/TIEF] = [VAR]w_fin[/VAR] cm[/LINE]
+[LINE][TXTID]M14-R-eVM[/TXTID]|e = [VAR]eVM[/VAR] cm|[TXTID]M14-R-Einschraubwinkel[/TXTID]|[SYM]a[/SYM] = [VAR]ALFA_Sr[/VAR]°[/LINE]
+[LINE][TXTID]M14-R-F90[/TXTID]|F[TIEF]90,d[/TIEF] = [VAR]F_90d[/VAR] kN|[TXTID]M14-R-R90[/TXTID]|R[TIEF]90,d[/TIEF] = [VAR]R_90d[/VAR] kN[/LINE]
+[LINE][TXTID]M14-R-EtaTraeger[/TXTID]|[TXTID]M14-R-Biegung[/TXTID] [VAR]Eta_M2[/VAR], [TXTID]M14-R-Schub[/TXTID] [VAR]Eta_V2[/VAR]|[TXTID]M14-R-EtaVerst[/TXTID]|[TXTID]M14-R-Biegung[/TXTID] [VAR]Eta_M1[/VAR], [TXTID]M14-R-Schub[/TXTID] [VAR]Eta_V1[/VAR][/LINE]
+[LINE][TXTID]M14-R-Durchbiegung[/TXTID]|w[TIEF]inst[/TIEF] = [VAR]w_inst[/VAR] cm|[TXTID]M14-R-wfin[/TXTID]|w[TIEF]fin[/TIEF] = [VAR]w_fin[/VAR] cm[/LINE]
 [/PARA]');
 INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT replace(TextKey, '-DIN1052-08', '-EC'), TextCode
  FROM Tab_TextCodeForOutput WHERE TextKey IN ('M03-D-DIN1052-08', 'M06-D-DIN1052-08', 'M07-D-DIN1052-08', 'M08-D-DIN1052-08', 'M10-D-DIN1052-08', 'M12-D-DIN1052-08', 'M13-D-DIN1052-08', 'M14-D-DIN1052-08');
@@ -1156,6 +1156,32 @@ INSERT INTO Tab_M01_Labels VALUES
  ('opt51B','M01-opt51B','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('opt51C','M01-opt51C','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t61head','M01-t61','TT-Keiner',0,1,'Microsoft Sans Serif',8.25,0,0);
+-- Captions of the report (Modul01.xml) and of the results panel (M01-D-*).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M01-R-Norm','Nachweis nach','Design code'),
+ ('M01-R-Lastannahmen','Lastannahmen nach','Loads to'),
+ ('M01-R-Lasten','Lastannahmen','Loads'),
+ ('M01-R-Anschrift','Anschrift','Address'),
+ ('M01-R-DachLasten','Dach und Lasten','Roof and loads'),
+ ('M01-R-Gelaende','Geländehöhe','Altitude'),
+ ('M01-R-druckfest','druckfest','pressure-resistant'),
+ ('M01-R-Sig10','Druckspannung bei 10 % Stauchung','Compressive stress at 10 % strain'),
+ ('M01-R-EModul','E-Modul','Modulus of elasticity'),
+ ('M01-R-Spannung10','Spannung bei 10 %','Stress at 10 %'),
+ ('M01-R-Ergebnis','Ergebnis','Result'),
+ ('M01-R-VM','Verbindungsmittel','Fasteners'),
+ ('M01-R-Zulassung','Zulassung','Approval'),
+ ('M01-R-SrAnordnung','Schraubenanordnung','Screw arrangement'),
+ ('M01-R-Anordnung','Anordnung','Arrangement'),
+ ('M01-R-Geneigt','Geneigte Schrauben','Inclined screws'),
+ ('M01-R-Senkrecht','Senkrechte Schrauben','Vertical screws'),
+ ('M01-R-GeneigtSenkrecht','geneigt / senkrecht','inclined / vertical'),
+ ('M01-R-eSr','Schraubenabstand','Screw spacing'),
+ ('M01-R-nSr','Anzahl Schrauben','Number of screws'),
+ ('M01-R-GL','Konterlatten gesamt','Counter battens in total'),
+ ('M01-R-eSrBereiche','Schraubenabstand in den Bereichen 1, 2, 3','Screw spacing in zones 1, 2, 3'),
+ ('M01-R-Draufsicht','Dachfläche mit Konterlatten und Schrauben (Draufsicht)','Roof area with counter battens and screws (plan view)'),
+ ('M01-R-Bearbeiter','Bearbeiter','Engineer');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M01-P01','Projekt','Project'),
  ('M01-P02','Dach und Wind','Roof and wind'),
@@ -1358,6 +1384,39 @@ INSERT INTO Tab_M03_Labels VALUES
  ('lab_t42head','M03-lab_t42head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t43head','M03-lab_t43head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t44head','M03-lab_t44head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+-- Captions of the report (Modul03.xml) and of the results panel (M03-D-*).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M03-R-Norm','Nachweis nach','Design code'),
+ ('M03-R-KraftFaser','Winkel der Kraft zur Faser','Angle of the force to the grain'),
+ ('M03-R-KraftZurFaser','Kraft zur Faser','force to grain'),
+ ('M03-R-KFW','Kraft-Faser-Winkel','Force-grain angle'),
+ ('M03-R-fh','Lochleibungsfestigkeit','Embedment strength'),
+ ('M03-R-Lochleibung','Lochleibung','Embedment'),
+ ('M03-R-Mindestabstaende','Mindestabstände','Minimum spacings'),
+ ('M03-R-NutzungEinwirkungen','Nutzung, Einwirkungen','Service, actions'),
+ ('M03-R-VM','Verbindungsmittel','Fasteners'),
+ ('M03-R-Einbau','Einbau','Installation'),
+ ('M03-R-Setztiefe','Setztiefe','setting depth'),
+ ('M03-R-My','Fließmoment','Yield moment'),
+ ('M03-R-MyAx','Fließmoment, Ausziehen','Yield moment, withdrawal'),
+ ('M03-R-lef','Wirksame Längen','Effective lengths'),
+ ('M03-R-Kopf','Kopf','head'),
+ ('M03-R-Schaft','Schaft','shank'),
+ ('M03-R-Spitze','Spitze','tip'),
+ ('M03-R-f1k','Ausziehparameter','Withdrawal parameters'),
+ ('M03-R-Rax','Ausziehtragfähigkeit','Withdrawal capacity'),
+ ('M03-R-RaxSr','Ausziehtragfähigkeit der Schraube','Withdrawal capacity of the screw'),
+ ('M03-R-desAnschlusses','des Anschlusses','of the connection'),
+ ('M03-R-Rla','Tragfähigkeit auf Abscheren je Scherfuge','Lateral capacity per shear plane'),
+ ('M03-R-Rd','Tragfähigkeit','Capacity'),
+ ('M03-R-EtaLa','Ausnutzungsgrad Abscheren','Utilisation in shear'),
+ ('M03-R-EtaAx','Ausnutzungsgrad Herausziehen','Utilisation in withdrawal'),
+ ('M03-R-Eta','Ausnutzungsgrad','Utilisation'),
+ ('M03-R-Abscheren','Abscheren','shear'),
+ ('M03-R-Herausziehen','Herausziehen','withdrawal'),
+ ('M03-R-kombiniert','kombiniert','combined'),
+ ('M03-R-Abstaende1','Abstände Bauteil 1','Spacings member 1'),
+ ('M03-R-Abstaende2','Abstände Bauteil 2','Spacings member 2');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M03-btn_P01','Verbindung','Connection'),
  ('M03-btn_P02','Bauteile','Members'),
@@ -1542,6 +1601,32 @@ INSERT INTO Tab_M07_Labels VALUES
  ('lab_t52head','M07-lab_t52head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t53head','M07-lab_t53head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t54head','M07-lab_t54head','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+-- Captions of the report (Modul07.xml) and of the results panel (M07-D-*).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M07-R-Norm','Nachweis nach','Design code'),
+ ('M07-R-Nutzung','Nutzung','Service'),
+ ('M07-R-NutzungEinwirkung','Nutzung, Einwirkung','Service, action'),
+ ('M07-R-Nd','Normalkraft (Bemessungswert)','Axial force (design value)'),
+ ('M07-R-VM','Verbindungsmittel','Fasteners'),
+ ('M07-R-nSr','Anzahl Schrauben','Number of screws'),
+ ('M07-R-zulL','zulässige Länge','permissible length'),
+ ('M07-R-bis','bis','to'),
+ ('M07-R-Setztiefe','Setztiefe','setting depth'),
+ ('M07-R-Mindestabstaende','Mindestabstände','Minimum spacings'),
+ ('M07-R-Abstaende','Abstände','Spacings'),
+ ('M07-R-lef','Wirksame Längen','Effective lengths'),
+ ('M07-R-Kopf','Kopf','head'),
+ ('M07-R-Schaft','Schaft','shank'),
+ ('M07-R-Spitze','Spitze','tip'),
+ ('M07-R-RdSr','Tragfähigkeit je Schraube','Capacity per screw'),
+ ('M07-R-RdAnschluss','Tragfähigkeit des Anschlusses','Capacity of the connection'),
+ ('M07-R-Rd','Tragfähigkeit','Capacity'),
+ ('M07-R-jeSr','je Schraube','per screw'),
+ ('M07-R-Anschluss','Anschluss','connection'),
+ ('M07-R-Eta','Ausnutzungsgrad','Utilisation'),
+ ('M07-R-Ergebnis','Ergebnis','Result'),
+ ('M07-R-OK','Nachweis erfüllt','Check fulfilled'),
+ ('M07-R-nichtOK','Nachweis nicht erfüllt','Check not fulfilled');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M07-btn_P01','Verbindung','Connection'),
  ('M07-btn_P02','Bauteile','Members'),
@@ -1968,6 +2053,23 @@ INSERT INTO Tab_M10_Labels VALUES
  ('lab_t42head','M10-Kopfform','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t43head','M10-dSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t44head','M10-lSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+-- Captions of the report (Modul10.xml) and of the results panel (M10-D-*).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M10-R-Norm','Nachweis nach','Design code'),
+ ('M10-R-F90d','Anschlusskraft rechtwinklig zur Faser','Connection force perpendicular to the grain'),
+ ('M10-R-Reihen','Verbindungsmittelreihen','Fastener rows'),
+ ('M10-R-a','Abstand vom belasteten Rand','Distance from the loaded edge'),
+ ('M10-R-Festigkeit','Festigkeit','Strength'),
+ ('M10-R-Beiwerte','Beiwerte','Factors'),
+ ('M10-R-Ft90','Querzugkraft','Tension force perpendicular to the grain'),
+ ('M10-R-R90','Querzugtragfähigkeit','Capacity in tension perpendicular to the grain'),
+ ('M10-R-Querzug','Querzug','Tension perp.'),
+ ('M10-R-Eta90','Ausnutzungsgrad Querzug','Utilisation in tension perpendicular to the grain'),
+ ('M10-R-EtaSr','Ausnutzungsgrad Schrauben','Utilisation of the screws'),
+ ('M10-R-Ausnutzung','Ausnutzung','utilisation'),
+ ('M10-R-Schraube','Schraube','Screw'),
+ ('M10-R-RSr','Tragfähigkeit je Schraube','Capacity per screw'),
+ ('M10-R-nSr','Anzahl Schrauben','Number of screws');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M10-Traeger','Träger','Beam'),
  ('M10-Anschluss','Anschluss','Connection'),
@@ -2101,6 +2203,24 @@ INSERT INTO Tab_M12_Labels VALUES
  ('lab_t42head','M12-Kopfform','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t43head','M12-dSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('lab_t44head','M12-lSr','TT-Keiner',1,1,'Microsoft Sans Serif',8.25,0,0);
+-- Captions of the report (Modul12.xml) and of the results panel (M12-D-*).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M12-R-Norm','Nachweis nach','Design code'),
+ ('M12-R-Vd','Auflagerkraft (Bemessungswert)','Support force (design value)'),
+ ('M12-R-fc90','Querdruckfestigkeit','Compressive strength perpendicular to the grain'),
+ ('M12-R-Anordnung','Anordnung','Arrangement'),
+ ('M12-R-Abstaende','Abstände','Spacings'),
+ ('M12-R-Schraube','Schraube','Screw'),
+ ('M12-R-Rax','Tragfähigkeit auf Herausziehen','Withdrawal capacity'),
+ ('M12-R-Rki','Tragfähigkeit auf Knicken','Buckling capacity'),
+ ('M12-R-RSr','Tragfähigkeit je Schraube','Capacity per screw'),
+ ('M12-R-R190','Querdrucktragfähigkeit an der Auflagerfläche','Compression capacity perpendicular to the grain at the bearing area'),
+ ('M12-R-R290','Querdrucktragfähigkeit in Höhe der Schraubenspitzen','Compression capacity perpendicular to the grain at the level of the screw tips'),
+ ('M12-R-R90','Querdrucktragfähigkeit','Compression capacity perpendicular to the grain'),
+ ('M12-R-Herausziehen','Herausziehen','Withdrawal'),
+ ('M12-R-JeSr','Je Schraube','Per screw'),
+ ('M12-R-lef','Wirksame Längen','Effective lengths'),
+ ('M12-R-Querdruck','Querdruck','Compression perp.');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M12-Traeger','Träger','Beam'),
  ('M12-Auflager','Auflager','Support'),
@@ -2265,6 +2385,51 @@ INSERT INTO Tab_M13_Labels (ControlName, TextIndex, TextIndexToolTip, Visible, E
  ('lab_t42head','M13-lab_t42head','M13-lab_t42head',1,1,'Microsoft Sans Serif',8,0,0),
  ('lab_t43head','M13-lab_t43head','M13-lab_t43head',1,1,'Microsoft Sans Serif',8,0,0),
  ('lab_t44head','M13-lab_t44head','M13-lab_t44head',1,1,'Microsoft Sans Serif',8,0,0);
+-- Captions of the report (Modul13.xml) and of the results panel (M13-D-*).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M13-R-Norm','Nachweis nach','Design code'),
+ ('M13-R-Lastnorm','Lasten nach','Loads to'),
+ ('M13-R-System','System und Belastung','System and loading'),
+ ('M13-R-Lasten','Lasten','Loads'),
+ ('M13-R-LED','Lasteinwirkungsdauer','Load duration'),
+ ('M13-R-Material','Material','Material'),
+ ('M13-R-zA','Schwerpunktabstand','Centroid distance'),
+ ('M13-R-TFK','Tragfähigkeit','load-bearing capacity'),
+ ('M13-R-GTK','Gebrauchstauglichkeit','serviceability'),
+ ('M13-R-Schraube','Schraube','Screw'),
+ ('M13-R-Kopf','Kopf','head'),
+ ('M13-R-Spitze','Spitze','tip'),
+ ('M13-R-Kombination','Kombination','combination'),
+ ('M13-R-Biegung','Biegung','Bending'),
+ ('M13-R-Ausnutzung','Ausnutzung','utilisation'),
+ ('M13-R-Normalspannung','Normalspannung','normal stress'),
+ ('M13-R-Schub','Schub','Shear'),
+ ('M13-R-Verbund','Verbundquerschnitt','Composite section'),
+ ('M13-R-OhneSchalung','Ohne Schalung zwischen den Bauteilen','No sheathing between the members'),
+ ('M13-R-EIef','Wirksame Biegesteifigkeit','Effective bending stiffness'),
+ ('M13-R-Verbindung','Verbindung','Connection'),
+ ('M13-R-Holz','Holz','timber'),
+ ('M13-R-schnittig','schnittig','shear'),
+ ('M13-R-RdSr','Tragfähigkeit je Schraube','capacity per screw'),
+ ('M13-R-RSr','Tragfähigkeit je Schraube','Capacity per screw'),
+ ('M13-R-VM','Verbindungsmittel','Fasteners'),
+ ('M13-R-Setztiefe','Setztiefe','setting depth'),
+ ('M13-R-sVM','Setztiefe','Setting depth'),
+ ('M13-R-Reihen','Reihen','rows'),
+ ('M13-R-vorgebohrt','Schrauben vorgebohrt','Screws pre-drilled'),
+ ('M13-R-nichtVorgebohrt','Schrauben nicht vorgebohrt','Screws not pre-drilled'),
+ ('M13-R-Durchbiegungen','Durchbiegungen','Deflections'),
+ ('M13-R-Durchbiegung','Durchbiegung','Deflection'),
+ ('M13-R-quasi','quasi-ständig','quasi-permanent'),
+ ('M13-R-Schwingung','Schwingung','Vibration'),
+ ('M13-R-Bearbeiter','Bearbeiter','Engineer'),
+ ('M13-R-Herausziehen','Herausziehen','Withdrawal'),
+ ('M13-R-EtaM','Ausnutzung Biegung','Bending utilisation'),
+ ('M13-R-EtaV','Ausnutzung Schub','Shear utilisation'),
+ ('M13-R-EtaVM','Ausnutzung Schrauben','Screw utilisation'),
+ ('M13-R-oben','oben','top'),
+ ('M13-R-unten','unten','bottom'),
+ ('M13-R-EI','Biegesteifigkeit','Bending stiffness');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M13-btn_P01','Querschnitt','Cross-section'),
  ('M13-btn_P02','Anordnung','Layout'),
@@ -2469,6 +2634,37 @@ INSERT INTO Tab_M14_Labels (ControlName, TextIndex, TextIndexToolTip, Visible, E
  ('lab_t52head','M14-lab_t52head','M14-lab_t52head',1,1,'Microsoft Sans Serif',8,0,0),
  ('lab_t53head','M14-lab_t53head','M14-lab_t53head',1,1,'Microsoft Sans Serif',8,0,0),
  ('lab_t54head','M14-lab_t54head','M14-lab_t54head',1,1,'Microsoft Sans Serif',8,0,0);
+-- Captions of the report (Modul14.xml) and of the results panel (M14-D-*).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M14-R-Norm','Nachweis nach','Design code'),
+ ('M14-R-Lastnorm','Lasten nach','Loads to'),
+ ('M14-R-System','System und Belastung','System and loading'),
+ ('M14-R-Lasten','Lasten','Loads'),
+ ('M14-R-LED','Lasteinwirkungsdauer','Load duration'),
+ ('M14-R-Lastaufteilung','Lastaufteilung','Load sharing'),
+ ('M14-R-EI','Biegesteifigkeit','Bending stiffness'),
+ ('M14-R-Lastanteil','Lastanteil','Load share'),
+ ('M14-R-qd','Bemessungslast','Design load'),
+ ('M14-R-ueberSr','über die Schrauben','through the screws'),
+ ('M14-R-QS','Querschnittsnachweise','Cross-section checks'),
+ ('M14-R-EtaM','Ausnutzung Biegung','utilisation in bending'),
+ ('M14-R-Biegung','Biegung','bending'),
+ ('M14-R-Schub','Schub','shear'),
+ ('M14-R-Durchbiegungen','Durchbiegungen','Deflections'),
+ ('M14-R-Durchbiegung','Durchbiegung','Deflection'),
+ ('M14-R-wfin','Enddurchbiegung','Final deflection'),
+ ('M14-R-quasi','quasi-ständig','quasi-permanent'),
+ ('M14-R-Einschraubwinkel','Einschraubwinkel','Screw angle'),
+ ('M14-R-eVM','Schraubenabstand','Screw spacing'),
+ ('M14-R-Schrauben','Schrauben','screws'),
+ ('M14-R-uebereinander','übereinander','one above the other'),
+ ('M14-R-nebeneinander','nebeneinander','side by side'),
+ ('M14-R-jeGruppe','je Gruppe','per group'),
+ ('M14-R-F90','Kraft je Schraube','Force per screw'),
+ ('M14-R-R90','Tragfähigkeit je Schraube','Capacity per screw'),
+ ('M14-R-EtaTraeger','Ausnutzung Träger','Beam utilisation'),
+ ('M14-R-EtaVerst','Ausnutzung Verstärkung','Reinforcement utilisation'),
+ ('M14-R-Bearbeiter','Bearbeiter','Engineer');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M14-btn_P01','Träger','Beam'),
  ('M14-btn_P02','Verstärkung','Reinforcement'),
@@ -2712,6 +2908,13 @@ INSERT INTO Tab_M0303_Labels (ControlName, TextIndex, TextIndexToolTip, Visible,
  ('Lab5_07','M0303-LF7','M0303-LF7',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('Lab5_08','M0303-LF8','M0303-LF8',1,1,'Microsoft Sans Serif',8.25,0,0),
  ('Lab5_09','M0303-LF9','M0303-LF9',1,1,'Microsoft Sans Serif',8.25,0,0);
+-- Captions of the report (Modul0303.xml) and of the results panel (M0303-D-*).
+INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
+ ('M0303-R-Norm','Nachweis nach','Design code'),
+ ('M0303-R-Neigung','Neigung','slope'),
+ ('M0303-R-Hebelarm','Erforderlicher Hebelarm','Required lever arm'),
+ ('M0303-R-nInnen','Schrauben Zug-/Druckplatte innen','Screws, inner tension/compr. plate'),
+ ('M0303-R-nAussen','Schrauben Zug-/Druckplatte außen','Screws, outer tension/compr. plate');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M0303-P01','Eckvariante','Corner type'),
  ('M0303-P02','Binder','Beam'),
@@ -2815,14 +3018,14 @@ UPDATE Tab_M0303_Controls SET MustInput = (InputTyp = 0), GrpIndex = CASE
 -- (StatikM0303_Ausgabe.set_OutputVariablesM0303); the print path reads the same content from Modul0303.xml.
 INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT column1, '[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul0303[/TXTID][/LINE]
 [TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT]Nachweis nach|[VAR]CodeTimber[/VAR][/LINE]
-[LINE]Eckvariante|[VAR]Variante[/VAR][/LINE]
-[LINE]Binder|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm, Neigung [VAR]Alfa1[/VAR] °[/LINE]
-[LINE]Stütze|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
-[LINE]Nutzungsklasse|[VAR]NKL[/VAR][/LINE]
-[LINE]Erforderlicher Hebelarm|[VAR]xM_eff[/VAR] cm[/LINE]
-[LINE]Schrauben Zug-/Druckplatte innen|[VAR]nZD_Innen[/VAR][/LINE]
-[LINE]Schrauben Zug-/Druckplatte außen|[VAR]nZD_Aussen[/VAR][/LINE]
+[LINE][FONT]NAME=Arial,SIZE=10[/FONT][TXTID]M0303-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR][/LINE]
+[LINE][TXTID]M0303-P01[/TXTID]|[VAR]Variante[/VAR][/LINE]
+[LINE][TXTID]M0303-P02[/TXTID]|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm, [TXTID]M0303-R-Neigung[/TXTID] [VAR]Alfa1[/VAR] °[/LINE]
+[LINE][TXTID]M0303-P03[/TXTID]|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
+[LINE][TXTID]M0303-grp_NKL[/TXTID]|[VAR]NKL[/VAR][/LINE]
+[LINE][TXTID]M0303-R-Hebelarm[/TXTID]|[VAR]xM_eff[/VAR] cm[/LINE]
+[LINE][TXTID]M0303-R-nInnen[/TXTID]|[VAR]nZD_Innen[/VAR][/LINE]
+[LINE][TXTID]M0303-R-nAussen[/TXTID]|[VAR]nZD_Aussen[/VAR][/LINE]
 [/PARA]' FROM (VALUES ('M0303-D-DIN1052-08'), ('M0303-D-EC'));
 
 -- Modul0601 form: captions (labels, group boxes, option buttons, panel buttons, load tabs), the texts of its

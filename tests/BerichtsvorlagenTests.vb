@@ -61,6 +61,17 @@ Public Class BerichtsvorlagenTests
             tc.SelectAll()
             Assert.StartsWith(Titel, tc.Selection.Text)
             Assert.Contains("Nachweis nach: DIN1052:2008-12", tc.Selection.Text)
+            ' With output language English the report's captions (TXTID) read in English, none in German.
+            Dim Englisch As New TXTextControl.TextControl
+            Call New XmlZuTextControlClient(Englisch, Path.Combine(Daten, "Modul" & Fall.Key & ".xml"), DBCom, New Spracheinstellungen(DBCom, "D", "GB", "D")) With {.OutputVariables = V, .MyPath = Bilder}.behandleRoot()
+            Englisch.SelectAll()
+            Dim NormZeile = Bericht.XmlDoc.SelectSingleNode("//LINE[VAR='CodeTimber']/TXTID")
+            Assert.NotNull(NormZeile)
+            Assert.Contains(DBCom.get_TextByTextID(NormZeile.InnerText, "GB") & ": DIN1052:2008-12", Englisch.Selection.Text)
+            For Each ID As Xml.XmlNode In Bericht.XmlDoc.SelectNodes("//TXTID")
+                Dim Deutsch = DBCom.get_TextByTextID(ID.InnerText, "D")
+                If Deutsch.Length > 3 And Not DBCom.get_TextByTextID(ID.InnerText, "GB").Contains(Deutsch) Then Assert.DoesNotContain(Deutsch, Englisch.Selection.Text)
+            Next
         Next
 
         ' Computed through its form, a module's report prints the captions the form hands over (member
