@@ -35,6 +35,8 @@ Public Class HauptprogrammTests
 
         Dim Haupt As MainForms.frm_MainMDI = Application.OpenForms.OfType(Of MainForms.frm_MainMDI)().Single()
         Assert.Equal("Dialog02", MainForms.ModulInitialisierenClass.CurModul.Key)
+        ' Closed, the dialog is disposed: a message box it owned is not finalized after its fonts.
+        Assert.True(MainForms.ModulInitialisierenClass.CurModul.CurForm.IsDisposed)
         Assert.True(Haupt.Visible)
         Assert.Equal("MELLENIA DoTec-Rechner (V2.00 - 14.09.2011)", Haupt.Text)
         Dim Menues = Haupt.MDIMenu.MenuItems.Cast(Of MenuItem)().Where(Function(m) m.Visible).Select(Function(m) m.Text.Replace("&", ""))

@@ -93,8 +93,25 @@ Public Class ModulFormularTests
     End Function
 
     ''' <summary>
-    ''' Modul03 (shear joint) and Modul10 (tension perpendicular to grain) open from the module
-    ''' table, draw, calculate the screws for the entered load and fill the result panel.
+    ''' The current module's results text (TextKey) drawn as its panel draws it, on a bitmap four
+    ''' times the panel's height: its lowest drawn pixel lies within the panel.
+    ''' </summary>
+    Friend Shared Sub PanelZeigtAlleZeilen(ByVal Haupt As frm_MainMDI, ByVal TextKey As String)
+        Dim Bild As Control = Finde(ModulInitialisierenClass.CurCalModul.CurForm, "PicErgebnis")
+        Dim Code As String = CStr(MyDBCom.DBCommands.getDataTableFromDB("SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='" & TextKey & "';", Haupt.DBCom.ConProgrDB).Rows(0)(0))
+        Using Hoch As New Drawing.Bitmap(Bild.ClientSize.Width, Bild.ClientSize.Height * 4), g As Drawing.Graphics = Drawing.Graphics.FromImage(Hoch)
+            g.Clear(Drawing.Color.White)
+            Ausgabe.AusgabeTabulator.InitialisiereBITMAP(Hoch)
+            Haupt.AusgabeFormelObj.SendOutputToDisplay(g, Code, New Collections.ArrayList, Nothing)
+            Dim Unten As Integer = Enumerable.Range(0, Hoch.Height).Reverse().First(Function(y) Enumerable.Range(0, Hoch.Width).Any(Function(x) Hoch.GetPixel(x, y).ToArgb() <> Drawing.Color.White.ToArgb()))
+            Assert.True(Unten < Bild.ClientSize.Height, TextKey & ": drawn to " & Unten & ", panel " & Bild.ClientSize.Height)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Modul03 (shear joint), Modul06 (secondary beam connection) and Modul10 (tension perpendicular
+    ''' to grain) open from the module table, draw, calculate the screws for the entered load and
+    ''' fill the result panel, which shows every row of its text at the start size (Modul08's too).
     ''' </summary>
     <Fact>
     Public Sub ModuleOeffnenRechnenUndErgebnisZeigen()
@@ -106,6 +123,7 @@ Public Class ModulFormularTests
             Assert.Null(Rechnen(Haupt, "Modul08", New Dictionary(Of String, String)))
             Assert.Equal("7.41", V("R_d"))
             Assert.Equal("4.06", V("F_t90d"))
+            PanelZeigtAlleZeilen(Haupt, "M08-D-DIN1052-08")
 
             ' C24 members 8 + 12 cm, V_d = 1 kN, medium-term load (k_mod 0.8 in service class 1).
             Dim Sr As TreeNode = Rechnen(Haupt, "Modul03", New Dictionary(Of String, String) From {{"opt_LED3", Nothing}, {"txt_t1", "8"}, {"txt_V_d", "1"}})
@@ -115,6 +133,12 @@ Public Class ModulFormularTests
             Assert.Equal("0.80", V("k_mod1"))
             Assert.Equal("1.00", V("V_d"))
             Assert.StartsWith("1 x " & Sr.Parent.Parent.Parent.Text, V("Schraube"))
+            PanelZeigtAlleZeilen(Haupt, "M03-D-DIN1052-08")
+
+            ' C24 main beam 12/24, secondary beam 10/20, 10 kN: crossed pairs, some thirty rows.
+            Assert.NotNull(Rechnen(Haupt, "Modul06", New Dictionary(Of String, String)))
+            Assert.Equal("True", V("Paare"))
+            PanelZeigtAlleZeilen(Haupt, "M06-D-DIN1052-08")
 
             ' C24 beam 12/30, two screws 15 and 25 cm from the loaded edge, F_90d = 15 kN.
             Sr = Rechnen(Haupt, "Modul10", New Dictionary(Of String, String) From {{"txt_V_d", "15"}})
@@ -122,6 +146,7 @@ Public Class ModulFormularTests
             Assert.Equal("15.00", V("F_90d"))
             Assert.Equal("30.0", V("h"))
             Assert.Equal("C24", V("FKL"))
+            PanelZeigtAlleZeilen(Haupt, "M10-D-DIN1052-08")
         Finally
             Beenden(Haupt)
         End Try

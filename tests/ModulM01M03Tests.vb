@@ -215,7 +215,8 @@ Public Class ModulM01M03Tests
     ''' <summary>
     ''' frm_Modul01_DIN from the program's start, as a new position opens it: a ridge of 150 m
     ''' (range 0..100) keeps the design panel shut; the results panel waits for a screw (a type node
-    ''' is none); the insulation name typed reaches the results, with the sketch.
+    ''' is none); the insulation name typed reaches the results, with the sketch, in a results
+    ''' panel that shows all its rows.
     ''' </summary>
     <Fact>
     Public Sub M01_Formular_PanelsSperrenUndDaemmstoffName()
@@ -248,6 +249,9 @@ Public Class ModulM01M03Tests
             Assert.Equal("Satteldach", V("DachForm"))
             Dim Skizze As Drawing.Bitmap = frm_MainMDI.BMPCollection(5)
             Assert.True(Enumerable.Range(0, 600).Any(Function(y) Skizze.GetPixel(300, y).R < 100), "Skizze leer")
+            ' The results panel shows every row, that of a pressure-resistant insulation too.
+            V("Druckfest") = "TRUE"
+            ModulFormularTests.PanelZeigtAlleZeilen(Haupt, "M01-D-DIN1052-08")
         Finally
             ModulFormularTests.Beenden(Haupt)
         End Try

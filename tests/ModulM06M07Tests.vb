@@ -85,6 +85,15 @@ Public Class ModulM06M07Tests
         Assert.True(M06.QuerZugNW)
         Assert.InRange(M06.QuerZugNT.Eingabe.a_zu_h, 0, 0.7)
         Assert.InRange(M06.QuerZugNT.Einwirkung.R_90d, 0, 10)
+
+        ' With English input the tree names it "Cylinder head"; the screw is reckoned as in German.
+        Dim R_axd = VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 20)).R_axd
+        Sprache = New MyDBCom.Spracheinstellungen(DBCom, "GB", "GB", "D")
+        Call New VM_TreeVerwaltenClass(DBCom, Sprache).VM_TreeInitialisierenNEW(New Windows.Forms.TreeView, "Modul06")
+        Assert.Equal("Cylinder head", VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 20)).VM_Node.Parent.Parent.Text)
+        M06 = EingabeM06(10)
+        Assert.False(BerechnungM06().Nachweis_M06_SelectedScrew(VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 20)), M06))
+        Assert.Equal(R_axd, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 20)).R_axd)
     End Sub
 
     ''' <summary>As frm_Modul07.get_EingabeParameter fills it: steel plate 10 mm on GL24h 24 cm, screws crossed at 45°.</summary>

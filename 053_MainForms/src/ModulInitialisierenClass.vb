@@ -346,8 +346,11 @@ Public Class ModulInitialisierenClass
         ' Text.
         CurModul.CurForm.Text = CurModul.Bezeichnung
         ' ShowDialog blocks until the dialog closes; its result is passed back through
-        ' DialogInitialisieren.
-        Dim result As System.Windows.Forms.DialogResult = CurModul.CurForm.ShowDialog
+        ' DialogInitialisieren. A dialog shown modally stays undisposed on closing, so it is
+        ' disposed here (its OK may have opened a module into CurModul meanwhile).
+        Dim Dialog As System.Windows.Forms.Form = CurModul.CurForm
+        Dim result As System.Windows.Forms.DialogResult = Dialog.ShowDialog
+        Dialog.Dispose()
         Return result
 
     End Function

@@ -705,7 +705,7 @@ Public Class VM_TreeVerwaltenClass
                 Case "TORDETRO", "ALDENIA", "ELBETIA", "ELBETIAMERK", "MELLENIA", "VELRETIX", "GALDETRA", "BELVARIA"
                     ' For these FIRM values all norms share one Tab_Statik table. The norm
                     ' only takes effect through the Tab_VM.<norm> flag in WHERE.
-                    CurSQL_StatikSchraube = "SELECT Tab_VM.*, Tab_Statik.*, Tab_Lev1.*, Tab_Lev2." & Sprache.LandesKennungInput & " " & _
+                    CurSQL_StatikSchraube = "SELECT Tab_VM.*, Tab_Statik.*, Tab_Lev1.*, Tab_Lev2." & Sprache.LandesKennungInput & IIf(Sprache.LandesKennungVMKatalog = Sprache.LandesKennungInput, "", ", Tab_Lev2." & Sprache.LandesKennungVMKatalog) & " " & _
                        "FROM ((Tab_VM INNER JOIN Tab_Lev1 ON Tab_VM.Lev1 = Tab_Lev1.VM_Typ) " & _
                        "INNER JOIN Tab_Lev2 ON Tab_VM.Lev2 = Tab_Lev2.Lev2) " & _
                        "INNER JOIN Tab_Statik ON Tab_VM.StatikID = Tab_Statik.StatikID " & _
@@ -857,7 +857,9 @@ Public Class VM_TreeVerwaltenClass
                             .ZulNr = IIf(IsDBNull(drBez("ZulNr")), "", drBez("ZulNr"))
                             .ref_ROH_ax = IIf(IsDBNull(drBez("ref_ROH_ax")), 0, drBez("ref_ROH_ax"))
                             .ref_ROH_head = IIf(IsDBNull(drBez("ref_ROH_head")), 0, drBez("ref_ROH_head"))
-                            .Kopfform = IIf(IsDBNull(drBez("Tab_Lev2." & Sprache.LandesKennungInput)), "", drBez("Tab_Lev2." & Sprache.LandesKennungInput))
+                            ' The head form by its catalogue (German) name, which the calculations compare
+                            ' with; the tree shows it in the input language.
+                            .Kopfform = IIf(IsDBNull(drBez("Tab_Lev2." & Sprache.LandesKennungVMKatalog)), "", drBez("Tab_Lev2." & Sprache.LandesKennungVMKatalog))
                             .KopfformID = drBez("Lev2")
                             .d_k = IIf(IsDBNull(drBez("d_k")), 0, drBez("d_k")) / 10
                             .k = IIf(IsDBNull(drBez("k")), 0, drBez("k")) / 10
