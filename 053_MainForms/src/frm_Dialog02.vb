@@ -297,6 +297,7 @@ Public Class frm_Dialog02
                     btn_OK.Enabled = True
                 Else
                     btn_OK.Enabled = False
+                    Exit For
                 End If
             End If
         Next
