@@ -4,7 +4,8 @@ Imports System.Windows.Forms
 Public Class HauptprogrammTests
 
     ''' <summary>
-    ''' Without a current project the start-up opens the new-project dialog (cancelled here); then
+    ''' Without a current project the start-up opens the new-project dialog (cancelled here, its OK
+    ''' disabled while a name is typed and no file chosen); then
     ''' the main window shows the MELLENIA title, the captioned menus and the module tree with the
     ''' MELLENIA modules, and closing it ends the message loop.
     ''' </summary>
@@ -13,11 +14,16 @@ Public Class HauptprogrammTests
         ' Dialogs are closed as a user cancels them; the message loop ends after 20 s at the latest.
         Dim Uhr As New Timer With {.Interval = 200}
         Dim Ticks As Integer
+        Dim OkOhneDatei As Boolean = True
         AddHandler Uhr.Tick,
             Sub()
                 Ticks += 1
                 If Ticks > 100 Then Application.ExitThread()
                 For Each F As Form In Application.OpenForms
+                    If TypeOf F Is MainForms.frm_Dialog02 Then
+                        F.Controls.Find("txt_ProjektBezeichnung", True)(0).Text = "Halle Nord"
+                        OkOhneDatei = F.Controls.Find("btn_OK", True)(0).Enabled
+                    End If
                     If F.Modal Then F.Close() : Exit For
                 Next
             End Sub
@@ -35,6 +41,7 @@ Public Class HauptprogrammTests
 
         Dim Haupt As MainForms.frm_MainMDI = Application.OpenForms.OfType(Of MainForms.frm_MainMDI)().Single()
         Assert.Equal("Dialog02", MainForms.ModulInitialisierenClass.CurModul.Key)
+        Assert.False(OkOhneDatei)
         ' Closed, the dialog is disposed: a message box it owned is not finalized after its fonts.
         Assert.True(MainForms.ModulInitialisierenClass.CurModul.CurForm.IsDisposed)
         Assert.True(Haupt.Visible)

@@ -135,6 +135,7 @@ Public Class frm_Dialog02
         'Setzen der Defaut-Werte
 
         txt_SelectedDirectory.Text = ""
+        TextBoxVerwaltungObj.TextBoxesChange(Me.txt_SelectedDirectory)
         LokalCheck(Me.txt_SelectedDirectory)
         Me.frmMainMDI.SET_ErrorProvider(Me.txt_SelectedDirectory, Me.txt_SelectedDirectory.ErrorNr)
 
