@@ -518,7 +518,7 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [TAB][COL]22/% L,78/% L[/COL][/TAB]
 [LINE][FONT]NAME=Arial,SIZE=8[/FONT][TXTID]M12-Traeger[/TXTID]|[VAR]MAT[/VAR] [VAR]FKL[/VAR], [SYM]r[/SYM][TIEF]k[/TIEF] = [VAR]ROH[/VAR] kg/m³, b/h = [VAR]b_T[/VAR]/[VAR]h_T[/VAR] cm[/LINE]
 [LINE][TXTID]M12-Auflager[/TXTID]|[VAR]L_Typ[/VAR], b[TIEF]A[/TIEF]/l[TIEF]A[/TIEF] = [VAR]b_L[/VAR]/[VAR]L_L[/VAR] cm, dl[TIEF]A[/TIEF] = [VAR]dL_L[/VAR] cm, l[TIEF]1[/TIEF] = [VAR]L_1[/VAR] cm[/LINE]
-[LINE][TXTID]M12-Belastung[/TXTID]|V[TIEF]d[/TIEF] = [VAR]V_d[/VAR] kN, [TXTID]M12-NKL[/TXTID] [VAR]NKL[/VAR], [VAR]LED[/VAR]: k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]g_M[/VAR], f[TIEF]c,90,d[/TIEF] = [VAR]f_c90d[/VAR] N/mm², k[TIEF]c,90[/TIEF] = [VAR]k_c90[/VAR][/LINE]
+[LINE][TXTID]M12-Belastung[/TXTID]|V[TIEF]d[/TIEF] = [VAR]V_d[/VAR] kN, [TXTID]M12-R-NKL[/TXTID] [VAR]NKL[/VAR], [VAR]LED[/VAR]: k[TIEF]mod[/TIEF] = [VAR]k_mod[/VAR], [SYM]g[/SYM][TIEF]M[/TIEF] = [VAR]g_M[/VAR], f[TIEF]c,90,d[/TIEF] = [VAR]f_c90d[/VAR] N/mm², k[TIEF]c,90[/TIEF] = [VAR]k_c90[/VAR][/LINE]
 [LINE][TXTID]M12-Verstaerkung[/TXTID]|[VAR]Schraube[/VAR][/LINE]
 [LINE][TXTID]M12-R-Anordnung[/TXTID]|n[TIEF]0[/TIEF] · n[TIEF]90[/TIEF] = [VAR]n_0[/VAR] · [VAR]n_90[/VAR] = [VAR]n_Sr[/VAR], n[TIEF]ef[/TIEF] = [VAR]n_ef[/VAR], a[TIEF]1[/TIEF]/a[TIEF]2[/TIEF]/a[TIEF]1,c[/TIEF]/a[TIEF]2,c[/TIEF] = [VAR]a_1[/VAR]/[VAR]a_2[/VAR]/[VAR]a_1c[/VAR]/[VAR]a_2c[/VAR] cm[/LINE]
 [LINE][TXTID]M12-R-Herausziehen[/TXTID]|f[TIEF]ax,k[/TIEF] = [VAR]f_axk[/VAR] N/mm² ([SYM]r[/SYM][TIEF]a[/TIEF] = [VAR]ref_ROH_ax[/VAR] kg/m³), f[TIEF]1,k[/TIEF] = [VAR]Formel_f1k[/VAR] = [VAR]f_1k[/VAR] N/mm²[/LINE]
@@ -2246,7 +2246,8 @@ INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M12-R-Herausziehen','Herausziehen','Withdrawal'),
  ('M12-R-JeSr','Je Schraube','Per screw'),
  ('M12-R-lef','Wirksame Längen','Effective lengths'),
- ('M12-R-Querdruck','Querdruck','Compression perp.');
+ ('M12-R-Querdruck','Querdruck','Compression perp.'),
+ ('M12-R-NKL','Nutzungsklasse','SC');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M12-Traeger','Träger','Beam'),
  ('M12-Auflager','Auflager','Support'),
@@ -3045,10 +3046,11 @@ UPDATE Tab_M0303_Controls SET MustInput = (InputTyp = 0), GrpIndex = CASE
  WHEN ControlName LIKE '%Stuetze%' OR ControlName LIKE '%Bauteil2' OR ControlName IN ('txt_nd','txt_L_ef') THEN 3 ELSE 4 END;
 -- Result panel and report of the corner: inputs, lever arm and screws of the inner and outer plate, the screw and
 -- the results of each load case with an entry (StatikM0303_Ausgabe.set_OutputVariablesM0303); the print path reads
--- the same content from Modul0303.xml, with the internal forces of each load case.
+-- the same content from Modul0303.xml, with the internal forces of each load case. The panel sets its rows in 6 pt
+-- with a fixed row height, so that those of all nine load cases fit.
 INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT column1, '[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul0303[/TXTID][/LINE]
 [TAB][COL]40/% L,60/% L[/COL][/TAB]
-[LINE][FONT]NAME=Arial,SIZE=10[/FONT][TXTID]M0303-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR][/LINE]
+[LINE][FONT]NAME=Arial,SIZE=6[/FONT][LDIS]0[/LDIS][FIXLH]1[/FIXLH][TXTID]M0303-R-Norm[/TXTID]|[VAR]CodeTimber[/VAR][/LINE]
 [LINE][TXTID]M0303-P01[/TXTID]|[VAR]Variante[/VAR][/LINE]
 [LINE][TXTID]M0303-P02[/TXTID]|[VAR]FKL1[/VAR], b/h = [VAR]b1[/VAR]/[VAR]h1[/VAR] cm, [TXTID]M0303-R-Neigung[/TXTID] [VAR]Alfa1[/VAR] °[/LINE]
 [LINE][TXTID]M0303-P03[/TXTID]|[VAR]FKL2[/VAR], b/h = [VAR]b2[/VAR]/[VAR]h2[/VAR] cm[/LINE]
@@ -3066,6 +3068,7 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) SELECT column1, '[PARA][TA
 [IF]LF7[IS]TRUE[THEN][LINE][TXTID]M0303-LF7[/TXTID], [VAR]KLED7[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i7[/VAR] / [VAR]F_lEd_a7[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd7[/VAR] kN, n = [VAR]n_i7[/VAR] / [VAR]n_a7[/VAR][/LINE][/IF]
 [IF]LF8[IS]TRUE[THEN][LINE][TXTID]M0303-LF8[/TXTID], [VAR]KLED8[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i8[/VAR] / [VAR]F_lEd_a8[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd8[/VAR] kN, n = [VAR]n_i8[/VAR] / [VAR]n_a8[/VAR][/LINE][/IF]
 [IF]LF9[IS]TRUE[THEN][LINE][TXTID]M0303-LF9[/TXTID], [VAR]KLED9[/VAR]|F[TIEF]l,Ed[/TIEF] = [VAR]F_lEd_i9[/VAR] / [VAR]F_lEd_a9[/VAR] kN, F[TIEF]ax,Rd[/TIEF] = [VAR]F_axRd9[/VAR] kN, n = [VAR]n_i9[/VAR] / [VAR]n_a9[/VAR][/LINE][/IF]
+[LINE][FIXLH]0[/FIXLH][/LINE]
 [/PARA]' FROM (VALUES ('M0303-D-DIN1052-08'), ('M0303-D-EC'));
 
 -- Modul0601 form: captions (labels, group boxes, option buttons, panel buttons, load tabs), the texts of its

@@ -58,6 +58,13 @@ Public Class ModulFormWpfTests
         Assert.Equal("DoTec/MZS plus Senkkopf 8.0x240 (DMZ08240)", V("Schraube"))
         Assert.Equal({"TRUE", "120.00", "-60.00", "8.57", "36.81", "96.81", "2", "4", "FALSE"},
                      {V("LF1"), V("M_l1"), V("M_r1"), V("F_axRd1"), V("F_lEd_i1"), V("F_lEd_a1"), V("n_i1"), V("n_a1"), V("LF2")})
+        ' All nine load cases filled (each as case 1): the result panel shows the rows of every one.
+        For Each Zelle In Feld("grp51").Controls.OfType(Of TabCell.TabCell)()
+            Zelle.MyText = LF1(CInt(Zelle.Name.Substring(9, 1)) - 1)
+        Next
+        CType(Feld("btn_P06"), RadioButton).PerformClick()
+        Assert.Equal({"TRUE", "96.81", "4"}, {V("LF9"), V("F_lEd_a9"), V("n_a9")})
+        ModulFormularTests.PanelZeigtAlleZeilen(Feld("PicErgebnis"), F.AusgabeFormelObj, DBCom, "M0303-D-DIN1052-08")
         F.Close()
     End Sub
 

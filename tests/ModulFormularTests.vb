@@ -97,12 +97,15 @@ Public Class ModulFormularTests
     ''' times the panel's height: its lowest drawn pixel lies within the panel.
     ''' </summary>
     Friend Shared Sub PanelZeigtAlleZeilen(ByVal Haupt As frm_MainMDI, ByVal TextKey As String)
-        Dim Bild As Control = Finde(ModulInitialisierenClass.CurCalModul.CurForm, "PicErgebnis")
-        Dim Code As String = CStr(MyDBCom.DBCommands.getDataTableFromDB("SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='" & TextKey & "';", Haupt.DBCom.ConProgrDB).Rows(0)(0))
+        PanelZeigtAlleZeilen(Finde(ModulInitialisierenClass.CurCalModul.CurForm, "PicErgebnis"), Haupt.AusgabeFormelObj, Haupt.DBCom, TextKey)
+    End Sub
+
+    Friend Shared Sub PanelZeigtAlleZeilen(ByVal Bild As Control, ByVal Formel As Ausgabe.AusgabeFormel, ByVal DB As MyDBCom.DBCommands, ByVal TextKey As String)
+        Dim Code As String = CStr(MyDBCom.DBCommands.getDataTableFromDB("SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='" & TextKey & "';", DB.ConProgrDB).Rows(0)(0))
         Using Hoch As New Drawing.Bitmap(Bild.ClientSize.Width, Bild.ClientSize.Height * 4), g As Drawing.Graphics = Drawing.Graphics.FromImage(Hoch)
             g.Clear(Drawing.Color.White)
             Ausgabe.AusgabeTabulator.InitialisiereBITMAP(Hoch)
-            Haupt.AusgabeFormelObj.SendOutputToDisplay(g, Code, New Collections.ArrayList, Nothing)
+            Formel.SendOutputToDisplay(g, Code, New Collections.ArrayList, Nothing)
             Dim Unten As Integer = Enumerable.Range(0, Hoch.Height).Reverse().First(Function(y) Enumerable.Range(0, Hoch.Width).Any(Function(x) Hoch.GetPixel(x, y).ToArgb() <> Drawing.Color.White.ToArgb()))
             Assert.True(Unten < Bild.ClientSize.Height, TextKey & ": drawn to " & Unten & ", panel " & Bild.ClientSize.Height)
         End Using
