@@ -116,8 +116,13 @@ Public Class ProjektPositionTests
                    End Sub)
     End Sub
 
+    ''' <summary>The control of that name on the open module form.</summary>
+    Private Shared Function Feld(ByVal Name As String) As Control
+        Return SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, Name)
+    End Function
+
     Private Function Eingabe() As TextBox
-        Return CType(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "txt_N_d"), TextBox)
+        Return CType(Feld("txt_N_d"), TextBox)
     End Function
 
     Private Function PosDaten(ByVal Spalte As String) As String()
@@ -261,13 +266,13 @@ Public Class ProjektPositionTests
         Starten()
         Menue("0101", Datei("Anschluss.pp"))
         Menue("0201", Position("Pos 1", "Nebenträger-Hauptträger-Anschluss"))
-        Dim V_d = CType(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "txt_V_d"), MyControls.MyTextBox)
+        Dim V_d = CType(Feld("txt_V_d"), MyControls.MyTextBox)
         V_d.Text = "-5"
         Assert.Equal(2, V_d.ErrorNr)
         V_d.Text = "25"
         Assert.Equal(0, V_d.ErrorNr)
         SpeichernSchliessenUndWiederOeffnen()
-        Assert.Equal("25", SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "txt_V_d").Text)
+        Assert.Equal("25", Feld("txt_V_d").Text)
         Menue("0207")
         Beenden()
         Uhr.Stop()
@@ -284,7 +289,6 @@ Public Class ProjektPositionTests
         Starten()
         Menue("0101", Datei("Dach.pp"))
         Menue("0201", Position("Pos 1", "Befestigung der Aufsparrendämmung"))
-        Dim Feld = Function(Name As String) SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, Name)
         Dim Optionen = {"opt25", "opt_WLZ3", "opt_g2", "opt_s4", "opt42", "opt_GL13"}
         For Each Name In Optionen
             CType(Feld(Name), RadioButton).Checked = True
@@ -317,7 +321,6 @@ Public Class ProjektPositionTests
         Starten()
         Menue("0101", Datei("Rahmen.pp"))
         Menue("0201", Position("Pos 1", "Rahmenecke"))
-        Dim Feld = Function(Name As String) SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, Name)
         Dim Liste = Function(Name As String) CType(Feld(Name), ComboBox)
         Dim Zelle = Function(Spalte As Integer, Nr As Integer) CType(Feld("CELL_BEAM" & Spalte & Nr), TabCell.TabCell)
         Dim Zeile = Function(Nr As Integer) Enumerable.Range(1, 6).Select(Function(j) Zelle(j, Nr).MyText).Concat({CStr(Liste("dd_51_" & Nr).SelectedIndex)})
@@ -352,7 +355,7 @@ Public Class ProjektPositionTests
         Starten()
         Menue("0101", Datei("Decke.pp"))
         Menue("0201", Position("Pos 1", "Verbundquerschnitt"))
-        Dim Rohdichte = Function() CType(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurCalModul.CurForm, "opt21B"), RadioButton)
+        Dim Rohdichte = Function() CType(Feld("opt21B"), RadioButton)
         Rohdichte().Checked = True
         SpeichernSchliessenUndWiederOeffnen()
         Assert.True(Rohdichte().Checked)
