@@ -131,6 +131,19 @@ Public Class ModulM01M03Tests
         Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 16)).VM_Node.ImageIndex)
     End Sub
 
+    ''' <summary>The minimum thickness check takes glulam GL 24c and GL 28h as it takes GL 24h: 6 cm hold the 8 mm screw.</summary>
+    <Fact>
+    Public Sub M03_GL24cUndGL28h_SchraubeGeeignet()
+        Initialisieren("Modul03")
+        For Each Fall In {(4, 5), (15, 6)}
+            Dim M03 = EingabeM03(1)
+            M03.Connection.Holz1.MatProp.Material.Index = Fall.Item1 : M03.Connection.Holz1.MatProp.FKL.Index = Fall.Item2
+            M03.Connection.Holz2.MatProp = M03.Connection.Holz1.MatProp
+            BerechnungM03().Nachweis_M03_ForAllScrews(M03)
+            Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 16)).VM_Node.ImageIndex)
+        Next
+    End Sub
+
     ''' <summary>
     ''' As frm_Modul01_DIN.get_EingabeParameter fills it: gable roof 30°, 100 m², rafters 6 m at
     ''' 80 cm, ridge 8 m, wind zone 2 inland, snow zone 2 at 300 m, roofing 550 N/m²,

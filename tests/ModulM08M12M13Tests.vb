@@ -37,14 +37,14 @@ Public Class ModulM08M12M13Tests
 
         Dim Aus As New StatikM08.StatikM08_Ausgabe With {.FIRM = "TORDETRO", .CurSachbearbeiter = Sachbearbeiter()}
         Aus.set_OutputVariablesM08(AK, Sr)
-        ' By hand: k_90 = 5 / (√300 · (√(0.75·0.25) + 0.8·5/30·√(1/0.75 - 0.75²))) = 0.525,
-        ' max_R_d = 0.8/1.3 · 0.25 · 12 · 22.5 / 1.5 = 27.69 kN >= V_d, R_d = 0.525 · 27.69 = 14.53 kN;
+        ' By hand: k_90 = 6.5 / (√300 · (√(0.75·0.25) + 0.8·5/30·√(1/0.75 - 0.75²))) = 0.682,
+        ' max_R_d = 0.8/1.3 · 0.25 · 12 · 22.5 / 1.5 = 27.69 kN >= V_d, R_d = 0.682 · 27.69 = 18.89 kN;
         ' F_t90d = 1.3 · 20 · (3·0.25² - 2·0.25³) = 4.06 kN. The screw reaches l_ef = 30 - 22.5 = 7.5 cm
         ' above the notch: R_axd = 0.8/1.3 · 1.0 · 0.8 · 7.5 = 3.69 kN, so 2 screws.
         Dim V = AusgabeKonstruktor.OutputVariables
-        Assert.Equal("0.52", V("k_v"))
+        Assert.Equal("0.68", V("k_v"))
         Assert.Equal("27.69", V("max_R_d"))
-        Assert.Equal("14.53", V("R_d"))
+        Assert.Equal("18.89", V("R_d"))
         Assert.Equal("4.06", V("F_t90d"))
         Assert.Equal("75", V("l_ef"))
         Assert.Equal("3.69", V("R_axd"))
@@ -61,6 +61,25 @@ Public Class ModulM08M12M13Tests
         ' max_R_d = 0.8/1.3 · 0.25 · 12 · 15 / 1.5 = 18.46 kN < V_d = 20.
         Assert.Equal(18.46, AK.NW_Querschnitt.max_R_d, 2)
         Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
+    End Sub
+
+    ''' <summary>
+    ''' k_n by the kind of timber, for the classes the tables hold: solid softwood (Nadelholz, Kiefer,
+    ''' Konstruktionsvollholz) 5.0, glulam 6.5. KVH C24 12/24 cm notched to h_e = 16 cm, c = 6 cm, NKL 2, LED 2.
+    ''' </summary>
+    <Fact>
+    Public Sub M08_k_n_NachHolzart()
+        Initialisieren("Modul08")
+        For Each Fall In {(1, 0, 5.0), (3, 1, 5.0), (7, 12, 5.0), (4, 3, 6.5), (5, 4, 6.5), (6, 15, 6.5)}
+            Dim AK = EingabeM08(24)
+            AK.Eingabe.h_e = 16 : AK.Eingabe.c = 6 : AK.Eingabe.NKL = 2 : AK.Eingabe.LED = 2
+            AK.Eingabe.MatIndex = Fall.Item1 : AK.Eingabe.MatGrpIndex = Fall.Item2
+            BerechnungM08().Nachweis_Ausklinkung_ForAllScrews(AK)
+            Assert.Equal(Fall.Item3, AK.NW_Querschnitt.k_n)
+            ' By hand for KVH: k_90 = 5 / (√240 · (√(2/3·1/3) + 0.8·6/24·√(3/2 - 4/9))) = 0.477,
+            ' R_d = 0.477 · 0.7/1.3 · 0.20 · 12 · 16 / 1.5 = 6.57 kN.
+            If Fall.Item2 = 12 Then Assert.Equal(6.57, AK.NW_Querschnitt.R_d, 2)
+        Next
     End Sub
 
     ''' <summary>
@@ -160,7 +179,7 @@ Public Class ModulM08M12M13Tests
     ''' End bearing (LagerTyp 1) far from the beam end, l_1 = 150 cm >= l_A + 2·h: GL24h 14/60 cm on a
     ''' 12 x 20 cm bearing 5 cm from the end, V_d = 80 kN, screw DoTec/MZS plus 10x200. The form keeps its
     ''' record between runs, so the same input must give the same result on a fresh record as after a run
-    ''' of softwood C24, whose group gets the raised k_c90.
+    ''' of softwood C24, whose group gets another raised k_c90.
     ''' </summary>
     <Fact>
     Public Sub M12_Endauflager_GL24h_ErgebnisUnabhaengigVomVorigenLauf()
@@ -175,14 +194,14 @@ Public Class ModulM08M12M13Tests
         Dim Frisch As StatikM12.StatikM12_Berechnung.Statik_M12
         Frisch.Input = GL24h
         Ber.Nachweis_M12_SelectedScrew(Sr, Frisch)
-        ' By hand: GL24h is no group the Select raises, so k_c90 = 1 on the full bearing length 20;
-        ' f_c90d = 0.8/1.3 · 0.27 = 0.1662, timber 1 · 12 · (20 + 3 + 3) · 0.1662 = 51.84 kN, one screw
-        ' R_axd = 0.8/1.3 · 1.05·(380/350)² · 19 · 1.0 = 14.47 kN; two rows a_1 = 15 cm apart:
-        ' 51.84 + 2 · 14.47 = 80.78 kN > 80 (tip plane 14 · (20 + 15 + 7.5) · 0.1662 = 98.86 kN).
-        Assert.Equal(1, Frisch.Calcul.k_c90)
+        ' By hand: glulam gets k_c90 = 1.75 on the full bearing length 20; f_c90d = 0.8/1.3 · 0.27 =
+        ' 0.1662, timber 1.75 · 12 · (20 + 3 + 3) · 0.1662 = 90.72 kN, one screw R_axd = 0.8/1.3 ·
+        ' 1.05·(380/350)² · 19 · 1.0 = 14.47 kN; the tip plane governs: one row 14 · (20 + 7.5) · 0.1662
+        ' = 63.98 kN, two rows a_1 = 15 cm apart 14 · (20 + 15 + 7.5) · 0.1662 = 98.86 kN > 80.
+        Assert.Equal(1.75, Frisch.Calcul.k_c90)
         Assert.Equal(20, Frisch.Calcul.cal_lLager)
         Assert.Equal(2, Frisch.Calcul.n)
-        Assert.Equal(80.78, Frisch.Calcul.R_90d, 2)
+        Assert.Equal(98.86, Frisch.Calcul.R_90d, 2)
 
         ' The same record after a run of softwood C24 (raised to k_c90 = 1.5), then the GL24h input again.
         Dim Nachher As StatikM12.StatikM12_Berechnung.Statik_M12
@@ -194,6 +213,28 @@ Public Class ModulM08M12M13Tests
         Ber.Nachweis_M12_SelectedScrew(Sr, Nachher)
         Assert.Equal({Frisch.Calcul.k_c90, Frisch.Calcul.cal_lLager, Frisch.Calcul.R_90d}, {Nachher.Calcul.k_c90, Nachher.Calcul.cal_lLager, Nachher.Calcul.R_90d})
         Assert.Equal(Frisch.Calcul.n, Nachher.Calcul.n)
+    End Sub
+
+    ''' <summary>
+    ''' k_c90 by the kind of timber at the end bearing of the test above, for the classes the tables hold:
+    ''' solid softwood (Nadelholz, Kiefer, Konstruktionsvollholz) 1.5, glulam 1.75.
+    ''' </summary>
+    <Fact>
+    Public Sub M12_Endauflager_kc90_NachHolzart()
+        Initialisieren("Modul12")
+        Dim Ber As New StatikM12.StatikM12_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = "MELLENIA", .Statik_DIN_AnhangF_Obj = AnhangF}
+        For Each Fall In {(1, 0, 1.5F), (3, 1, 1.5F), (7, 12, 1.5F), (4, 3, 1.75F), (5, 4, 1.75F), (6, 15, 1.75F)}
+            Dim M12 = EingabeM12(80)
+            With M12.Input
+                .bT = 14 : .hT = 60 : .bLager = 12 : .lLager = 20 : .dl_Lager = 5 : .L1 = 150 : .LagerTyp = 1
+                .MatFKLIndex = Fall.Item1 : .MatGrpIndex = Fall.Item2
+            End With
+            Ber.Nachweis_M12_SelectedScrew(VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 1, 20)), M12)
+            Assert.Equal(Fall.Item3, M12.Calcul.k_c90)
+            ' By hand for KVH: 1.5 · 12 · (20 + 3 + 3) · 0.8/1.3 · 0.25 = 72.00 kN and two screws
+            ' 2 · 0.8/1.3 · 1.05 · 19 · 1.0 = 24.55 kN.
+            If Fall.Item2 = 12 Then Assert.Equal(96.55, M12.Calcul.R_190d, 2)
+        Next
     End Sub
 
     ''' <summary>

@@ -849,7 +849,7 @@ Public Class StatikM03_Berechnung
                 Select Case CurVM.VM_Typ
                     Case "DoTec/MZS plus", "EASYfast plus"
                         Select Case CurHolz.MatProp.Material.Index
-                            Case 0, 1, 2, 3, 6, 12, 13
+                            Case 0, 1, 2, 3, 4, 6, 12, 13, 15
                                 ' Only diameters 0.8 and 1 set a minimum thickness here (3 and 4).
                                 ' Other diameters leave 0 and pass.
                                 If CurVM.d_1 = 0.8 Then minAbstand = Math.Max(minAbstand, 3)

@@ -138,14 +138,12 @@ Public Class StatikM08_Berechnung
 
     Private Sub get_Statik_Ausklinkung(ByRef AK As Statik_Ausklinkung, ByVal Statik_DIN_AnhangF_Obj As Statik_DIN.Statik_DIN_AnhangF)
         AK.NW_Querschnitt.charWerte = Statik_DIN_AnhangF_Obj.get_charFestigkeiten(CInt(AK.Eingabe.MatIndex), AK.Eingabe.b)
-        ' Groups not listed keep the previous k_n. On a new structure that is 0, which makes k_90,
-        ' k_v and R_d zero.
         Select Case AK.NW_Querschnitt.charWerte.MatGrpIndex
-            Case 0, 3 'Nadelholz, Laubholz
+            Case 0, 1, 12, 13, 14, 22 'Nadelholz, Konstruktionsvollholz, Laubholz (Buche, Eiche)
                 AK.NW_Querschnitt.k_n = 5.0
-            Case 1, 13 'BS11, Ölfesten-Buche 
+            Case 3, 4, 15 'Brettschichtholz
                 AK.NW_Querschnitt.k_n = 6.5
-            Case 2, 6 'Furniere (parallel/rechtwinklig zu Faserrichtung)
+            Case 5, 21 'Furnierschichtholz
                 AK.NW_Querschnitt.k_n = 4.5
         End Select
         If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then

@@ -191,27 +191,25 @@ Public Class StatikM12_Berechnung
         If LV < 0 Or LV >= 2 * M12.Input.hT Then ' lb,end <0
             If NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
                 Select Case M12.Input.MatGrpIndex
-                    Case 0 ' BSH
+                    Case 0, 1, 12, 13 ' Nadelvollholz
                         M12.Calcul.cal_lLager = M12.Input.lLager
                         M12.Calcul.k_c90 = 1.5
-                    Case 1, 13 ' LVL
+                    Case 3, 4, 15 ' BSH
                         M12.Calcul.cal_lLager = M12.Input.lLager
                         M12.Calcul.k_c90 = 1.75
-                    Case 2 To 12 ' Massivholz
                     Case Else
                 End Select
             Else
                 ' Under other norms, only bearings up to 400 long get the raised k_c90. For
-                ' LVL the calculated length is capped at 40.
+                ' glulam the calculated length is capped at 40.
                 If M12.Input.lLager <= 400 Then
                     Select Case M12.Input.MatGrpIndex
-                        Case 0 ' BSH
+                        Case 0, 1, 12, 13 ' Nadelvollholz
                             M12.Calcul.cal_lLager = M12.Input.lLager
                             M12.Calcul.k_c90 = 1.5
-                        Case 1, 13 ' LVL
+                        Case 3, 4, 15 ' BSH
                             M12.Calcul.cal_lLager = Min(40, M12.Input.lLager)
                             M12.Calcul.k_c90 = 1.75
-                        Case 2 To 12 ' Massivholz
                         Case Else
                     End Select
                 Else
