@@ -323,4 +323,26 @@ Public Class ModulM08M12M13Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' frm_Modul13 from the program's start: "Setztiefe vorgegeben" (opt21C) opens the depth box, and the
+    ''' screw panel's calculation takes the depth typed. Set 3 cm deep, no countersunk screw is allowed.
+    ''' </summary>
+    <Fact>
+    Public Sub M13_Formular_SetztiefeVorgegeben()
+        Dim Haupt = ModulFormularTests.Starten()
+        Try
+            Dim F = ModulFormularTests.Oeffnen(Haupt, "Modul13")
+            Dim Feld = Function(Name As String) F.Controls.Find(Name, True).Single()
+            CType(Feld("opt21C"), Windows.Forms.RadioButton).Checked = True
+            Assert.True(Feld("txt_sSr").Enabled)
+            Feld("txt_sSr").Text = "3"
+            CType(Feld("btn_P04"), Windows.Forms.RadioButton).PerformClick()
+            Dim Nachweis As StatikM13.StatikM13_Berechnung.StatikM13 = F.GetType().GetField("NachweisM13", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)
+            Assert.Equal(3, Nachweis.Eingabe.sVM)
+            Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
+        Finally
+            ModulFormularTests.Beenden(Haupt)
+        End Try
+    End Sub
+
 End Class

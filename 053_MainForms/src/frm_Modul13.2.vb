@@ -475,6 +475,7 @@ Partial Public Class frm_Modul13
             Call RadioButtonCheckedChanced(opt)
             'Graphik neu zeichnen...
             If opt21C.Checked Then
+                Me.txt_sSr.Enabled = True
             Else
                 Me.txt_sSr.Text = ""
                 Me.txt_sSr.Enabled = False
