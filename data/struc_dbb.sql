@@ -861,7 +861,8 @@ UPDATE Tab_Language SET D='Sollen die Änderungen an der Position übernommen we
 -- Modul0601: single span 5 m on 10 cm supports, C24 beam 12/24 cm at e = 62.5 cm, 2.5 cm C24 boarding, 10 cm
 -- concrete, screws at 45° (opt22B); the load tables are memos (MEM-01..03: their rows outgrow 50 characters), the
 -- uniform loads start with the floor's self-weight, 3 kN/m² permanent (action 201) on the span (field 7, span 2 of
--- system 010000); the screw boxes show the calculation's connector and are not kept (no Linked).
+-- system 010000); the screw boxes show the calculation's connector and are not kept (no Linked); each support's
+-- record (TBox_Lager1..5: concrete plate, overhangs, direct support, wall, as the form writes it) is text (T50).
 ALTER TABLE Tab_M06_Controls ADD COLUMN DefaultValue TEXT;
 ALTER TABLE Tab_M06_Controls ADD COLUMN InputTyp INT;
 INSERT INTO Tab_M06_Controls (ControlName, Linked, DefaultValue) VALUES
@@ -878,10 +879,11 @@ INSERT INTO Tab_M0601_Controls (ControlName, Linked, DefaultValue) VALUES
  ('TBox_eM','','0'),('TBox_e_cL','','0'),('TBox_e_cR','','0'),('txt_bT1','','12'),('txt_hT1','','24'),('txt_bT2','','62.5'),('txt_hT2','','2.5'),('txt_hBeton','','10'),
  ('txt_MatBauteil1','','0'),('txt_FKLBauteil1','','1'),('txt_MatBauteil2','','0'),('txt_FKLBauteil2','','1'),
  ('txt_LastTyp11','','11##0##201##1##1######3.00##########1.00'),('txt_LastTyp21','',''),('txt_LastTyp31','',''),('txt_VerbundSys','','opt22B'),('txt_Konstruktion','','opt21A'),
+ ('TBox_Lager1','','A##0.0##0.0##A##A##'),('TBox_Lager2','','A##0.0##0.0##A##A##'),('TBox_Lager3','','A##0.0##0.0##A##A##'),('TBox_Lager4','','A##0.0##0.0##A##A##'),('TBox_Lager5','','A##0.0##0.0##A##A##'),
  ('txt_SrTyp','',''),('txt_Kopfform','',''),('txt_dSr','',''),('txt_lSr','','');
 UPDATE Tab_M06_Controls SET Linked = CASE WHEN ControlName IN ('txt_Kopfform','txt_SrTyp') THEN printf('T50-%02d', rowid) ELSE printf('T10-%02d', rowid) END, InputTyp = CASE WHEN DefaultValue LIKE 'opt%' THEN 2 ELSE 0 END;
 UPDATE Tab_M0601_Controls SET Linked = CASE WHEN ControlName LIKE 'txt_LastTyp%' THEN 'MEM-0' || substr(ControlName, 12, 1)
- WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN '' ELSE printf('T10-%02d', rowid) END,
+ WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN '' WHEN ControlName LIKE 'TBox_Lager_' THEN 'T50-0' || substr(ControlName, 11, 1) ELSE printf('T10-%02d', rowid) END,
  InputTyp = CASE WHEN ControlName LIKE 'txt_LastTyp%' OR ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN 1 WHEN DefaultValue LIKE 'opt%' OR ControlName GLOB 'txt_[MF]*Bauteil?' THEN 2 ELSE 0 END;
 -- Modul01: the project address boxes keep text (T50); the screw's type and head form are text in every module.
 UPDATE Tab_M01_Controls SET Linked = printf('T50-%02d', rowid) WHERE ControlName IN ('txt_Projekt','txt_Auftrag','txt_Strasse','txt_Ort','txt_Tel','txt_Fax','txt_Mail');

@@ -348,6 +348,29 @@ Public Class ProjektPositionTests
         Uhr.Stop()
     End Sub
 
+    ''' <summary>
+    ''' A Modul0601 position: the right support entered and set without a wall (its record box takes
+    ''' text) moves the right screw row; reopened, the support shows the setting and the row is kept.
+    ''' </summary>
+    <Fact>
+    Public Sub Modul0601LagerungSpeichernUndWiederOeffnen()
+        Einrichten()
+        Starten()
+        Menue("0101", Datei("Decke.pp"))
+        Menue("0201", Position("Pos 1", "Holz-Beton-Verbunddecke"))
+        Feld("TBox_LLager2").Select()
+        CType(Feld("opt103b"), RadioButton).Checked = True
+        Assert.Equal(0, CType(Feld("TBox_Lager2"), MyControls.MyTextBox).ErrorNr)
+        SpeichernSchliessenUndWiederOeffnen()
+        Feld("TBox_LLager2").Select()
+        Assert.True(CType(Feld("opt103b"), RadioButton).Checked)
+        CType(Feld("btn_P05"), RadioButton).PerformClick()
+        Assert.Equal(478.03, CType(ModulInitialisierenClass.CurCalModul.CurForm, frm_Modul0601).StatikM0601_Berechnung_Obj.kSchraubenListe(0)(0), 2)
+        Menue("0207")
+        Beenden()
+        Uhr.Stop()
+    End Sub
+
     ''' <summary>A Modul13 position with the embedment lengths by density reopens with them.</summary>
     <Fact>
     Public Sub Modul13EinbindelaengeSpeichernUndWiederOeffnen()
