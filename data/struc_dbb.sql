@@ -1050,8 +1050,9 @@ UPDATE Tab_M01_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_optg','txt_g','txt_opts','txt_s','txt_HueNN','txt_chk') THEN 3
  WHEN ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp','txt_opt51') THEN 5 ELSE 4 END,
  MustInput = CASE WHEN InputTyp = 0 AND ControlName <> 'txt_qWind' OR ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp') THEN 1 ELSE 0 END;
--- The roofing's name is text (the roofing buttons write it).
-INSERT INTO Tab_M01_Controls (ControlName, InputTyp) VALUES ('txt_gText', 1);
+-- The roofing's name is text (the roofing buttons write it, the first by default); it comes back after the
+-- roofing button (T50 after T10), which clears it for free input.
+INSERT INTO Tab_M01_Controls (ControlName, Linked, DefaultValue, InputTyp) VALUES ('txt_gText', 'T50-06', 'Leichte Eindeckung', 1);
 -- Captions (German and English) of the labels, group boxes, option buttons, check box and panel buttons
 -- the form shows: head, symbol, index and unit of each box as the calculation has them; the first 16
 -- characters of a roofing button are its load (the form takes the rest as the roofing's name). The two
@@ -1897,10 +1898,11 @@ INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M06-R-Bearbeiter','Bearbeiter','Engineer');
 -- Panel of each input box (continueCheck reads the panel button GrpIndex - 1; panel 4 is the screw): an
 -- empty size, angle or load marks its box and keeps panels 4 and 5 disabled, an empty screw length (no screw
--- chosen in the tree) panel 5. Beams meet at an angle strictly between 0° and 180°.
+-- chosen in the tree) panel 5. Beams meet at an angle strictly between 0° and 180°. The screw groups at most
+-- keep their list's index.
 ALTER TABLE Tab_M06_Controls ADD COLUMN GrpIndex INTEGER;
 ALTER TABLE Tab_M06_Controls ADD COLUMN MustInput BOOLEAN;
-INSERT INTO Tab_M06_Controls (ControlName, Linked, DefaultValue, InputTyp) VALUES ('txt_nVMGrp', NULL, '', 0);
+INSERT INTO Tab_M06_Controls (ControlName, Linked, DefaultValue, InputTyp) VALUES ('txt_nVMGrp', 'T10-22', '', 2);
 UPDATE Tab_M06_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_VarHT','txt_bHT','txt_hHT','txt_bNT','txt_hNT','txt_FKLBauteil1','txt_MatBauteil1','txt_FKLBauteil2','txt_MatBauteil2') THEN 1
  WHEN ControlName IN ('txt_AlfaV','txt_AlfaH','txt_AlfaSr','txt_SrBild','txt_HTLager','txt_nVMGrp') THEN 2

@@ -311,6 +311,31 @@ Public Class ProjektPositionTests
     End Sub
 
     ''' <summary>
+    ''' A Modul01 roofing of free input keeps its name, a Modul06 position the screw groups at most
+    ''' chosen in their list: both come back when the position is reopened.
+    ''' </summary>
+    <Fact>
+    Public Sub Modul01EindeckungUndModul06SchraubengruppenSpeichernUndWiederOeffnen()
+        Einrichten()
+        Starten()
+        Menue("0101", Datei("Dach.pp"))
+        Menue("0201", Position("Pos 1", "Befestigung der Aufsparrendämmung"))
+        CType(Feld("opt_g4"), RadioButton).Checked = True
+        Feld("txt_gText").Text = "Schiefer auf Schalung"
+        SpeichernSchliessenUndWiederOeffnen()
+        Assert.Equal("Schiefer auf Schalung", Feld("txt_gText").Text)
+        Menue("0207")
+        Menue("0101", Datei("Anschluss.pp"))
+        Menue("0201", Position("Pos 1", "Nebenträger-Hauptträger-Anschluss"))
+        CType(Feld("dd_nVMGrp"), ComboBox).SelectedIndex = 1
+        SpeichernSchliessenUndWiederOeffnen()
+        Assert.Equal("1", CType(Feld("dd_nVMGrp"), ComboBox).SelectedItem)
+        Menue("0207")
+        Beenden()
+        Uhr.Stop()
+    End Sub
+
+    ''' <summary>
     ''' A Modul0303 position: the girder of glulam, the column of C30 and two load cases (the first one's
     ''' load duration chosen after its forces) come back, opened into the module form another
     ''' position has left with a glulam column, and opened anew.

@@ -848,6 +848,7 @@ Partial Class frm_Modul06
         Me.txt_nVMGrp.Name = "txt_nVMGrp"
         Me.txt_nVMGrp.Size = New System.Drawing.Size(42, 20)
         Me.txt_nVMGrp.TabIndex = 38
+        Me.txt_nVMGrp.Tag = "dd_nVMGrp"
         Me.txt_nVMGrp.Text = "txt_nVMGrp"
         Me.txt_nVMGrp.Visible = False
         '

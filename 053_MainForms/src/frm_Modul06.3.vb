@@ -106,6 +106,10 @@ Partial Public Class frm_Modul06
 
     End Sub
 
+    Private Sub dd_nVMGrp_Changed(sender As Object, e As EventArgs) Handles dd_nVMGrp.SelectedIndexChanged
+        txt_nVMGrp.Text = dd_nVMGrp.SelectedIndex
+    End Sub
+
     Private Sub Tree_VM_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Tree_VM.AfterSelect
 
         ' Nodes with image index 1 or 3 clear the screw boxes instead of filling them from the
