@@ -1050,9 +1050,9 @@ UPDATE Tab_M01_Controls SET GrpIndex = CASE
  WHEN ControlName IN ('txt_optg','txt_g','txt_opts','txt_s','txt_HueNN','txt_chk') THEN 3
  WHEN ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp','txt_opt51') THEN 5 ELSE 4 END,
  MustInput = CASE WHEN InputTyp = 0 AND ControlName <> 'txt_qWind' OR ControlName IN ('txt_lSr','txt_dSr','txt_Kopfform','txt_SrTyp') THEN 1 ELSE 0 END;
--- The roofing's name is text (the roofing buttons write it, the first by default); it comes back after the
--- roofing button (T50 after T10), which clears it for free input.
-INSERT INTO Tab_M01_Controls (ControlName, Linked, DefaultValue, InputTyp) VALUES ('txt_gText', 'T50-06', 'Leichte Eindeckung', 1);
+-- The roofing's name is text (the roofing buttons write it, also into a new position's emptied box); it comes
+-- back after the roofing button (T50 after T10), which clears it for free input.
+INSERT INTO Tab_M01_Controls (ControlName, Linked, InputTyp) VALUES ('txt_gText', 'T50-06', 1);
 -- Captions (German and English) of the labels, group boxes, option buttons, check box and panel buttons
 -- the form shows: head, symbol, index and unit of each box as the calculation has them; the first 16
 -- characters of a roofing button are its load (the form takes the rest as the roofing's name). The two

@@ -320,6 +320,7 @@ Public Class ProjektPositionTests
         Starten()
         Menue("0101", Datei("Dach.pp"))
         Menue("0201", Position("Pos 1", "Befestigung der Aufsparrendämmung"))
+        Assert.Equal("Leichte Eindeckung", Feld("txt_gText").Text)
         CType(Feld("opt_g4"), RadioButton).Checked = True
         Feld("txt_gText").Text = "Schiefer auf Schalung"
         SpeichernSchliessenUndWiederOeffnen()

@@ -196,6 +196,8 @@ Partial Public Class frm_Modul01_DIN
                 get_TextEingabeParameter()
 
             End If
+            ' A roofing name emptied by a new position is written again by the chosen roofing button.
+            If CurTBox.Name = "txt_gText" And CurTBox.Text = "" And opt_g4.Checked = False Then optEigenlast_Changed(RadioButtonsVerwalten.SelectedRadioButton(grp31), e)
             Dim CurCheckStatus As Boolean
 
             If CurTBox.Name = "txt_Kopfform" Then
