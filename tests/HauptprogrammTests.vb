@@ -57,6 +57,7 @@ Public Class HauptprogrammTests
         ' row, whose head form is stored by its German name.
         Dim Typen As String() = Nothing
         Dim Schrauben As Integer
+        Dim Offen As Form = Nothing
         Dim Editor As New Timer With {.Interval = 200}
         AddHandler Editor.Tick,
             Sub()
@@ -66,6 +67,7 @@ Public Class HauptprogrammTests
                 Next
                 For Each F As MainForms.frm_EditVM_DB In Application.OpenForms.OfType(Of MainForms.frm_EditVM_DB)().ToList()
                     If Typen IsNot Nothing Then Exit Sub
+                    Offen = F
                     Dim VM = F.Controls.Find("Tree_VM", True).Cast(Of TreeView)().Single()
                     Dim Knoten = VM.Nodes.Cast(Of TreeNode)()
                     Typen = Knoten.Select(Function(n) n.Text).ToArray()
@@ -87,6 +89,8 @@ Public Class HauptprogrammTests
         Editor.Start()
         Haupt.MDIMenu.MenuItems.Cast(Of MenuItem)().SelectMany(Function(m) m.MenuItems.Cast(Of MenuItem)()).Single(Function(m) m.Text = "&Schraubenparameter...").PerformClick()
         Editor.Stop()
+        ' Closed, the editor is disposed, not left to the finalizer at exit.
+        Assert.True(Offen.IsDisposed)
         Haupt.MenuItem_05010201.PerformClick()
         Dim Zeilen = MyDBCom.DBCommands.getDataTableFromDB("SELECT Kopfform, d_k FROM Tab_Schrauben WHERE ArtNr='DMZ08160';", Haupt.DBCom.ConVM_DB).Rows.Cast(Of Data.DataRow)().Select(Function(r) r("Kopfform") & " " & r("d_k")).ToArray()
         ' The catalogue as built, for the tests after this one.

@@ -487,8 +487,10 @@ Partial Public Class frm_MainMDI
             .TextBoxVerwaltungObj = Me.TextBoxVerwaltung_Obj
             .frmMainMDI = Me
         End With
-        ' The editor is modal and gets this form's database and tree objects.
+        ' The editor is modal and gets this form's database and tree objects. Closed, it
+        ' stays undisposed, so it is disposed here.
         Dim ResultVar As Windows.Forms.DialogResult = frm_EditVM_DB_inst.ShowDialog()
+        frm_EditVM_DB_inst.Dispose()
     End Sub
 #End Region
 
