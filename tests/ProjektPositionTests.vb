@@ -258,7 +258,8 @@ Public Class ProjektPositionTests
 
     ''' <summary>
     ''' A Modul06 position (its control table): the load typed into its box passes the input
-    ''' check within its range, a negative one does not; saved, the position reopens with it.
+    ''' check within its range, a negative one does not; saved, the position reopens with it and
+    ''' with the screw groups at most chosen in their list.
     ''' </summary>
     <Fact>
     Public Sub Modul06EingabePruefenSpeichernUndWiederOeffnen()
@@ -271,8 +272,10 @@ Public Class ProjektPositionTests
         Assert.Equal(2, V_d.ErrorNr)
         V_d.Text = "25"
         Assert.Equal(0, V_d.ErrorNr)
+        CType(Feld("dd_nVMGrp"), ComboBox).SelectedIndex = 1
         SpeichernSchliessenUndWiederOeffnen()
         Assert.Equal("25", Feld("txt_V_d").Text)
+        Assert.Equal("1", CType(Feld("dd_nVMGrp"), ComboBox).SelectedItem)
         Menue("0207")
         Beenden()
         Uhr.Stop()
@@ -281,7 +284,8 @@ Public Class ProjektPositionTests
     ''' <summary>
     ''' A Modul01 position: roof form, wind and snow zone, roofing (its name a text), insulation type,
     ''' batten and the insulation's name and values are saved with it and come back when it is
-    ''' reopened; so does the screw arrangement, which the insulation of the first kind lets choose.
+    ''' reopened; so do the screw arrangement, which the insulation of the first kind lets choose,
+    ''' and a roofing of free input with its name. A new position takes the first roofing's name.
     ''' </summary>
     <Fact>
     Public Sub Modul01OptionenSpeichernUndWiederOeffnen()
@@ -289,6 +293,7 @@ Public Class ProjektPositionTests
         Starten()
         Menue("0101", Datei("Dach.pp"))
         Menue("0201", Position("Pos 1", "Befestigung der Aufsparrendämmung"))
+        Assert.Equal("Leichte Eindeckung", Feld("txt_gText").Text)
         Dim Optionen = {"opt25", "opt_WLZ3", "opt_g2", "opt_s4", "opt42", "opt_GL13"}
         For Each Name In Optionen
             CType(Feld(Name), RadioButton).Checked = True
@@ -303,34 +308,11 @@ Public Class ProjektPositionTests
         Assert.Equal("Holzfaser 160", Feld("txt_DaeName").Text)
         CType(Feld("opt41"), RadioButton).Checked = True
         CType(Feld("opt51B"), RadioButton).Checked = True
-        SpeichernSchliessenUndWiederOeffnen()
-        Assert.True(CType(Feld("opt51B"), RadioButton).Checked)
-        Menue("0207")
-        Beenden()
-        Uhr.Stop()
-    End Sub
-
-    ''' <summary>
-    ''' A Modul01 roofing of free input keeps its name, a Modul06 position the screw groups at most
-    ''' chosen in their list: both come back when the position is reopened.
-    ''' </summary>
-    <Fact>
-    Public Sub Modul01EindeckungUndModul06SchraubengruppenSpeichernUndWiederOeffnen()
-        Einrichten()
-        Starten()
-        Menue("0101", Datei("Dach.pp"))
-        Menue("0201", Position("Pos 1", "Befestigung der Aufsparrendämmung"))
-        Assert.Equal("Leichte Eindeckung", Feld("txt_gText").Text)
         CType(Feld("opt_g4"), RadioButton).Checked = True
         Feld("txt_gText").Text = "Schiefer auf Schalung"
         SpeichernSchliessenUndWiederOeffnen()
+        Assert.True(CType(Feld("opt51B"), RadioButton).Checked)
         Assert.Equal("Schiefer auf Schalung", Feld("txt_gText").Text)
-        Menue("0207")
-        Menue("0101", Datei("Anschluss.pp"))
-        Menue("0201", Position("Pos 1", "Nebenträger-Hauptträger-Anschluss"))
-        CType(Feld("dd_nVMGrp"), ComboBox).SelectedIndex = 1
-        SpeichernSchliessenUndWiederOeffnen()
-        Assert.Equal("1", CType(Feld("dd_nVMGrp"), ComboBox).SelectedItem)
         Menue("0207")
         Beenden()
         Uhr.Stop()
