@@ -129,6 +129,11 @@ Public Class ModulM01M03Tests
         Dim M03 = EingabeM03(3)
         BerechnungM03().Nachweis_M03_ForAllScrews(M03)
         Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 16)).VM_Node.ImageIndex)
+        ' Under its minimum thickness of 3 cm, t1 = 2.5 cm refuses the 8 mm screw at a load it holds.
+        M03 = EingabeM03(1)
+        M03.Connection.Holz1.t = 2.5 : M03.Connection.Holz2.t = 20
+        BerechnungM03().Nachweis_M03_ForAllScrews(M03)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 16)).VM_Node.ImageIndex)
     End Sub
 
     ''' <summary>The minimum thickness check takes glulam GL 24c and GL 28h as it takes GL 24h: 6 cm hold the 8 mm screw.</summary>

@@ -183,6 +183,8 @@ Public Class ProjektPositionTests
 
         Menue("0102", Datei("Hallendach.pp"))
         Assert.Equal({"Pos 1", "Pos 2"}, Baum())
+        ' The report header and the export name read the opened project, not the saved copy.
+        Assert.Equal("Hallendach", Haupt.DBCom.CurProject.ProjectName)
         Beenden()
 
         Starten()

@@ -191,6 +191,7 @@ Inherits ProjekteVerwaltenOberklasse
         ' Runs after the base properties are read and before the tree and structure are built from
         ' them.
         VersionsKonverterObj.ProjektInAktuelleVersionKonvertieren(CurProject)
+        DBCom.CurProject = CurProject
         ProjektTreeVerwaltenObj.get_ModulStructureIntoProductTree(frmSTRUCTURE)
         PositionVerwaltenObj.ProjektStrukturLesen(frmSTRUCTURE)
         ' Disposes the module form left open from the previous project.

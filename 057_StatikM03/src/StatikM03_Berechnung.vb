@@ -852,7 +852,7 @@ Public Class StatikM03_Berechnung
                             Case 0, 1, 2, 3, 4, 6, 12, 13, 15
                                 ' Only diameters 0.8 and 1 set a minimum thickness here (3 and 4).
                                 ' Other diameters leave 0 and pass.
-                                If CurVM.d_1 = 0.8 Then minAbstand = Math.Max(minAbstand, 3)
+                                If CurVM.d_1 = 0.8F Then minAbstand = Math.Max(minAbstand, 3)
                                 If CurVM.d_1 = 1 Then minAbstand = Math.Max(minAbstand, 4)
                             Case 5, 9, 10, 21
                                 ' Thickness must be at least 1.2·d_1, for example 1.2 at d_1 = 1.
@@ -887,11 +887,11 @@ Public Class StatikM03_Berechnung
                          "HBS"
                         Select Case CurHolz.MatProp.Material.Index
                             Case 0, 1, 2, 3, 4, 6, 12, 13, 15
-                                If CurVM.d_1 = 0.8 Then minAbstand = Math.Max(minAbstand, 3)
+                                If CurVM.d_1 = 0.8F Then minAbstand = Math.Max(minAbstand, 3)
                                 If CurVM.d_1 = 1 Then minAbstand = Math.Max(minAbstand, 4)
                                 ' Diameter 1.2 needs a thickness of 8. Diameters not listed leave
                                 ' 0 and pass.
-                                If CurVM.d_1 = 1.2 Then minAbstand = Math.Max(minAbstand, 8)
+                                If CurVM.d_1 = 1.2F Then minAbstand = Math.Max(minAbstand, 8)
                             Case 7, 8, 11, 20
                                 minAbstand = AllgemeineRoutinenClass.Max(1.2 * CurVM.d_1, 0.8)
                             Case 5, 9, 10, 21
@@ -904,7 +904,7 @@ Public Class StatikM03_Berechnung
                     Case "ASSY VG"
                         Select Case CurHolz.MatProp.Material.Index
                             Case 0, 1, 2, 3, 6, 12, 13
-                                If CurVM.d_1 = 0.8 Then minAbstand = Math.Max(minAbstand, 3)
+                                If CurVM.d_1 = 0.8F Then minAbstand = Math.Max(minAbstand, 3)
                                 If CurVM.d_1 = 1 Then minAbstand = Math.Max(minAbstand, 4)
                             Case 5, 9, 10, 21
                                 minAbstand = 1.2 * CurVM.d_1
@@ -919,9 +919,9 @@ Public Class StatikM03_Berechnung
                          "ASSY 3.0 Kombi"
                         Select Case CurHolz.MatProp.Material.Index
                             Case 0, 1, 2, 3, 4, 6, 12, 13, 15
-                                If CurVM.d_1 = 0.8 Then minAbstand = Math.Max(minAbstand, 3)
+                                If CurVM.d_1 = 0.8F Then minAbstand = Math.Max(minAbstand, 3)
                                 If CurVM.d_1 = 1 Then minAbstand = Math.Max(minAbstand, 4)
-                                If CurVM.d_1 = 1.2 Then minAbstand = Math.Max(minAbstand, 8)
+                                If CurVM.d_1 = 1.2F Then minAbstand = Math.Max(minAbstand, 8)
                             Case 7, 8, 11, 20
                                 minAbstand = AllgemeineRoutinenClass.Max(1.2 * CurVM.d_1, 0.8)
                             Case 5, 9, 10, 21
@@ -934,9 +934,9 @@ Public Class StatikM03_Berechnung
                             Case 0, 1, 2, 3, 6, 12, 13
                                 ' This type matches three exact diameters (0.65, 0.82, 0.89). Any
                                 ' other diameter leaves 0 in these materials.
-                                If CurVM.d_1 = 0.65 Then minAbstand = Math.Max(minAbstand, 3)
-                                If CurVM.d_1 = 0.82 Then minAbstand = Math.Max(minAbstand, 4)
-                                If CurVM.d_1 = 0.89 Then minAbstand = Math.Max(minAbstand, 4.5)
+                                If CurVM.d_1 = 0.65F Then minAbstand = Math.Max(minAbstand, 3)
+                                If CurVM.d_1 = 0.82F Then minAbstand = Math.Max(minAbstand, 4)
+                                If CurVM.d_1 = 0.89F Then minAbstand = Math.Max(minAbstand, 4.5)
                             Case 5, 7, 11, 20, 21
                                 ' Thickness must be at least 1.5·d_1, for example 1.2 at d_1 =
                                 ' 0.8.
@@ -948,9 +948,9 @@ Public Class StatikM03_Berechnung
 
                         Select Case CurHolz.MatProp.Material.Index
                             Case 0, 1, 2, 3, 4, 6, 12, 13, 15
-                                If CurVM.d_1 = 0.8 Then minAbstand = Math.Max(minAbstand, 3)
+                                If CurVM.d_1 = 0.8F Then minAbstand = Math.Max(minAbstand, 3)
                                 If CurVM.d_1 = 1 Then minAbstand = Math.Max(minAbstand, 4)
-                                If CurVM.d_1 = 1.2 Then minAbstand = Math.Max(minAbstand, 8)
+                                If CurVM.d_1 = 1.2F Then minAbstand = Math.Max(minAbstand, 8)
                             Case 7, 8, 11, 20
                                 minAbstand = AllgemeineRoutinenClass.Max(1.2 * CurVM.d_1, 0.8)
                             Case 5, 9, 10, 21
