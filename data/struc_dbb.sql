@@ -971,14 +971,15 @@ UPDATE Tab_M0601_Controls SET MinDefInclude = 1, MaxDefInclude = 1, MinDef = CAS
  MaxDef = CASE WHEN ControlName LIKE 'txt_ALFA_XY' THEN 360 WHEN ControlName = 'txt_AlfaH' THEN 180 WHEN ControlName LIKE 'txt_Alfa%' OR ControlName LIKE 'txt_Beta%' OR ControlName IN ('txt_eps','txt_DN') THEN 90
  WHEN ControlName IN ('txt_lSr','txt_dSr') THEN 5000 WHEN ControlName IN ('txt_q','txt_g','txt_gRest') THEN 100 WHEN ControlName IN ('txt_LSys','txt_L_ef','txt_lSp','txt_lTraufe','txt_optHoehe') OR ControlName LIKE 'TBox_L_' THEN 100
  WHEN ControlName = 'txt_HueNN' THEN 3000 WHEN ControlName = 'txt_n' THEN 100 ELSE 1000 END;
-UPDATE Tab_M0601_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*';
+UPDATE Tab_M0601_Controls SET MinDefInclude = 0 WHERE ControlName GLOB 'txt_[bhtlcde]*' AND DefaultValue GLOB '[1-9]*' OR ControlName = 'TBox_L2';
 -- Modul0601: panel of each input box (continueCheck reads the panel button GrpIndex - 1): system, connection,
--- members, loads, screw; an empty or zero member size marks its box and keeps panels 5 and 6 disabled.
+-- members, loads, screw; an empty or zero member size or span (TBox_L2; the overhangs stay optional) marks its box
+-- and keeps panels 5 and 6 disabled.
 ALTER TABLE Tab_M0601_Controls ADD COLUMN GrpIndex INTEGER;
 ALTER TABLE Tab_M0601_Controls ADD COLUMN MustInput BOOLEAN;
 UPDATE Tab_M0601_Controls SET GrpIndex = CASE WHEN ControlName LIKE 'TBox%' THEN 1 WHEN ControlName IN ('txt_VerbundSys','txt_Konstruktion') THEN 2
  WHEN ControlName LIKE 'txt_LastTyp%' THEN 4 WHEN ControlName IN ('txt_SrTyp','txt_Kopfform','txt_dSr','txt_lSr') THEN 5 ELSE 3 END,
- MustInput = ControlName IN ('txt_bT1','txt_hT1','txt_bT2','txt_hT2','txt_hBeton');
+ MustInput = ControlName IN ('TBox_L2','txt_bT1','txt_hT1','txt_bT2','txt_hT2','txt_hBeton');
 -- Modul0303 (frame corner): girder 12/40 at 15° roof pitch and column 12/40 (axis angles in degrees, edges parallel
 -- to the axis), sizes in cm; corner variant A and service class 1 through the option boxes (InputTyp 2).
 ALTER TABLE Tab_M0303_Controls ADD COLUMN DefaultValue TEXT;
@@ -3207,6 +3208,7 @@ INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('M0601-R_l_0','Tragfähigkeit je Schraube','Capacity per screw'),
  ('M0601-n_Sr','Schrauben je Trägerhälfte','Screws per half beam'),
  ('M0601-Reihen','Schraubenreihen (links)','Screw rows (left)'),
+ ('M0601-ReihenRechts','Schraubenreihen (rechts)','Screw rows (right)'),
  ('M0601-Nachweis','Nachweise Schrauben und Holz','Checks of screws and timber'),
  ('M0601-Erfuellt','erfüllt','fulfilled'),
  ('M0601-NichtErfuellt','nicht erfüllt','not fulfilled');
@@ -3220,7 +3222,9 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE][TXTID]M0601-Lasten[/TXTID]|[VAR]Lasten[/VAR][/LINE]
 [LINE][TXTID]M0601-grp22[/TXTID]|[VAR]Schraube[/VAR], [VAR]ALFA_Sr[/VAR]°[/LINE]
 [LINE][TXTID]M0601-R_l_0[/TXTID]|[VAR]R_l_0[/VAR] kN[/LINE]
-[LINE][TXTID]M0601-n_Sr[/TXTID]|[VAR]n_Sr[/VAR] ([VAR]Reihen[/VAR])[/LINE]
+[LINE][TXTID]M0601-n_Sr[/TXTID]|[VAR]n_Sr[/VAR][/LINE]
+[LINE][TXTID]M0601-Reihen[/TXTID]|[VAR]Reihen[/VAR][/LINE]
+[LINE][TXTID]M0601-ReihenRechts[/TXTID]|[VAR]ReihenRechts[/VAR][/LINE]
 [LINE][TXTID]M0601-Nachweis[/TXTID]|[VAR]Nachweis[/VAR][/LINE]
 [/PARA]'),
 ('M0601-D-EC','[PARA][TAB][COL]100/% L[/COL][/TAB][LINE][FONT]NAME=Arial,SIZE=12,BOLD[/FONT][LDIS]4[/LDIS][TXTID]STR-Modul0601[/TXTID][/LINE]
@@ -3232,6 +3236,8 @@ INSERT INTO Tab_TextCodeForOutput (TextKey, TextCode) VALUES
 [LINE][TXTID]M0601-Lasten[/TXTID]|[VAR]Lasten[/VAR][/LINE]
 [LINE][TXTID]M0601-grp22[/TXTID]|[VAR]Schraube[/VAR], [VAR]ALFA_Sr[/VAR]°[/LINE]
 [LINE][TXTID]M0601-R_l_0[/TXTID]|[VAR]R_l_0[/VAR] kN[/LINE]
-[LINE][TXTID]M0601-n_Sr[/TXTID]|[VAR]n_Sr[/VAR] ([VAR]Reihen[/VAR])[/LINE]
+[LINE][TXTID]M0601-n_Sr[/TXTID]|[VAR]n_Sr[/VAR][/LINE]
+[LINE][TXTID]M0601-Reihen[/TXTID]|[VAR]Reihen[/VAR][/LINE]
+[LINE][TXTID]M0601-ReihenRechts[/TXTID]|[VAR]ReihenRechts[/VAR][/LINE]
 [LINE][TXTID]M0601-Nachweis[/TXTID]|[VAR]Nachweis[/VAR][/LINE]
 [/PARA]');

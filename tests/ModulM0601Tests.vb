@@ -65,6 +65,7 @@ Public Class ModulM0601Tests
         Assert.Equal("0.63 kN/m (ständig, 00); 0.31 kN/m (mittel, 01)", V("Lasten"))
         Assert.Equal("12.59", V("R_l_0"))
         Assert.Equal("x = 52.0 cm: 1; x = 77.0 cm: 1", V("Reihen"))
+        Assert.Equal("x = 448.0 cm: 1; x = 421.0 cm: 1", V("ReihenRechts"))
         Assert.Equal("ASSY VG Senkkopf 10.0x240 gem. Z-9.1-514", V("Schraube"))
         Assert.Equal("62.5", V("b_c"))
         Assert.Equal("erfüllt", V("Nachweis"))
@@ -194,13 +195,17 @@ Public Class ModulM0601Tests
             Assert.Equal("ASSY VG", ModulFormularTests.Finde(F, "txt_SrTyp").Text)
             Assert.True(Haupt.MenuItem_0402.Enabled)
 
-            ' A beam width of 0 is marked and keeps the calculation and the results closed.
-            Dim Breite As Control = ModulFormularTests.Finde(F, "txt_bT1")
-            Breite.Text = "0"
-            Assert.False(ModulFormularTests.Finde(F, "btn_P05").Enabled)
-            Assert.False(ModulFormularTests.Finde(F, "btn_P06").Enabled)
-            Breite.Text = "12"
-            Assert.True(ModulFormularTests.Finde(F, "btn_P06").Enabled)
+            ' A beam width of 0 and an empty or zero span are marked and keep the calculation and the
+            ' results closed.
+            For Each Box In {({"txt_bT1", "0", "12"}), ({"TBox_L2", "", "5"}), ({"TBox_L2", "0", "5"})}
+                Dim Eingabe As MyControls.MyTextBox = ModulFormularTests.Finde(F, Box(0))
+                Eingabe.Text = Box(1)
+                Assert.NotEqual(0, Eingabe.ErrorNr)
+                Assert.False(ModulFormularTests.Finde(F, "btn_P05").Enabled)
+                Assert.False(ModulFormularTests.Finde(F, "btn_P06").Enabled)
+                Eingabe.Text = Box(2)
+                Assert.True(ModulFormularTests.Finde(F, "btn_P06").Enabled)
+            Next
 
             ' A row added with a value and removed again: gone from the load text, the results and the
             ' saved position.

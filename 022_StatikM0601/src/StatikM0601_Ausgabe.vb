@@ -38,13 +38,15 @@ Public Class StatikM0601_Ausgabe
 
     ''' <summary>
     ''' Ber holds the inputs and results of its last StartCalculation: the span LBeam(1) in cm,
-    ''' the loads per beam in kN/cm, the screw rows of the left half (position, count, angle).
+    ''' the loads per beam in kN/cm, the screw rows of the left and the right half (position, count,
+    ''' angle), each from its support inward.
     ''' Texts are in the input language, as AusgabeKonstruktor takes this edition's text elements.
     ''' </summary>
     Public Sub set_OutputVariablesM0601(ByVal Ber As StatikM0601_Berechnung)
         Dim Sprache As String = Ber.MyDBCom.KennungSpracheInput
         Dim Lasten As New List(Of String)
         Dim Reihen As New List(Of String)
+        Dim ReihenRechts As New List(Of String)
 
         ' Last je Balken in kN/m, mit Klasse der Lasteinwirkungsdauer und Lastgruppe
         For Each Last In Ber.SLasten
@@ -52,6 +54,9 @@ Public Class StatikM0601_Ausgabe
         Next
         For Each Reihe In Ber.iSchraubenListe
             Reihen.Add("x = " & Reihe(0).ToString("0.0") & " cm: " & Reihe(1).ToString("0"))
+        Next
+        For Each Reihe In Ber.kSchraubenListe
+            ReihenRechts.Add("x = " & Reihe(0).ToString("0.0") & " cm: " & Reihe(1).ToString("0"))
         Next
 
         OutputVariables.Clear()
@@ -80,6 +85,7 @@ Public Class StatikM0601_Ausgabe
             .Add("R_l_0", Ber.Connector.ShearLoadCapacity.R_l_0.ToString("0.00"))
             .Add("n_Sr", Ber.nSchrauben.ToString("0"))
             .Add("Reihen", String.Join("; ", Reihen))
+            .Add("ReihenRechts", String.Join("; ", ReihenRechts))
             .Add("Nachweis", Ber.MyDBCom.TextByTextID(IIf(Ber.allesOkay, "M0601-Erfuellt", "M0601-NichtErfuellt"), Sprache))
 
             'Sachbearbeiter, Datum, Norm
