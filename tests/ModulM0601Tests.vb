@@ -108,7 +108,8 @@ Public Class ModulM0601Tests
     ''' yet: a project, a new position "Decke 1" of Modul0601 with the form's defaults (saved into
     ''' the project at once), a row added to the load table with its load duration and group picked
     ''' from the row's menus and a value typed in, the calculation (panel 5) and the results (panel
-    ''' 6); a beam width of 0, a row added and removed again.
+    ''' 6); a beam width of 0, a row added and removed again; the trapezoid loads without rows, and
+    ''' an overhang typed in.
     ''' </summary>
     <Fact>
     Public Sub M0601_NeuePositionMitVorgabenUndLastRechnen()
@@ -162,6 +163,11 @@ Public Class ModulM0601Tests
             ' table's rows are 25 px apart, so its load-duration button is the one clicked there.
             Dim Lasten As LoadConfig.LoadConfigControl = ModulFormularTests.Finde(F, "TabPage1").Controls.OfType(Of LoadConfig.LoadConfigControl)().Single()
             Assert.Equal(1, Lasten.MyRowsCounter)
+            ' The trapezoid loads start without rows, and a text that holds no row leaves none.
+            Dim Trapez As LoadConfig.LoadConfigControl = ModulFormularTests.Finde(F, "TabPage2").Controls.OfType(Of LoadConfig.LoadConfigControl)().Single()
+            Assert.Equal(0, Trapez.MyRowsCounter)
+            Trapez.MyValueString = "0"
+            Assert.Equal(0, Trapez.MyRowsCounter)
             CType(ModulFormularTests.Finde(F, "btn_P04"), RadioButton).PerformClick()
             CType(ModulFormularTests.Finde(Lasten, "btn_LineAddAfter"), Button).PerformClick()
             Dim Zeile = Lasten.getMyTabLoadRows(2)
@@ -220,6 +226,14 @@ Public Class ModulM0601Tests
             CType(Feld(Haupt, "MenuItem_0203"), MenuItem).PerformClick()
             Application.DoEvents()
             Assert.Equal(Lasttext, MyDBCom.DBCommands.getDataTableFromDB("SELECT """ & Spalte & """ FROM Tab_PosDaten WHERE PositionName='Decke 1'", Haupt.DBCom.ConProjectDB).Rows(0)(0).ToString())
+
+            ' An overhang typed into the box of the support entered before goes into its record.
+            CType(ModulFormularTests.Finde(F, "btn_P01"), RadioButton).PerformClick()
+            ModulFormularTests.Finde(F, "TBox_LLager1").Select()
+            Dim Ueberstand As Control = ModulFormularTests.Finde(F, "TBox_e_cR")
+            Ueberstand.Select()
+            Ueberstand.Text = "60"
+            Assert.Equal("A##0.0##60##A##A##", ModulFormularTests.Finde(F, "TBox_Lager1").Text)
         Finally
             Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
             Haupt.ModulInitialisierenObj.AktuellesBerechnungsModulSchliessen()

@@ -198,14 +198,17 @@ Public Class LoadConfigControl
             Return MyVar
         End Get
         Set(ByVal Value As String)
-            ' Rebuilds the table from the text form: one row per "§§"-separated row string. An
-            ' empty text keeps the rows as they are.
-            If Not InitialisationDone Or Value = "" Then Exit Property
+            ' Rebuilds the table from the text form: one row per "§§"-separated row string. A
+            ' text without a row (no "##", as "" or "0") leaves the table without rows.
+            If Not InitialisationDone Then Exit Property
             Dim Zeilen() As String = Split(Value, "§§")
             For CurIndex As Integer = 1 To UBound(MyTabLoadRows)
                 ScrollPanel.Controls.Remove(MyTabLoadRows(CurIndex))
             Next
             ReDim MyTabLoadRows(0)
+            _MyCurRow = 0
+            ScrollPanel.Height = 0
+            If InStr(Value, "##") = 0 Then Exit Property
             For CurIndex As Integer = 1 To Zeilen.Length
                 AddNewLine(CurIndex, Zeilen(CurIndex - 1))
             Next
@@ -565,15 +568,15 @@ Public Class LoadConfigControl
 
     Private Sub btn_LineAddBefor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_LineAddBefor.Click
         ' The row is unmarked before the insert because afterwards the same index addresses the
-        ' new row.
-        MyTabLoadRows(_MyCurRow).SetMarked(False)
+        ' new row. An empty table takes its first row.
+        If _MyCurRow > 0 Then MyTabLoadRows(_MyCurRow).SetMarked(False) Else _MyCurRow = 1
         AddNewLine(_MyCurRow, "")
         MyTabLoadRows(_MyCurRow).MyLoadControlSetFocus()
         MyTabLoadRows(_MyCurRow).SetMarked(True)
     End Sub
 
     Private Sub btn_LineAddAfter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_LineAddAfter.Click
-        MyTabLoadRows(_MyCurRow).SetMarked(False)
+        If _MyCurRow > 0 Then MyTabLoadRows(_MyCurRow).SetMarked(False)
         ' The cursor is advanced first so that the new row goes below the current one.
         _MyCurRow = _MyCurRow + 1
         AddNewLine(_MyCurRow, "")
@@ -582,16 +585,20 @@ Public Class LoadConfigControl
     End Sub
 
     Private Sub btn_LineRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_LineRemove.Click
+        ' An empty table has no row to remove, move or clear.
+        If _MyCurRow = 0 Then Exit Sub
         DelCurLine(_MyCurRow)
         MyTabLoadRows(_MyCurRow).SetMarked(True)
     End Sub
 
     Private Sub btn_LineUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_LineUp.Click
+        If _MyCurRow = 0 Then Exit Sub
         MoveLine(-1)
         MyTabLoadRows(_MyCurRow).SetFocusIntoCurCuntrol()
     End Sub
 
     Private Sub btn_LineDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_LineDown.Click
+        If _MyCurRow = 0 Then Exit Sub
         MoveLine(1)
         MyTabLoadRows(_MyCurRow).SetFocusIntoCurCuntrol()
     End Sub
@@ -599,6 +606,7 @@ Public Class LoadConfigControl
     Private Sub btn_TabClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_TabClear.Click
         Dim CurIndex As Integer
 
+        If _MyCurRow = 0 Then Exit Sub
         'Füge Leerzeile in Tabelle ein
         _MyCurRow = 1
         ' A blank row is inserted at index 1 first because DelCurLine never removes the only

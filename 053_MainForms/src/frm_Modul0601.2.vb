@@ -53,6 +53,9 @@ Partial Public Class frm_Modul0601
         DEFINE_LokalHandler(TBox_Lager3)
         DEFINE_LokalHandler(TBox_Lager4)
         DEFINE_LokalHandler(TBox_Lager5)
+        DEFINE_LokalHandler(TBox_e_cL)
+        DEFINE_LokalHandler(TBox_e_cR)
+        DEFINE_LokalHandler(TBox_eM)
         DEFINE_LokalHandler(txt_bT1)
         DEFINE_LokalHandler(txt_hT1)
         DEFINE_LokalHandler(txt_bT2)
@@ -391,9 +394,11 @@ Partial Public Class frm_Modul0601
         End If
 
 
-        ' Eccentricity edits are written straight into the current support's record.
-        If CurTextBox.Name = "TBox_e_cL" Or
-            CurTextBox.Name = "TBox_e_cR" Then
+        ' Eccentricity edits are written straight into the current support's record; a text
+        ' set while the box is not being edited (a support's record read, a position opened or
+        ' reset) is not.
+        If (CurTextBox.Name = "TBox_e_cL" Or
+            CurTextBox.Name = "TBox_e_cR") And CurTextBox.Name = NameOfCurTBox Then
             LagerDatensatzInTBoxSchreiben()
         End If
 
