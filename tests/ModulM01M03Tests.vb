@@ -129,6 +129,10 @@ Public Class ModulM01M03Tests
         Dim M03 = EingabeM03(3)
         BerechnungM03().Nachweis_M03_ForAllScrews(M03)
         Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 16)).VM_Node.ImageIndex)
+        ' Set 2 cm deep (C24 8 on 16 cm, 0.5 kN), only the cylinder head 8x200 may be rated.
+        M03 = EingabeM03(0.5) : M03.Connection.VM.Setztiefe = 2 : M03.Connection.Holz1.t = 8 : M03.Connection.Holz2.t = 16
+        BerechnungM03().Nachweis_M03_ForAllScrews(M03)
+        Assert.Equal({1, 1, 1, 1, 0}, VM_TreeVerwaltenClass.SrListe.Select(Function(s) s.VM_Node.ImageIndex))
     End Sub
 
     ''' <summary>The minimum thickness check takes glulam GL 24c and GL 28h as it takes GL 24h: 6 cm hold the 8 mm screw.</summary>

@@ -366,7 +366,8 @@ Public Class ModulM08M12M13Tests
 
     ''' <summary>
     ''' frm_Modul13 from the program's start: "Setztiefe vorgegeben" (opt21C) opens the depth box, and the
-    ''' screw panel's calculation takes the depth typed. Set 3 cm deep, no countersunk screw is allowed.
+    ''' screw panel's calculation takes the depth typed. Set 3 cm deep (12/12 over 12/12 cm, q = 0.5 kN/m),
+    ''' no countersunk screw is allowed and the cylinder head 8x200 is rated.
     ''' </summary>
     <Fact>
     Public Sub M13_Formular_SetztiefeVorgegeben()
@@ -377,10 +378,11 @@ Public Class ModulM08M12M13Tests
             CType(Feld("opt21C"), Windows.Forms.RadioButton).Checked = True
             Assert.True(Feld("txt_sSr").Enabled)
             Feld("txt_sSr").Text = "3"
+            Feld("txt_hT2").Text = "12" : Feld("txt_q").Text = "0.5"
             CType(Feld("btn_P04"), Windows.Forms.RadioButton).PerformClick()
             Dim Nachweis As StatikM13.StatikM13_Berechnung.StatikM13 = F.GetType().GetField("NachweisM13", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)
             Assert.Equal(3, Nachweis.Eingabe.sVM)
-            Assert.All(VM_TreeVerwaltenClass.SrListe, Sub(s) Assert.Equal(1, s.VM_Node.ImageIndex))
+            Assert.Equal({1, 1, 0}, VM_TreeVerwaltenClass.SrListe.Select(Function(s) s.VM_Node.ImageIndex))
         Finally
             ModulFormularTests.Beenden(Haupt)
         End Try
