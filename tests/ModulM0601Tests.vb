@@ -169,6 +169,9 @@ Public Class ModulM0601Tests
             Assert.Equal(0, Trapez.MyRowsCounter)
             Trapez.MyValueString = "0"
             Assert.Equal(0, Trapez.MyRowsCounter)
+            ' A trapezoid row, as a position keeps it, comes back with all its values.
+            Trapez.MyValueString = "21##0##201##1##1##Trapez##1.00##2.00##2.00##3.00##0.00####1.00"
+            Assert.Equal("21##0##201##1##1##Trapez##1.00##2.00##2.00##3.00##0.00####1.00", Trapez.MyValueString)
             CType(ModulFormularTests.Finde(F, "btn_P04"), RadioButton).PerformClick()
             CType(ModulFormularTests.Finde(Lasten, "btn_LineAddAfter"), Button).PerformClick()
             Dim Zeile = Lasten.getMyTabLoadRows(2)

@@ -165,8 +165,10 @@ Public Class LoadConfigControl
                 ' Character z1 of _MyStaticSystem flags span z1: "1" keeps the stored value and
                 ' any other digit blanks the span. For example, "110000" keeps T(1) and T(2). The
                 ' character is converted to a number for the comparison, so positions 1 to 6 must
-                ' hold digits. T(0) and T(7) are always taken.
-                If Mid(_MyStaticSystem, z1, 1) = 1 Then
+                ' hold digits. T(0) and T(7) are always taken. Above 20 (trapezoid and point loads)
+                ' the cells hold the load's data, not spans, and LoadControl ignores the string, so
+                ' all six are taken.
+                If Mid(_MyStaticSystem, z1, 1) = 1 Or MyLoadControl.LoadTyp > 20 Then
                     MyLoadControl.T(z1) = MyValString(5 + z1)
                 Else
                     MyLoadControl.T(z1) = ""
