@@ -45,18 +45,12 @@ Public Class StatikM0601_Ausgabe
     Public Sub set_OutputVariablesM0601(ByVal Ber As StatikM0601_Berechnung)
         Dim Sprache As String = Ber.MyDBCom.KennungSpracheInput
         Dim Lasten As New List(Of String)
-        Dim Reihen As New List(Of String)
-        Dim ReihenRechts As New List(Of String)
+        ' Eine Schraubenreihe je Eintrag: Lage und Anzahl
+        Dim Reihen = Function(Liste As List(Of Single())) String.Join("; ", Liste.Select(Function(Reihe) "x = " & Reihe(0).ToString("0.0") & " cm: " & Reihe(1).ToString("0")))
 
         ' Last je Balken in kN/m, mit Klasse der Lasteinwirkungsdauer und Lastgruppe
         For Each Last In Ber.SLasten
             Lasten.Add((Last.val_li * 100).ToString("0.00") & " kN/m (" & Ber.MyDBCom.TextByTextID("000KLED" & Last.EinwirkungKLED, Sprache) & ", " & Last.LastGrpID.ToString("00") & ")")
-        Next
-        For Each Reihe In Ber.iSchraubenListe
-            Reihen.Add("x = " & Reihe(0).ToString("0.0") & " cm: " & Reihe(1).ToString("0"))
-        Next
-        For Each Reihe In Ber.kSchraubenListe
-            ReihenRechts.Add("x = " & Reihe(0).ToString("0.0") & " cm: " & Reihe(1).ToString("0"))
         Next
 
         OutputVariables.Clear()
@@ -84,8 +78,8 @@ Public Class StatikM0601_Ausgabe
             .Add("ALFA_Sr", Ber.ALFA_ConnectorGrad.ToString("0"))
             .Add("R_l_0", Ber.Connector.ShearLoadCapacity.R_l_0.ToString("0.00"))
             .Add("n_Sr", Ber.nSchrauben.ToString("0"))
-            .Add("Reihen", String.Join("; ", Reihen))
-            .Add("ReihenRechts", String.Join("; ", ReihenRechts))
+            .Add("Reihen", Reihen(Ber.iSchraubenListe))
+            .Add("ReihenRechts", Reihen(Ber.kSchraubenListe))
             .Add("Nachweis", Ber.MyDBCom.TextByTextID(IIf(Ber.allesOkay, "M0601-Erfuellt", "M0601-NichtErfuellt"), Sprache))
 
             'Sachbearbeiter, Datum, Norm
