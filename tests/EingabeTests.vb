@@ -12,7 +12,7 @@ Public Class EingabeTests
     Public Sub TextBoxVerwaltung_PrueftZahlUndBereich()
         Dim Pruefung As SteuerelementeVerwalten.TextBoxVerwaltung = NeueTextBoxVerwaltung()
         Dim TB As New MyControls.MyTextBox With {.Format = "0.00", .MinDef = 0, .MaxDef = 10, .MinDefInclude = True, .MaxDefInclude = True}
-        For Each Fall In {("2.5", "2.50", 0), ("12", "12.00", 2), ("abc", "abc", 1)}
+        For Each Fall In {("2.5", "2.50", 0), ("12", "12.00", 2), ("abc", "abc", 1), ("-.5", "-0.50", 2)}
             TB.Text = Fall.Item1
             Pruefung.TextBoxesLeave(TB)
             Assert.Equal(Fall.Item2, TB.Text)

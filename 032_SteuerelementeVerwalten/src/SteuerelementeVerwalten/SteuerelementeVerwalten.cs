@@ -248,7 +248,8 @@ namespace SteuerelementeVerwalten
             
 			// The trace file is opened in the working directory and overwritten each time an
 			// instance is created.
-			StreamInput = new StreamWriter("CheckInput.txt");
+			StreamInput = new StreamWriter(new FileStream("CheckInput.txt", FileMode.Create, FileAccess.Write, FileShare.ReadWrite));
+			StreamInput.AutoFlush = true;
         }
 
 		public DBCommands DBCom
@@ -335,6 +336,10 @@ namespace SteuerelementeVerwalten
 			else if (PosOfDecimalChar > 1)
 			{
 				Dezimalvorkomma = Strings.Mid(CurText, 1, PosOfDecimalChar - 1);
+				if (Dezimalvorkomma == "-" || Dezimalvorkomma == "+")
+				{
+					Dezimalvorkomma = "0";
+				}
 			}
 
 			if (! Versioned.IsNumeric(Dezimalvorkomma))
