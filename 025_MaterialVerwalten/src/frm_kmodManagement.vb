@@ -383,6 +383,7 @@ Public Class frm_kmodManagement
             FirstNumber = CurText
         ElseIf PointIndex > 1 Then
             FirstNumber = Mid(CurText, 1, PointIndex - 1)
+            If FirstNumber = "-" Or FirstNumber = "+" Then FirstNumber = "0"
         End If
         If (IsNumeric(FirstNumber) = False) Then Return 0
 
@@ -396,6 +397,7 @@ Public Class frm_kmodManagement
 
         'Calculate Back Value
         BackValue = CSng(Val(FirstNumber) + Val(LastNumber) / 10 ^ Len(LastNumber))
+        If CurText.StartsWith("-") Then BackValue = CSng(Val(FirstNumber) - Val(LastNumber) / 10 ^ Len(LastNumber))
 
         Return BackValue
 
