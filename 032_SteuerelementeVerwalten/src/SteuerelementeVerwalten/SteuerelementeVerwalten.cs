@@ -360,7 +360,7 @@ namespace SteuerelementeVerwalten
 			double Vorkommawert = Conversion.Val(Dezimalvorkomma);
 			// The fraction digits are scaled by their own count, so "05" becomes 5 / 10^2 = 0.05
 			// and leading zeros are kept.
-			double Nachkommawert = Conversion.Val(Dezimalnachkomma) / Math.Pow(10.0, (double) Strings.Len(Dezimalnachkomma));
+			double Nachkommawert = Conversion.Val(Dezimalnachkomma) / Math.Pow(10.0, Strings.Len(Dezimalnachkomma));
 			// The sign is taken from the first character, because the integer part holds the sign
 			// and the fraction is always positive. For "-3.25" the result is -3 - 0.25 = -3.25.
 			if (Operators.CompareString(Strings.Left(CurText, 1), "-", false) == 0)
@@ -445,10 +445,8 @@ namespace SteuerelementeVerwalten
 			// cursor normally.
 			if (CursorClickEntry)
 			{
-				MyTextBox CurTextBox = CurTo;
-				CurTextBox.SelectAll();
-				CurTextBox.BackColor = this.ActivatedButtonColor;
-				CurTextBox = null;
+				CurTo.SelectAll();
+				CurTo.BackColor = this.ActivatedButtonColor;
 			}
 			CursorClickEntry = false;
 		}
@@ -464,10 +462,8 @@ namespace SteuerelementeVerwalten
 				CursorClickEntry = false;
 			}
 			CurTextBox = TBox;
-			MyTextBox CurT = TBox;
-			CurT.SelectAll();
-			CurT.BackColor = this.ActivatedButtonColor;
-			CurT = null;
+			TBox.SelectAll();
+			TBox.BackColor = this.ActivatedButtonColor;
 		}
 
 		public void TextBoxesLeave(MyTextBox TBox)
@@ -511,16 +507,15 @@ namespace SteuerelementeVerwalten
 		public void Check_InputTextBox(MyTextBox TBox)
 		{
 			double CurVal;
-			var CuTextBox = TBox;
             // A required field that is empty counts as missing (3). An optional empty number field
             // is valid (0).
-            if (CuTextBox.MustInput & Operators.CompareString(TBox.Text, "", false) == 0)
+            if (TBox.MustInput & Operators.CompareString(TBox.Text, "", false) == 0)
 			{
 				ERR_TBox = 3;
 			}
 			else
 			{
-				if (CuTextBox.InputTyp == EINGABE_ZAHL)
+				if (TBox.InputTyp == EINGABE_ZAHL)
 				{
 					if (Operators.CompareString(TBox.Text, "", false) == 0)
 					{
@@ -528,36 +523,36 @@ namespace SteuerelementeVerwalten
 					}
 					else if (TextBoxVerwaltung.IsSngNumeric(TBox.Text))
 					{
-                        CurVal = TextBoxVerwaltung.ValSng(CuTextBox.Text);
+                        CurVal = TextBoxVerwaltung.ValSng(TBox.Text);
 						if (this.CurEvent == 1 & !(Operators.CompareString(TBox.Text, "", false) == 0))
 						{
 							// On leave, the value is written back in the box's Format, with any
 							// comma changed to a point. Later range checks still use CurVal, not
 							// the rounded text.
-							CuTextBox.Text = AllgemeineRoutinen.AllgemeineRoutinenClass.KommaInPunkt(CurVal.ToString(TBox.Format));
+							TBox.Text = AllgemeineRoutinen.AllgemeineRoutinenClass.KommaInPunkt(CurVal.ToString(TBox.Format));
 						}
 						ERR_TBox = 0;
 						// The Include flags choose a closed or open bound. When both bounds fail,
 						// the error is still 2, because both checks set the same code.
-						if (CuTextBox.MinDefInclude)
+						if (TBox.MinDefInclude)
 						{
-							if (CurVal < CuTextBox.MinDef)
+							if (CurVal < TBox.MinDef)
 							{
 								ERR_TBox = 2;
 							}
 						}
-						else if (CurVal <= CuTextBox.MinDef)
+						else if (CurVal <= TBox.MinDef)
 						{
 							ERR_TBox = 2;
 						}
-						if (CuTextBox.MaxDefInclude)
+						if (TBox.MaxDefInclude)
 						{
-							if (CurVal > CuTextBox.MaxDef)
+							if (CurVal > TBox.MaxDef)
 							{
 								ERR_TBox = 2;
 							}
 						}
-						else if (CurVal >= CuTextBox.MaxDef)
+						else if (CurVal >= TBox.MaxDef)
 						{
 							ERR_TBox = 2;
 						}
@@ -575,7 +570,6 @@ namespace SteuerelementeVerwalten
 			// ERR_TBox is also left on the instance, so it always holds the result of the last
 			// check.
 			TBox.ErrorNr = this.ERR_TBox;
-			CuTextBox = null;
 		}
 
 		public string GET_ErrorProvider(Control CurControl, int TextID)
