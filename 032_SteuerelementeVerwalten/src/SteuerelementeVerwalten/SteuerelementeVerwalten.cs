@@ -426,9 +426,9 @@ namespace SteuerelementeVerwalten
 
 		public void TextBoxesChange(MyTextBox TBox)
 		{
-			// CurEvent is 0 for a change and 1 for a leave. Check_InputTextBox only rewrites the
-			// text on leave, so typing is never reformatted halfway through.
-			this.CurEvent = 0;
+			// CurEvent is TBOX_CHANGE for a change and TBOX_LEAVE for a leave. Check_InputTextBox
+			// only rewrites the text on leave, so typing is never reformatted halfway through.
+			this.CurEvent = TBOX_CHANGE;
 			StreamInput.WriteLine(TBox.Name);
 			StreamInput.WriteLine("TextBoxesChange vor CHECK  >>" + TBox.Text + "<<");
 			this.Check_InputTextBox(TBox);
@@ -474,7 +474,7 @@ namespace SteuerelementeVerwalten
 				TBox.Text = "0" + TBox.Text;
 			}
 			TBox.BackColor = Color.FromArgb(255,255,255);
-			CurEvent = 1;
+			CurEvent = TBOX_LEAVE;
 			StreamInput.WriteLine(TBox.Name);
 			StreamInput.WriteLine("TextBoxesLeave vor CHECK  >>" + TBox.Text + "<<");
 			this.Check_InputTextBox(TBox);
@@ -507,11 +507,11 @@ namespace SteuerelementeVerwalten
 		public void Check_InputTextBox(MyTextBox TBox)
 		{
 			double CurVal;
-            // A required field that is empty counts as missing (3). An optional empty number field
-            // is valid (0).
+            // A required field that is empty counts as missing. An optional empty number field
+            // is valid.
             if (TBox.MustInput & Operators.CompareString(TBox.Text, "", false) == 0)
 			{
-				ERR_TBox = 3;
+				ERR_TBox = ERR_TBOX_INPUTISMISSING;
 			}
 			else
 			{
@@ -519,52 +519,52 @@ namespace SteuerelementeVerwalten
 				{
 					if (Operators.CompareString(TBox.Text, "", false) == 0)
 					{
-						ERR_TBox = 0;
+						ERR_TBox = ERR_TBOX_NONE;
 					}
 					else if (TextBoxVerwaltung.IsSngNumeric(TBox.Text))
 					{
                         CurVal = TextBoxVerwaltung.ValSng(TBox.Text);
-						if (this.CurEvent == 1 & !(Operators.CompareString(TBox.Text, "", false) == 0))
+						if (this.CurEvent == TBOX_LEAVE & !(Operators.CompareString(TBox.Text, "", false) == 0))
 						{
 							// On leave, the value is written back in the box's Format, with any
 							// comma changed to a point. Later range checks still use CurVal, not
 							// the rounded text.
 							TBox.Text = AllgemeineRoutinen.AllgemeineRoutinenClass.KommaInPunkt(CurVal.ToString(TBox.Format));
 						}
-						ERR_TBox = 0;
+						ERR_TBox = ERR_TBOX_NONE;
 						// The Include flags choose a closed or open bound. When both bounds fail,
 						// the error is still 2, because both checks set the same code.
 						if (TBox.MinDefInclude)
 						{
 							if (CurVal < TBox.MinDef)
 							{
-								ERR_TBox = 2;
+								ERR_TBox = ERR_TBOX_DEF;
 							}
 						}
 						else if (CurVal <= TBox.MinDef)
 						{
-							ERR_TBox = 2;
+							ERR_TBox = ERR_TBOX_DEF;
 						}
 						if (TBox.MaxDefInclude)
 						{
 							if (CurVal > TBox.MaxDef)
 							{
-								ERR_TBox = 2;
+								ERR_TBox = ERR_TBOX_DEF;
 							}
 						}
 						else if (CurVal >= TBox.MaxDef)
 						{
-							ERR_TBox = 2;
+							ERR_TBox = ERR_TBOX_DEF;
 						}
 					}
 					else
 					{
-						ERR_TBox = 1;
+						ERR_TBox = ERR_TBOX_TYP;
 					}
 				}
 				else
 				{
-					ERR_TBox = 0;
+					ERR_TBox = ERR_TBOX_NONE;
 				}
 			}
 			// ERR_TBox is also left on the instance, so it always holds the result of the last
