@@ -1,4 +1,0 @@
-Partial Class frm_Modul0601
-    Inherits System.Windows.Forms.Form
-
-End Class

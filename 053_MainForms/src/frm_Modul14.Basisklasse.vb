@@ -1,5 +1,0 @@
-Partial Public Class frm_Modul14
-    Inherits System.Windows.Forms.Form
-
-
-End Class
