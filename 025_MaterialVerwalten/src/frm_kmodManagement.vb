@@ -287,7 +287,7 @@ Public Class frm_kmodManagement
                 ErrNumber = NoError
             Else
                 If IsSngNumeric(.Text) Then
-                    fVal = ValSng(.Text)
+                    fVal = SteuerelementeVerwalten.TextBoxVerwaltung.ValSng(.Text)
                     ErrNumber = NoError
                     ' The Include flags choose inclusive or exclusive bounds. The kmod boxes allow
                     ' 0 <= value < 10, the gamma boxes 0 < value < 10. Empty text is not flagged.
@@ -383,7 +383,6 @@ Public Class frm_kmodManagement
             FirstNumber = CurText
         ElseIf PointIndex > 1 Then
             FirstNumber = Mid(CurText, 1, PointIndex - 1)
-            If FirstNumber = "-" Or FirstNumber = "+" Then FirstNumber = "0"
         End If
         If (IsNumeric(FirstNumber) = False) Then Return 0
 
@@ -397,7 +396,6 @@ Public Class frm_kmodManagement
 
         'Calculate Back Value
         BackValue = CSng(Val(FirstNumber) + Val(LastNumber) / 10 ^ Len(LastNumber))
-        If CurText.StartsWith("-") Then BackValue = CSng(Val(FirstNumber) - Val(LastNumber) / 10 ^ Len(LastNumber))
 
         Return BackValue
 
