@@ -360,7 +360,9 @@ Public Class AusgabeFormel
                 ' fnt and CurTextHight are fields, so this font stays in effect for later calls
                 ' until the next [FONT]. fnt is Nothing until then, and characters and
                 ' font-derived tags need it.
+                TmpFont = fnt
                 fnt = set_FontProperties(Content)
+                If TmpFont IsNot Nothing Then TmpFont.Dispose()
                 cntLoop = cntLoop + 5 + EndLoop + 6
 
                 ' Text Höhe berechnen
@@ -488,13 +490,12 @@ Public Class AusgabeFormel
                 EndLoop = InStr(Content, "[/PIC]")
                 Content = Strings.Left(Content, EndLoop - 1)
 
-                Box.Top = CurPnt.Y
-                Box.Left = CurPnt.X
+                Box.Top = Math.Min(Box.Top, CurPnt.Y)
+                Box.Left = Math.Min(Box.Left, CurPnt.X)
                 AusgabeKonstruktor.draw_ImageFromList(Display, CurPnt, Content, OutPut, BMPCollection, LogoBMP)
-                ' Box is replaced, not widened, by the span between CurPnt before and after
-                ' drawing.
-                Box.Bottom = CurPnt.Y
-                Box.Right = CurPnt.X
+                ' Box is widened by the span between CurPnt before and after drawing.
+                Box.Bottom = Math.Max(Box.Bottom, CurPnt.Y)
+                Box.Right = Math.Max(Box.Right, CurPnt.X)
                 cntLoop = cntLoop + 4 + EndLoop + 5
 
             ElseIf Mid(TextCode, cntLoop, 5) = "[WMF]" Then
@@ -502,11 +503,11 @@ Public Class AusgabeFormel
                 EndLoop = InStr(Content, "[/WMF]")
                 Content = Strings.Left(Content, EndLoop - 1)
 
-                Box.Top = CurPnt.Y
-                Box.Left = CurPnt.X
+                Box.Top = Math.Min(Box.Top, CurPnt.Y)
+                Box.Left = Math.Min(Box.Left, CurPnt.X)
                 AusgabeKonstruktorObj.draw_WMFFromFile(Display, CurPnt, Content, OutPut)
-                Box.Bottom = CurPnt.Y
-                Box.Right = CurPnt.X
+                Box.Bottom = Math.Max(Box.Bottom, CurPnt.Y)
+                Box.Right = Math.Max(Box.Right, CurPnt.X)
                 cntLoop = cntLoop + 4 + EndLoop + 5
 
             ElseIf Mid(TextCode, cntLoop, 7) = "[BRUCH]" Then
@@ -690,6 +691,7 @@ Public Class AusgabeFormel
                 DirektausgabeFormel(Display, CurText, CurPnt, OutPut, Box, BMPCollection, LogoBMP)
 
                 ' Restoring fnt and Y lets the surrounding text continue unchanged.
+                fnt.Dispose()
                 fnt = TmpFont1
                 TmpFont1 = Nothing
                 CurPnt.Y = TmpPnt1.Y
@@ -716,6 +718,7 @@ Public Class AusgabeFormel
 
                 DirektausgabeFormel(Display, CurText, CurPnt, OutPut, Box, BMPCollection, LogoBMP)
 
+                fnt.Dispose()
                 fnt = TmpFont1
                 TmpFont1 = Nothing
                 CurPnt.Y = TmpPnt1.Y
@@ -742,6 +745,7 @@ Public Class AusgabeFormel
                 TmpPnt1 = CurPnt
                 DirektausgabeFormel(Display, CurText, CurPnt, OutPut, Box, BMPCollection, LogoBMP)
 
+                fnt.Dispose()
                 fnt = TmpFont1
                 TmpFont1 = Nothing
                 CurPnt.Y = TmpPnt1.Y
@@ -762,6 +766,7 @@ Public Class AusgabeFormel
 
                 ' An optional nine-character prefix starting with [KPOT] carries an exponent as
                 ' its eighth character.
+                HOCH_Text = ""
                 If Strings.Left(KlammernTxt, 6) = "[KPOT]" Then
                     HOCH_Text = Mid(KlammernTxt, 8, 1)
                     KlammernTxt = Strings.Right(KlammernTxt, Len(KlammernTxt) - 9)
@@ -862,6 +867,7 @@ Public Class AusgabeFormel
         ' Pen and brush are created on every call, recursive ones included.
         TmpPen.Dispose()
         SolidTextBrush.Dispose()
+        CodeOfStringFormat.Dispose()
 
     End Sub
 
