@@ -159,6 +159,7 @@ Public Class AusgabeKonstruktor
 			If Output Then .DrawImage(FrameImage, BasePnt)
 		End With
 		BasePnt.Y = BasePnt.Y + FrameImage.Height
+		FrameImage.Dispose()
 	End Sub
 
 
