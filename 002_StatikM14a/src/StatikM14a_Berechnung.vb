@@ -375,7 +375,7 @@ Public Class StatikM14a_Berechnung
         End If
         'VM14a_2, Kraftübertragung am oberen Ende des Anschlusses: vgl. DIN 1052:2008-12, Gl. (63) und Gl. 64)
         'Durch das untere Holz (Holz2)
-        M14a.Ergebnisse.a2t_oben_2 = Math.Max(Math.Max(dy_VM_von_UK_Verstaerkung - dy_2 - dy_VM_von_UK_Verstaerkung + Math.Max(0, -M14a.Eingabe.dy_UK) + M14a.Para.VM.Setztiefe, M14a.Ergebnisse.aVM_1.a2t + M14a.Para.VM.Setztiefe), M14a.Ergebnisse.aVM_2.a2t)
+        M14a.Ergebnisse.a2t_oben_2 = Math.Max(Math.Max(dy_2 - dy_VM_von_UK_Verstaerkung + Math.Max(0, -M14a.Eingabe.dy_UK) + M14a.Para.VM.Setztiefe, M14a.Ergebnisse.aVM_1.a2t + M14a.Para.VM.Setztiefe), M14a.Ergebnisse.aVM_2.a2t)
         ' The same limit applies to the upper edge distance in Holz2.
         If M14a.Ergebnisse.a2t_oben_2 > dy_VM_von_UK_Verstaerkung - M14a.Ergebnisse.aVM_2.a2t Then
             'Nicht alle Steineisen können angeschlossen werden!
@@ -622,7 +622,7 @@ nachweiseGefuehrt:
                 'Dies gilt dann nicht bei einer schrägen Lage der Schrauben:
                 For i = 0 To M14a.Ergebnisse.nVM_vertikal - 1
                     'Zug- und Druckquerschnitt:
-                    Dy = -dy_2 / 2 + M14a.Ergebnisse.a2t_unten_1 + i * (dy_2 - M14a.Ergebnisse.a2t_unten_1 - M14a.Ergebnisse.a2t_oben_1) / (M14a.Ergebnisse.nVM_vertikal - 1)
+                    Dy = -dy_2 / 2 + M14a.Ergebnisse.a2t_unten_1 + i * (dy_2 - M14a.Ergebnisse.a2t_unten_1 - M14a.Ergebnisse.a2t_oben_1) / Math.Max(1, M14a.Ergebnisse.nVM_vertikal - 1)
                     ' The screws are spread evenly from a2t_unten_1 above the lower edge to
                     ' a2t_oben_1 below the upper edge, measured from the section centre. With
                     ' dy_2 24, unten 9, oben 5 and 3 rows, Dy comes out as -3, 2 and 7.
