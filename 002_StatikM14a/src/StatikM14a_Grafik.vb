@@ -292,8 +292,8 @@ Public Class StatikM14a_Grafik
                 ' spacing, and there is one middle gap, plus e2t_unten, the vertical spacings and
                 ' e2t_oben. Example at 90° with nVM_horizontal = 3 and nVM_vertikal = 2: 2 * 2 + 3
                 ' = 7 horizontal and 1 + 2 = 3 vertical entries.
-                NrOfBem += (M14a.Ergebnisse.nVM_horizontal - 1) * 2 + 3 'Horizontale Abstände
-                NrOfBem += ((M14a.Ergebnisse.nVM_vertikal - 1) + 2) 'Vertikale Abstände
+                NrOfBem += (nVM_horizontal - 1) * 2 + 3 'Horizontale Abstände
+                NrOfBem += ((nVM_vertikal - 1) + 2) 'Vertikale Abstände
 
                 e1t_unten = M14a.Ergebnisse.a2t_unten_2
                 e1t_oben = M14a.Ergebnisse.a2t_oben_2
@@ -306,8 +306,8 @@ Public Class StatikM14a_Grafik
                 ' Inclined screws have 2 * nVM_horizontal - 1 offsets of D per side instead of
                 ' nVM_horizontal - 1 spacings, so the term is doubled the same way as the loops at
                 ' 1077 and 1169.
-                NrOfBem += (2 * M14a.Ergebnisse.nVM_horizontal - 1) * 2 + 3 'Horizontale Abstände
-                NrOfBem += ((M14a.Ergebnisse.nVM_vertikal - 1) + 2) 'Vertikale Abstände
+                NrOfBem += (2 * nVM_horizontal - 1) * 2 + 3 'Horizontale Abstände
+                NrOfBem += ((nVM_vertikal - 1) + 2) 'Vertikale Abstände
 
             End If
 
@@ -403,9 +403,9 @@ Public Class StatikM14a_Grafik
                 ' e2t * Sin(ALFA) on each side of it, so the lower head sits that far below the
                 ' middle. Example: overlap 20, e2t = 10, 30° gives e2t_unten = 10 - 5 = 5 and a2t
                 ' = 10.
-                e2t_unten = Math.Min(h1, h2 - dy_UK) / 2 - e2t * Math.Sin(ALFA_Sr_RAD)
+                e2t_unten = Math.Min(h1 + dy_UK, h2) / 2 - dy_UK - e2t * Math.Sin(ALFA_Sr_RAD)
             Else
-                e2t_unten = Math.Min(h1 - dy_UK, h2) / 2 - e2t * Math.Sin(ALFA_Sr_RAD)
+                e2t_unten = Math.Min(h1, h2 - dy_UK) / 2 - e2t * Math.Sin(ALFA_Sr_RAD)
             End If
             ' The upper edge distance is what is left of h1 above the pair. The two distances plus
             ' a2t always add up to h1.
@@ -1441,8 +1441,8 @@ Public Class StatikM14a_Grafik
             BemKetten(i).NameOfTextBox = ""
             BemKetten(i).BemText = e2t_oben.ToString("0.0")
             BemKetten(i).BasePnt1 = BemKetten(i - 1).BasePnt2
-            BemKetten(i).BasePnt2.X = PointArr6(1).X
-            BemKetten(i).BasePnt2.Y = PointArr6(1).Y
+            BemKetten(i).BasePnt2.X = PointArr6(0).X
+            BemKetten(i).BasePnt2.Y = PointArr4(1).Y
             BemKetten(i).Angle = 90
             BemKetten(i).Distance = PicScale * 1.5 * 24
             BemKetten(i).AltPos = "R"c
@@ -1456,6 +1456,8 @@ Public Class StatikM14a_Grafik
         '-----------------------------------------------------------------------
 
         '####### Aufruf des Bemassungsmalprogramms
+
+        Pen1.Dispose()
 
         draw_Bemassung(Display, NameOfCurTBox)
 
