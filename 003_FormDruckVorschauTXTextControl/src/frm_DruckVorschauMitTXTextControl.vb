@@ -237,9 +237,9 @@ Public Class frm_DruckVorschauMitTXTextControl
         If FIRM = "TORDETRO" Or FIRM = "ELBETIA" Or FIRM = "DORSANIX" Then
             ' The template name is built as MyPath & "Template" & FIRM & ".docx". MyPath must
             ' therefore end with a path separator.
-            Call xTextControl_Ausgabe.Load(MyPath & "Template" & FIRM & ".docx", TXTextControl.StreamType.InternalUnicodeFormat, loadSettings)
+            Call xTextControl_Ausgabe.Load(MyPath & "Template" & FIRM & ".docx", TXTextControl.StreamType.WordprocessingMLFormat, loadSettings)
         Else
-            Call xTextControl_Ausgabe.Load(MyPath & "Template" & FIRM & ".docx", TXTextControl.StreamType.InternalUnicodeFormat, loadSettings)
+            Call xTextControl_Ausgabe.Load(MyPath & "Template" & FIRM & ".docx", TXTextControl.StreamType.WordprocessingMLFormat, loadSettings)
         End If
 
         If Not xTextControl_Ausgabe.Sections Is Nothing Then
