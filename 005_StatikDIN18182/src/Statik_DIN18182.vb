@@ -72,6 +72,8 @@ Public Class Statik_DIN18182
                         If l_s < 2.9F Or l_s > 3.2F Then Return False
                     ElseIf d_k <= 1.15F Then
                         If l_s < 2.9F Or l_s > 4 Then Return False
+                    Else
+                        Return False
                     End If
                 End If
             Case Is < 0.15F
