@@ -300,15 +300,14 @@ Public Class Statik_DIN18800_Abs7_5
         'Biegung
         MySIGMA_Myo = Loads.M_y / MySteelELement.Querschnittswerte.Wy_n_o
         MySIGMA_Myu = Loads.M_y / MySteelELement.Querschnittswerte.Wy_n_u
-        ' Max compares signed values, so it returns the algebraically larger stress, not the
-        ' larger magnitude; utilisation therefore takes Abs.
-        MySIGMA_My = Math.Max(MySIGMA_Myo, MySIGMA_Myu)
+        ' The stress of larger magnitude is kept with its sign; utilisation therefore takes Abs.
+        MySIGMA_My = If(Math.Abs(MySIGMA_Myo) >= Math.Abs(MySIGMA_Myu), MySIGMA_Myo, MySIGMA_Myu)
         ' For f_yk 24 and GAMMA_M 1.3 the design stress is 18.46, so a stress of 12 gives 0.65.
         MyETA_My = Math.Abs(SIGMA_My) / (MySteelELement.f_yk / GAMMA_M)
 
         MySIGMA_Mzl = Loads.M_z / MySteelELement.Querschnittswerte.Wz_n_l
         MySIGMA_Mzr = Loads.M_z / MySteelELement.Querschnittswerte.Wz_n_r
-        MySIGMA_Mz = Math.Max(MySIGMA_Mzl, MySIGMA_Mzr)
+        MySIGMA_Mz = If(Math.Abs(MySIGMA_Mzl) >= Math.Abs(MySIGMA_Mzr), MySIGMA_Mzl, MySIGMA_Mzr)
         MyETA_Mz = Math.Abs(MySIGMA_Mz) / (MySteelELement.f_yk / GAMMA_M)
 
         MyETA_Myz = MyETA_My + MyETA_Mz
@@ -368,10 +367,10 @@ Public Class Statik_DIN18800_Abs7_5
         MyTAU_Vzu = Loads.V_z * MySteelELement.Querschnittswerte.Sy_u_n / (MySteelELement.Querschnittswerte.Iy_n * MySteelELement.Querschnittswerte.b_TAU)
 
         'maßgebende SP 
-        MyTAU_Vz = Math.Max(MyTAU_Vzo, MyTAU_Vzu)
+        MyTAU_Vz = If(Math.Abs(MyTAU_Vzo) >= Math.Abs(MyTAU_Vzu), MyTAU_Vzo, MyTAU_Vzu)
         ' Shear is checked against f_yk / (sqrt(3) · GAMMA_M); for f_yk 24 and GAMMA_M 1.3 this is
         ' 10.66.
-        MyETA_Vz = MyTAU_Vz / (MySteelELement.f_yk / (Math.Sqrt(3) * GAMMA_M))
+        MyETA_Vz = Math.Abs(MyTAU_Vz) / (MySteelELement.f_yk / (Math.Sqrt(3) * GAMMA_M))
 
         'Schubspannung um die Y-Achse links
         MyTAU_Vyl = Loads.V_y * MySteelELement.Querschnittswerte.Sz_l_n / (MySteelELement.Querschnittswerte.Iz_n * MySteelELement.Querschnittswerte.h_TAU)
@@ -380,8 +379,8 @@ Public Class Statik_DIN18800_Abs7_5
         MyTAU_Vyr = Loads.V_y * MySteelELement.Querschnittswerte.Sz_r_n / (MySteelELement.Querschnittswerte.Iz_n * MySteelELement.Querschnittswerte.h_TAU)
 
         'maßgebende SP
-        MyTAU_Vy = Math.Max(MyTAU_Vyl, MyTAU_Vyr)
-        MyETA_Vy = MyTAU_Vy / (MySteelELement.f_yk / (Math.Sqrt(3) * GAMMA_M))
+        MyTAU_Vy = If(Math.Abs(MyTAU_Vyl) >= Math.Abs(MyTAU_Vyr), MyTAU_Vyl, MyTAU_Vyr)
+        MyETA_Vy = Math.Abs(MyTAU_Vy) / (MySteelELement.f_yk / (Math.Sqrt(3) * GAMMA_M))
 
 #End Region
 
