@@ -53,6 +53,7 @@ Public Class MainMenuClass
             ' Items are found by their current Text, so the MenuItem column must hold the caption
             ' the item has before this call replaces it.
             CurMenuItem = get_MenuItemByName(CurMenuRow("MenuItem"), CurMenu.MenuItems)
+            If IsNothing(CurMenuItem) Then Continue For
             ' A NULL caption in the language column clears the item's text to "".
             CurMenuItem.Text = IIf(IsDBNull(CurMenuRow(Sprache.LandesKennungInput)), "", CurMenuRow(Sprache.LandesKennungInput))
             ' Inactive rows only hide the item, and active rows never make it visible again.
