@@ -345,7 +345,9 @@ Partial Public Class frm_MainViewer
                 dt = getDataTableFromDB(sql, DBCom.ConProjectDB)
                 nLines = dt.Rows.Count
                 If dt.Rows.Count = 0 Then Exit Sub
-                P12.Controls.Clear()
+                Do While P12.Controls.Count > 0
+                    P12.Controls(0).Dispose()
+                Loop
                 P12.Height = dt.Rows.Count * 20
                 ReDim LoadLine(0 To nLines - 1)
                 For i As Integer = 0 To dt.Rows.Count - 1
