@@ -82,7 +82,7 @@ Partial Public Class TabCell
                 Me.txt_Cell.Enabled = True
                 Me.Enabled = True
             Else
-                ' The locked state uses its own colours and also disables the whole control.
+                ' The locked state uses its own colours and disables only the textbox.
                 Me.lab_Cell.ForeColor = _LockedForeColor
                 If _Highlight Then
                     Me.lab_Cell.BackColor = Color.FromArgb(255, 255, 192)
@@ -90,7 +90,7 @@ Partial Public Class TabCell
                     Me.lab_Cell.BackColor = Color.FromArgb(212, 208, 200)
                 End If
                 Me.txt_Cell.Enabled = False
-                Me.Enabled = False
+                Me.Enabled = True
             End If
 
         End Set
