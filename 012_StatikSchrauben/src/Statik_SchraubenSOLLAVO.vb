@@ -21,17 +21,17 @@ Public Class Statik_SchraubenSOLLAVO
                                   2.35, 2.1, 1.85, 1.65, 1.55, 1.4, 1.25, 1.15, 1.05, 0}
 
         ' Example: freeL 9 gives iL 1 and 6.55 - (6.55 - 5.99) / 2 * 1 = 6.27 kN.
-        iL = Fix((freeL - 6) / 2)
+        iL = Math.Floor((freeL - 6) / 2)
 
-        ' Fix truncates toward zero, so only freeL under 4 mm gives iL below 0.
+        ' Floor rounds down, so freeL under 6 mm gives iL below 0.
         If iL < 0 Then
             Return RdKniAr(0)
         End If
 
-        ' freeL from 40 to under 42 returns 1.05 flat instead of interpolating toward the trailing
-        ' 0. The iL + 1 lookup below stays inside the array only up to iL 16.
+        ' freeL from 40 to under 42 interpolates from 1.05 toward the trailing 0. The iL + 1 lookup
+        ' stays inside the array up to iL 17.
         If iL = 17 Then
-            Return RdKniAr(17)
+            Return RdKniAr(17) - (RdKniAr(17) - RdKniAr(18)) / 2 * (freeL - 6 - iL * 2)
         End If
 
         If iL > 17 Then
