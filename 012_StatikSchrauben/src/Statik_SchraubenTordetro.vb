@@ -105,6 +105,7 @@ Public Class Statik_SchraubenTordetro
                 '------------
                 If (ALFA < Math.PI / 3) Then 'Anorden Winkel >= 60°
                     CurSr.R_axk = 0
+                    CurSr.R_axd = 0
                 Else
 
                     ' f_2k is only tested for zero. At zero only the thread term counts; any other
@@ -153,6 +154,7 @@ Public Class Statik_SchraubenTordetro
                 '#################################################
                 If (ALFA < PI / 4) Then
                     CurSr.R_axk = 0
+                    CurSr.R_axd = 0
                 Else
                     Select Case CurSr.d_1
                         Case 0.6!
@@ -372,13 +374,13 @@ Public Class Statik_SchraubenTordetro
         ' The table holds values at freeL 8, 10, 12 and so on, in steps of 2. The index picks the
         ' step, and the last line interpolates linearly within it. Example: freeL 11 gives index 1
         ' and 8.92 − (8.92 − 7.33)/2 · 1 = 8.125.
-        Dim index As Integer = Fix((freeL - 8) / 2)
+        Dim index As Integer = Math.Floor((freeL - 8) / 2)
 
         If (index < 0) Then Return RdDrucktabelle(0)
         ' These guards keep index + 1 inside the 17 entries. Index 15 (freeL 38 to under 40)
-        ' returns a flat 1.23, and freeL 40 and above returns 0.
-        If (index = 15) Then Return RdDrucktabelle(15)
-        If (index > 15) Then Return 0
+        ' interpolates from 1.23 down to 0, and freeL 40 and above returns 0.
+        If (index = 16) Then Return RdDrucktabelle(16)
+        If (index > 16) Then Return 0
         Return RdDrucktabelle(index) - (RdDrucktabelle(index) - RdDrucktabelle(index + 1)) / 2 * (freeL - 8 - index * 2)
 
     End Function
@@ -389,7 +391,7 @@ Public Class Statik_SchraubenTordetro
         Dim RdDrucktabelle = New Single() {4.19, 3.09, 2.36, 1.85, 1.49, 1.23, 1.03, 0.87, 0.75, 0.65, 0.57, 0.51, 0.45, 0.4, 0}
         ' This uses the same stepping as the ISOTOP table, but with 15 entries. The caller passes
         ' freeL + 2, so the lookup is shifted two units.
-        Dim index As Integer = Fix((freeL - 8) / 2)
+        Dim index As Integer = Math.Floor((freeL - 8) / 2)
 
         If (index < 0) Then Return RdDrucktabelle(0)
         ' Index 14 returns the final 0 entry, so an argument of 36 and up gives 0. Index 13
