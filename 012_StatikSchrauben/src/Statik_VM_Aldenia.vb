@@ -13,10 +13,11 @@ Public Class Statik_VM_Aldenia
 
         If alfa < (PI / 4) Then
             CurSr.R_axk = 0
+            CurSr.R_axd = 0
         Else
             If KopfRechnen = True Then
-                CurSr.R_axk = Math.Max(CurSr.f_axk * (ROH / CurSr.ref_ROH_ax) ^ 2 * CurSr.d_1 * l_ef / (Sin(alfa) ^ 2 + (4 / 3) * Cos(alfa) ^ 2), CurSr.f_headk * (ROH / CurSr.ref_ROH_head) ^ 2 * (CurSr.d_k) ^ 2)
-                CurSr.R_axd = Math.Max((k_mod / GAMMA_M) * CurSr.f_axk * (ROH / CurSr.ref_ROH_ax) ^ 2 * CurSr.d_1 * l_ef / (Sin(alfa) ^ 2 + (4 / 3) * Cos(alfa) ^ 2), (k_mod / GAMMA_M) * CurSr.f_headk * (ROH / CurSr.ref_ROH_head) ^ 2 * (CurSr.d_k) ^ 2)
+                CurSr.R_axk = Math.Min(CurSr.f_axk * (ROH / CurSr.ref_ROH_ax) ^ 2 * CurSr.d_1 * l_ef / (Sin(alfa) ^ 2 + (4 / 3) * Cos(alfa) ^ 2), CurSr.f_headk * (ROH / CurSr.ref_ROH_head) ^ 2 * (CurSr.d_k) ^ 2)
+                CurSr.R_axd = Math.Min((k_mod / GAMMA_M) * CurSr.f_axk * (ROH / CurSr.ref_ROH_ax) ^ 2 * CurSr.d_1 * l_ef / (Sin(alfa) ^ 2 + (4 / 3) * Cos(alfa) ^ 2), (k_mod / GAMMA_M) * CurSr.f_headk * (ROH / CurSr.ref_ROH_head) ^ 2 * (CurSr.d_k) ^ 2)
             Else
                 'Nur Axial
                 CurSr.R_axk = CurSr.f_axk * (ROH / CurSr.ref_ROH_ax) ^ 2 * CurSr.d_1 * l_ef
