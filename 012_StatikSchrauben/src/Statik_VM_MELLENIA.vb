@@ -124,6 +124,7 @@ Public Class Statik_VM_MELLENIA
                 ' Below 45° between screw axis and grain no axial capacity is granted.
                 If alfa < (PI / 4) Then
                     CurSr.R_axk = 0
+                    CurSr.R_axd = 0
                 ElseIf CurSr.f_2k = 0 Then
                     CurSr.R_axk = CurSr.f_1k * CurSr.d_1 * l_ef
                     CurSr.R_axd = (k_mod_Spitze / GAMMA_M_Spitze) * CurSr.f_1k * CurSr.d_1 * l_ef
@@ -191,6 +192,7 @@ Public Class Statik_VM_MELLENIA
             Case 681, 695
                 If alfa < (PI / 4) Then
                     CurSr.R_axk = 0
+                    CurSr.R_axd = 0
                 Else
                     Select Case CurSr.d_1
                         Case 0.8F
