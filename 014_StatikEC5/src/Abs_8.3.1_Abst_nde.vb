@@ -110,7 +110,7 @@ Public Class Statik_EC5_Abs8_3_1
                     get_NagelAbstaendeEC5.a1c = 3 * d
                     get_NagelAbstaendeEC5.a1t = (3 + 4 * Math.Cos(ALFA_RAD)) * d
                     get_NagelAbstaendeEC5.a2c = 3 * d
-                    get_NagelAbstaendeEC5.a2t = (3 + 4 * Math.Cos(ALFA_RAD)) * d
+                    get_NagelAbstaendeEC5.a2t = (3 + 4 * Math.Sin(ALFA_RAD)) * d
 
                 Case 7, 9, 11, 20 'Stab- und Fournierschichtholz
                     get_NagelAbstaendeEC5.a1 = 0.85 * get_NagelAbstaendeEC5.a1  'Abstand der Verbindungsmittel
