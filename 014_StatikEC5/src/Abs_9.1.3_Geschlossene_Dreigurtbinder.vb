@@ -114,12 +114,12 @@ Public Class Statik_EC5_Abs9_1_3
         Me.Conditions(ConditionKey).SectionForceAdd(CurLoads)
     End Sub
     ''' <summary>
-    ''' This needs one fastener spacing per element. A longer array is rejected with False before
-    ''' any value is changed.
+    ''' This needs one fastener spacing per element. A longer or shorter array is rejected with
+    ''' False before any value is changed.
     ''' </summary>
     Public Function Calculat(ByVal Cur_eFasteners() As Single) As Boolean
         'Check the Input
-        If UBound(Cur_eFasteners) > nElements - 1 Then
+        If UBound(Cur_eFasteners) <> nElements - 1 Then
             Return False
         End If
         For iElement As Integer = 0 To nElements - 1
