@@ -146,8 +146,8 @@ Public Class VersionsKonverterClass
                     _StringItemNames &= "[" & ItemDest.Item(Konvertierversion) & "]"
                     'Wen NULL-Werte auftreten:
                     If IsDBNull(_ItemSource.Item(ItemDest.Item(Projektversion))) Then
-                        ' NULL is written as an empty string, not as NULL.
-                        _StringItemValues &= "''"
+                        ' NULL is written as a NULL literal.
+                        _StringItemValues &= "NULL"
                     Else
                         If TypeOf (_ItemSource.Item(ItemDest.Item(Projektversion))) Is Boolean Then
                             ' Booleans become the Jet literals TRUE and FALSE.
@@ -157,15 +157,15 @@ Public Class VersionsKonverterClass
                                 _StringItemValues &= "TRUE"
                             End If
                         ElseIf TypeOf (_ItemSource.Item(ItemDest.Item(Projektversion))) Is Integer Then
-                            ' Numeric types are appended unquoted through implicit string
-                            ' conversion.
+                            ' Numeric types are appended unquoted; integer types through implicit
+                            ' string conversion, floating types in the invariant culture.
                             _StringItemValues &= _ItemSource.Item(ItemDest.Item(Projektversion))
                         ElseIf TypeOf (_ItemSource.Item(ItemDest.Item(Projektversion))) Is Short Then
                             _StringItemValues &= _ItemSource.Item(ItemDest.Item(Projektversion))
                         ElseIf TypeOf (_ItemSource.Item(ItemDest.Item(Projektversion))) Is Double Then
-                            _StringItemValues &= _ItemSource.Item(ItemDest.Item(Projektversion))
+                            _StringItemValues &= CDbl(_ItemSource.Item(ItemDest.Item(Projektversion))).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         ElseIf TypeOf (_ItemSource.Item(ItemDest.Item(Projektversion))) Is Single Then
-                            _StringItemValues &= _ItemSource.Item(ItemDest.Item(Projektversion))
+                            _StringItemValues &= CSng(_ItemSource.Item(ItemDest.Item(Projektversion))).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         Else
                             ' All other values are quoted with single quotes doubled, so it's
                             ' becomes 'it''s'.
@@ -176,8 +176,11 @@ Public Class VersionsKonverterClass
                 _OleDbCommand.CommandText = "INSERT INTO " & _Item.Item("Tabelle") & " (" & _StringItemNames & ") VALUES (" & _StringItemValues & ");"
                 ' The project connection is opened and closed around every single insert.
                 DBCom.ConProjectDB.Open()
-                _OleDbCommand.ExecuteNonQuery()
-                DBCom.ConProjectDB.Close()
+                Try
+                    _OleDbCommand.ExecuteNonQuery()
+                Finally
+                    DBCom.ConProjectDB.Close()
+                End Try
             Next _ItemSource
         Next _Item
     End Sub
