@@ -117,10 +117,9 @@ Public Class Statik_StandardQuerschnittswerte
                             '***** Netto-Flächenwerte:
                             Querschnitt.A_n = Querschnitt.A - t_1 * d_1
 
-                            ' Relies on A_n being set just above: the divisor is A minus twice the
-                            ' slot area, and it becomes zero when the slot is half the gross area.
-                            z_S_1 = z_S * t_1 * d_1 / (Querschnitt.A_n - t_1 * d_1)
-                            y_S_1 = y_S * t_1 * d_1 / (Querschnitt.A_n - t_1 * d_1)
+                            ' Relies on A_n being set just above: the divisor is the net area.
+                            z_S_1 = z_S * t_1 * d_1 / Querschnitt.A_n
+                            y_S_1 = y_S * t_1 * d_1 / Querschnitt.A_n
 
                             ' Parallel axis rule: the gross inertia shifted by z_S_1, less the
                             ' slot's own inertia about the shifted axis.
@@ -229,7 +228,7 @@ Public Class Statik_StandardQuerschnittswerte
                         sy_u_ges = sy_u_ges + FehlFlaechen(j).b * ((FehlFlaechen(j).h / 2 - Math.Abs(z_S_ges - FehlFlaechen(j).zS)) ^ 2) / 2
 
                     End If
-                ElseIf (FehlFlaechen(j).zS - FehlFlaechen(j).h / 2 > z_S_ges) Then
+                ElseIf (FehlFlaechen(j).zS + FehlFlaechen(j).h / 2 > z_S_ges) Then
                     sy_o_ges = sy_o_ges + FehlFlaechen(j).b * ((FehlFlaechen(j).h / 2 - (z_S_ges - FehlFlaechen(j).zS)) ^ 2) / 2
                     sy_u_ges = sy_u_ges + FehlFlaechen(j).b * ((FehlFlaechen(j).h / 2 + Math.Abs(FehlFlaechen(j).zS - z_S_ges)) ^ 2) / 2
                 Else
@@ -299,7 +298,7 @@ Public Class Statik_StandardQuerschnittswerte
                         sz_l_ges = sz_l_ges + FehlFlaechen(j).h * ((FehlFlaechen(j).b / 2 - Math.Abs(x_S_ges - FehlFlaechen(j).xS)) ^ 2) / 2
 
                     End If
-                ElseIf (FehlFlaechen(j).xS - FehlFlaechen(j).b / 2 > x_S_ges) Then
+                ElseIf (FehlFlaechen(j).xS + FehlFlaechen(j).b / 2 > x_S_ges) Then
                     sz_r_ges = sz_r_ges + FehlFlaechen(j).h * ((FehlFlaechen(j).b / 2 - (x_S_ges - FehlFlaechen(j).xS)) ^ 2) / 2
                     sz_l_ges = sz_l_ges + FehlFlaechen(j).h * ((FehlFlaechen(j).b / 2 + Math.Abs(FehlFlaechen(j).xS - x_S_ges)) ^ 2) / 2
                 Else
@@ -360,11 +359,11 @@ Public Class Statik_StandardQuerschnittswerte
         dz = h0 / 2 - z_S
         dy = b0 / 2 - x_S
         ' Length along the plate direction to the nearer of the upper and right edges, less s_VM.
-        ' A cosine or sine of exactly zero is replaced by 1 so there is no division by zero.
+        ' A term whose cosine or sine is exactly zero is left out of the minimum.
         ' Example: b0=10, h0=20, x_S=z_S=0, 30 degrees and s_VM=1 give min(5/0.866, 10/0.5) - 1 =
         ' 4.77.
-        ALFA_Tr_Hi = Math.Min(dy / IIf(Math.Cos(ALFA_VM_Rad) = 0, 1, Math.Cos(ALFA_VM_Rad)), _
-                              dz / IIf(Math.Sin(ALFA_VM_Rad) = 0, 1, Math.Sin(ALFA_VM_Rad))) - s_VM
+        ALFA_Tr_Hi = Math.Min(IIf(Math.Cos(ALFA_VM_Rad) = 0, Double.PositiveInfinity, dy / Math.Cos(ALFA_VM_Rad)), _
+                              IIf(Math.Sin(ALFA_VM_Rad) = 0, Double.PositiveInfinity, dz / Math.Sin(ALFA_VM_Rad))) - s_VM
         ' This split keeps the divisor at 0.707 or above for angles from 0 to 90. Continuing the
         ' example with d_1=2: dy = 4.77*0.866 = 4.13 and dz = 2/0.866 = 2.31.
         If ALFA_VM_Grad > 45 Then
