@@ -215,6 +215,7 @@ Public Class StatikM05_Berechnung
 
                 'in y-Richtung, d.h. Abstand nebeneinander parallel zur Faser
                 M05.Berechnungen.Min_a2 = 3 * CurVM.d_1
+                M05.Berechnungen.a2 = M05.Berechnungen.Min_a2
                 'in x-Richtung, d.h. Abstand untereinander rechtwinklig zur Faser
                 M05.Berechnungen.a1_N = 5 * CurVM.d_1
                 M05.Berechnungen.a1c_N_Sp = 7 * CurVM.d_1
@@ -294,7 +295,7 @@ Public Class StatikM05_Berechnung
                 M05.Berechnungen.SrV.erf_l_ef_Sp = M05.Berechnungen.SrV.F_ax / (M05.Eingabe.Mat_Sp.k_mod / 1.3 * M05.Berechnungen.SrV.GeWiSp.f1k * M05.Berechnungen.SrV.GeWiSp.ParaWT.kaxSH * CurVM.d_1)
                 ' The needed length must fit into all rows times the thread length; on failure the
                 ' fields after this step keep their earlier values.
-                If M05.Berechnungen.SrV.erf_l_ef_Sp > M05.Berechnungen.max_n0_N * M05.Berechnungen.max_n90 * CurVM.b Then
+                If M05.Berechnungen.SrV.erf_l_ef_Sp > M05.Berechnungen.max_n0_V * M05.Berechnungen.max_n90 * CurVM.b Then
                     Return False
                 Else
                     M05.Berechnungen.SrV.GeWiSp.L_ef = CurVM.b
@@ -359,8 +360,13 @@ Public Class StatikM05_Berechnung
                 M05.Berechnungen.n_0_V = Ceiling(M05.Berechnungen.erf_n_V / M05.Berechnungen.n_90_V)
 
                 'n0 sollte gleich gewählt werden, wie n90
-                M05.Berechnungen.n_90_N = Ceiling(M05.Berechnungen.erf_n_N / M05.Berechnungen.max_n0_N)
-                M05.Berechnungen.n_0_N = Ceiling(M05.Berechnungen.erf_n_N / M05.Berechnungen.n_90_N)
+                If M05.Berechnungen.erf_n_N > 0 Then
+                    M05.Berechnungen.n_90_N = Ceiling(M05.Berechnungen.erf_n_N / M05.Berechnungen.max_n0_N)
+                    M05.Berechnungen.n_0_N = Ceiling(M05.Berechnungen.erf_n_N / M05.Berechnungen.n_90_N)
+                Else
+                    M05.Berechnungen.n_90_N = 0
+                    M05.Berechnungen.n_0_N = 0
+                End If
 
                 ' Equal row counts let all rows alternate at Min_a2, giving n_90_V + n_90_N - 1
                 ' gaps.
