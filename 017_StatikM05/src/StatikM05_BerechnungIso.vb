@@ -167,7 +167,7 @@ Public Class StatikM05_BerechnungIso
         If bSchrauben Then
             h1 = CurConnectorN.l_s / 2
             h2 = CurConnectorN.l_s / 2
-            Min_L_SchrN = 4 * Math.Max(CurConnectorN.PointElementSpacing.a_1cG * Math.Sin(DN_Rad), CurConnectorN.PointElementSpacing.a_2cG / Math.Cos(DN_Rad))
+            Min_L_SchrN = 4 * Math.Max(CurConnectorN.PointElementSpacing.a_1cG / Math.Sin(DN_Rad), CurConnectorN.PointElementSpacing.a_2cG / Math.Cos(DN_Rad))
             Min_L_SchrV = 4 * Math.Max(CurConnectorV.PointElementSpacing.a_1cG * Math.Tan(DN_Rad), CurConnectorV.PointElementSpacing.a_2cG)
 
         Else
@@ -267,7 +267,7 @@ Public Class StatikM05_BerechnungIso
         a_2 = Math.Max(Math.Max(Math.Max(CurConnectorV.HeadElementSpacing.a_2G_Min, CurConnectorN.HeadElementSpacing.a_2G_Min), Math.Max(CurConnectorV.PointElementSpacing.a_2G_Min, CurConnectorN.PointElementSpacing.a_2G_Min)), 2 * a_2x)
         a_2min = a_2
         ' If iMin exceeds iMaxN the loop is skipped and the type fails.
-        iMin = Math.Min(erf_n_N, iMinN)
+        iMin = Math.Max(1, Math.Min(erf_n_N, iMinN))
 
         For ii = iMin To iMaxN
 
