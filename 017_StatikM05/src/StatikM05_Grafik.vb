@@ -321,7 +321,7 @@ Public Class StatikM05_Grafik
             DisPnt_V_Zug(Dispcount).Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - PicScaleFac * (PntDr_V(1, 0).Y + 0.5 * h_Kb + M05.Berechnungen.a_0 * Math.Sin(DNRad) + b_0_FT * Math.Cos(DNRad) +
              (-0.5 * (n_0_N - 1) + (i - 1)) * M05.Berechnungen.a1_N * Math.Sin(DNRad))
 
-            draw_SchraubenAnsicht(Display, DisPnt_V_Zug(Dispcount), 90 - M05.Eingabe.DN_GRAD, PicScaleFac * height_hToppDr, d_1 * PicScaleFac, FIRM, 1, -1, 1)
+            draw_SchraubenAnsicht(Display, DisPnt_V_Zug(Dispcount), 90 - angle, PicScaleFac * height_hToppDr, d_1 * PicScaleFac, FIRM, 1, -1, 1)
 
             ' The screw is drawn from a point b_0_FT off the reference line, and the stored point
             ' is moved back onto that line because the dimension chains measure from the stored
@@ -367,7 +367,7 @@ Public Class StatikM05_Grafik
                 DisPnt_H_Dr(DispcountU).Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - PicScaleFac * (PntDr_V(2, 3).Y + a_2_h * Math.Sin(DNRad) + b_0_FT * Math.Cos(DNRad))
 
                 ' Both branches set b_0_FT and b_90_FT equal, so the ratio passed here is 0.5.
-                draw_SchraubenAnsicht(Display, DisPnt_H_Dr(DispcountU), 90 - M05.Eingabe.DN_GRAD, PicScaleFac * height_hToppDr,
+                draw_SchraubenAnsicht(Display, DisPnt_H_Dr(DispcountU), 90 - angle, PicScaleFac * height_hToppDr,
                                       d_1 * PicScaleFac, FIRM, b_0_FT / (b_0_FT + b_90_FT), -1, 1)
                 DisPnt_H_Dr(DispcountU).X = DisPnt_H_Dr(DispcountU).X + PicScaleFac * b_0_FT * Math.Sin(DNRad)
                 DisPnt_H_Dr(DispcountU).Y = DisPnt_H_Dr(DispcountU).Y + PicScaleFac * b_0_FT * Math.Cos(DNRad)
@@ -470,7 +470,7 @@ Public Class StatikM05_Grafik
             .BemText = M05.Eingabe.h_Kb.ToString("0.0")
             'Strecke senkrecht zum Bauteil --> ist nicht drehbar
             .Angle = 90
-            .Distance = 19.2
+            .Distance = 0.8 * PicScale * 24
             .AltPos = "L"
         End With
 
@@ -633,7 +633,7 @@ Public Class StatikM05_Grafik
         draw_Bemassung(Display, NameOfCurTBox)
 
         Call WinkelBemassung(Display, PntDr_V(1, 1), 0, angle, PicScaleFac * height_hDr,
-        M05.Eingabe.DN_GRAD.ToString(0.0) & "°", IIf(NameOfCurTBox = "txt_DN", MyColorHighlight, MyColorBlack))
+        angle.ToString("0.0") & "°", IIf(NameOfCurTBox = "txt_DN", MyColorHighlight, MyColorBlack))
 
         'Unabdeckte Komponente  Zugkraft einzeichnen
         Pnt_UnspZS_V_Pnt1.X = (PntDr_V(1, 0).X + PntDr_V(1, 1).X) / 2
