@@ -273,7 +273,7 @@ Public Class StatikM05_GrafikIso
             Pfeil_2(nN).Y = AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - VergroessFak * (Ansicht(1, 0).Y + e12 - e11 / 2 * Sin(alpha) - (i - 1) * h1 * Sin(alpha) + b_h * Cos(alpha))
 
             'Verbindungsmittel Nebentragglied (oben)
-            M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_2(nN), 90 - M05.DN_GRAD, VergroessFak * L_h, e11 * VergroessFak, 1, VergroessFak)
+            M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_2(nN), 90 - beta, VergroessFak * L_h, e11 * VergroessFak, 1, VergroessFak)
 
             'Verschiebung in Pfeilrichtung
             Pfeil_2(nN).X = Pfeil_2(nN).X + VergroessFak * b_h * Sin(alpha)
@@ -313,7 +313,7 @@ Public Class StatikM05_GrafikIso
                 Pfeil_1(nv).Y = AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - VergroessFak * ((Ansicht(2, 3).Y + Ansicht(2, 2).Y) / 2 + (VarSchraub - ((SpCountNtie - 1) / 2 - (i - 1)) * h2) * Sin(alpha) + b_h * Cos(alpha))
 
                 'Verbindungsmittel Nebentragglied
-                M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_1(nv), 90 - M05.DN_GRAD, VergroessFak * L_h, e11 * VergroessFak, b_h / (b_h + b_n), VergroessFak)
+                M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_1(nv), 90 - beta, VergroessFak * L_h, e11 * VergroessFak, b_h / (b_h + b_n), VergroessFak)
 
                 'Verschiebung in Pfeilrichtung
                 Pfeil_1(nv).X = Pfeil_1(nv).X + VergroessFak * b_h * Sin(alpha)
@@ -393,7 +393,7 @@ Public Class StatikM05_GrafikIso
         BemKetten(ZGes).BasePnt2 = Ansicht(3, 2)
         BemKetten(ZGes).BemText = M05.TimberElementKb.Querschnittswerte.h.ToString("0.0")
         BemKetten(ZGes).Angle = 90
-        BemKetten(ZGes).Distance = 24 * 0.8
+        BemKetten(ZGes).Distance = PicScale * 24 * 0.8
         BemKetten(ZGes).AltPos = "L"
 
         'a-Maß
