@@ -51,7 +51,7 @@ Partial Public Class frm_DIN1055LZ
     Private Sub frm_DIN1055LZ_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If GlobalString01 = "4" Then      'Beim Aufruf aus Form910American wird Globalstring01 mit "4" für T4 gefüllt
-            DBCom.get_TextByTextID("910capT4", Sprache.LandesKennungInput)
+            Me.Text = DBCom.get_TextByTextID("910capT4", Sprache.LandesKennungInput)
         Else        'beim Aufruf aus "DIN1055_EC?CheckT5"
             Me.TabName = "T5"
         End If
