@@ -308,7 +308,7 @@ Public Class KopfFussZeilen
         ' raised logo position.
         CurCursorPos.Y = aRec.Y
 
-        aRec = set_KopfFussZeilenZellen(1, 1, Pages)
+        aRec = set_KopfFussZeilenZellen(1, 1, PROGRAMM_NAME)
         PrintCell(CurOutputArea, 1, CurCursorPos, aRec, False)
         AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, PROGRAMM_NAME, CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
 
@@ -363,6 +363,7 @@ Public Class KopfFussZeilen
             CurRec.Y = CInt(PageProperties.BorderBottom + (ZeilenIndex * DeltaLineFaktor - 0.3) * CurTextHeight)
         End If
 
+        CurSF.Dispose()
         Return CurRec
 
     End Function
