@@ -157,8 +157,8 @@ Public Class TextControlAllgemeineRoutinenClient
 
 	'____________________________________________   Umbrüche   _______________________________________________
 	Public Shared Sub Zeilenumbruch(ByRef tc As TXTextControl.TextControl)
-		' Character 10 followed by 13, in that order, replaces the current selection.
-		tc.Selection.Text = ChrW(10) & ChrW(13)
+		' Character 13 followed by 10, in that order, replaces the current selection.
+		tc.Selection.Text = ChrW(13) & ChrW(10)
 	End Sub
 
 	Public Shared Sub ZeilenumbruchMinimal(ByRef tc As TXTextControl.TextControl)
