@@ -256,7 +256,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
     '{##########################################################################}
     Public Shared Sub Zeilenumbruch(ByRef kopfOrfuss As TXTextControl.HeaderFooter)
 
-        kopfOrfuss.Selection.Text = Chr(10) + Chr(13)
+        kopfOrfuss.Selection.Text = Chr(13) + Chr(10)
 
     End Sub
     '
@@ -685,9 +685,9 @@ Public Class TextControlAllgemeineRoutinenOberklasse
 
             textCode = Berechnungstextanfang + Neu + Berechnungstextende
 
+            TextElementeSuchenUndErsetzen(textCode)
             textLength = textCode.Length
             StartVarParenthesis = FindenVariablenPosition(textCode)
-            TextElementeSuchenUndErsetzen(textCode)
         Loop
         '    
     End Sub
@@ -915,7 +915,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
         TiefundWurzelZaehler(0) = 0
         TiefundWurzelZaehler(1) = 0
         Dim Start, Ende, StartTief As Integer
-        Dim VorTiefstr, NachTiefstr As String
+        Dim VorTiefstr, NachTiefstr, Teilstr As String
         Dim Anzahl, CaTmm As Integer
         Dim mml() As Integer
         Dim CaT() As Integer
@@ -934,21 +934,21 @@ Public Class TextControlAllgemeineRoutinenOberklasse
             WurzelPotenzSuchenUndErsetzen(Arg1)
             NachTiefstr = textCode.Substring(Ende + 9, textCode.Length - Ende - 9)
             '
-            Anzahl = TiefSuchenUndErsetzen(VorTiefstr + Arg1, CaT, mml)
+            Teilstr = VorTiefstr + Arg1
+            Anzahl = TiefSuchenUndErsetzen(Teilstr, CaT, mml)
             '
             For CaTmm = 0 To Anzahl - 1
-                ' The joined string went to TiefSuchenUndErsetzen as an expression, so only the
-                ' positions and the count come back. textCode keeps its TIEF tags until the
-                ' closing call below removes them.
+                ' The joined string is stripped of its TIEF tags here, so later passes and the
+                ' closing call below do not count them again.
                 aTief(TiefundWurzelZaehler(0) + CaTmm) = CaT(CaTmm)
                 LenTief(TiefundWurzelZaehler(0) + CaTmm) = mml(CaTmm)
             Next
             TiefundWurzelZaehler(0) = TiefundWurzelZaehler(0) + Anzahl
             '
-            textCode = VorTiefstr + Arg1 + NachTiefstr
+            textCode = Teilstr + NachTiefstr
             LenWurzel(TiefundWurzelZaehler(1)) = 3
             ' Subtracts 13 for each TIEF pair in front, 6 for [TIEF] and 7 for [/TIEF], because
-            ' those tags are removed later. Example: prefix 10, Arg1 8 and one pair give 10 + 8 -
+            ' those tags are removed from the rebuilt text. Example: prefix 10, Arg1 8 and one pair give 10 + 8 -
             ' 3 - 13 = 2.
             aWurzel(TiefundWurzelZaehler(1)) = VorTiefstr.Length + Arg1.Length - 3 - (Anzahl * 13)
             TiefundWurzelZaehler(1) = TiefundWurzelZaehler(1) + 1
@@ -979,7 +979,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
         ' the number of roots in aWurzel/LenWurzel.
         HochundWurzelZaehler(1) = 0
         Dim Start, Ende, StartWurzel As Integer
-        Dim Wurzelstr, VorWurzelstr, NachWurzelstr As String
+        Dim Wurzelstr, VorWurzelstr, NachWurzelstr, Teilstr As String
         Dim Anzahl, CaWurzelmm As Integer
         Dim mml() As Integer
         Dim CaWurzel() As Integer
@@ -999,21 +999,21 @@ Public Class TextControlAllgemeineRoutinenOberklasse
             WurzelPotenzSuchenUndErsetzen(Wurzelstr)
             NachWurzelstr = textCode.Substring(Ende + 9, textCode.Length - Ende - 9)
             '      
-            Anzahl = HochSuchenUndErsetzen(VorWurzelstr + Wurzelstr, CaWurzel, mml)
+            Teilstr = VorWurzelstr + Wurzelstr
+            Anzahl = HochSuchenUndErsetzen(Teilstr, CaWurzel, mml)
             '       
             For CaWurzelmm = 0 To Anzahl - 1
-                ' The joined string went to HochSuchenUndErsetzen as an expression, so only the
-                ' positions and the count come back. The HOCH tags remain in textCode until the
-                ' closing call.
+                ' The joined string is stripped of its HOCH tags here, so later passes and the
+                ' closing call do not count them again.
                 aHoch(HochundWurzelZaehler(0) + CaWurzelmm) = CaWurzel(CaWurzelmm)
                 LenHoch(HochundWurzelZaehler(0) + CaWurzelmm) = mml(CaWurzelmm)
             Next
             HochundWurzelZaehler(0) = HochundWurzelZaehler(0) + Anzahl
             '       
-            textCode = VorWurzelstr + Wurzelstr + NachWurzelstr
+            textCode = Teilstr + NachWurzelstr
             LenWurzel(HochundWurzelZaehler(1)) = 3
             ' Subtracts 13 for each HOCH pair in front, 6 for [HOCH] and 7 for [/HOCH], because
-            ' those tags are removed later.
+            ' those tags are removed from the rebuilt text.
             aWurzel(HochundWurzelZaehler(1)) = VorWurzelstr.Length + Wurzelstr.Length - 3 - (Anzahl * 13)
             HochundWurzelZaehler(1) = HochundWurzelZaehler(1) + 1
             '       
@@ -1044,7 +1044,7 @@ Public Class TextControlAllgemeineRoutinenOberklasse
         TiefHochundWurzelZaehler(1) = 0
         TiefHochundWurzelZaehler(2) = 0
         Dim Start, Ende, StartWurzel As Integer
-        Dim WurzelStr, VorTiefHochstr, NachTiefHochstr As String
+        Dim WurzelStr, VorTiefHochstr, NachTiefHochstr, Teilstr As String
         Dim CaWurzelmm As Integer
         Dim mml(), aa(), CaTief() As Integer, CaTiefmm As Integer
         Dim CaWurzel() As Integer
@@ -1066,11 +1066,12 @@ Public Class TextControlAllgemeineRoutinenOberklasse
             WurzelPotenzSuchenUndErsetzen(WurzelStr)
             NachTiefHochstr = textCode.Substring(Ende + 9, textCode.Length - Ende - 9)
             '
-            TiefUndHochAnzahl = TiefUndHochSuchenUndErsetzen(VorTiefHochstr + WurzelStr, CaTief, mml, CaWurzel, aa)
+            Teilstr = VorTiefHochstr + WurzelStr
+            TiefUndHochAnzahl = TiefUndHochSuchenUndErsetzen(Teilstr, CaTief, mml, CaWurzel, aa)
             '
             For CaTiefmm = 0 To TiefUndHochAnzahl(0) - 1
-                ' The joined string was passed as an expression, so textCode still holds the TIEF
-                ' and HOCH tags that were counted.
+                ' The joined string is stripped of the TIEF and HOCH tags that were counted, so
+                ' later passes and the closing call do not count them again.
                 aTief(TiefHochundWurzelZaehler(0) + CaTiefmm) = CaTief(CaTiefmm)
                 LenTief(TiefHochundWurzelZaehler(0) + CaTiefmm) = mml(CaTiefmm)
             Next
@@ -1081,10 +1082,10 @@ Public Class TextControlAllgemeineRoutinenOberklasse
             TiefHochundWurzelZaehler(0) = TiefHochundWurzelZaehler(0) + TiefUndHochAnzahl(0)
             TiefHochundWurzelZaehler(1) = TiefHochundWurzelZaehler(1) + TiefUndHochAnzahl(1)
 
-            textCode = VorTiefHochstr + WurzelStr + NachTiefHochstr
+            textCode = Teilstr + NachTiefHochstr
             LenWurzel(TiefHochundWurzelZaehler(2)) = 3
             ' Subtracts 13 for every TIEF pair and 13 for every HOCH pair in front of the root,
-            ' since both tag kinds are still in textCode.
+            ' since both tag kinds are still in VorTiefHochstr and WurzelStr.
             aWurzel(TiefHochundWurzelZaehler(2)) = VorTiefHochstr.Length + WurzelStr.Length - 3 - (TiefUndHochAnzahl(0) * 13) - (TiefUndHochAnzahl(1) * 13)
             TiefHochundWurzelZaehler(2) = TiefHochundWurzelZaehler(2) + 1
 
