@@ -1372,13 +1372,13 @@ Public Class XmlZuTextControlClient
         ' PIC attributes are read by position, not by name. The order is 0 PATH, 1 NAME or
         ' VARIABLENAME, 2 SCALE, 3 ALIGN, and with VARIABLENAME 4 ENDUNG. Index 3 is always
         ' read, and index 4 whenever VARIABLENAME is used. Item returns Nothing past the last
-        ' attribute, so reading its Name then throws. If the first attribute is not PATH, no
+        ' attribute, and a missing one keeps its default. If the first attribute is not PATH, no
         ' image is inserted.
         If node.Attributes.Item(0).Name.Equals("PATH") Then
 
             Path = ""
             PicName = ""
-            PicScale = 100
+            PicScale = 1
             PicPosition = "L"
 
             Path = node.Attributes.Item(0).Value
@@ -1399,7 +1399,7 @@ Public Class XmlZuTextControlClient
                 Dim codeDerVariablen As String
                 codeDerVariablen = TextControlAllgemeineRoutinenOberklasse.VariableValueForOutput(node.Attributes.Item(1).Value)
                 PicName = "pic" + codeDerVariablen
-                If node.Attributes.Item(4).Name.Equals("ENDUNG") Then
+                If Not node.Attributes.Item(4) Is Nothing AndAlso node.Attributes.Item(4).Name.Equals("ENDUNG") Then
                     PicName = PicName + node.Attributes.Item(4).Value
                 Else
                     PicName = PicName + ".bmp"
@@ -1413,7 +1413,7 @@ Public Class XmlZuTextControlClient
                 PicScale = CSng(CDbl(node.Attributes.Item(2).Value) / 100)
             End If
 
-            If node.Attributes.Item(3).Name.Equals("ALIGN") Then
+            If Not node.Attributes.Item(3) Is Nothing AndAlso node.Attributes.Item(3).Name.Equals("ALIGN") Then
                 PicPosition = node.Attributes.Item(3).Value.ToString
 
 
@@ -1467,7 +1467,7 @@ Public Class XmlZuTextControlClient
 
             Path = ""
             PicName = ""
-            PicScale = 100
+            PicScale = 1
             PicPosition = "L"
 
             Path = node.Attributes.Item(0).Value
@@ -1485,7 +1485,7 @@ Public Class XmlZuTextControlClient
                 Dim codeDerVariablen As String
                 codeDerVariablen = TextControlAllgemeineRoutinenOberklasse.VariableValueForOutput(node.Attributes.Item(1).Value)
                 PicName = "pic" + codeDerVariablen
-                If node.Attributes.Item(4).Name.Equals("ENDUNG") Then
+                If Not node.Attributes.Item(4) Is Nothing AndAlso node.Attributes.Item(4).Name.Equals("ENDUNG") Then
                     PicName = PicName + node.Attributes.Item(4).Value
                 Else
                     PicName = PicName + ".bmp"
@@ -1498,7 +1498,7 @@ Public Class XmlZuTextControlClient
                 PicScale = CSng(CDbl(node.Attributes.Item(2).Value) / 100)
             End If
 
-            If node.Attributes.Item(3).Name.Equals("ALIGN") Then
+            If Not node.Attributes.Item(3) Is Nothing AndAlso node.Attributes.Item(3).Name.Equals("ALIGN") Then
                 PicPosition = node.Attributes.Item(3).Value.ToString
 
 
