@@ -432,7 +432,7 @@ Public MustInherit Class XmlZuTextControlOberklasse
         Dim einheit As String = "MM"
         ' WIDTH is required: if it is missing, reading .Value throws. Single.Parse uses the
         ' current culture's decimal separator.
-        Dim breite As Single = Single.Parse(node.Attributes.GetNamedItem("WIDTH").Value)
+        Dim breite As Single = Single.Parse(AllgemeineRoutinen.AllgemeineRoutinenClass.PunktInKommaOrPunkt(node.Attributes.GetNamedItem("WIDTH").Value))
         If node.Attributes.GetNamedItem("EINHEIT") IsNot Nothing Then
             einheit = node.Attributes.GetNamedItem("EINHEIT").Value
             If einheit.Equals("SB") Then
