@@ -1142,7 +1142,7 @@ Public Class XmlZuTextControlServer
 
             afterPath = ""
             nachName = ""
-            skalierungProzent = 100
+            skalierungProzent = 1
             alignment = "L"
 
             afterPath = node.Attributes.Item(0).Value
@@ -1184,7 +1184,7 @@ Public Class XmlZuTextControlServer
                 Else
                     nachName = "pic" + variable
                 End If
-                If node.Attributes.Item(4).Name.Equals("ENDUNG") Then
+                If Not node.Attributes.Item(4) Is Nothing AndAlso node.Attributes.Item(4).Name.Equals("ENDUNG") Then
                     ' ENDUNG is appended as given, so it has to carry its own dot.
                     nachName = nachName + node.Attributes.Item(4).Value
                 Else
@@ -1194,7 +1194,7 @@ Public Class XmlZuTextControlServer
             If node.Attributes.Item(2).Name.Equals("SCALE") Then
 
                 ' SCALE is a percentage turned into a factor: "150" gives 1.5 and "50" gives
-                ' 0.5. Without SCALE the value stays at 100. CDbl parses with the current
+                ' 0.5. Without SCALE the value stays at 1. CDbl parses with the current
                 ' culture.
                 skalierungProzent = CSng(CDbl(node.Attributes.Item(2).Value) / 100)
             End If
@@ -1246,7 +1246,7 @@ Public Class XmlZuTextControlServer
 
             afterPath = ""
             nachName = ""
-            skalierungProzent = 100
+            skalierungProzent = 1
             alignment = "L"
 
             afterPath = node.Attributes.Item(0).Value
@@ -1280,7 +1280,7 @@ Public Class XmlZuTextControlServer
                 Else
                     nachName = "pic" + variable
                 End If
-                If node.Attributes.Item(4).Name.Equals("ENDUNG") Then
+                If Not node.Attributes.Item(4) Is Nothing AndAlso node.Attributes.Item(4).Name.Equals("ENDUNG") Then
                     nachName = nachName + node.Attributes.Item(4).Value
                 Else
                     nachName = nachName + ".bmp"
