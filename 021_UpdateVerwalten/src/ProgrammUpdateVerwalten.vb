@@ -348,6 +348,7 @@ Partial Public Class ProgrammUpdateVerwalten
             MD5CSP.ComputeHash(fs)
             fs.Close()
         Catch ex As Exception
+            Return myString
         End Try
 
         hash = MD5CSP.Hash
@@ -935,7 +936,7 @@ Partial Public Class ProgrammUpdateVerwalten
             Dim HashLocale As String = MD5LocaleFileHash(localePath).ToUpper
             Dim HashInternet As String = ReadInternetFile(Url, 1).ToUpper
 
-            If HashLocale.Equals(HashInternet) Then
+            If HashLocale.Length > 0 And HashLocale.Equals(HashInternet) Then
 
                 Return True
 
