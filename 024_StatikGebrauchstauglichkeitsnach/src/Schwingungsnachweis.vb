@@ -98,8 +98,8 @@ Public Class Schwingungsnachweis
         My_ki = L_i / L_0
         My_kk = L_k / L_0
         get_My_Parameter()
-        ' ^ binds tighter than /, so this is kf·π/(4·L_0²)·√(EI_2/(m·e_Balken)).
-        My_f1 = My_kf * PI / (2 * L_0) ^ 2 * Sqrt(EI_2 / (m * e_Balken))
+        ' ^ binds tighter than *, so this is kf·π/(2·L_0²)·√(EI_2/(m·e_Balken)).
+        My_f1 = My_kf * PI / (2 * L_0 ^ 2) * Sqrt(EI_2 / (m * e_Balken))
         ' Midspan deflection of a simply supported beam under a 1 N point load, L³/(48·EI), in mm.
         My_wF = L_0 ^ 3 / (48 * EI_2)
         ' ^ -1 takes the reciprocal of the whole bracket.
@@ -179,7 +179,7 @@ Public Class Schwingungsnachweis
         ' 2. Berechung von ALPHA
         My_ALFA = b_Feld / L_0 * (My_EI_ef / EI_1) ^ 0.25
         ' 3. Berechung von f_0
-        My_f0 = My_kf * PI / (2 * L_0) ^ 2 * Sqrt(My_EI_ef / m)
+        My_f0 = My_kf * PI / (2 * L_0 ^ 2) * Sqrt(My_EI_ef / m)
         ' 4. Berechnung von f_1
         My_f1 = My_f0 * Sqrt(1 + 1 / My_ALFA)
         ' 5. Ermittlung von b_f
@@ -211,7 +211,7 @@ Public Class Schwingungsnachweis
         End Select
 
         ' Only when both lengths are zero do kf and GAMMA become 1. If just one is zero, the
-        ' minimum is 0 and the last band gives kf = 1.434 and GAMMA = 0.912.
+        ' minimum is 0 and the last band gives kf = 1.56 and GAMMA = 0.912.
         If L_i = 0 And L_k = 0 Then
             My_kf = 1
             My_GAMMA = 1
@@ -219,42 +219,42 @@ Public Class Schwingungsnachweis
 
             ' The first matching band wins, so the bands must stay in descending order. Case Else
             ' is reached only for a negative ratio. Example: ratio 0.85 gives kf = 1.09 +
-            ' 0.05·0.06 = 1.093 and GAMMA = 1.15 + 0.05·0.25 = 1.1625.
+            ' 0.05·0.6 = 1.12 and GAMMA = 1.15 + 0.05·2.5 = 1.275.
             Select Case ki_kk_Kleiner
                 Case Is >= 1
 
                     My_kf = 1
                     My_GAMMA = 2
                 Case Is >= 0.9F
-                    My_kf = 1 + (1 - ki_kk_Kleiner) * 0.09
-                    My_GAMMA = 1.4 + (ki_kk_Kleiner - 0.9) * 0.6
+                    My_kf = 1 + (1 - ki_kk_Kleiner) * 0.9
+                    My_GAMMA = 1.4 + (ki_kk_Kleiner - 0.9) * 6
                 Case Is >= 0.8F
-                    My_kf = 1.09 + (0.9 - ki_kk_Kleiner) * 0.06
-                    My_GAMMA = 1.15 + (ki_kk_Kleiner - 0.8) * 0.25
+                    My_kf = 1.09 + (0.9 - ki_kk_Kleiner) * 0.6
+                    My_GAMMA = 1.15 + (ki_kk_Kleiner - 0.8) * 2.5
                 Case Is >= 0.7F
-                    My_kf = 1.15 + (0.8 - ki_kk_Kleiner) * 0.05
-                    My_GAMMA = 1.05 + (ki_kk_Kleiner - 0.7) * 0.1
+                    My_kf = 1.15 + (0.8 - ki_kk_Kleiner) * 0.5
+                    My_GAMMA = 1.05 + (ki_kk_Kleiner - 0.7) * 1
                 Case Is >= 0.6F
-                    My_kf = 1.2 + (0.7 - ki_kk_Kleiner) * 0.04
-                    My_GAMMA = 1 + (ki_kk_Kleiner - 0.6) * 0.05
+                    My_kf = 1.2 + (0.7 - ki_kk_Kleiner) * 0.4
+                    My_GAMMA = 1 + (ki_kk_Kleiner - 0.6) * 0.5
                 Case Is >= 0.5F
-                    My_kf = 1.24 + (0.6 - ki_kk_Kleiner) * 0.03
-                    My_GAMMA = 0.969 + (ki_kk_Kleiner - 0.5) * 0.031
+                    My_kf = 1.24 + (0.6 - ki_kk_Kleiner) * 0.3
+                    My_GAMMA = 0.969 + (ki_kk_Kleiner - 0.5) * 0.31
                 Case Is >= 0.4F
-                    My_kf = 1.27 + (0.5 - ki_kk_Kleiner) * 0.03
-                    My_GAMMA = 0.951 + (ki_kk_Kleiner - 0.4) * 0.018
+                    My_kf = 1.27 + (0.5 - ki_kk_Kleiner) * 0.3
+                    My_GAMMA = 0.951 + (ki_kk_Kleiner - 0.4) * 0.18
                 Case Is >= 0.3F
-                    My_kf = 1.3 + (0.4 - ki_kk_Kleiner) * 0.03
-                    My_GAMMA = 0.934 + (ki_kk_Kleiner - 0.3) * 0.017
+                    My_kf = 1.3 + (0.4 - ki_kk_Kleiner) * 0.3
+                    My_GAMMA = 0.934 + (ki_kk_Kleiner - 0.3) * 0.17
                 Case Is >= 0.2F
-                    My_kf = 1.33 + (0.3 - ki_kk_Kleiner) * 0.05
-                    My_GAMMA = 0.927 + (ki_kk_Kleiner - 0.2) * 0.007
+                    My_kf = 1.33 + (0.3 - ki_kk_Kleiner) * 0.5
+                    My_GAMMA = 0.927 + (ki_kk_Kleiner - 0.2) * 0.07
                 Case Is >= 0.1F
-                    My_kf = 1.38 + (0.2 - ki_kk_Kleiner) * 0.04
-                    My_GAMMA = 0.918 + (ki_kk_Kleiner - 0.1) * 0.009
+                    My_kf = 1.38 + (0.2 - ki_kk_Kleiner) * 0.4
+                    My_GAMMA = 0.918 + (ki_kk_Kleiner - 0.1) * 0.09
                 Case Is >= 0
-                    My_kf = 1.42 + (0.1 - ki_kk_Kleiner) * 0.14
-                    My_GAMMA = 0.912 + ki_kk_Kleiner * 0.006
+                    My_kf = 1.42 + (0.1 - ki_kk_Kleiner) * 1.4
+                    My_GAMMA = 0.912 + ki_kk_Kleiner * 0.06
                 Case Else
                     My_kf = 1.56
                     My_GAMMA = 0.912
