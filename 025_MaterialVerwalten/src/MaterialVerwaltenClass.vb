@@ -80,8 +80,8 @@ Public Class MaterialVerwaltenClass
         For Mi = 0 To UBound(MatListe)
             dd_Mat.Items.Add(MatListe(Mi))
         Next
-        ' The first material is preselected. If the list is empty, setting index 0 throws.
-        dd_Mat.SelectedIndex = 0
+        ' The first material is preselected. If the list is empty, nothing is selected.
+        If dd_Mat.Items.Count > 0 Then dd_Mat.SelectedIndex = 0
     End Sub
 
     Public Function get_MatListe(ByVal CurKey As String) As String()
@@ -118,6 +118,7 @@ Public Class MaterialVerwaltenClass
             Next
         Next
 
+        ReDim Preserve MatListe(Mi - 1)
         Return MatListe
     End Function
 
@@ -187,7 +188,7 @@ Public Class MaterialVerwaltenClass
         End If
 
         ' If no row matched the default, the first strength class is selected.
-        If dd_FKL.SelectedIndex = -1 Then dd_FKL.SelectedIndex = 0
+        If dd_FKL.SelectedIndex = -1 AndAlso dd_FKL.Items.Count > 0 Then dd_FKL.SelectedIndex = 0
     End Sub
 
     ''' <summary>
