@@ -292,9 +292,9 @@ Public Class frm_kmodManagement
                     ' The Include flags choose inclusive or exclusive bounds. The kmod boxes allow
                     ' 0 <= value < 10, the gamma boxes 0 < value < 10. Empty text is not flagged.
                     If .MinDefInclude Then
-                        If fVal < .MinDef Then ErrNumber = maxError
+                        If fVal < .MinDef Then ErrNumber = minError
                     Else
-                        If fVal <= .MinDef Then ErrNumber = maxError
+                        If fVal <= .MinDef Then ErrNumber = minError
                     End If
 
                     If .MaxDefInclude Then
@@ -396,6 +396,7 @@ Public Class frm_kmodManagement
 
         'Calculate Back Value
         BackValue = CSng(Val(FirstNumber) + Val(LastNumber) / 10 ^ Len(LastNumber))
+        If CurText.StartsWith("-") Then BackValue = CSng(Val(FirstNumber) - Val(LastNumber) / 10 ^ Len(LastNumber))
 
         Return BackValue
 
