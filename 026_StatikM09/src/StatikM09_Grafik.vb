@@ -115,15 +115,15 @@ Public Class StatikM09_Grafik
             SrDistY_o = M09.SchraubenVerstaerkung.sVMmax
             SrDistY_u = M09.SchraubenVerstaerkung.sVMmin
         Else
-            ' Without a selected screw, default spacings are written into
-            ' M09.SchraubenVerstaerkung, so the caller's object is changed. SrDistY_o and
+            ' Without a selected screw, default spacing factors are written into
+            ' M09.SchraubenVerstaerkung, a copy of the caller's structure. SrDistY_o and
             ' SrDistY_u stay 0, so the screws then start right at the beam edges.
             Dy = 0.6
             Sr_ls = AllgemeineRoutinen.AllgemeineRoutinenClass.Min(2 * AllgemeineRoutinen.AllgemeineRoutinenClass.Max(g_h_ro, g_h_ru), g_h)
             Z = 1
-            M09.SchraubenVerstaerkung.a_1c = 5 * Dy
-            M09.SchraubenVerstaerkung.a_2 = 4 * Dy
-            M09.SchraubenVerstaerkung.a_2c = 2.5 * Dy
+            M09.SchraubenVerstaerkung.a_1c = 5
+            M09.SchraubenVerstaerkung.a_2 = 4
+            M09.SchraubenVerstaerkung.a_2c = 2.5
         End If
 
         If SelSr = True Then
