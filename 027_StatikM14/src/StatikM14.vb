@@ -375,11 +375,7 @@ Public Class StatikM14_Berechnung
 
             'Holzmaterial 2
             For i = 1 To 5
-                If M14.Eingabe.VerstaerkungHolz Then
-                    k_mod(i) = CSng(Statik_DIN_AnhangF_Obj.get_kMod(M14.Para.Holz2.MatProp.Material.Index, M14.Eingabe.Nutzung.NKL, i))
-                Else
-                    k_mod(i) = 1
-                End If
+                k_mod(i) = CSng(Statik_DIN_AnhangF_Obj.get_kMod(M14.Para.Holz2.MatProp.Material.Index, M14.Eingabe.Nutzung.NKL, i))
             Next
 
             'Momente:
@@ -535,6 +531,7 @@ Public Class StatikM14_Berechnung
             M14.Ergebnisse.Verformungen.w_quasi_staendig = MemVerformungen.w_quasi_staendig / M14.Ergebnisse.EI_ges
             M14.Ergebnisse.Verformungen.LF_Kombi_12 = MemVerformungen.LF_Kombi_12
             M14.Ergebnisse.Verformungen.w_schwingen = MemVerformungen.w_schwingen / M14.Ergebnisse.EI_ges
+            M14.Ergebnisse.Verformungen.LF_Kombi_13 = MemVerformungen.LF_Kombi_13
             M14.Ergebnisse.Verformungen.w_stahlbau = MemVerformungen.w_stahlbau / M14.Ergebnisse.EI_ges
             M14.Ergebnisse.Verformungen.LF_Kombi_14 = MemVerformungen.LF_Kombi_14
 
@@ -928,7 +925,7 @@ Public Class StatikM14_Berechnung
                             M14.Para.VM.VMKopf.ROH_Mat = M14.Para.Holz1.MatProp.charWerte.ROH
                             M14.Para.VM.VMSpitze.ROH_Mat = M14.Para.Holz2.MatProp.charWerte.ROH
                             M14.Para.VM.VMKopf.k_mod = M14.Ergebnisse.k_mod1_q
-                            M14.Para.VM.VMSpitze.k_mod = M14.Ergebnisse.k_mod1_q
+                            M14.Para.VM.VMSpitze.k_mod = M14.Ergebnisse.k_mod2_q
                             M14.Para.VM.VMKopf.GAMMA_M_Mat = M14.Para.Holz1.MatProp.charWerte.GAMMA_M
                             M14.Para.VM.VMSpitze.GAMMA_M_Mat = M14.Para.Holz2.MatProp.charWerte.GAMMA_M
                             'MatID
@@ -960,7 +957,7 @@ Public Class StatikM14_Berechnung
                             M14.Para.VM.VMKopf.ROH_Mat = 0
                             M14.Para.VM.VMSpitze.ROH_Mat = M14.Para.Holz2.MatProp.charWerte.ROH
                             M14.Para.VM.VMKopf.k_mod = 0
-                            M14.Para.VM.VMSpitze.k_mod = M14.Ergebnisse.k_mod1_q
+                            M14.Para.VM.VMSpitze.k_mod = M14.Ergebnisse.k_mod2_q
                             M14.Para.VM.VMKopf.GAMMA_M_Mat = GAMMA_Steel
                             M14.Para.VM.VMSpitze.GAMMA_M_Mat = M14.Para.Holz2.MatProp.charWerte.GAMMA_M
                             'MatID
