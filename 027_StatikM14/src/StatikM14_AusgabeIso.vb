@@ -315,8 +315,8 @@ Public Class StatikM14_AusgabeIso
                 ' them for other angles. Rows come from the entry for the duration class of the
                 ' governing combination and are numbered from 01: row j = 0 gives R_01 and
                 ' Gleichung01.
-                For j = 0 To CurFastenerCapacities.ShearLoadCapacityPerExtension.Count - 1
-                    .Add("FormelDruck_" & j.ToString("00"), "TRUE")
+                For j = 0 To CurFastenerCapacities.ShearLoadCapacityPerExtension(CInt(CurVar.CombinatedLoads(CurVar.maxETA_Combination)(1))).Count - 1
+                    .Add("FormelDruck_" & (1 + j).ToString("00"), "TRUE")
                     .Add("R_" & (1 + j).ToString("00"), (CurFastenerCapacities.ShearLoadCapacityPerExtension(CInt(CurVar.CombinatedLoads(CurVar.maxETA_Combination)(1)))(j).R_l_0.ToString("0.00")))
                     .Add("dR_" & (1 + j).ToString("00"), (CurFastenerCapacities.ShearLoadCapacityPerExtension(CInt(CurVar.CombinatedLoads(CurVar.maxETA_Combination)(1)))(j).dR_R.ToString("0.00")))
                     .Add("Gleichung" & (1 + j).ToString("00"), CurFastenerCapacities.ShearLoadCapacityPerExtension(CInt(CurVar.CombinatedLoads(CurVar.maxETA_Combination)(1)))(j).Equation)
@@ -340,7 +340,7 @@ Public Class StatikM14_AusgabeIso
                 ' Pads R_, dR_ and Gleichung up to index 10 so the template finds empty slots for
                 ' unused rows. With ten or more rows this loop runs zero times. Zusatz keys are
                 ' written only for filled rows.
-                For j = CurFastenerCapacities.ShearLoadCapacityPerExtension.Count To 9
+                For j = CurFastenerCapacities.ShearLoadCapacityPerExtension(CInt(CurVar.CombinatedLoads(CurVar.maxETA_Combination)(1))).Count To 9
                     .Add("FormelDruck_" & (1 + j).ToString("00"), "FALSE")
                     .Add("R_" & (1 + j).ToString("00"), "")
                     .Add("dR_" & (1 + j).ToString("00"), "")
