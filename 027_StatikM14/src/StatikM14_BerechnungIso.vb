@@ -6,7 +6,7 @@ Imports StatikVerbindungsmittelAllgemein
 ''' <summary>
 ''' Checks the reinforcement of existing timber beams for every connector in MyConnectorList and
 ''' writes the result into each connector. nVM_je_Grp and SteelSpacing are shared by all
-''' connectors and carry their values from one connector to the next.
+''' connectors and are set again for each connector.
 ''' </summary>
 Public Class StatikM14_BerechnungIso
 
@@ -260,10 +260,11 @@ Public Class StatikM14_BerechnungIso
         Dim bol_Nachweis As Boolean
         Dim bolSpalte, bolZeile As Boolean
 
-        Dim imaxVM_Grp As Integer
+        Dim imaxVM_Grp As Single
+        Dim SteelSpacingInput As StatikVerbindungsmittelAllgemein.FastenerSpacings = SteelSpacing
 
         '---setzen der Weiteren Parameter
-        imaxVM_Grp = CInt(sFastener)
+        imaxVM_Grp = sFastener
 
         ' Converts degrees to radians. 90 gives π/2, so ALFA_RAD_FastenerElement below is 0
         ' for a fastener at 90°.
@@ -296,6 +297,7 @@ Public Class StatikM14_BerechnungIso
         '-- Ausgabeparameter setzen
         For Each CurConnector In MyConnectorList.ConnectorList
             Dim curAusgabeString As String
+            SteelSpacing = SteelSpacingInput
 
             ' Both lists are filled in the constructor in ConnectorList order but looked up by
             ' CurConnector.ID, so the IDs have to run 0, 1, 2 … in that order.
@@ -342,8 +344,7 @@ Public Class StatikM14_BerechnungIso
                 CurConnector.ToolTipText = ""
             End If
 
-            ' This resets sFastener to the value saved before the loop, rounded by CInt. From
-            ' the second connector on, a fractional input such as 2.6 is therefore 3.
+            ' This resets sFastener to the value saved before the loop.
             sFastener = imaxVM_Grp
         Next
 
@@ -388,8 +389,8 @@ Public Class StatikM14_BerechnungIso
     ''' <summary>
     ''' Raises nVM_je_Grp until the group passes all member and fastener checks for every
     ''' combination, or until the head rows run out. Returns False as soon as a geometry, member
-    ''' or deflection limit cannot be met. nVM_je_Grp is not reset and starts from its value on
-    ''' entry.
+    ''' or deflection limit cannot be met. nVM_je_Grp is reset and starts from 1 on each
+    ''' call.
     ''' </summary>
     Private Function check_Elements() As Boolean
         '==============================================================
@@ -476,6 +477,7 @@ Public Class StatikM14_BerechnungIso
 
         '------ Kopfreihen 
         nVM_horizontal = 1
+        nVM_je_Grp = 1
 
         Do
 
@@ -820,10 +822,11 @@ Public Class StatikM14_BerechnungIso
                 '--- führ alle anderen Verbindungsmittel mit Ausnahme der Stabdübelverbindung wird keine Einschränkung benötigt.
             Case 4, 5, 6
                 '----- Aufweiten der Anschlussgeometrie
+                SteelSpacing = New StatikVerbindungsmittelAllgemein.FastenerSpacings
                 With SteelSpacing
                     ' For every connector of groups 4 to 6, SteelSpacing is replaced by
-                    ' multiples of d_1. It keeps these values for all later connectors, since
-                    ' nothing else in this class resets it. Example: d_1 1.2 gives a_1 4.2,
+                    ' multiples of d_1. It keeps these values until the next connector's
+                    ' check starts. Example: d_1 1.2 gives a_1 4.2,
                     ' a_2 3.6 and a_2t 1.8.
                     .a_1 = 3.5 * CurConnector.d_1
                     .a_1c = 3.5 * CurConnector.d_1
@@ -1069,7 +1072,7 @@ Public Class StatikM14_BerechnungIso
             '\\ diffrent ways for calculating the middle displacement 
             For Each myKey As KeyValuePair(Of Integer, Lastenmanagement.Load) In MyLoadBean.getLoads
                 w_inst += LoadFactorMatrixServiceAbility(myKey.Key, i) * 5.0F / 384.0F * FaktorOld * ExternalLoads(myKey.Key) * LSys ^ 4 / LfBean_QP_Str_vk
-                w_fin_qp += 5 / 384 * ExternalLoads(myKey.Key) * LSys ^ 4 * (StandardLoadEffectsList(myKey.Key).Xi2 / LfBean_QP_Str_vk_def + (LoadFactorMatrixServiceAbility(myKey.Key, i) - StandardLoadEffectsList(myKey.Key).Xi2) / LfBean_QP_Str_vk)
+                w_fin_qp += 5 / 384 * FaktorOld * ExternalLoads(myKey.Key) * LSys ^ 4 * (StandardLoadEffectsList(myKey.Key).Xi2 / LfBean_QP_Str_vk_def + (LoadFactorMatrixServiceAbility(myKey.Key, i) - StandardLoadEffectsList(myKey.Key).Xi2) / LfBean_QP_Str_vk)
             Next
             ' w_fin1 adds the creep part of the OriginID 1 loads (w_vk_def − w_vk) to the
             ' final deflection of this combination.
