@@ -681,6 +681,7 @@ Public Class StatikM14_Grafik
         ' bottom margin.
         yMitte = AusgabeTabulator.PageProperties.BruttoHeight - GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.PicScale * 48 - ScaleY * 0.65 * hmax
 
+        TempPen.Dispose()
         TempPen = New Pen(MyColorBlack, 2)
         TempPen.DashStyle = Drawing2D.DashStyle.Solid
         ' Each loop pass below draws one inclined screw. i = -1 and 1 draw a crossing pair above
@@ -1185,6 +1186,7 @@ Public Class StatikM14_Grafik
         End If
         '----- Ende des Grundbildes----------------------------------------------
         draw_Bemassung(Display, NameOfCurTBox)
+        TempPen.Dispose()
     End Sub
 
     ''' <summary>
