@@ -540,17 +540,17 @@ Public Class StatikM14_GrafikIso
             Polygr(1).Y = Polygr(0).Y
 
             Polygr(2).X = Polygr(1).X
-            Polygr(2).Y = Polygr(1).Y + DispScale2 * M14.SteelElement.Querschnittswerte.b
+            Polygr(2).Y = Polygr(1).Y + DispScale2 * M14.SteelElement.Querschnittswerte.t_Gurt
 
             Polygr(3).X = Polygr(2).X + DispScale * (M14.SteelElement.Querschnittswerte.b - M14.SteelElement.Querschnittswerte.b)
             Polygr(3).Y = Polygr(2).Y
             Polygr(4).X = Polygr(3).X
-            Polygr(4).Y = Polygr(3).Y + DispScale2 * (M14.SteelElement.Querschnittswerte.h - (2 * M14.SteelElement.Querschnittswerte.b))
+            Polygr(4).Y = Polygr(3).Y + DispScale2 * (M14.SteelElement.Querschnittswerte.h - (2 * M14.SteelElement.Querschnittswerte.t_Gurt))
 
             Polygr(5).X = Polygr(1).X
             Polygr(5).Y = Polygr(4).Y
             Polygr(6).X = Polygr(5).X
-            Polygr(6).Y = Polygr(5).Y + DispScale2 * M14.SteelElement.Querschnittswerte.b
+            Polygr(6).Y = Polygr(5).Y + DispScale2 * M14.SteelElement.Querschnittswerte.t_Gurt
             Polygr(7).X = Polygr(0).X
             Polygr(7).Y = Polygr(6).Y
 
@@ -666,6 +666,7 @@ Public Class StatikM14_GrafikIso
         '-----------------------------------------------------------------------------------------------------------
         '------------ Verbindungsmittel zeichnen --------------------------------------------------------------
         '-----------------------------------------------------------------------------------------------------------
+        MyPen.Dispose()
         MyPen = New Pen(ColorEinstellungen.MyColorBlack, 2)
         MyPen.DashStyle = Drawing2D.DashStyle.Solid
         ' Loop bounds for the inclined fasteners, stepping by 2. A coupled pair draws AT = -1 and
@@ -1130,6 +1131,7 @@ Public Class StatikM14_GrafikIso
             draw_Streckenlast(Display, HPnt1, HPnt2, "Q"c, 0.5 * PicScale * 24, Color.Gray, ColorEinstellungen.MyColorBlack)
         End If
         '------------ Bemaßung schließen ---------------------------------------------------------------
+        MyPen.Dispose()
         draw_Bemassung(Display, NameOfCurTBox)
 
     End Sub
