@@ -141,8 +141,8 @@ Public Class WpfAllgemeineRoutinenClass
         mesh.TriangleIndices.Add(3)
         mesh.TextureCoordinates.Add(New Point(0, 0))
         mesh.TextureCoordinates.Add(New Point(1, 0))
-        mesh.TextureCoordinates.Add(New Point(0, 1))
         mesh.TextureCoordinates.Add(New Point(1, 1))
+        mesh.TextureCoordinates.Add(New Point(0, 1))
 
         Dim brush As Brush = brushVar
         Dim geo3D As GeometryModel3D = Get3DGeometryObject(brush, mesh)
@@ -776,7 +776,6 @@ Public Class WpfAllgemeineRoutinenClass
             ' an identical copy does not.
             If vis.Content.Equals(ModelVar) Then
                 mainViewport.Children.Remove(vis)
-                zeigerModel += 1
             Else
                 zeigerModel += 1
             End If
@@ -788,7 +787,6 @@ Public Class WpfAllgemeineRoutinenClass
         While ModelGroupVar.Children.Count > 0 And zeigerModel < ModelGroupVar.Children.Count
             If ModelGroupVar.Children.Item(zeigerModel).Equals(ModelVar) Then
                 ModelGroupVar.Children.Remove(ModelVar)
-                zeigerModel += 1
             Else
                 zeigerModel += 1
             End If
