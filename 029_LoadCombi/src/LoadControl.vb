@@ -767,6 +767,7 @@ Partial Public Class LoadControl
             Brush = New SolidBrush(e.BackColor)
         End If
         Gr.FillRectangle(Brush, EndBounds)
+        Brush.Dispose()
         Gr.SmoothingMode = Drawing.Drawing2D.SmoothingMode.HighQuality
         If CurMenuItem Is MenuItem1 Then
             StartBounds.Y = 5
