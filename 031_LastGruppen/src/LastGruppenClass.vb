@@ -56,7 +56,7 @@ Public Class LastGruppenClass
             LastGruppen(i).ID = dr("GrpID")
             LastGruppen(i).LGrpBed = dr("LGrpBed")
             LastGruppen(i).MatrixLine = dr("MatrixLine")
-            LastGruppen(i).Text = IIf(IsDBNull(dr(Sprache.LandesKennungInput)), "---", dr(Sprache.LandesKennungInput))
+            LastGruppen(i).Text = IIf(IsDBNull(dr(Spalte)), "---", dr(Spalte))
         Next
 
         set_LastGruppenMatrix()
