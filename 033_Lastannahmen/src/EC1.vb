@@ -167,8 +167,8 @@ Public Class EC1
         End If
     End Sub
     ''' <summary>
-    ''' Rows hold (z_0, z_min). After the decrement, rv(wlz - 1) is row wlz - 2 of the passed value,
-    ''' so only 2 to 6 select a row; anything else throws ArgumentOutOfRangeException.
+    ''' Rows hold (z_0, z_min). After the decrement, rv(wlz) is row wlz - 1 of the passed value,
+    ''' so only 1 to 5 select a row; anything else throws ArgumentOutOfRangeException.
     ''' </summary>
     Protected Overridable Function getGelaendeparameter(ByRef wlz As Integer) As Array
         If debug = True Then Console.WriteLine("Protected Overridable Function getGelaendeparameter(ByRef wlz As Integer) As Array; EC1")
@@ -179,13 +179,13 @@ Public Class EC1
         rv.Add(New Single() {0.05, 2})
         rv.Add(New Single() {0.3, 5})
         rv.Add(New Single() {1, 10})
-        getGelaendeparameter = rv(wlz - 1)
+        getGelaendeparameter = rv(wlz)
     End Function
     Protected Sub get_cpe_Werte(ByVal DN As Single, ByVal Richtung As Integer, ByVal DachFormID As Integer)
         ' Nach DIN 1055 Teil 4 / A1 Anhang A
         If debug = True Then Console.WriteLine("Private Sub get_cpe_Werte(...); EC1")
 
-        ' A failing query is swallowed, leaving dt and list_dn empty.
+        ' A failing query is passed on to the caller.
         Dim dt As New DataTable
 
         Dim min_index, max_index As Single
@@ -201,6 +201,7 @@ Public Class EC1
             Dim sql = "select * from EN1991_3 WHERE Dachform=" & DachFormID & " ORDER BY Dachneigung;"
             dt = MyDBCom.DBCommands.getDataTableFromDB(sql, CurDBCom)
         Catch ex As Exception
+            Throw
         End Try
 
         If debug = True Then
@@ -279,7 +280,7 @@ Public Class EC1
     End Sub
     Private Sub fillDictionary(ByVal sqlstring As String, ByRef dict As Dictionary(Of String, Single(,)))
         If debug = True Then Console.WriteLine("Private Sub fillDictionary(...); EC1")
-        ' Errors are swallowed; dict keeps the rows read before the failure.
+        ' Errors are passed on to the caller; dict keeps the rows read before the failure.
         Try
             Dim dt As New DataTable
             dt = MyDBCom.DBCommands.getDataTableFromDB(sqlstring, CurDBCom)
@@ -315,6 +316,7 @@ Public Class EC1
                 End If
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     ' berechnet die Schneelast
@@ -458,8 +460,8 @@ Public Class EC1
 
     Private Sub getFs(ByVal sk As Single, ByVal b As Single, ByVal alpha As Single)
         If debug = True Then Console.WriteLine("Private Sub getFs(ByVal sk As Single, ByVal b As Single, ByVal alpha As Single); EC1")
-        ' System.Math.Sin takes radians, so alpha is used as a radian value.
-        Fs = sk * b * Sin(alpha)
+        ' System.Math.Sin takes radians, so alpha in degrees is converted first.
+        Fs = sk * b * Sin(alpha * PI / 180)
     End Sub
     Public Sub printPara()
         If debug = True Then Console.WriteLine("Public Sub printPara(); EC1")
