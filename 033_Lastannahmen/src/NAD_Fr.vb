@@ -151,7 +151,7 @@ Public Class NAD_Fr
 
         If mw <= 0.8 Then
             mw = 0.8
-        ElseIf mw > 4 Then
+        ElseIf mw > 2.8 Then
             mw = 2.8
         End If
 
