@@ -42,6 +42,7 @@ Public Class NAD_Oe
             wlz -= 1
             ' wlz is now one below the input, so cases 2 to 4 are inputs 3 to 5. Case 3 at z 20
             ' gives 1.75·2^0.29 ≈ 2.14·q_b0.
+            qp = 0
             If wlz < 2 Then
                 Console.WriteLine("Gelaendekategorien I und II sind fuer Oesterreich nicht definiert")
             Else
