@@ -24,7 +24,7 @@ Public Class ConstLoadBehaviour
     End Sub
 
     ''' <summary>
-    ''' Example: mag = 10, phi = 0, dof &lt;&gt; 0, l = 4 gives f_loc = (0, 20, 80, 0, 20, -80). End
+    ''' Example: mag = 10, phi = 0, dof &lt;&gt; 0, l = 4 gives f_loc = (0, 20, 40/3, 0, 20, -40/3). End
     ''' forces are split half and half, and the end moments are equal with opposite sign.
     ''' </summary>
     Public Function getNodalForces() As Double() Implements LoadDistributionBehaviour.getNodalForces
@@ -40,13 +40,13 @@ Public Class ConstLoadBehaviour
         End If
         f_loc(0) = f_x * l / 2
         f_loc(1) = f_y * l / 2
-        f_loc(2) = f_y * l ^ 2 / 2
+        f_loc(2) = f_y * l ^ 2 / 12
         f_loc(3) = f_x * l / 2
         f_loc(4) = f_y * l / 2
-        f_loc(5) = (-f_y) * l ^ 2 / 2
-        ' dof = 0 applies Q to f_loc; any other dof applies its transpose.
+        f_loc(5) = (-f_y) * l ^ 2 / 12
+        ' Every dof applies the transpose of Q to f_loc.
         If dof = 0 Then
-            f_glob = MatrixVektorAlgebra.MatrixVektorRechnung.MatrixUndVektor_Multiplizieren(Me.Q, f_loc)
+            f_glob = MatrixVektorAlgebra.MatrixVektorRechnung.MatrixUndVektor_Multiplizieren(MatrixVektorAlgebra.MatrizenRechnung.Matrix_Transponieren(Me.Q), f_loc)
         Else
             Dim Q_T(,) As Double = MatrixVektorAlgebra.MatrizenRechnung.Matrix_Transponieren(Me.Q)
             f_glob = MatrixVektorAlgebra.MatrixVektorRechnung.MatrixUndVektor_Multiplizieren(Q_T, f_loc)
