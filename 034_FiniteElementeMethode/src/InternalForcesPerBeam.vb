@@ -219,17 +219,22 @@ Public Class InternalForcesPerBeam
     ''' they are.
     ''' </summary>
     Private Function get_Max(ByVal CurNode As List(Of FiniteElementeMethode.InternalForce), Optional ByVal KLED_List() As Single = Nothing) As FiniteElementeMethode.InternalForce
-        Dim ReturnForce As InternalForce = CurNode(0)
+        Dim ReturnForce As New InternalForce(CurNode(0).ID) With {.N_x = CurNode(0).N_x, .V_z = CurNode(0).V_z, .M_y = CurNode(0).M_y, .w_z = CurNode(0).w_z, .w_x = CurNode(0).w_x, .PHI_y = CurNode(0).PHI_y}
         Dim CurFaktor As Single
+        If Not IsNothing(KLED_List) Then
+            ReturnForce.N_x = ReturnForce.N_x / KLED_List(0)
+            ReturnForce.V_z = ReturnForce.V_z / KLED_List(0)
+            ReturnForce.M_y = ReturnForce.M_y / KLED_List(0)
+        End If
         For j As Integer = 1 To CurNode.Count - 1
             If IsNothing(KLED_List) Then
                 CurFaktor = 1
             Else
                 CurFaktor = KLED_List(j)
             End If
-            If CurNode(j).N_x > ReturnForce.N_x / CurFaktor Then ReturnForce.N_x = CurNode(j).N_x / CurFaktor
-            If CurNode(j).V_z > ReturnForce.V_z / CurFaktor Then ReturnForce.V_z = CurNode(j).V_z / CurFaktor
-            If CurNode(j).M_y > ReturnForce.M_y / CurFaktor Then ReturnForce.M_y = CurNode(j).M_y / CurFaktor
+            If CurNode(j).N_x / CurFaktor > ReturnForce.N_x Then ReturnForce.N_x = CurNode(j).N_x / CurFaktor
+            If CurNode(j).V_z / CurFaktor > ReturnForce.V_z Then ReturnForce.V_z = CurNode(j).V_z / CurFaktor
+            If CurNode(j).M_y / CurFaktor > ReturnForce.M_y Then ReturnForce.M_y = CurNode(j).M_y / CurFaktor
             If CurNode(j).w_z > ReturnForce.w_z Then ReturnForce.w_z = CurNode(j).w_z
             If CurNode(j).w_x > ReturnForce.w_x Then ReturnForce.w_x = CurNode(j).w_x
             If CurNode(j).PHI_y > ReturnForce.PHI_y Then ReturnForce.PHI_y = CurNode(j).PHI_y
@@ -243,17 +248,22 @@ Public Class InternalForcesPerBeam
     ''' index requirements.
     ''' </summary>
     Private Function get_Min(ByVal CurNode As List(Of FiniteElementeMethode.InternalForce), Optional ByVal KLED_List() As Single = Nothing) As FiniteElementeMethode.InternalForce
-        Dim ReturnForce As InternalForce = CurNode(0)
+        Dim ReturnForce As New InternalForce(CurNode(0).ID) With {.N_x = CurNode(0).N_x, .V_z = CurNode(0).V_z, .M_y = CurNode(0).M_y, .w_z = CurNode(0).w_z, .w_x = CurNode(0).w_x, .PHI_y = CurNode(0).PHI_y}
         Dim CurFaktor As Single
+        If Not IsNothing(KLED_List) Then
+            ReturnForce.N_x = ReturnForce.N_x / KLED_List(0)
+            ReturnForce.V_z = ReturnForce.V_z / KLED_List(0)
+            ReturnForce.M_y = ReturnForce.M_y / KLED_List(0)
+        End If
         For j As Integer = 1 To CurNode.Count - 1
             If IsNothing(KLED_List) Then
                 CurFaktor = 1
             Else
                 CurFaktor = KLED_List(j)
             End If
-            If CurNode(j).N_x < ReturnForce.N_x / CurFaktor Then ReturnForce.N_x = CurNode(j).N_x / CurFaktor
-            If CurNode(j).V_z < ReturnForce.V_z / CurFaktor Then ReturnForce.V_z = CurNode(j).V_z / CurFaktor
-            If CurNode(j).M_y < ReturnForce.M_y / CurFaktor Then ReturnForce.M_y = CurNode(j).M_y / CurFaktor
+            If CurNode(j).N_x / CurFaktor < ReturnForce.N_x Then ReturnForce.N_x = CurNode(j).N_x / CurFaktor
+            If CurNode(j).V_z / CurFaktor < ReturnForce.V_z Then ReturnForce.V_z = CurNode(j).V_z / CurFaktor
+            If CurNode(j).M_y / CurFaktor < ReturnForce.M_y Then ReturnForce.M_y = CurNode(j).M_y / CurFaktor
             If CurNode(j).w_z < ReturnForce.w_z Then ReturnForce.w_z = CurNode(j).w_z
             If CurNode(j).w_x < ReturnForce.w_x Then ReturnForce.w_x = CurNode(j).w_x
             If CurNode(j).PHI_y < ReturnForce.PHI_y Then ReturnForce.PHI_y = CurNode(j).PHI_y
