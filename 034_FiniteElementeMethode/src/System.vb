@@ -168,10 +168,10 @@ Public Class System
                 For Each elmnt As Beam2d In ld.getElements
                     Dim indices() As Integer = _elements(elmnt.ind).pos
                     Dim vec() As Double = ld.loaddistributionbehaviour.getNodalForces()
-                    ' The six equivalent nodal forces are written into six rows that follow on
-                    ' from the element's first row.
+                    ' The first three equivalent nodal forces go to the first node's rows, the
+                    ' last three to the second node's rows.
                     For i As Integer = 0 To 5 Step 1
-                        loadvec(indices(0) + i) += vec(i)
+                        loadvec(If(i < 3, indices(0) + i, indices(1) + i - 3)) += vec(i)
                     Next
                 Next
             End If
@@ -264,17 +264,18 @@ Public Class System
         Dim flg As Integer = 0
         'ermittlung welche Nodaler FG des Elementes
         Dim elem As Beam2d = item.node.elements(0)
-        ' This matches the numbering built during assembly only when element k's first node starts
-        ' at row k*dof. If no node matches, the function returns 0.
+        ' The row is taken from the dof blocks stored in pos during assembly. If no node matches,
+        ' an exception is thrown.
         For Each ele As Node In elem.nodes    'nur ein Elemente wird durchgegangen
             If ele.ind = item.node.ind Then
                 If elem.nodes.IndexOf(item.node) = 1 Then
                     flg = elem.dof
                 End If
-                i = elem.ind * elem.dof + flg + item.dof
+                i = _elements(elem.ind).pos(If(flg = 0, 0, 1)) + item.dof
                 Return i
             End If
         Next
+        Throw New ArgumentException("Node not found in its element.")
     End Function
     ''' <summary>
     ''' Löst das Gleichungssystem K * u = F
