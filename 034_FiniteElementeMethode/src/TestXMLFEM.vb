@@ -95,7 +95,7 @@ Public Class TestXMLFEM
     End Sub
     ''' <summary>
     ''' Handles one element, then recurses into its children in document order. A parent is
-    ''' therefore always registered before its children, so a BC, Nodalload or Joint inside a
+    ''' therefore always registered before its children, so a BC or Nodalload inside a
     ''' Keypoint can rely on kpid, and an Elementload, KeypointID or type inside a Struct can rely
     ''' on structid.
     ''' </summary>
@@ -146,9 +146,9 @@ Public Class TestXMLFEM
             Case "Joint"
                 attributes = getAttributes(xnode)
                 id = CInt(attributes("kp"))
-                elnode = kps(kpid).node
+                elnode = kps(id).node
                 joints.Add(New Joint(CInt(attributes("id")), CInt(attributes("dof")), elnode))
-                kps(kpid).addJoint(joints(joints.Count - 1))
+                kps(id).addJoint(joints(joints.Count - 1))
             Case "KeypointID"
                 kp_id = CInt(xnode.InnerText)
                 ' The referenced keypoint must already have been parsed. Example 21 puts Keypoint
@@ -236,7 +236,7 @@ Public Class TestXMLFEM
         stk = 0
         enk = 0
         cnt = 0
-        nodeid = nodes.Count
+        nodeid = nodes.Count - 1
         ' Starts one below the count so that the first new element gets id elements.Count, which
         ' is 0 on an empty list.
         Dim elid As Int32 = elements.Count - 1
