@@ -137,8 +137,8 @@ Public Class XMLInterface
                 Me.structs.Add(New Struct(Me.structid))
             Case "BC"
                 d = Me.getAttributes(node)
-                ' BC, Nodalload and Joint attach to the keypoint read most recently, because
-                ' kpid keeps the id of the last Keypoint visited. The id is also used as a
+                ' BC and Nodalload attach to the keypoint read most recently, because kpid
+                ' keeps the id of the last Keypoint visited. The id is also used as a
                 ' list index, so keypoint ids must equal their 0-based order in the document.
                 Dim node_bc As Node = Me.kps(Me.kpid).node
                 Me.bcs.Add(New BC(d.Item("id"), d.Item("dof"), node_bc))
@@ -165,9 +165,9 @@ Public Class XMLInterface
             Case "Joint"
                 d = Me.getAttributes(node)
                 Dim kp As Integer = d.Item("kp")
-                Dim judging_node As Node = Me.kps(Me.kpid).node
+                Dim judging_node As Node = Me.kps(kp).node
                 Me.joints.Add(New Joint(d.Item("id"), d.Item("dof"), judging_node))
-                Me.kps(Me.kpid).addJoint(Me.joints(Me.joints.Count - 1))
+                Me.kps(kp).addJoint(Me.joints(Me.joints.Count - 1))
             Case "KeypointID"
 
                 Dim kpid_2add As Integer = node.InnerText
@@ -308,10 +308,10 @@ Public Class XMLInterface
                 End If
 
                 ' Intermediate node indices continue from the count taken before the loop and
-                ' are incremented before use. With 4 keypoint nodes (0 to 3) the first new
-                ' node gets index 5. The counter carries on from struct to struct.
-                max_node = max_node + 1
+                ' are incremented after use. With 4 keypoint nodes (0 to 3) the first new
+                ' node gets index 4. The counter carries on from struct to struct.
                 Me.nodes.Add(New Node(max_node, xs + k * dx, ys + k * dy))
+                max_node = max_node + 1
                 Dim node_old As Node = Me.nodes(Me.nodes.Count - 1)
 
                 max_elem = max_elem + 1
@@ -485,7 +485,9 @@ Public Class XMLInterface
         Next
 
         xdoc.AppendChild(result)
-        xdoc.Save("D:\tmp\results.xml")
+        If Global.System.IO.Directory.Exists("D:\tmp") Then
+            xdoc.Save("D:\tmp\results.xml")
+        End If
         Return xdoc
     End Function
 
