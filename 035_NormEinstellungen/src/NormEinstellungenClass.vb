@@ -28,15 +28,21 @@ Public Class NormEinstellungenClass
         Dim tmpstr As String = "UPDATE Tab_Code_TIMBER SET Code=False WHERE Code=True;"
         Dim tmpCom As New OleDbCommand(tmpstr, DBCom.ConProgrDB)
         DBCom.ConProgrDB.Open()
-        tmpCom.ExecuteNonQuery()
-        DBCom.ConProgrDB.Close()
+        Try
+            tmpCom.ExecuteNonQuery()
+        Finally
+            DBCom.ConProgrDB.Close()
+        End Try
         tmpstr = "UPDATE Tab_Code_TIMBER SET Code=True WHERE KennungNAD=?;"
         tmpCom = New OleDbCommand(tmpstr, DBCom.ConProgrDB)
         ' A Nothing identifier is sent as an empty string.
         tmpCom.Parameters.AddWithValue("@KennungNAD", If(NormID, ""))
         DBCom.ConProgrDB.Open()
-        tmpCom.ExecuteNonQuery()
-        DBCom.ConProgrDB.Close()
+        Try
+            tmpCom.ExecuteNonQuery()
+        Finally
+            DBCom.ConProgrDB.Close()
+        End Try
         'Kompletten Datensatz auswerten
         NormEinstellungenTimberLesen(DBCom, MBox)
     End Sub
@@ -46,14 +52,20 @@ Public Class NormEinstellungenClass
         Dim tmpstr As String = "UPDATE Tab_Code_LOADS SET Code=False WHERE Code=True;"
         Dim tmpCom As New OleDbCommand(tmpstr, DBCom.ConProgrDB)
         DBCom.ConProgrDB.Open()
-        tmpCom.ExecuteNonQuery()
-        DBCom.ConProgrDB.Close()
+        Try
+            tmpCom.ExecuteNonQuery()
+        Finally
+            DBCom.ConProgrDB.Close()
+        End Try
         tmpstr = "UPDATE Tab_Code_LOADS SET Code=True WHERE KennungNAD=?;"
         tmpCom = New OleDbCommand(tmpstr, DBCom.ConProgrDB)
         tmpCom.Parameters.AddWithValue("@KennungNAD", If(NormID, ""))
         DBCom.ConProgrDB.Open()
-        tmpCom.ExecuteNonQuery()
-        DBCom.ConProgrDB.Close()
+        Try
+            tmpCom.ExecuteNonQuery()
+        Finally
+            DBCom.ConProgrDB.Close()
+        End Try
         'Kompletten Datensatz auswerten
         NormEinstellungenLoadsLesen(DBCom, MBox)
     End Sub
