@@ -26,6 +26,7 @@ Public Class DummyNachweis
         Dim strPerm As String
         Dim sw As StreamWriter = New StreamWriter(strPath + "protocol.txt")
         Dim swMTest As StreamWriter = New StreamWriter(strPath + "mtest.txt")
+        Try
         ' The first result matrix sets the number of result points, so every matrix in erg_list
         ' needs at least that many columns.
         upper = erg_list.Item(0).GetUpperBound(1)
@@ -122,5 +123,9 @@ Public Class DummyNachweis
         swPerm.Flush()
         swPerm.Close()
         Return bortel
+        Finally
+            swMTest.Dispose()
+            sw.Dispose()
+        End Try
     End Function
 End Class
