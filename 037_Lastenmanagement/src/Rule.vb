@@ -197,9 +197,10 @@ Public Class Rule
         cols = New List(Of Integer)
         For ind2 = 0 To mat.GetUpperBound(1)
             del = False
+            delgr.Clear()
             For Each i As Load In loads.Values
-                If groups.Contains(i.group) Then
-                    If (delgr.Contains(i.group) Or delgr.Count = 0) And mat(i.ind, ind2) > 0 Then
+                If groups.Contains(i.group) And mat(i.ind, ind2) > 0 Then
+                    If delgr.Contains(i.group) Or delgr.Count = 0 Then
                         delgr.Add(i.group)
                     Else
                         del = True
