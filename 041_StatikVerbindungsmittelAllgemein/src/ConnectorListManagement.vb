@@ -150,7 +150,7 @@ Public Class ConnectorListManagement
                 .d_k = IIf(IsDBNull(VMRow.Item("d_k")), 0, VMRow.Item("d_k")) / 10
                 .k = IIf(IsDBNull(VMRow.Item("k")), 0, VMRow.Item("k")) / 10
                 .VM_Name = IIf(IsDBNull(VMRow.Item("Tab_Lev1." & Me.MyDBControl.KennungSpracheInput)), "", VMRow.Item("Tab_Lev1." & Me.MyDBControl.KennungSpracheInput))
-                If Me.MyDBControl.TimberCode = "DIN" Then
+                If Me.MyDBControl.TimberCode = "DIN1052:2008-12" Then
                     ' A missing service-class list defaults to "100".
                     .AllowedNKL = IIf(IsDBNull(VMRow.Item("NKL_DIN")), "100", VMRow.Item("NKL_DIN"))
                 ElseIf Me.MyDBControl.TimberCode = "SIA" Then
