@@ -197,7 +197,7 @@ Public Class FastenerSpacings
                     a_1c = 3 * d
                     a_1t = (3 + 4 * Math.Cos(CurTimberElement.ALFA_RAD_LoadGrain)) * d
                     a_2c = 3 * d
-                    a_2t = (3 + 4 * Math.Cos(CurTimberElement.ALFA_RAD_LoadGrain)) * d
+                    a_2t = (3 + 4 * Math.Sin(CurTimberElement.ALFA_RAD_LoadGrain)) * d
                 Case 7, 9, 11, 20
                     a_1 = 0.85 * a_1
                     a_2 = 0.85 * a_2
