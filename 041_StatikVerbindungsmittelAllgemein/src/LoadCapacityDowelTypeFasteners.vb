@@ -159,6 +159,8 @@ Public Class LoadCapacityDowelTypeFasteners
                 R_VMHSH()
 
             Case "SHS"
+                t1 = MyConnector.AxialLoadCapacityBody.l_Fastener
+                f_h1d = MyConnector.BodyElementEmbeddingStrength.f_hALFAk * kred_bodywerkstoff
                 t2 = MyConnector.AxialLoadCapacityBody.l_Fastener
                 f_h2d = MyConnector.BodyElementEmbeddingStrength.f_hALFAk * kred_bodywerkstoff
                 tBlech = MyConnector.SteelPlate.Querschnittswerte.t_Fastener
@@ -263,7 +265,7 @@ Public Class LoadCapacityDowelTypeFasteners
 
             ' Gleichungen 7.16c/7.16c
             .ShearLoadCapacityPerExtension(3) = New TypeClassLoadCapicityFasteners
-            If (BETA1 * (1 + 4 * NUE1 * (tV / t1) ^ 2) + 2 * BETA1 ^ 2 * (1 + t2 / t1 + (t2 / t1) ^ 2 + 4 * (tV / t1) + 8 * (tV / t1) ^ 2 + 4 * (tV / t1) * (t2 / t1) - 2 * NUE1 * (tV / t1) ^ 2) + BETA1 ^ 3 * (t2 / t1) ^ 2 - BETA1 * (1 + 4 * (tV / t1) + t2 / t1)) < 0 Then
+            If (BETA1 * (1 - 4 * NUE1 * (tV / t1) ^ 2) + 2 * BETA1 ^ 2 * (1 + t2 / t1 + (t2 / t1) ^ 2 + 4 * (tV / t1) + 8 * (tV / t1) ^ 2 + 4 * (tV / t1) * (t2 / t1) - 2 * NUE1 * (tV / t1) ^ 2) + BETA1 ^ 3 * (t2 / t1) ^ 2) < 0 Then
                 .ShearLoadCapacityPerExtension(3).R_l_0 = 0
             Else
                 .ShearLoadCapacityPerExtension(3).R_l_0 = f_h1d * t1 * d / (1 + BETA1) * (Math.Sqrt(BETA1 * (1 - 4 * NUE1 * (tV / t1) ^ 2) + 2 * BETA1 ^ 2 * (1 + t2 / t1 + (t2 / t1) ^ 2 + 4 * (tV / t1) + 8 * (tV / t1) ^ 2 + 4 * (tV / t1) * (t2 / t1) - 2 * NUE1 * (tV / t1) ^ 2) + BETA1 ^ 3 * (t2 / t1) ^ 2) - BETA1 * (1 + 4 * (tV / t1) + t2 / t1)) + f_hVd * tV * d
@@ -280,7 +282,7 @@ Public Class LoadCapacityDowelTypeFasteners
             .ShearLoadCapacityPerExtension(3).dR_EC5 = -1
             ' Gleichungen 7.16d/7.16c
             .ShearLoadCapacityPerExtension(4) = New TypeClassLoadCapicityFasteners
-            If Math.Sqrt(2 * BETA1 * (1 + BETA1) + tV * (tV / t1 ^ 2 * (16 * BETA1 ^ 2 - 4 * BETA1 ^ 2 * NUE1 - 8 * BETA1 * NUE1) + 8 * BETA1 ^ 2 / t1) + 4 * BETA1 * (2 + BETA1) * M_yd / (f_h1d * d * t1 ^ 2)) < 0 Then
+            If 2 * BETA1 * (1 + BETA1) + tV * (tV / t1 ^ 2 * (16 * BETA1 ^ 2 - 4 * BETA1 ^ 2 * NUE1 - 8 * BETA1 * NUE1) + 8 * BETA1 ^ 2 / t1) + 4 * BETA1 * (2 + BETA1) * M_yd / (f_h1d * d * t1 ^ 2) < 0 Then
                 .ShearLoadCapacityPerExtension(4).R_l_0 = 0
             Else
                 .ShearLoadCapacityPerExtension(4).R_l_0 = f_h1d * t1 * d / (2 + BETA1) * (Math.Sqrt(2 * BETA1 * (1 + BETA1) + tV * (tV / t1 ^ 2 * (16 * BETA1 ^ 2 - 4 * BETA1 ^ 2 * NUE1 - 8 * BETA1 * NUE1) + 8 * BETA1 ^ 2 / t1) + 4 * BETA1 * (2 + BETA1) * M_yd / (f_h1d * d * t1 ^ 2)) - (BETA1 + tV * 4 * BETA1 / t1)) + f_hVd * tV * d
@@ -580,7 +582,7 @@ Public Class LoadCapacityDowelTypeFasteners
         ''''''''''''''''''''''''''''''''''
         Dim R_lBack(3) As Single
         Dim LawrenceZaehler As Integer
-        ' get_R_VMSH_V5 reads only t1, f_h1d, BETA1 and NUE1. Side 1 is saved so side 3 can be
+        ' get_R_VMSH_V5 reads only t1, f_h1d, BETA1 and NUE1. Side 1 is saved so side 2 can be
         ' loaded into those fields for the second run.
         Dim t1davor As Single = t1
         Dim f_h1ddavor As Single = f_h1d
@@ -594,8 +596,8 @@ Public Class LoadCapacityDowelTypeFasteners
             For LawrenceZaehler = 1 To 3
                 R_lBack(LawrenceZaehler) = .ShearLoadCapacityPerExtension(LawrenceZaehler).R_l_0
             Next
-            t1 = t3
-            f_h1d = f_h3d
+            t1 = t2
+            f_h1d = f_h2d
             BETA1 = BETA2
             NUE1 = NUE2
             get_R_VMSH_V5()
@@ -729,7 +731,7 @@ Public Class LoadCapacityDowelTypeFasteners
             If NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
                 .ShearLoadCapacityPerExtension(2).Equation = "G22"
             Else
-                .ShearLoadCapacityPerExtension(2).Equation = "8.13-maaaaaa"
+                .ShearLoadCapacityPerExtension(2).Equation = "8.13-m"
             End If
             .ShearLoadCapacityPerExtension(2).Supplement = "(2)"
             .ShearLoadCapacityPerExtension(2).dR_EC5 = -1
@@ -1001,7 +1003,7 @@ Public Class LoadCapacityDowelTypeFasteners
                 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                 ' Minimalen Bemessungswert ermitteln:
                 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-                get_MinBemWert(7, 11)
+                get_MinBemWert(6, 11)
                 ' Taken before the thin-plate minimum below refills ShearLoadCapacity.
                 KopieBemessungswertSchaft = MyConnector.ShearLoadCapacity
 
@@ -1430,9 +1432,11 @@ Public Class LoadCapacityDowelTypeFasteners
                 ' addition in this branch.
                 If Not MyConnector.ShearLoadCapacityPerExtension(ZW).dR_EC5 = 0 Then
                     If Not MyConnector.ShearLoadCapacityPerExtension(ZW).R_l_0 = 0 Then
-                        MyConnector.ShearLoadCapacityPerExtension(ZW).dR_R = Math.Min(MyConnector.ShearConnection.FaktorRopeEffectLateral * MyConnector.ShearLoadCapacity.R_l_0, MyConnector.ShearConnection.FaktorRopeEffectAxial * MyConnector.AxialLoadCapacity.R_ax_td)
+                        MyConnector.ShearLoadCapacityPerExtension(ZW).dR_R = Math.Min(MyConnector.ShearConnection.FaktorRopeEffectLateral * MyConnector.ShearLoadCapacityPerExtension(ZW).R_l_0, MyConnector.ShearConnection.FaktorRopeEffectAxial * MyConnector.AxialLoadCapacity.R_ax_td)
                         MyConnector.ShearLoadCapacityPerExtension(ZW).R_l = MyConnector.ShearLoadCapacityPerExtension(ZW).R_l_0 + MyConnector.ShearLoadCapacityPerExtension(ZW).dR_R
                     End If
+                Else
+                    MyConnector.ShearLoadCapacityPerExtension(ZW).R_l = MyConnector.ShearLoadCapacityPerExtension(ZW).R_l_0
                 End If
                 ' A zero governing R_l, or a smaller positive mode R_l, replaces the governing
                 ' values. Modes whose R_l is not positive are never chosen.
