@@ -178,7 +178,7 @@ Public Class TypeConnectorBB
             End If
         End If
         If Not IsNothing(MyTypeConnector.BodyElement) Then
-            If MyTypeConnector.HeadElement.MaterialProperties.HWS = False And MyTypeConnector.AxialLoadCapacityBody.l_ef_Fastener < (4 * MyTypeConnector.d_1) Then
+            If MyTypeConnector.BodyElement.MaterialProperties.HWS = False And MyTypeConnector.AxialLoadCapacityBody.l_ef_Fastener < (4 * MyTypeConnector.d_1) Then
                 MyTypeConnector.AxialLoadCapacityBody.LengthCheckError = "ToShort"
             Else
                 MyTypeConnector.AxialLoadCapacityBody.LengthCheckError = "LEER"
@@ -205,7 +205,7 @@ Public Class TypeConnectorBB
         Else
             MyTypeConnector.HeadElementSpacing.get_StandardSpacings(CurDBControl.TimberCode, MyTypeConnector.d_1)
         End If
-        If MyTypeConnector.ShearConnection.ConnectionTyp.Substring(1, 1) = "H" Then
+        If MyTypeConnector.ShearConnection.ConnectionTyp.Length > 1 AndAlso MyTypeConnector.ShearConnection.ConnectionTyp.Substring(1, 1) = "H" Then
             If MyTypeConnector.ShearConnection.ConnectionTyp.Length = 2 Then
                 If Not IsNothing(MyTypeConnector.PointElement) Then
                     MyTypeConnector.BodyElementSpacing.get_StandardSpacings(CurDBControl.TimberCode, MyTypeConnector.ShearConnection.ConnectionTyp.Contains("S"), MyTypeConnector.PointElement, MyTypeConnector.d_1)
