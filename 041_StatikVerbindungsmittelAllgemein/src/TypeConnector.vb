@@ -481,8 +481,8 @@ Public Class TypeConnector
             Me.AxialLoadCapacityHead.R_ax_tk = Math.Max(Math.Min(Me.AxialLoadCapacityHead.R_threat_tk, Me.AxialLoadCapacityHead.R_tensk), Me.AxialLoadCapacityHead.R_headk)
             Me.AxialLoadCapacityHead.R_ax_td = Math.Max(Math.Min(Me.AxialLoadCapacityHead.R_threat_td, Me.AxialLoadCapacityHead.R_tensd), Me.AxialLoadCapacityHead.R_headd)
             ' Compression does not count head pull-through and is also limited by buckling.
-            Me.AxialLoadCapacityHead.R_ax_ck = Math.Min(Me.AxialLoadCapacityHead.R_bucklingk, Math.Min(Me.AxialLoadCapacityHead.R_threat_tk, Me.AxialLoadCapacityHead.R_tensk))
-            Me.AxialLoadCapacityHead.R_ax_cd = Math.Min(Me.AxialLoadCapacityHead.R_bucklingd, Math.Min(Me.AxialLoadCapacityHead.R_threat_td, Me.AxialLoadCapacityHead.R_tensd))
+            Me.AxialLoadCapacityHead.R_ax_ck = Math.Min(Me.AxialLoadCapacityHead.R_bucklingk, Math.Min(Me.AxialLoadCapacityHead.R_threat_ck, Me.AxialLoadCapacityHead.R_tensk))
+            Me.AxialLoadCapacityHead.R_ax_cd = Math.Min(Me.AxialLoadCapacityHead.R_bucklingd, Math.Min(Me.AxialLoadCapacityHead.R_threat_cd, Me.AxialLoadCapacityHead.R_tensd))
         Else '' There is a steelplate which should replace the timber element
             ' With a steel plate at the head, only the steel tension strength counts and no
             ' compression is carried.
@@ -585,14 +585,14 @@ Public Class TypeConnector
                 DIN1052_Faktor_temp = 0.8
             End If
 
-            CurConnectionParameter.f_axk_ROH = Me.f_axk * (CurElement.MaterialProperties.ROH / Me.ref_ROH_head) ^ DIN1052_Faktor_temp 'Darf nur im kmod-modifizierten Zweig benötigt werden...
+            CurConnectionParameter.f_axk_ROH = Me.f_axk * (CurElement.MaterialProperties.ROH / Me.ref_ROH_ax) ^ DIN1052_Faktor_temp 'Darf nur im kmod-modifizierten Zweig benötigt werden...
             If CurConnectionParameter.LengthCheckError = "LEER" Then
                 ' R = k_ax · f_axk · (ROH/ref)^exp · d · l_ef, with d being d_1head in the head
                 ' element and d_1 elsewhere.
-                CurConnectionParameter.R_threat_tk = CurConnectionParameter.k_ax * Me.f_axk * (CurElement.MaterialProperties.ROH / Me.ref_ROH_head) ^ DIN1052_Faktor_temp * d_temp * CurConnectionParameter.l_ef_Fastener
+                CurConnectionParameter.R_threat_tk = CurConnectionParameter.k_ax * Me.f_axk * (CurElement.MaterialProperties.ROH / Me.ref_ROH_ax) ^ DIN1052_Faktor_temp * d_temp * CurConnectionParameter.l_ef_Fastener
                 If HeadElement Then
                     ' In the head element the head height k is not counted for compression.
-                    CurConnectionParameter.R_threat_ck = CurConnectionParameter.k_ax * Me.f_axk * (CurElement.MaterialProperties.ROH / Me.ref_ROH_head) ^ DIN1052_Faktor_temp * d_temp * (CurConnectionParameter.l_ef_Fastener - Me.k)
+                    CurConnectionParameter.R_threat_ck = CurConnectionParameter.k_ax * Me.f_axk * (CurElement.MaterialProperties.ROH / Me.ref_ROH_ax) ^ DIN1052_Faktor_temp * d_temp * (CurConnectionParameter.l_ef_Fastener - Me.k)
                 Else 'k_head dez2009
                     CurConnectionParameter.R_threat_ck = CurConnectionParameter.R_threat_tk
                 End If
@@ -914,8 +914,8 @@ Public Class TypeConnector
 
                 If Not IsNothing(Me.BodyElement) Then
                     ' Predrilled is read from HeadElement for body, point and layer, so
-                    ' HeadElement must be set whenever any of those is.
-                    If Me.HeadElement.Predrilled Then
+                    ' HeadElement must be set whenever point or layer is; the body falls back to its own flag.
+                    If If(IsNothing(Me.HeadElement), Me.BodyElement, Me.HeadElement).Predrilled Then
                         Me.BodyElementEmbeddingStrength.set_Values(Me.BodyElement)
                     Else
                         Me.BodyElementEmbeddingStrength.set_Values()
@@ -938,6 +938,10 @@ Public Class TypeConnector
                     End If
                 End If
 
+                If Me.VM_Grp = 5 And Me.VM_ID = 14592 Then
+                    Me.d_1 = TempDKopf
+                End If
+
             Else
 
                 If Not IsNothing(Me.HeadElement) Then
@@ -957,7 +961,7 @@ Public Class TypeConnector
                 End If
 
                 If Not IsNothing(Me.LayerElement) Then
-                    Me.set_EmbeddingStrength(Me.LayerElement)
+                    Me.LayerElementEmbeddingStrength = Me.set_EmbeddingStrength(Me.LayerElement)
                 End If
 
                 If Me.LengthCheckError = "LEER" Then
