@@ -115,7 +115,7 @@ Public Class TypeConnectorTwinUD
         End If
 
         'Body Element
-        If MyTypeConnector.ShearConnection.ConnectionTyp.Length > 1 And MyTypeConnector.ShearConnection.ConnectionTyp.Substring(1, 1) = "H" Then
+        If MyTypeConnector.ShearConnection.ConnectionTyp.Length > 1 AndAlso MyTypeConnector.ShearConnection.ConnectionTyp.Substring(1, 1) = "H" Then
             If MyTypeConnector.ShearConnection.ConnectionTyp.Length = 2 Then
                 If Not IsNothing(MyTypeConnector.PointElement) Then
                     MyTypeConnector.BodyElementSpacing.get_StandardSpacings(CurDBControl.TimberCode, MyTypeConnector.ShearConnection.ConnectionTyp.Contains("S"), MyTypeConnector.PointElement, MyTypeConnector.d_1)
