@@ -309,7 +309,7 @@ Public Class DBManagement
                 Else
                     Dim XMLDok As XDocument = XDocument.Load(MyCurPath & "k_modDIN.xml")
                     '----Read User Data Originvalues
-                    If XMLDok.<DATA>.<TimberCode>.<Origin>.FirstOrDefault.<Code>.Value = "" Then
+                    If XMLDok.<DATA>.<TimberCode>.<Origin>.FirstOrDefault Is Nothing OrElse XMLDok.<DATA>.<TimberCode>.<Origin>.FirstOrDefault.<Code>.Value = "" Then
                         MyReadOriginSaftyFactorsByDatabase = True
                     Else
                         MyReadOriginSaftyFactorsByDatabase = False
@@ -351,8 +351,7 @@ Public Class DBManagement
 
     ''' <summary>
     ''' Besides the file name, this loads the action table name, the material key and the steel
-    ''' factors, and resets the EC3 factor to 1.1. On failure, fields assigned before the exception
-    ''' keep their new values and the rest stay unchanged.
+    ''' factors, and resets the EC3 factor to 1.1. A failure is passed on to the caller.
     ''' </summary>
     Private Function NameHolzbauNorm() As String
         Dim DT As DataTable
@@ -372,6 +371,7 @@ Public Class DBManagement
             MyGAMMA_STEEL_TENSION = DR("GAMMA_SteelTension")
             MyGAMMA_STEEL_EC3 = 1.1F
         Catch ex As Exception
+            Throw
         End Try
 
         Return NameHolzbauNorm
@@ -523,9 +523,12 @@ Public Class DBManagement
 
         DA.SelectCommand = MyCommand
         DB_Con.Open()
-        DA.Fill(DS, "CurTable")
-        Mytable = DS.Tables("CurTable")
-        DB_Con.Close()
+        Try
+            DA.Fill(DS, "CurTable")
+            Mytable = DS.Tables("CurTable")
+        Finally
+            DB_Con.Close()
+        End Try
 
         Return Mytable
 
