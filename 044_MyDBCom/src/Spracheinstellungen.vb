@@ -157,8 +157,11 @@ Public Class Spracheinstellungen
         ' Each update opens and closes the connection on its own, so the key is already written if
         ' the second update fails.
         DBCom.ConProgrDB.Open()
-        SchreibeSpracheCom.ExecuteNonQuery()
-        DBCom.ConProgrDB.Close()
+        Try
+            SchreibeSpracheCom.ExecuteNonQuery()
+        Finally
+            DBCom.ConProgrDB.Close()
+        End Try
 
         '-----------------
         For Each MenuIt In MenuItemsVar
@@ -172,8 +175,11 @@ Public Class Spracheinstellungen
         SelStr = "UPDATE Tab_ProgrammParameter SET Wert='" & CheckedID & "' WHERE Parameter='SpracheEingabeID';"
         SchreibeSpracheCom = New OleDbCommand(SelStr, DBCom.ConProgrDB)
         DBCom.ConProgrDB.Open()
-        SchreibeSpracheCom.ExecuteNonQuery()
-        DBCom.ConProgrDB.Close()
+        Try
+            SchreibeSpracheCom.ExecuteNonQuery()
+        Finally
+            DBCom.ConProgrDB.Close()
+        End Try
 
 
     End Sub
@@ -192,8 +198,11 @@ Public Class Spracheinstellungen
         SelStr = "UPDATE Tab_ProgrammParameter SET Wert='" & Replace(Me.LandesKennungOutput, "'", "''") & "' WHERE Parameter='SpracheAusgabe';"
         SchreibeSpracheCom = New OleDbCommand(SelStr, DBCom.ConProgrDB)
         DBCom.ConProgrDB.Open()
-        SchreibeSpracheCom.ExecuteNonQuery()
-        DBCom.ConProgrDB.Close()
+        Try
+            SchreibeSpracheCom.ExecuteNonQuery()
+        Finally
+            DBCom.ConProgrDB.Close()
+        End Try
 
         '-----------------
         For Each MenuIt In MenuItemsVar
@@ -206,8 +215,11 @@ Public Class Spracheinstellungen
         SelStr = "UPDATE Tab_ProgrammParameter SET Wert='" & CheckedID & "' WHERE Parameter='SpracheAusgabeID';"
         SchreibeSpracheCom = New OleDbCommand(SelStr, DBCom.ConProgrDB)
         DBCom.ConProgrDB.Open()
-        SchreibeSpracheCom.ExecuteNonQuery()
-        DBCom.ConProgrDB.Close()
+        Try
+            SchreibeSpracheCom.ExecuteNonQuery()
+        Finally
+            DBCom.ConProgrDB.Close()
+        End Try
 
     End Sub
 
