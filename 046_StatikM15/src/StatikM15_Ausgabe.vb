@@ -409,11 +409,11 @@ Public Class StatikM15_Ausgabe
 					' The last zone also allows for the tip length L_ef projected along the screw
 					' angle.
 					L_VM_i += CurVar.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.VMSpitze.L_ef * Math.Cos(CurVar.Eingabe.Var_AlfaVM / 180 * Math.PI)
-					' The remaining length is floored before dividing by eVM_i, and CInt then
-					' rounds the quotient. The other zones take the ceiling instead.
-					nStk = CInt(Math.Floor(i / 8 * CurVar.Eingabe.L_Sys - L_VM_i) / eVM_i)
+					' The quotient of the remaining length by eVM_i is floored here. The other
+					' zones take the ceiling instead.
+					nStk = CInt(Math.Floor((i / 8 * CurVar.Eingabe.L_Sys - L_VM_i) / eVM_i))
 				Else
-					nStk = CInt(Math.Ceiling(i / 8 * CurVar.Eingabe.L_Sys - L_VM_i) / eVM_i)
+					nStk = CInt(Math.Ceiling((i / 8 * CurVar.Eingabe.L_Sys - L_VM_i) / eVM_i))
 					If i = 1 Then nStk = nStk + 1 ' Stk in Mitte
 				End If
 
@@ -431,14 +431,14 @@ Public Class StatikM15_Ausgabe
 				.Add("Staffelung", "TRUE")
 			Else
 				' usprünglich für die Variante ohne Staffelung - mit konstanten Einschraublöchern
-				nStk_temp = CurVar.n90 * (1 + CInt(Math.Floor((CurVar.Eingabe.L_Sys / 2) - (L_VM + SrListe(SchraubenIndex).l_s * Math.Cos(CurVar.Eingabe.Var_AlfaVM / 180 * Math.PI))) / (CurVar.n90 * CurVar.QuerschnittsWerte_t0.TQS(0).VM.eVM)))
+				nStk_temp = CurVar.n90 * (1 + CInt(Math.Floor(((CurVar.Eingabe.L_Sys / 2) - (L_VM + SrListe(SchraubenIndex).l_s * Math.Cos(CurVar.Eingabe.Var_AlfaVM / 180 * Math.PI))) / (CurVar.n90 * CurVar.QuerschnittsWerte_t0.TQS(0).VM.eVM))))
 				.Add("nVM_Stk", (2 * nStk_temp).ToString("0"))
 				.Add("Staffelung", "FALSE")
 			End If
 
 			' This is the same constant-spacing count, written every time so the report can
 			' compare it with the staggered total.
-			Dim nStk_konst As Integer = CurVar.n90 * (1 + CInt(Math.Floor((CurVar.Eingabe.L_Sys / 2) - (L_VM + SrListe(SchraubenIndex).l_s * Math.Cos(CurVar.Eingabe.Var_AlfaVM / 180 * Math.PI))) / (CurVar.n90 * CurVar.QuerschnittsWerte_t0.TQS(0).VM.eVM)))
+			Dim nStk_konst As Integer = CurVar.n90 * (1 + CInt(Math.Floor(((CurVar.Eingabe.L_Sys / 2) - (L_VM + SrListe(SchraubenIndex).l_s * Math.Cos(CurVar.Eingabe.Var_AlfaVM / 180 * Math.PI))) / (CurVar.n90 * CurVar.QuerschnittsWerte_t0.TQS(0).VM.eVM))))
 			.Add("nVM_StkConst", (2 * nStk_konst).ToString("0"))
 
 
@@ -570,11 +570,11 @@ Public Class StatikM15_Ausgabe
 			If CurVar.Spannungen_t0(1).NUE_VM > CurVar.Spannungen_tX(1).NUE_VM Then
 				_F_VM = CurVar.Spannungen_t0(1).F_VM
 				' CStr gives unrounded text, unlike the "0.00" keys.
-				_R_hord = CStr(CurVar.Spannungen_t0(1).F_VM)
+				_R_hord = CStr(CurVar.QuerschnittsWerte_t0.TQS(1).VM.R_horVMd)
 				_n_VM = CurVar.Spannungen_t0(1).NUE_VM
 			Else
 				_F_VM = CurVar.Spannungen_tX(1).F_VM
-				_R_hord = CStr(CurVar.Spannungen_tX(1).F_VM)
+				_R_hord = CStr(CurVar.QuerschnittsWerte_tX.TQS(1).VM.R_horVMd)
 				_n_VM = CurVar.Spannungen_tX(1).NUE_VM
 			End If
 
