@@ -525,6 +525,7 @@ Public Class LoadConfigControl
         Next
 
         ScrollPanel.Controls.Remove(MyTabLoadRowDel)
+        If Not IsNothing(MyTabLoadRowDel) Then MyTabLoadRowDel.Dispose()
 
         ' The cursor moves up only when the last row was removed. Otherwise the same index now
         ' addresses the row that moved into the gap.
@@ -674,7 +675,8 @@ Public Class LoadConfigControl
 
     Private Sub FocusChangingControl(ByVal CurLoadControl As LoadControl)
         MyTabLoadRows(_MyCurRow).SetMarked(False)
-        ' Only the marks change here; _MyCurRow is left as it is.
+        ' The cursor follows the row that receives the focus.
+        _MyCurRow = CurLoadControl.ID
         CurLoadControl.SetMarked(True)
     End Sub
 
