@@ -322,8 +322,9 @@ Public Class GrafikGrundelementeBauteileTeil2
 
             End If
 
-            .Transform = gInitMatrix
             .ResetTransform()
+            .Transform = gInitMatrix
+            gInitMatrix.Dispose()
 
         End With
 
@@ -470,6 +471,8 @@ Public Class GrafikGrundelementeBauteileTeil2
 
             Next i
         End With
+
+        gInitMatrix.Dispose()
 
         PenForThread.Dispose()
     End Sub
