@@ -77,28 +77,23 @@ Public Class GrafikGrundelementeBauteileTeil3
         Pnt_.Y = Pnt_A.Y - Pnt_B.Y
         RefLen = CSng(Math.Sqrt(Math.Pow(Pnt_.X, 2) + Math.Pow(Pnt_.Y, 2)))
         If RefLen = 0 Then
+            Pen_.Dispose()
             Exit Sub
         End If
         Pnt_.X /= RefLen
         Pnt_.Y /= RefLen
         'Drehwinkel von Transform-Matrix zum Drehen der Höhenlage
         Angle_Azimus = Angle
-        ' Avoids dividing by zero; Atan drops the sense of direction, so B above or below A both
-        ' give π/2.
+        ' Avoids dividing by zero; B above A gives π/2, B below A gives -π/2.
         If Pnt_.X = 0 Then
             'Angle of BasePoints (Azimuth)
-            Angle_BaseLine = CSng(Math.PI / 2)
+            Angle_BaseLine = CSng(Math.Sign(Pnt_.Y) * Math.PI / 2)
         Else
             'Angle of BasePoints (Azimuth)
-            Angle_BaseLine = CSng(Math.Atan(Pnt_.Y / Pnt_.X))
+            Angle_BaseLine = CSng(Math.Atan2(Pnt_.Y, Pnt_.X))
         End If
         'Winkel: zwischen Pfeilrichtung und Display-Drehung
         AngleArrow = CSng(Angle_BaseLine - Angle_Azimus / 180 * Math.PI)
-        ' Angles above π/2 are mirrored to π minus the angle so the chain length along X stays
-        ' positive.
-        If AngleArrow > CSng(Math.PI / 2) Then
-            AngleArrow = CSng(Math.PI - AngleArrow)
-        End If
         'Punkte der Pfeilspitze in der lokalen Masskettengeometrie 
         'Pnt_ = Pnt_A der Masskette und der Window-Geomgetrie
         Pnt_OriginArrow.X = CSng(RefLen * Math.Cos(AngleArrow))
