@@ -93,6 +93,9 @@ T_800_Text:
             HeightForce = CSng(BasePnt.Y + (-1.02 * Length * Math.Sin(Angle / 180 * Math.PI) + 5))
         End If
         Display.DrawString(MassText, ForceFont, SingleForceFillBrush, ForceTextBegin, HeightForce)
+        ForceFont.Dispose()
+        SingleForceFillBrush.Dispose()
+        PenSingleForce.Dispose()
         '****************************************************************
     End Sub
     ''' <summary>
@@ -168,6 +171,8 @@ T_800_Text:
             '*****************************************
             .Transform = OldMatrix
         End With
+        SingleMomentFillBrush.Dispose()
+        PenSingleMoment.Dispose()
         '****************************************************************
     End Sub
     ''' <summary>
@@ -205,7 +210,7 @@ T_800_Text:
         HondenRun = CSng(Math.Sqrt(Math.Pow(Pnt_R.X - Pnt_L.X, 2) + Math.Pow(Pnt_R.Y - Pnt_L.Y, 2)))
         ' Used as block height, arrow length and the largest arrow spacing.
         HondenRise = 2 * Size                   '"Höhe der Querkraft - Y-Axis"
-        StreckenAngle = CSng(Math.Atan((Pnt_R.Y - Pnt_L.Y) / (Pnt_R.X - Pnt_L.X)))
+        StreckenAngle = CSng(Math.Atan((Pnt_R.Y - Pnt_L.Y) / (Pnt_R.X - Pnt_L.X)) * 180 / Math.PI)
         '****************************************************************
         'Zwischenspeichern Grund-Matrix von Display Transform
         '****************************************************************
