@@ -74,13 +74,13 @@ Public Class LastfallKombinationClass
             If Einw_Standbetr = 0 Then
                 Anz_Kombi_Rows = 8
             Else
-                Anz_Kombi_Rows = 1 + 2 ^ Einw_Standbetr
+                Anz_Kombi_Rows = 1 + Einw_Standbetr + Einw_Eigenl
             End If
         Else
             If Einw_Standbetr = 0 Then
                 Anz_Kombi_Rows = 1 + 8 * (Anz_Einw_Eigenl * 2 ^ (Anz_Einw_Eigenl - 1))
             Else
-                Anz_Kombi_Rows = 1 + 6 * (Anz_Einw_Eigenl * 2 ^ (Anz_Einw_Eigenl - 1)) + (2 ^ Einw_Standbetr) + 1
+                Anz_Kombi_Rows = 1 + 8 * (Anz_Einw_Eigenl * 2 ^ (Anz_Einw_Eigenl - 1)) + (Einw_Standbetr + Einw_Eigenl) * 2 ^ Anz_Einw_Eigenl
             End If
         End If
         ' Preserve keeps row 0 together with the arrays allocated for it above.
@@ -147,8 +147,8 @@ Public Class LastfallKombinationClass
                 ' left from the previous k do not leak into stored rows.
                 For k = 1 To UBound(EinzelLastfall)
 
-                    ' An accidental case that has KLED 1 is taken as leading only under code 5.
-                    If EinzelLastfall(k).KLED <> 1 Or (EinzelLastfall(k).Aussergew And GrundkombinationMatrix(l) = 5) Then
+                    ' An accidental case, whatever its KLED, is taken as leading only under code 5.
+                    If (EinzelLastfall(k).KLED <> 1 And Not EinzelLastfall(k).Aussergew) Or (EinzelLastfall(k).Aussergew And GrundkombinationMatrix(l) = 5) Then
                         Call set_TeilsicherheitsbeiwertMatrixTFK(TeilsicherheitsbeiwertMatrix, Row_Cur, 0, k, GrundkombinationMatrix(l))
                     End If
                 Next
