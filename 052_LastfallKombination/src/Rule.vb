@@ -72,7 +72,7 @@ Public Class Rule
             e = 0
             For lap = 0 To mat.GetUpperBound(0)
                 If mat(lap, lop) = val Then e += 1
-                If e > val Then cols.Add(lop)
+                If e > n AndAlso Not cols.Contains(lop) Then cols.Add(lop)
             Next
         Next
     End Sub
