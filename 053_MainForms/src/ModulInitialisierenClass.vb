@@ -242,7 +242,12 @@ Public Class ModulInitialisierenClass
                         CurModul.CurForm = getNewFrmMod09_SOLLAVO(frmMainMDI)
                 End Select
             Case "Modul10"
-                    CurModul.CurForm = getNewFrmMod10(frmMainMDI)
+                Select Case FIRM
+                    Case "SOLLAVO"
+                        CurModul.CurForm = getNewFrmMod10_SOLLAVO(frmMainMDI)
+                    Case Else
+                        CurModul.CurForm = getNewFrmMod10(frmMainMDI)
+                End Select
             Case "Modul12"
                 Select Case FIRM
                     Case "TORDETRO", "MELLENIA", "VELRETIX"
