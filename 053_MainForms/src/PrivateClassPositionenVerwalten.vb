@@ -464,6 +464,7 @@ Public Class PrivateClassPositionenVerwalten
             End If
 
             SelectedNode.Remove()
+            frmSTRUCTURE.tree_Module.SelectedNode = NewSelectedObject
             ' Only the first list entry with this exact name is removed.
             delete_PositionByName(SelectedPosition.Name)
             ' Hier muss selbst eine Overload Funktion anstatt der Remove Funktion benutzt werden 
