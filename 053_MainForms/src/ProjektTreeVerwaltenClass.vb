@@ -69,6 +69,9 @@ Public Class ProjektTreeVerwaltenClass
         Dim FontNormal_Rex As New System.Drawing.Font(frmSTRUCTURE.tree_Module.Font.FontFamily, 9, FontStyle.Regular)
         Dim FontNormal_OK As New System.Drawing.Font(frmSTRUCTURE.tree_Module.Font.FontFamily, 9, FontStyle.Regular)
         Dim FontBooks As Font = New System.Drawing.Font("Microsoft Sans Serif", 9, FontStyle.Bold)
+        FontNormal_Rex.Dispose()
+        FontNormal_OK.Dispose()
+        FontBooks.Dispose()
 
         Dim mNormXXXX As String
 
@@ -207,7 +210,7 @@ Public Class ProjektTreeVerwaltenClass
                 Next
             End If
 
-            If FIRM = "GALDETRA" Then
+            If FIRM = "GALDETRA" AndAlso NewNodeBooks IsNot Nothing Then
                 NewNodeBooks.Expand()
             End If
         Next
@@ -219,9 +222,10 @@ Public Class ProjektTreeVerwaltenClass
     ''' </summary>
     Public Shared Sub add_PositionIntoTree(ByVal TableRow As DataRow, ByVal Higlight As Boolean, ByRef frmSTRUCTURE As MainForms.frm_Structure)
         Try
-            ' When no module node carries the key, ParentNode is Nothing and the next line throws.
-            ' The empty Catch then returns without adding anything to the tree or the list.
+            ' When no module node carries the key, ParentNode is Nothing and the sub
+            ' returns without adding anything to the tree or the list.
             Dim ParentNode As TreeNode = get_NodeFromTreeView(frmSTRUCTURE.tree_Module, TableRow("ModulIndex"))
+            If ParentNode Is Nothing Then Return
             Dim CurNode As TreeNode = ParentNode.Nodes.Add(TableRow("PositionName"))
             CurNode.Tag = TableRow("ModulIndex")
             CurNode.ImageIndex = 3
@@ -238,6 +242,7 @@ Public Class ProjektTreeVerwaltenClass
                 frmSTRUCTURE.tree_Module.SelectedNode = CurNode
             End If
         Catch
+            Throw
         End Try
     End Sub
 
@@ -245,6 +250,7 @@ Public Class ProjektTreeVerwaltenClass
         Try
             ' Same rules as the DataRow overload: an unknown ModulIndex silently adds nothing.
             Dim ParentNode As TreeNode = get_NodeFromTreeView(frmSTRUCTURE.tree_Module, privPosDataSetObj.CurPosProperties.ModulIndex)
+            If ParentNode Is Nothing Then Return
             Dim CurNode As TreeNode = ParentNode.Nodes.Add(privPosDataSetObj.CurPosProperties.PositionName)
             CurNode.Tag = privPosDataSetObj.CurPosProperties.ModulIndex
             CurNode.ImageIndex = 3
@@ -258,6 +264,7 @@ Public Class ProjektTreeVerwaltenClass
                 frmSTRUCTURE.tree_Module.SelectedNode = CurNode
             End If
         Catch
+            Throw
         End Try
     End Sub
 
