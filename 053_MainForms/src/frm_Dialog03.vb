@@ -371,13 +371,13 @@ Public Class frm_Dialog03
     ''' controls, where 0 means no error.
     ''' </summary>
     Private Sub ContinueCheck()
+        btn_OK.Enabled = True
         For Each myControl As Control In Me.Controls
             If TypeOf (myControl) Is MyControls.MyTextBox Then
                 Dim myTextBox As MyControls.MyTextBox = DirectCast(myControl, MyControls.MyTextBox)
-                If myTextBox.ErrorNr = 0 Then
-                    btn_OK.Enabled = True
-                Else
+                If myTextBox.ErrorNr <> 0 Then
                     btn_OK.Enabled = False
+                    Exit For
                 End If
             End If
         Next
