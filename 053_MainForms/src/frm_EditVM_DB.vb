@@ -225,11 +225,15 @@ Public Class frm_EditVM_DB
                 ' The connection is opened only for the duration of this command and then closed
                 ' again.
                 DBCom.ConVM_DB.Open()
-                cmd.ExecuteNonQuery()
-                DBCom.ConVM_DB.Close()
+                Try
+                    cmd.ExecuteNonQuery()
+                Finally
+                    DBCom.ConVM_DB.Close()
+                End Try
 
                 'Eigenschaften der Schraube aktualisieren im TreeNode 
-                WertZuweisung(CInt(Val(SelectedNode.Tag)))
+                Dim SrNr As Integer = SrNrZumSchluessel()
+                If SrNr >= 0 Then WertZuweisung(SrNr)
 
             End If
         Else
@@ -250,8 +254,11 @@ Public Class frm_EditVM_DB
                 & "" & KommaInPunkt(CStr(Val(txt_bKopf.Text))) & "); "
 
             DBCom.ConVM_DB.Open()
-            cmd.ExecuteNonQuery()
-            DBCom.ConVM_DB.Close()
+            Try
+                cmd.ExecuteNonQuery()
+            Finally
+                DBCom.ConVM_DB.Close()
+            End Try
 
             'Eintrag auch im Treeview hinzufügen
             '-----------------------------------------
@@ -314,12 +321,21 @@ Public Class frm_EditVM_DB
         & "l_s=" & KommaInPunkt(CStr(Val(txt_ls.Text))) & ");"
 
         DBCom.ConVM_DB.Open()
-        cmd.ExecuteNonQuery()
-        DBCom.ConVM_DB.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            DBCom.ConVM_DB.Close()
+        End Try
 
         'Eintrag auch im Treeview  löschen
         '-----------------------------------------
-        SelectedNode.Remove()
+        Dim SrNr As Integer = SrNrZumSchluessel()
+        If SrNr >= 0 Then
+            Dim tmpNode As TreeNode = VM_TreeVerwaltenClass.SrListe(SrNr).VM_Node
+            If SelectedNode IsNot Nothing AndAlso CInt(Val(SelectedNode.Tag)) = SrNr Then tmpNode = SelectedNode
+            If tmpNode IsNot Nothing Then tmpNode.Remove()
+            If tmpNode Is SelectedNode Then SelectedNode = Nothing
+        End If
 
     End Sub
     Private Sub WertZuweisung(ByVal SrNr As Integer)
@@ -339,6 +355,25 @@ Public Class frm_EditVM_DB
         VM_TreeVerwaltenClass.SrListe(CurNr).bKopf = Val(txt_bKopf.Text) / 10
 
     End Sub
+
+    Private Function SrNrZumSchluessel() As Integer
+        'Index der Schraube in SrListe zu den Schlüsselfeldern der Textboxen, -1 falls keine passt
+        If SelectedNode IsNot Nothing AndAlso PasstZumSchluessel(CInt(Val(SelectedNode.Tag))) Then Return CInt(Val(SelectedNode.Tag))
+        For i As Integer = 0 To UBound(VM_TreeVerwaltenClass.SrListe)
+            If PasstZumSchluessel(i) Then Return i
+        Next
+        Return -1
+    End Function
+
+    Private Function PasstZumSchluessel(ByVal SrNr As Integer) As Boolean
+        With VM_TreeVerwaltenClass.SrListe(SrNr)
+            'Die Kopfform wie in Tab_Schrauben steht im Tag des Kopfform-Knotens; ein gelöschter Knoten hat keinen Parent
+            Return .VM_Node IsNot Nothing AndAlso .VM_Node.Parent IsNot Nothing AndAlso .VM_Typ = txt_Type.Text _
+                AndAlso .VM_Node.Parent.Parent.Tag = txt_KopfForm.Text _
+                AndAlso Val(KommaInPunkt(CStr(.d_1 * 10))) = Val(txt_d1.Text) _
+                AndAlso Val(KommaInPunkt(CStr(.l_s * 10))) = Val(txt_ls.Text)
+        End With
+    End Function
 
     Private Shared Function SqlText(ByVal Value As String) As String
         'Hochkommas für SQL-Textwerte verdoppeln
@@ -363,7 +398,7 @@ Public Class frm_EditVM_DB
         'Änderungen checken wegen Min / Max der Textboxes
         Dim myTBox As MyTextBox = CType(sender, MyTextBox)
 
-        If myTBox.Name <> "txt_ls" Then
+        If myTBox.Name = "txt_ls" OrElse myTBox.Name = "txt_b" OrElse myTBox.Name = "txt_bKopf" Then
 
             ' The permitted maximum of the lower and upper thread length follows the current screw
             ' length. For example, with l_s = 60, b may be at most 60.
@@ -374,7 +409,7 @@ Public Class frm_EditVM_DB
 
             txt_bKopf.MaxDef = Val(txt_ls.Text)
             'Change 
-            TextBoxVerwaltungObj.TextBoxesChange(txt_ls)
+            TextBoxVerwaltungObj.TextBoxesChange(txt_bKopf)
             frmMainMDI.SET_ErrorProvider(txt_bKopf, txt_bKopf.ErrorNr)
 
         End If
