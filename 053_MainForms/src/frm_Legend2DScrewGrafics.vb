@@ -75,6 +75,8 @@ Public Class frm_Legend2DScrewGrafics
         CurPoint.Y = CurPoint.Y + 12
         GrafikGrundelementeBauteileTeil1.draw_Legend(CurPaint, CurPoint, 20, ColorEinstellungen.MyColorSteel, CurTexte(2))
 
+        NewBmp.Dispose()
+
 
     End Sub
 
@@ -89,6 +91,9 @@ Public Class frm_Legend2DScrewGrafics
 
         CurLength = CurDisplay.MeasureString(CurText, CurFont, 0, sf).Width
         CurHeight = CurDisplay.MeasureString(CurText, CurFont, 0, sf).Height
+
+        sf.Dispose()
+        CurFont.Dispose()
 
         Return CurLength
 
