@@ -36,7 +36,7 @@ Partial Public Class frm_MainMDI
 
         Try
 
-            ' Any exception in the branding block, for example a missing icon file, is
+            ' Any other exception in the branding block is
             ' swallowed by the empty Catch. Loading then continues with whatever branding was
             ' applied before the failure.
             Dim CurFirm As String = FIRM
@@ -51,7 +51,7 @@ Partial Public Class frm_MainMDI
 
             ElseIf CurFirm = "TORDETRO" OrElse CurFirm = "ALDENIA" Then
 
-                Me.Icon = New System.Drawing.Icon(DBCom.MyPath & "wlogo32x32.ico")
+                IconLaden(DBCom.MyPath & "wlogo32x32.ico")
 
                 MainMDI_Panel2.Visible = False
                 MainMDI_Panel3.Visible = False
@@ -65,7 +65,7 @@ Partial Public Class frm_MainMDI
 
             ElseIf CurFirm = "MELLENIA" Then
 
-                Me.Icon = New System.Drawing.Icon(MyPath & "IconMELLENIA.ico")
+                IconLaden(MyPath & "IconMELLENIA.ico")
                 MainMDI_Panel2.Visible = False
                 MainMDI_Panel3.Visible = False
 
@@ -91,7 +91,7 @@ Partial Public Class frm_MainMDI
 
             ElseIf CurFirm = "VELRETIX" Then
 
-                Me.Icon = New System.Drawing.Icon(MyPath & "IconVELRETIX.ico")
+                IconLaden(MyPath & "IconVELRETIX.ico")
                 MainMDI_Panel2.Visible = False
                 MainMDI_Panel3.Visible = False
 
@@ -117,7 +117,7 @@ Partial Public Class frm_MainMDI
 
             ElseIf CurFirm = "ELBETIA" Then
 
-                Me.Icon = New System.Drawing.Icon(MyPath & "IconElbetia.ico")
+                IconLaden(MyPath & "IconElbetia.ico")
 
                 MainMDI_Panel2.Visible = False
                 MainMDI_Panel3.Visible = False
@@ -140,7 +140,7 @@ Partial Public Class frm_MainMDI
 
             ElseIf CurFirm = "ELBETIAMERK" Then
 
-                Me.Icon = New System.Drawing.Icon(MyPath & "IconElbetia.ico")
+                IconLaden(MyPath & "IconElbetia.ico")
 
                 MainMDI_Panel2.Visible = False
                 MainMDI_Panel3.Visible = False
@@ -157,7 +157,7 @@ Partial Public Class frm_MainMDI
                 ToolBarBtn_Industrie.Visible = False
 
             ElseIf CurFirm = "SOLLAVO" Then
-                Me.Icon = New System.Drawing.Icon(MyPath & "LogoSOLLAVO.ico")
+                IconLaden(MyPath & "LogoSOLLAVO.ico")
                 MainMDI_Panel2.Visible = False
                 MainMDI_Panel3.Visible = False
                 If SingleModulKey = "Modul01" Then Country_00.Visible = False
@@ -193,7 +193,7 @@ Partial Public Class frm_MainMDI
                 End If
 
 
-                Me.Icon = New System.Drawing.Icon(MyPath & "LogoPRIROTO.ico")
+                IconLaden(MyPath & "LogoPRIROTO.ico")
                 MainMDI_Panel2.Visible = False
                 MainMDI_Panel3.Visible = False
 
@@ -205,7 +205,7 @@ Partial Public Class frm_MainMDI
 
             ElseIf CurFirm = "GALDETRA" Then
 
-                Me.Icon = New System.Drawing.Icon(MyPath & "LogoGALDETRA.ico")
+                IconLaden(MyPath & "LogoGALDETRA.ico")
 
                 MainMDI_Panel1.Left = 0
                 MainMDI_Panel1.Top = 29
@@ -581,6 +581,15 @@ Partial Public Class frm_MainMDI
     ''' </summary>
     Private Sub frm_MainMDI_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         RefreshMainForm()
+    End Sub
+
+
+    Private Sub IconLaden(ByVal IconPfad As String)
+        Try
+            Me.Icon = New System.Drawing.Icon(IconPfad)
+        Catch ex As Exception
+            System.Diagnostics.Trace.WriteLine("Icon " & IconPfad & ": " & ex.Message)
+        End Try
     End Sub
 
 
