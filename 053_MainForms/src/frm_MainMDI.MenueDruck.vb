@@ -617,11 +617,11 @@ Partial Public Class frm_MainMDI
                     ' The value after [IS] must match the output value of the variable exactly
                     ' as text. On a mismatch the whole block up to [/IF] is skipped.
                     If VarValue <> ISVar Then
-                        ZeichenZaehler = (EndHelpForCheckIf) + 5
+                        ZeichenZaehler = (EndHelpForCheckIf) + 4
 
 
                     Else
-                        ZeichenZaehler = NewLine + 6 ' Länge von [THEN]
+                        ZeichenZaehler = NewLine + 5 ' Länge von [THEN] minus eins, Next zählt weiter
                     End If
 
                 End If
