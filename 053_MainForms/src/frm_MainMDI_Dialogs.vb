@@ -9,7 +9,7 @@ Partial Public Class frm_MainMDI
 
 #Region "Sub DruckJobStarten"
     ''' <summary>
-    ''' Any exception from the dialog or from printing ends here without a message.
+    ''' Any exception from the dialog or from printing ends here and is shown in a message box.
     ''' </summary>
     Private Sub DruckJobStarten()
         'neue Methode --> Anpassung vom Papierformat nach Norm StatikNorm_Area!
@@ -34,8 +34,9 @@ Partial Public Class frm_MainMDI
                     Next
                     PrintDoc.Print()
                 End If
-            Catch
+            Catch ex As Exception
                 'Drucken abgebrochen!
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, PROGRAMM_NAME)
             End Try
         End With
     End Sub
