@@ -358,6 +358,7 @@ Partial Public Class frm_Modul01
 
         G.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(G, TopText, BMPCollection, LogoBMP)
+        G.Dispose()
         PicErgebnis.Refresh()
 
         Cursor = Cursors.Default
@@ -399,7 +400,11 @@ Partial Public Class frm_Modul01
 
             BestSizeOfVerloren.Width = scaleX * myImage.Width
             BestSizeOfVerloren.Height = scaleY * myImage.Height
+            Dim oldImage As Image = PicSystemImage.Image
             PicSystemImage.Image = New Bitmap(myImage, BestSizeOfVerloren)
+            If oldImage IsNot Me.picbox_V1B.Image AndAlso oldImage IsNot Me.picbox_V2B.Image Then
+                oldImage.Dispose()
+            End If
         End If
 
         PicSystemImage.Invalidate()
@@ -559,6 +564,7 @@ Partial Public Class frm_Modul01
         PrintArea.Clear(Color.White)
 
         ProjektionZeichnen(PrintArea, picbox_Projektion, NachweisM01, FIRM)
+        curPen.Dispose()
 
     End Sub
 
@@ -573,6 +579,7 @@ Partial Public Class frm_Modul01
         InitialisiereDisplay(picbox_Projektion)
 
         ProjektionZeichnen(PrintArea, picbox_Projektion, NachweisM01, FIRM)
+        curPen.Dispose()
 
     End Sub
     '################################################################
@@ -631,6 +638,8 @@ Partial Public Class frm_Modul01
             End If
 
         End If
+
+        PanelI.Dispose()
 
         Cursor = Cursors.Default
 
