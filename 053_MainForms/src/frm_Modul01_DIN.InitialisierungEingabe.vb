@@ -145,8 +145,13 @@ Partial Public Class frm_Modul01_DIN
                 AddHandler Button.CheckedChanged, AddressOf optWLZ_Changed
             End If
         Next
-        Me.opt_WLZ1.Checked = True
-        Me.txt_optWLZ.Text = "opt_WLZ1"
+        If (Sprache.LandesKennungInput = "F") Or (Sprache.LandesKennungInput = "I") Then
+            Me.opt_WLZ0.Checked = True
+            Me.txt_optWLZ.Text = "opt_WLZ0"
+        Else
+            Me.opt_WLZ1.Checked = True
+            Me.txt_optWLZ.Text = "opt_WLZ1"
+        End If
 
         AddHandler Me.opt51A.CheckedChanged, AddressOf optVar_Changed
         AddHandler Me.opt51B.CheckedChanged, AddressOf optVar_Changed
@@ -390,7 +395,7 @@ Partial Public Class frm_Modul01_DIN
 
                 ' Restores the base image only if the index is at or below Tag, which undoes the
                 ' Tag - 1 used for the active button.
-                If CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
+                If Not CheckedButton.Tag = "NONE" AndAlso CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
 
             End If
 
