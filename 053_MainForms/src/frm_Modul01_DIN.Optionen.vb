@@ -101,9 +101,9 @@ Partial Public Class frm_Modul01_DIN
         Dim D_Hoehe As Double
         Dim intIndex As Integer
         D_Hoehe = Val(txt_optHoehe.Text)    'Variable erhält den Wert der Gebäudehöhe
-        ' Building height falls into three bands: up to 8 gives index 1, up to 18 gives 2,
+        ' Building height falls into three bands: up to 10 gives index 1, up to 18 gives 2,
         ' anything above gives 3. For example, 12 gives 2.
-        If D_Hoehe <= 8 Then
+        If D_Hoehe <= 10 Then
             intIndex = 1
         ElseIf D_Hoehe <= 18 Then
             intIndex = 2
@@ -280,7 +280,7 @@ Partial Public Class frm_Modul01_DIN
                     opt_GL11.Checked = True
                 End If
             Else
-                Call set_FontSelectedControl(opt_GL21, False)
+                Call set_FontSelectedControl(opt_GL11, False)
                 P_GL_NH.Enabled = False
                 ' Likewise the disabled softwood panel is reset to opt_GL11.
                 opt_GL11.Checked = True
