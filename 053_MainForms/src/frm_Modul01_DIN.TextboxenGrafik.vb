@@ -383,6 +383,7 @@ Partial Public Class frm_Modul01_DIN
             SoluArea.Clear(PicErgebnis.BackColor)
             AusgabeFormelObj.SendOutputToDisplay(SoluArea, TextCode, BMPCollection, LogoBMP)
             PicErgebnis.Refresh()
+            SoluArea.Dispose()
 
             Me.Cursor = Cursors.Default
         End If
@@ -421,7 +422,9 @@ Partial Public Class frm_Modul01_DIN
             newsize.Width = CInt(xratio * bmap.Width)
             newsize.Height = CInt(yratio * bmap.Height)
 
+            Dim oldImage As Image = PicSystemImage.Image
             PicSystemImage.Image = New Bitmap(bmap, newsize)
+            If oldImage IsNot picbox_V1B.Image AndAlso oldImage IsNot picbox_V2B.Image Then oldImage.Dispose()
 
         End If
 
@@ -495,6 +498,7 @@ Partial Public Class frm_Modul01_DIN
         PrintArea.Clear(Color.White)
 
         StatikM01_Grafik.ProjektionZeichnen(PrintArea, picbox_Projektion, NachweisM01, FIRM)
+        myPen.Dispose()
 
 
     End Sub
@@ -505,6 +509,7 @@ Partial Public Class frm_Modul01_DIN
         Ausgabe.AusgabeTabulator.InitialisiereDisplay(picbox_Projektion)
         ' Painting redraws onto the event's Graphics, so the projection survives repaints.
         StatikM01_Grafik.ProjektionZeichnen(RefG, picbox_Projektion, NachweisM01, FIRM)
+        myPen.Dispose()
     End Sub
 
 
