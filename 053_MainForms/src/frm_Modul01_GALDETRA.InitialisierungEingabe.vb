@@ -540,6 +540,7 @@ Partial Public Class frm_Modul01_GALDETRA
                 If CalculationDone = False Then
                     Me.Cursor = Cursors.WaitCursor
                     NachweisM01.Eingabe = get_EingabeParameter()
+                    get_TextEingabeParameter()
                     StatikM_Berechnung_Obj.Nachweis_M01_ForAllScrews(NachweisM01, ModulInitialisierenClass.CurCalModul.CurForm.Top,
                                                                    ModulInitialisierenClass.CurCalModul.CurForm.Left, CStr(IIf(Me.dd_SelVM.SelectedIndex = 0, "", Me.dd_SelVM.SelectedItem)))
 
@@ -553,6 +554,7 @@ Partial Public Class frm_Modul01_GALDETRA
                 If CalculationDone = False Then
                     Me.Cursor = Cursors.WaitCursor
                     NachweisM01.Eingabe = get_EingabeParameter()
+                    get_TextEingabeParameter()
                     StatikM_Berechnung_Obj.Nachweis_M01_ForAllScrews(NachweisM01, ModulInitialisierenClass.CurCalModul.CurForm.Top,
                                                                    ModulInitialisierenClass.CurCalModul.CurForm.Left, CStr(IIf(Me.dd_SelVM.SelectedIndex = 0, "", Me.dd_SelVM.SelectedItem)))
                     CalculationDone = True
@@ -625,10 +627,10 @@ Partial Public Class frm_Modul01_GALDETRA
             If .Schnee.Zone = "0" Then .Schnee.sk = CSng(Val(txt_s.Text) / 10000000.0#)
 
             myEingabeM01.hFirst = CSng(Val(txt_optHoehe.Text))
-            ' Ridge height bands: up to 8 gives 1, up to 18 gives 2, anything higher gives 3. For
+            ' Ridge height bands: up to 10 gives 1, up to 18 gives 2, anything higher gives 3. For
             ' example, 12 gives hID 2.
             Select Case myEingabeM01.hFirst
-                Case Is <= 8
+                Case Is <= 10
                     myEingabeM01.hID = 1
                 Case Is <= 18
                     myEingabeM01.hID = 2
