@@ -88,14 +88,14 @@ Partial Public Class frm_Modul01_GALDETRA
         End If
     End Sub
     ''' <summary>
-    ''' Wind zone from building height: up to 8 is zone 1, up to 18 zone 2, above zone 3, e.g. 12
+    ''' Wind zone from building height: up to 10 is zone 1, up to 18 zone 2, above zone 3, e.g. 12
     ''' gives zone 2. Empty height reads as 0, zone 1.
     ''' </summary>
     Private Sub qWind_schreiben()
         'Windzone abhängig von der Gebäudehöhe
         Dim WindZone As Integer
         Dim Hoehe As Double = Val(txt_optHoehe.Text)
-        If Hoehe <= 8 Then
+        If Hoehe <= 10 Then
             WindZone = 1
         ElseIf Hoehe <= 18 Then
             WindZone = 2
@@ -220,6 +220,7 @@ Partial Public Class frm_Modul01_GALDETRA
                 TextBoxVerwaltungObj.Check_InputTextBox(txt_Sig10)
 
                 opt_Mat2GL.Enabled = True
+                P_GL_OSB.Enabled = True
 
                 PicImage = Me.picbox_V0.Image
 
@@ -704,6 +705,7 @@ Partial Public Class frm_Modul01_GALDETRA
         FORMULA.Clear(PicErgebnis.BackColor)
 
         AusgabeFormelObj.SendOutputToDisplay(FORMULA, Code, BMPCollection, LogoBMP)
+        FORMULA.Dispose()
 
         PicErgebnis.Refresh()
 
@@ -738,7 +740,9 @@ Partial Public Class frm_Modul01_GALDETRA
 
 
         If NewBitmap.Width = 0 Or NewBitmap.Height = 0 Then Exit Sub
+        Dim OldImage As Image = PicSystemImage.Image
         PicSystemImage.Image = New Bitmap(PicImage, NewBitmap)
+        If OldImage IsNot Me.picbox_V0.Image AndAlso OldImage IsNot Me.picbox_V2.Image Then OldImage.Dispose()
     End Sub
 
 #End Region
