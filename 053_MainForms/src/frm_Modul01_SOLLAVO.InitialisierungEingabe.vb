@@ -551,8 +551,8 @@ Partial Public Class frm_Modul01_SOLLAVO
             M01_Object.eDachlatten = 0
         Else
             M01_Object.TimberElementGl.Querschnittswerte.b = 20 'Dicke GP-Elemente für den Schraubennachweis cm
-            M01_Object.TimberElementGl.Querschnittswerte.h = Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(P_GL_OSB).Tag) / 10 'Dicke GP für den Schraubennachweis
-            M01_Object.TimberElementGl.Querschnittswerte.t_Fastener = Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(P_GL_OSB).Tag) / 10 'Dicke GP für den Schraubennachweis
+            M01_Object.TimberElementGl.Querschnittswerte.h = Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(P_GL_P7).Tag) / 10 'Dicke GP für den Schraubennachweis
+            M01_Object.TimberElementGl.Querschnittswerte.t_Fastener = Val(SteuerelementeVerwalten.RadioButtonsVerwalten.SelectedRadioButton(P_GL_P7).Tag) / 10 'Dicke GP für den Schraubennachweis
             M01_Object.MatKeyTimberElementGl = "7"                                          ' Material - GL24h
             M01_Object.FKLKeyTimberElementGl = "190"
             M01_Object.eDachlatten = 0
