@@ -594,7 +594,7 @@ Partial Public Class frm_Modul01_SOLLAVO
                     Dim ConnectorIndex As Integer
                     ConnectorIndex = MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
 
-                    If M01_Object.MyConnectorList.ConnectorList(MyTreeViewManagement.NodeList(ConnectorIndex).FastenerListID).ImgIndex = 1 Then
+                    If M01_Object.MyConnectorList.ConnectorList(ConnectorIndex).ImgIndex = 1 Then
                         MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
                     End If
 
@@ -719,6 +719,7 @@ Partial Public Class frm_Modul01_SOLLAVO
         ImageGrafik.Clear(PicErgebnis.BackColor)
 
         AusgabeFormelObj.SendOutputToDisplay(ImageGrafik, TextCode, BMPCollection, LogoBMP)
+        ImageGrafik.Dispose()
 
         Me.PicErgebnis.Refresh()
         Me.Cursor = Cursors.Default
