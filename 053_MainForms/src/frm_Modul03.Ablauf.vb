@@ -389,7 +389,7 @@ Partial Public Class frm_Modul03
                 CheckedButton.ForeColor = SystemColors.ControlText
                 ' This restores the previous button's normal image if it was showing the
                 ' highlighted one, which sits at Tag − 1.
-                If CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
+                If Not CheckedButton.Tag = "NONE" AndAlso CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
             End If
             Btn.BackColor = ActivatedButtonColor
 
