@@ -535,6 +535,7 @@ Partial Public Class frm_Modul03
         Dim TextOutput As String = CStr(OutputRow("TextCode"))
         SoluGraph.Clear(PicErgebnis.BackColor)
         Call AusgabeFormelObj.SendOutputToDisplay(SoluGraph, TextOutput, BMPCollection, LogoBMP)
+        SoluGraph.Dispose()
         PicErgebnis.Refresh()
         Me.Cursor = Cursors.Default
     End Sub
