@@ -146,7 +146,7 @@ Partial Public Class frm_Modul03_PRIROTO
             ' runs even though the name above was blanked.
             EingabeParameter.Connection.Holz1.MatProp.Material.IndexTabM1 = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).IndexTabM1
             EingabeParameter.Connection.Holz1.MatProp.Material.HWS = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).HWS
-            EingabeParameter.Connection.Holz1.MatProp.FKL.Index = MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index
+            If dd_FKLBauteil1.SelectedIndex = -1 Then EingabeParameter.Connection.Holz1.MatProp.FKL.Index = -1 Else EingabeParameter.Connection.Holz1.MatProp.FKL.Index = MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index
             EingabeParameter.Connection.Holz1.MatProp.Material.Index = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).Index
 
             If dd_FKLBauteil1.SelectedIndex = -1 Then
@@ -206,7 +206,7 @@ Partial Public Class frm_Modul03_PRIROTO
             EingabeParameter.Connection.Holz2.MatProp.Material.IndexTabM1 = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).IndexTabM1
             EingabeParameter.Connection.Holz2.MatProp.Material.HWS = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).HWS
 
-            EingabeParameter.Connection.Holz2.MatProp.FKL.Index = MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index
+            If dd_FKLBauteil2.SelectedIndex = -1 Then EingabeParameter.Connection.Holz2.MatProp.FKL.Index = -1 Else EingabeParameter.Connection.Holz2.MatProp.FKL.Index = MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index
 
             If dd_FKLBauteil2.SelectedIndex = -1 Then
 
@@ -269,7 +269,7 @@ Partial Public Class frm_Modul03_PRIROTO
                 EingabeParameter.Connection.Verstaerkung.MatProp.Material.IndexTabM1 = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil3.SelectedItem)).IndexTabM1
                 EingabeParameter.Connection.Verstaerkung.MatProp.Material.HWS = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil3.SelectedItem)).HWS
 
-                EingabeParameter.Connection.Verstaerkung.MatProp.FKL.Index = MaterialVerwObj.Liste3FKL(dd_FKLBauteil3.SelectedIndex).Index
+                If dd_FKLBauteil3.SelectedIndex = -1 Then EingabeParameter.Connection.Verstaerkung.MatProp.FKL.Index = -1 Else EingabeParameter.Connection.Verstaerkung.MatProp.FKL.Index = MaterialVerwObj.Liste3FKL(dd_FKLBauteil3.SelectedIndex).Index
 
                 If dd_FKLBauteil3.SelectedIndex = -1 Then
 
@@ -577,7 +577,7 @@ Partial Public Class frm_Modul03_PRIROTO
 
                 If txt_Vorgebohrt.Text <> CurOpt.Name Then txt_Vorgebohrt.Text = CurOpt.Name
 
-                If opt12B.Checked Then
+                If opt12B.Checked Or opt16B.Checked Then
 
                     txt_N_d.Text = ""
                     txt_N_d.Enabled = False
