@@ -456,6 +456,7 @@ Partial Public Class frm_Modul03_PRIROTO
 
         g.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(g, OutPutString, BMPCollection, LogoBMP)
+        g.Dispose()
         PicErgebnis.Refresh()
         Me.Cursor = Cursors.Default
     End Sub
