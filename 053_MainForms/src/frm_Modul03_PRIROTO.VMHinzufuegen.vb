@@ -13,6 +13,7 @@ Partial Public Class frm_Modul03_PRIROTO
         Dim SrListCount As Integer
         'Baustatik Struktur aktualisieren
         '-------------------------------------
+        If SelectedTreeNode Is Nothing OrElse SelectedTreeNode.Parent Is Nothing Then Exit Sub
         SrListTemp = xVMTree.SrListe(Val(SelectedTreeNode.Tag))
         ' The new node is added as a sibling of the selected one, so the selected node must have a
         ' parent; a root node has none.
