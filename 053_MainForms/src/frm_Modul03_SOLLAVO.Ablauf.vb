@@ -121,7 +121,7 @@ Partial Public Class frm_Modul03_SOLLAVO
             End If
         Next
         opt16A.Checked = True
-        Me.txt_Schichtfolge.Text = "opt16A"
+        Me.txt_Vorgebohrt.Text = "opt16A"
 
         '***********************************************************************************************
         For Each CurControl In grp23.Controls
