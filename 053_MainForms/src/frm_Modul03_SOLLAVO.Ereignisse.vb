@@ -263,7 +263,7 @@ Partial Public Class frm_Modul03_SOLLAVO
                             Me.CalculationDone = True : Me.Cursor = Cursors.Default
                         End If
                         j = Me.MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID
-                        If Me.M03_Object.MyConnectorList.ConnectorList(Me.MyTreeViewManagement.NodeList(j).FastenerListID).ImgIndex = 1 Then
+                        If Me.M03_Object.MyConnectorList.ConnectorList(j).ImgIndex = 1 Then
                             Me.MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Me.Tree_VM.SelectedNode, Me.txt_SrTyp, Me.txt_Kopfform, Me.txt_dSr, Me.txt_lSr, Me.CheckCurrentTextBox)
                         End If
                     Else 'Dann sind die Steuerelemente leer zu setzen
@@ -377,6 +377,7 @@ Partial Public Class frm_Modul03_SOLLAVO
         ' the control.
         btmGrf.Clear(Me.PicErgebnis.BackColor)
         Me.AusgabeFormelObj.SendOutputToDisplay(btmGrf, OutputString, Me.BMPCollection, Me.LogoBMP)
+        btmGrf.Dispose()
 
         Me.PicErgebnis.Refresh()
         Me.Cursor = Cursors.Default
@@ -398,7 +399,7 @@ Partial Public Class frm_Modul03_SOLLAVO
             flg = False : IndexOfCurSelectedCB = -1
         Else
             flg = True
-            IndexOfCurSelectedCB = CInt(Me.Tree_VM.SelectedNode.Tag) 'Tag enthält den ArrayOfCB index
+            IndexOfCurSelectedCB = Me.MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID 'Tag enthält den ArrayOfCB index
         End If
         Me.PrintArea.Clear(Color.FromName("Control"))
         If Me.btn_P01.ImageIndex = 0 And Me.btn_P02.ImageIndex = 0 Then
