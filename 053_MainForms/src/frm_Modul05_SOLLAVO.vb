@@ -341,7 +341,8 @@ Public Class frm_Modul05_SOLLAVO
 
 				Dim ConnectorListID As Integer
 				' The Tag of the selected tree node indexes NodeList, and its FastenerListID picks
-				' the connector to draw. A node must be selected at this point.
+				' the connector to draw. Without a selected node nothing is drawn.
+				If Not IsNothing(Tree_VM.SelectedNode) Then
 				ConnectorListID = MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
 
 				'Grafik initialisieren
@@ -351,6 +352,7 @@ Public Class frm_Modul05_SOLLAVO
                 PrintArea.Clear(Color.White)
                 M05_GrafikObj.PaintGraphikM05(PrintArea, M05_Object, NameOfCurTBox, True, True, ConnectorListID, True)
                 ShowSolutions()
+                End If
             End If
 
             ' The menu items 0401 and 0402 are enabled only while panel 5 is open.
@@ -608,7 +610,7 @@ Public Class frm_Modul05_SOLLAVO
 
                     'Beschreibungsabelle befüllen:
                     Dim ConnectorListID As Integer = MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
-                    If M05_Object.ConnectorListV.ConnectorList(MyTreeViewManagement.NodeList(ConnectorListID).FastenerListID).ImgIndex = 1 Then
+                    If M05_Object.ConnectorListV.ConnectorList(ConnectorListID).ImgIndex = 1 Then
 						MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
                     End If
                 End If
@@ -714,6 +716,7 @@ Public Class frm_Modul05_SOLLAVO
         Dim textcodes As String = CStr(ZeileInDB("TextCode"))
         Zeichenfläche.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(Zeichenfläche, textcodes, BMPCollection, LogoBMP)
+        Zeichenfläche.Dispose()
 
         PicErgebnis.Refresh()
 
