@@ -216,7 +216,7 @@ Partial Public Class frm_Modul06
             If TypeOf Element Is RadioButton Then AddHandler CType(Element, RadioButton).CheckedChanged, New EventHandler(AddressOf optVarHT_Changed)
         Next
         opt11A.Checked = True
-        txt_AlfaSr.Text = "opt11A"
+        txt_VarHT.Text = "opt11A"
 
         For Each Element In Panel21.Controls
             If TypeOf Element Is RadioButton Then AddHandler CType(Element, RadioButton).CheckedChanged, New EventHandler(AddressOf optSchraubenAusrichtung_Changed)
@@ -380,7 +380,7 @@ Partial Public Class frm_Modul06
                     .ForeColor = SystemColors.ControlText
                     ' While a button is active, its ImageIndex may sit one below its Tag (see
                     ' below). This restores it, e.g. Tag "6": active index 5 goes back to 6.
-                    If .ImageIndex <= Val(.Tag) Then
+                    If Not .Tag = "NONE" AndAlso .ImageIndex <= Val(.Tag) Then
                         .ImageIndex = Val(.Tag)
                     End If
                 End With
