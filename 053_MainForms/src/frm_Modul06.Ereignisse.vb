@@ -454,6 +454,7 @@ Partial Public Class frm_Modul06
         g.Clear(PicErgebnis.BackColor)
 
         AusgabeFormelObj.SendOutputToDisplay(g, TotalString, BMPCollection, LogoBMP)
+        g.Dispose()
         PicErgebnis.Refresh()
 
         Me.Cursor = Cursors.Default
@@ -498,7 +499,7 @@ Partial Public Class frm_Modul06
         Me.get_EingabeParameter()
 
         'Prüfen ob Schraube vorhanden ist oder nicht
-        If Me.txt_lSr.Text = "" Then
+        If Me.txt_lSr.Text = "" OrElse Me.Tree_VM.SelectedNode Is Nothing Then
             SelSr = False
         Else
             SelSr = True
