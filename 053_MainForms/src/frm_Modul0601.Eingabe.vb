@@ -115,9 +115,10 @@ Partial Public Class frm_Modul0601
         Next i
 
         P01.Visible = True
-        ' PerformClick runs PanelButtonClick, so the first panel is highlighted and CurPanelNr is
+        ' PanelButtonClick is called directly, so the first panel is highlighted and CurPanelNr is
         ' set at start.
-        btn_P01.PerformClick()
+        btn_P01.Checked = True
+        PanelButtonClick(btn_P01, EventArgs.Empty)
 
 #End Region
 #End Region
@@ -583,6 +584,7 @@ Partial Public Class frm_Modul0601
         StatSysAuswahlfrm.ShowDialog()
 
         StringStatSys = StatSysAuswahlfrm.MyStaticSystem
+        StatSysAuswahlfrm.Dispose()
         txt_StSys.Text = StringStatSys
 
         ' A "0" at position p of the system string clears the span box at index p - 1. Positions 3
