@@ -81,8 +81,8 @@ Partial Public Class frm_Modul0601
         Val(Mid(StringStatSys, 5, 1)) + 1
 
         ' Holds one chain per support (N), one per inner span (N-1) and one per overhang flag; the
-        ' upper bound 2N-1+c1+c6 leaves one spare slot, e.g. "110001" gives N=2 and bound 5.
-        ReDim BemKetten(2 * AnzahlOeffnungen - 1 + Val(Mid(StringStatSys, 1, 1)) + Val(Mid(StringStatSys, 6, 1)))
+        ' upper bound is 2N-2+c1+c6, e.g. "110001" gives N=2 and bound 4.
+        ReDim BemKetten(2 * AnzahlOeffnungen - 2 + Val(Mid(StringStatSys, 1, 1)) + Val(Mid(StringStatSys, 6, 1)))
 
         pnts(0).X = 0
         pnts(0).Y = 0
@@ -163,6 +163,7 @@ Partial Public Class frm_Modul0601
             CurPoint.X = StartOfNextElement.X + Breite / 2 - CurPosY
             CurPoint.Y = CurPosY + Dicke - 1.5 * CurPosY
             MyGraph.DrawEllipse(blackPen, CurPoint.X, CurPoint.Y, 2 * CurPosY, 3 * CurPosY)
+            blackPen.Dispose()
         End If
 
 
@@ -204,6 +205,7 @@ Partial Public Class frm_Modul0601
                 CurPoint.X = StartOfNextElement.X + Breite / 2 - CurPosY
                 CurPoint.Y = CurPosY + Dicke - 1.5 * CurPosY
                 MyGraph.DrawEllipse(blackPen, CurPoint.X, CurPoint.Y, 2 * CurPosY, 3 * CurPosY)
+                blackPen.Dispose()
             End If
 
             'Stäbe Zeichnen
