@@ -178,7 +178,7 @@ Partial Public Class frm_Modul06_SOLLAVO
             End If
         Next
         opt11A.Checked = True
-        txt_AlfaSr.Text = "opt11A"
+        txt_VarHT.Text = "opt11A"
 
         For Each c_NW In Me.Panel21.Controls
             If TypeOf c_NW Is RadioButton Then
