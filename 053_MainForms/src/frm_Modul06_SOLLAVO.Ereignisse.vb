@@ -144,7 +144,7 @@ Partial Public Class frm_Modul06_SOLLAVO
 
                     ' When the calculated connector has ImgIndex 1, the node's values are
                     ' written into the info boxes again.
-                    If M06_Object.MyConnectorListHTNT.ConnectorList(MyTreeViewManagement.NodeList(myCNum).FastenerListID).ImgIndex = 1 Then
+                    If M06_Object.MyConnectorListHTNT.ConnectorList(myCNum).ImgIndex = 1 Then
 
                         MyTreeViewManagement.SET_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
 
@@ -344,6 +344,7 @@ Partial Public Class frm_Modul06_SOLLAVO
                                              TextCode, _
                                              BMPCollection, _
                                              LogoBMP)
+        g01.Dispose()
         ' Refresh repaints at once, so the result is visible before the cursor is reset.
         PicErgebnis.Refresh()
 
