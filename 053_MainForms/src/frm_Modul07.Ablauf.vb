@@ -86,7 +86,7 @@ Partial Public Class frm_Modul07
             End If
         Next
         opt12A.Checked = True
-        txt_Schnittigkeit.Text = "opt12A"
+        txt_Scherfugen.Text = "opt12A"
 
         'Handler bei RadioButtons:
         For Each CurControl As Control In grp12.Controls
@@ -236,7 +236,7 @@ Partial Public Class frm_Modul07
                 CheckedButton.ForeColor = SystemColors.ControlText
                 ' Restores the inactive image for the button that was active until now. An index
                 ' above its Tag is left as it is.
-                If CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then
+                If Not CheckedButton.Tag = "NONE" AndAlso CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then
                     CheckedButton.ImageIndex = CInt(Val(CheckedButton.Tag))
                 End If
 
@@ -285,7 +285,11 @@ Partial Public Class frm_Modul07
                 If Not CalculationDone Then
                     Cursor = Cursors.WaitCursor
 
+                    get_EingabeParameter()
+
+                    StatikM_Berechnung_Obj.Nachweis_M07_ForAllScrews(NachweisM07)
                     CalculationDone = True
+                    CheckMainNodes(Tree_VM)
                     Cursor = Cursors.Default
 
                 End If
