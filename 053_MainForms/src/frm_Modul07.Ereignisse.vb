@@ -507,6 +507,7 @@ Partial Public Class frm_Modul07
         txtZeile = CStr(Data("TextCode"))
         g.Clear(Me.PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(g, txtZeile, Me.BMPCollection, Me.LogoBMP)
+        g.Dispose()
         PicErgebnis.Refresh()
         Me.Cursor = Cursors.Default
 
