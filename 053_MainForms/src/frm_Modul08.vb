@@ -529,7 +529,7 @@ Public Class frm_Modul08
                     If ValSng(txt_h_e.Text) < 0.3 * ValSng(txt_h.Text) Then
                         If txt_h_e.ErrorNr = 0 Then txt_h_e.ErrorNr = 801
                     Else
-                        If txt_h_e.ErrorNr > 801 Then txt_h_e.ErrorNr = 0
+                        If txt_h_e.ErrorNr >= 801 Then txt_h_e.ErrorNr = 0
                     End If
                     If Not (ValSng(txt_h_e.Text) < ValSng(txt_h.Text)) Then
                         If txt_h_e.ErrorNr = 0 Then txt_h_e.ErrorNr = 802
@@ -758,12 +758,12 @@ Public Class frm_Modul08
         'output of solution of screw
         Dim SrIndex As Integer
         Dim TrueIfSolutionSet As Boolean
-        If txt_lSr.Text = "" Then
+        If txt_lSr.Text = "" Or IsNothing(Tree_VM.SelectedNode) Then
             TrueIfSolutionSet = False
         Else
             TrueIfSolutionSet = True
-            ' A filled txt_lSr goes with a selected screw node, so the Tag is read only then.
-            ' Otherwise SrIndex stays 0 and no solution is drawn.
+            ' The Tag is read only with a filled txt_lSr and a selected screw node. Otherwise
+            ' SrIndex stays 0 and no solution is drawn.
             SrIndex = CInt(Tree_VM.SelectedNode.Tag)
         End If
 
@@ -821,6 +821,7 @@ Public Class frm_Modul08
         'Ausgabetext_zusammenbauen erzeugen und am Schluss zumWindow hinzufügen
         myGraphics.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(myGraphics, CurTextCode, BMPCollection, LogoBMP)
+        myGraphics.Dispose()
 
         'Redraw Bitmaps
         PicErgebnis.Refresh()
