@@ -539,7 +539,7 @@ Public Class frm_Modul08_SOLLAVO
                     If CDbl(Val(txt_h_e.Text)) < 0.3 * CDbl(Val(txt_h.Text)) Then
                         If txt_h_e.ErrorNr = 0 Then txt_h_e.ErrorNr = 801
                     Else
-                        If txt_h_e.ErrorNr > 801 Then txt_h_e.ErrorNr = 0
+                        If txt_h_e.ErrorNr >= 801 Then txt_h_e.ErrorNr = 0
                     End If
                     If Not (CDbl(Val(txt_h_e.Text)) < CDbl(Val(txt_h.Text))) Then
                         If txt_h_e.ErrorNr = 0 Then txt_h_e.ErrorNr = 802
@@ -610,7 +610,7 @@ Public Class frm_Modul08_SOLLAVO
                         Me.Cursor = Cursors.Default
                     End If
                     Dim CurNodeIndex As Integer = CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)
-                    If M08_Object.MyConnectorList.ConnectorList(MyTreeViewManagement.NodeList(CurNodeIndex).FastenerListID).ImgIndex = 1 Then
+                    If M08_Object.MyConnectorList.ConnectorList(CurNodeIndex).ImgIndex = 1 Then
                         MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
                     End If
                 Else
@@ -740,8 +740,8 @@ Public Class frm_Modul08_SOLLAVO
         Me.get_EingabeParameter()
         Dim boolFastenerBild As Boolean
         Dim CurNodeIndex As Integer
-        ' A screw is drawn only when txt_lSr is filled, and then a node must be selected.
-        If txt_lSr.Text = "" Then
+        ' A screw is drawn only when txt_lSr is filled and a node is selected.
+        If txt_lSr.Text = "" OrElse Tree_VM.SelectedNode Is Nothing Then
             boolFastenerBild = False
         Else
             boolFastenerBild = True
@@ -800,6 +800,7 @@ Public Class frm_Modul08_SOLLAVO
         ' The output is drawn into SoluBMP. Refresh shows it because SoluBMP is the image of
         ' PicErgebnis.
         AusgabeFormelObj.SendOutputToDisplay(PrintArea, Titel, BMPCollection, LogoBMP)
+        PrintArea.Dispose()
         PicErgebnis.Refresh()
         Me.Cursor = Cursors.Default
     End Sub
