@@ -181,8 +181,8 @@ Partial Public Class frm_Modul09
                 AddHandler mr.CheckedChanged, AddressOf optForm_Changed
             End If
         Next
-        opt_LED1.Checked = True
-        txt_LED.Text = "opt_LED1"
+        opt_Rec.Checked = True
+        txt_Form.Text = "opt_Rec"
 
         'Materialliste einlesen
         MaterialVerwObj.ListeMaterialItialisieren(dd_MatTraeger, "Modul09")
