@@ -118,7 +118,9 @@ Partial Public Class frm_Modul09
         Dim TMPData As StatikM09.StatikM09_Berechnung.Statik_M09_Eingabe
 
         With Me
-            TMPData.MatIndex = MaterialVerwObj.Liste1FKL(.dd_FKLTraeger.SelectedIndex).Index
+            If .dd_FKLTraeger.SelectedIndex <> -1 Then
+                TMPData.MatIndex = MaterialVerwObj.Liste1FKL(.dd_FKLTraeger.SelectedIndex).Index
+            End If
 
             If .dd_MatTraeger.SelectedIndex = -1 Then
                 TMPData.MatName = ""
@@ -195,7 +197,7 @@ Partial Public Class frm_Modul09
 
         ' VM_Row is taken from the selected node only when fastener data is shown. Otherwise it
         ' stays 0.
-        If Me.txt_lSr.Text = "" Then
+        If Me.txt_lSr.Text = "" Or IsNothing(Me.Tree_VM.SelectedNode) Then
             StrTypPatternAvail = False
         Else
             'get VM_ROw
@@ -266,6 +268,7 @@ Partial Public Class frm_Modul09
         G.Clear(Me.PicErgebnis.BackColor)
 
         AusgabeFormelObj.SendOutputToDisplay(G, TextCode, Me.BMPCollection, LogoBMP)
+        G.Dispose()
 
         ' The output is drawn into SoluBMP off screen. The refresh makes PicErgebnis show it.
         Me.PicErgebnis.Refresh()
