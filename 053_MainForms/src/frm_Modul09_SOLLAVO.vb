@@ -201,8 +201,8 @@ Partial Public Class frm_Modul09_SOLLAVO
                     AddHandler OptText.CheckedChanged, AddressOf optForm_Changed
                 End If
             Next
-            opt_LED1.Checked = True
-            txt_LED.Text = "opt_LED1"
+            opt_Rec.Checked = True
+            txt_Form.Text = "opt_Rec"
 
             ' Filling the material list fires dd_MatTraeger_SelectedIndexChanged, which fills the
             ' strength-class list.
@@ -487,7 +487,9 @@ Partial Public Class frm_Modul09_SOLLAVO
                                 txt_h_d.ErrorNr = 905
                             End If
                         Else
-                            txt_h_d.ErrorNr = 0
+                            If txt_h_d.ErrorNr = 905 Then
+                                txt_h_d.ErrorNr = 0
+                            End If
                         End If
                         frmMainMDI.SET_ErrorProvider(txt_h_d, txt_h_d.ErrorNr)
                         continueCheck(txt_h_d.GrpIndex)
@@ -608,7 +610,7 @@ Partial Public Class frm_Modul09_SOLLAVO
                             End If
                             Dim CurFastenerIndex As Integer
                             CurFastenerIndex = MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID
-                            If M09_Object.MyConnectorList.ConnectorList(MyTreeViewManagement.NodeList(CurFastenerIndex).FastenerListID).ImgIndex = 1 Then
+                            If M09_Object.MyConnectorList.ConnectorList(CurFastenerIndex).ImgIndex = 1 Then
                                 MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, _
                                            txt_SrTyp, _
                                            txt_Kopfform, _
@@ -778,8 +780,9 @@ Partial Public Class frm_Modul09_SOLLAVO
             InitialisiereDisplay(PicSystemImage)
 
             get_EingabeParameter()
-            ' An empty screw length means no single screw is selected, so none is highlighted.
-            If txt_lSr.Text = "" Then
+            ' An empty screw length or no selected node means no single screw is selected, so
+            ' none is highlighted.
+            If txt_lSr.Text = "" OrElse Tree_VM.SelectedNode Is Nothing Then
                 DisplaySelectedFastener = False
             Else
                 DisplaySelectedFastener = True
@@ -830,6 +833,7 @@ Partial Public Class frm_Modul09_SOLLAVO
             SoluGrafik.Clear(PicErgebnis.BackColor)
             AusgabeFormelObj.SendOutputToDisplay(SoluGrafik, TextToOutput, BMPCollection, LogoBMP)
             PicErgebnis.Refresh()
+            SoluGrafik.Dispose()
             Cursor = Cursors.Default
         End Sub
 
