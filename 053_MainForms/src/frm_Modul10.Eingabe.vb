@@ -563,15 +563,16 @@ Partial Public Class frm_Modul10
                 If CurBox.Name = "txt_h" Or CurBox.Name = "txt_h1" Or CurBox.Name = "txt_n" _
                     Or CurBox.Name = "txt_a1" Then
                     If ValSng(txt_h1.Text) >= ValSng(txt_h.Text) Then
-                        ' A code is set only when the box has none, so an existing error code from
-                        ' elsewhere is not overwritten.
+                        ' Only the first failing rule keeps its code. A code of another rule here
+                        ' gives way, but an error code from elsewhere is not overwritten.
                         If txt_h1.ErrorNr = 0 Then txt_h1.ErrorNr = 1001
+                        If txt_a1.ErrorNr = 1002 Or txt_a1.ErrorNr = 1004 Then txt_a1.ErrorNr = 0
                     ElseIf (ValSng(txt_h1.Text) + (Val(txt_n.Text) - 1) * ValSng(txt_a1.Text)) >= ValSng(txt_h.Text) Then
-                        If txt_a1.ErrorNr = 0 Then txt_a1.ErrorNr = 1002
+                        If txt_h1.ErrorNr = 1001 Then txt_h1.ErrorNr = 0
+                        If txt_a1.ErrorNr = 0 Or txt_a1.ErrorNr = 1004 Then txt_a1.ErrorNr = 1002
                     ElseIf ValSng(txt_h.Text) - ValSng(txt_h1.Text) >= (0.7 * ValSng(txt_h.Text)) Then
-                        ' This sets txt_a1's code but tests txt_h1's code, so an error already on
-                        ' txt_h1 keeps 1004 off txt_a1.
-                        If txt_h1.ErrorNr = 0 Then txt_a1.ErrorNr = 1004
+                        If txt_h1.ErrorNr = 1001 Then txt_h1.ErrorNr = 0
+                        If txt_a1.ErrorNr = 0 Or txt_a1.ErrorNr = 1002 Then txt_a1.ErrorNr = 1004
                     Else
                         ' Only the codes this check owns are cleared; other error codes on these
                         ' boxes stay.
