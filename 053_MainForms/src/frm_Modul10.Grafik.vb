@@ -83,7 +83,7 @@ Partial Public Class frm_Modul10
         Dim oldCursor As System.Windows.Forms.Cursor = Me.Cursor
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
-        Dim gr3 As Graphics = Graphics.FromImage(SoluBMP)
+        Using gr3 As Graphics = Graphics.FromImage(SoluBMP)
         Ausgabe.AusgabeTabulator.InitialisiereBITMAP(SoluBMP)
 
         ' The selected node's Tag must convert to an Integer.
@@ -104,6 +104,7 @@ Partial Public Class frm_Modul10
         Dim OutputText As String = CStr(tmpDataRow.Item("TextCode"))
         gr3.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(gr3, OutputText, BMPCollection, LogoBMP)
+        End Using
 
         PicErgebnis.Refresh()
         Me.Cursor = oldCursor
@@ -121,9 +122,9 @@ Partial Public Class frm_Modul10
 
         Dim QuerschnittsID As Integer
         Dim ShowKopfText As Boolean
-        If txt_lSr.Text = "" Then
+        If txt_lSr.Text = "" Or IsNothing(Tree_VM.SelectedNode) Then
             ' Assigning Nothing to a Boolean gives False. QuerschnittsID then stays 0, so the
-            ' selected node's Tag is read only when a length is shown.
+            ' selected node's Tag is read only when a length is shown and a node is selected.
             ShowKopfText = Nothing
         Else
             ShowKopfText = True
