@@ -554,16 +554,19 @@ Public Class frm_Modul10_SOLLAVO
 
                 ' Only the first failing rule is flagged, for example h = 40, h1 = 10, n = 2, a1 =
                 ' 15 gives 10 + 30 >= 40 and sets 1002. h = 40 and h1 = 30 pass the first two
-                ' rules but give 30 >= 28 and set 1004. An existing nonzero code is never
+                ' rules but give 30 >= 28 and set 1004. A nonzero code from another check is never
                 ' overwritten.
                 If Val(Me.txt_h1.Text) >= Val(Me.txt_h.Text) Then
-                    If Me.txt_h1.ErrorNr = 0 Then Me.txt_h1.ErrorNr = 1001
+                    If Me.txt_h1.ErrorNr = 0 Or Me.txt_h1.ErrorNr = 1004 Then Me.txt_h1.ErrorNr = 1001
+                    If Me.txt_a1.ErrorNr = 1002 Or Me.txt_a1.ErrorNr = 1003 Then Me.txt_a1.ErrorNr = 0
 
                 ElseIf Val(Me.txt_h1.Text) + Val(Me.txt_n.Text) * Val(Me.txt_a1.Text) >= Val(Me.txt_h.Text) Then
+                    If Me.txt_h1.ErrorNr = 1001 Or Me.txt_h1.ErrorNr = 1004 Then Me.txt_h1.ErrorNr = 0
                     If Me.txt_a1.ErrorNr = 0 Then Me.txt_a1.ErrorNr = 1002
 
                 ElseIf Val(Me.txt_h1.Text) >= 0.7 * Val(Me.txt_h.Text) Then
-                    If Me.txt_h1.ErrorNr = 0 Then Me.txt_h1.ErrorNr = 1004
+                    If Me.txt_h1.ErrorNr = 0 Or Me.txt_h1.ErrorNr = 1001 Then Me.txt_h1.ErrorNr = 1004
+                    If Me.txt_a1.ErrorNr = 1002 Or Me.txt_a1.ErrorNr = 1003 Then Me.txt_a1.ErrorNr = 0
 
                 Else
                     ' Resets only the codes owned by these rules (and 1003). Errors that other
@@ -788,6 +791,8 @@ Public Class frm_Modul10_SOLLAVO
 
         Me.PicErgebnis.Refresh()
 
+        PrintArea.Dispose()
+
         Me.Cursor = Cursors.Default
 
     End Sub
@@ -806,9 +811,8 @@ Public Class frm_Modul10_SOLLAVO
         Dim CurSrIndex As Integer
         Dim WithSchraube As Boolean
 
-        ' A screw is drawn only when txt_lSr is filled, which happens only after a screw node has
-        ' been selected.
-        If Me.txt_lSr.Text = "" Then
+        ' A screw is drawn only when txt_lSr is filled and a screw node is selected.
+        If Me.txt_lSr.Text = "" OrElse Me.Tree_VM.SelectedNode Is Nothing Then
             WithSchraube = False
         Else
             WithSchraube = True
