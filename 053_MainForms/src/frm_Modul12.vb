@@ -447,16 +447,18 @@ Public Class frm_Modul12
             'Ausgabe der Werte des aktuell ausgewählten Moduls
             'Tag-content aktuell ausgewählten Knotens wird an Ausgabeformel (Ausgabegenerierung)
             'übergeben
-            Dim curSrIndex As Integer = Me.Tree_VM.SelectedNode.Tag
+            If Not IsNothing(Me.Tree_VM.SelectedNode) Then
+                Dim curSrIndex As Integer = Me.Tree_VM.SelectedNode.Tag
 
-            ' SelectedNode.Tag is read just above, so a node must be selected before the results
-            ' panel opens. The drawing goes into CurSysBMP, the bitmap held in BMPCollection.
-            Call GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(Me.PrintArea)
-            Call AusgabeTabulator.InitialisierePrinterPicDisplay(Me.CurSysBMP)
-            Me.PrintArea.Clear(Color.White)
-            Call Me.StatikM_Grafik_Obj.PaintGraphikM12(Me.PrintArea, Me.NachweisM12, Me.NameOfCurTBox, True, True, curSrIndex, True)
+                ' The drawing and output below are made only while a node is selected. The
+                ' drawing goes into CurSysBMP, the bitmap held in BMPCollection.
+                Call GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(Me.PrintArea)
+                Call AusgabeTabulator.InitialisierePrinterPicDisplay(Me.CurSysBMP)
+                Me.PrintArea.Clear(Color.White)
+                Call Me.StatikM_Grafik_Obj.PaintGraphikM12(Me.PrintArea, Me.NachweisM12, Me.NameOfCurTBox, True, True, curSrIndex, True)
 
-            Call Me.ShowSolutions()
+                Call Me.ShowSolutions()
+            End If
 
         End If
 
@@ -937,6 +939,7 @@ Public Class frm_Modul12
         Call Me.AusgabeFormelObj.SendOutputToDisplay(PrintAreaSolutions, TextCode_Output, Me.BMPCollection, Me.LogoBMP)
         ' Drawing into SoluBMP does not repaint the PictureBox by itself.
         Me.PicErgebnis.Refresh()
+        PrintAreaSolutions.Dispose()
 
         'cursor ändern
         Me.Cursor = Cursors.Default
@@ -961,9 +964,9 @@ Public Class frm_Modul12
         Call Me.get_EingabeParameter()
 
         'Überprüfen ob Gesamt- oder Teilnachweis
-        If Me.txt_lSr.Text = "" Then
-            ' With no screw length shown, no screw is drawn and curSrIndex stays 0. Otherwise a
-            ' tree node must be selected.
+        If Me.txt_lSr.Text = "" OrElse IsNothing(Me.Tree_VM.SelectedNode) Then
+            ' With no screw length shown or no tree node selected, no screw is drawn and
+            ' curSrIndex stays 0.
             draw = False
         Else
             draw = True
