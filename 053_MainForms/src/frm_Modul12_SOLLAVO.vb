@@ -564,7 +564,7 @@ Public Class frm_Modul12_SOLLAVO
                         End If
 
                         MySchraube_ID = Me.MyTreeViewManagement.NodeList(Me.Tree_VM.SelectedNode.Tag).FastenerListID
-                        If Me.M12_Object.MyConnectorList.ConnectorList(Me.MyTreeViewManagement.NodeList(MySchraube_ID).FastenerListID).ImgIndex = 1 Then
+                        If Me.M12_Object.MyConnectorList.ConnectorList(MySchraube_ID).ImgIndex = 1 Then
                             Me.MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, Me.txt_SrTyp, Me.txt_Kopfform, Me.txt_dSr, Me.txt_lSr, Me.CheckCurrentTextBox)
                         End If
 
@@ -671,6 +671,7 @@ Public Class frm_Modul12_SOLLAVO
             'Durch die Variable "CurOutputCode" wird der "Befehlssatz" festgelegt
             'Durch die Collection "BMPCollection" werden alle Graphiken aller Blöcke der Formel festgelegt, 
             Me.AusgabeFormelObj.SendOutputToDisplay(SgPrint, CurOutputCode, Me.BMPCollection, Me.LogoBMP)
+            SgPrint.Dispose()
             Me.PicErgebnis.Refresh()
             Me.Cursor = Cursors.Default
         End If
@@ -696,8 +697,9 @@ Public Class frm_Modul12_SOLLAVO
         '*** Bestimmung eines "CheckForSelectedSrType" für die Grafik
         Dim CheckForSelectedSrType As Boolean
         Dim Sr_ID As Integer
-        ' The screw is drawn only when a length is shown. Otherwise Sr_ID stays 0.
-        If Me.txt_lSr.Text = "" Then
+        ' The screw is drawn only when a length is shown and a node is selected. Otherwise Sr_ID
+        ' stays 0.
+        If Me.txt_lSr.Text = "" OrElse Me.Tree_VM.SelectedNode Is Nothing Then
             CheckForSelectedSrType = False
         Else
             CheckForSelectedSrType = True
