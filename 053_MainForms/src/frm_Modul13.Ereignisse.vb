@@ -562,6 +562,7 @@ Partial Public Class frm_Modul13
 
         g.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(g, OutputString, BMPCollection, LogoBMP)
+        g.Dispose()
         PicErgebnis.Refresh()
         Cursor = Cursors.Default
 
