@@ -75,7 +75,7 @@ Partial Public Class frm_Modul13_SOLLAVO
             End If
         Next
         opt22A.Checked = True
-        txt_sSrVar.Text = "opt22A"
+        txt_AlfaSrVar.Text = "opt22A"
 
         'Varianten bei Eingabe 2.3  - VM-Abstand
         For Each ctr In grp23.Controls
@@ -85,7 +85,7 @@ Partial Public Class frm_Modul13_SOLLAVO
             End If
         Next
         opt23A.Checked = True
-        txt_sSrVar.Text = "opt23A"
+        txt_eSrVar.Text = "opt23A"
 
 
         'Varianten bei Eingabe 3.1  - Bemessungsvarianten
@@ -421,8 +421,6 @@ Partial Public Class frm_Modul13_SOLLAVO
             M13_Object.FastenerPosition = 2
         End If
 
-        M13_Object.FastenerPosition = 0
-
         M13_Object.sFastener = 0.0F
 
         'optionen bei verbindungsmitteldistanz
@@ -512,14 +510,14 @@ Partial Public Class frm_Modul13_SOLLAVO
             RadioButtonsVerwalten.RadioButtonCheckedChanced(rdb0)
 
 
-            ' Every option except opt21C clears the stored variant name written above and
-            ' locks txt_sSr. opt21C leaves both unchanged.
+            ' Only opt21C unlocks txt_sSr for a custom depth. Every other option locks
+            ' txt_sSr.
             If opt21C.Checked = True Then
 
+                txt_sSr.Enabled = True
 
             Else
 
-                txt_sSrVar.Text = ""
                 txt_sSr.Enabled = False
 
 
