@@ -91,7 +91,7 @@ Partial Public Class frm_Modul13_SOLLAVO
                         Dim ConnectorListID As Integer
                         ConnectorListID = MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID
 
-                        If M13_Object.MyConnectorList.ConnectorList(MyTreeViewManagement.NodeList(ConnectorListID).FastenerListID).ImgIndex = 1 Then
+                        If M13_Object.MyConnectorList.ConnectorList(ConnectorListID).ImgIndex = 1 Then
                             MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
                         End If
                     Else
@@ -213,6 +213,7 @@ Partial Public Class frm_Modul13_SOLLAVO
 
         myGraphic.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(myGraphic, Ausgabetext, BMPCollection, LogoBMP)
+        myGraphic.Dispose()
 
 
         ' Refresh repaints at once, so the new bitmap appears before the cursor is reset.
@@ -237,9 +238,9 @@ Partial Public Class frm_Modul13_SOLLAVO
         Dim SolutionVisible As Boolean = True
         Dim StrTypID As Integer
 
-        ' An empty length means no screw is selected. The solution stays hidden and StrTypID stays
-        ' 0.
-        If txt_lSr.Text = "" Then
+        ' An empty length or no selected node means no screw is selected. The solution stays
+        ' hidden and StrTypID stays 0.
+        If txt_lSr.Text = "" OrElse Tree_VM.SelectedNode Is Nothing Then
             SolutionVisible = False
         Else
             StrTypID = MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID
