@@ -319,7 +319,7 @@ Partial Public Class frm_Modul14
         Next
 
 
-        ' The verification runs only once, on the first visit to panel 5. Input read by
+        ' The verification runs only once, on the first visit to panel 5 or 6. Input read by
         ' get_EingabeParameter is not read again while CalculationDone stays True.
         If CurPanelNr = 5 Then
             ' ********************************
@@ -338,7 +338,10 @@ Partial Public Class frm_Modul14
             ' Grafik anzeigen
             If Not CalculationDone Then
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+                get_EingabeParameter()
+                StatikM_Berechnung_Obj.Nachweis_M14_ForAllScrews(NachweisM14)
                 CalculationDone = True
+                Call VM_TreeVerwaltenClass.CheckMainNodes(Tree_VM)
                 Me.Cursor = System.Windows.Forms.Cursors.Default
             End If
             Dim CurM14_Obj_ID As Integer
