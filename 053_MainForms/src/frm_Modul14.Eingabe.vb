@@ -71,10 +71,10 @@ Partial Public Class frm_Modul14
             NachweisM14.Para.Holz1.MatProp.Material.IndexTabM2 = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).IndexTabM2
             NachweisM14.Para.Holz1.MatProp.Material.HWS = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil2.SelectedItem)).HWS
 
-            NachweisM14.Para.Holz1.MatProp.FKL.Index = MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index
             If Me.dd_FKLBauteil2.SelectedIndex = -1 Then
                 NachweisM14.Para.Holz1.MatProp.FKL.Name = ""
             Else
+                NachweisM14.Para.Holz1.MatProp.FKL.Index = MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index
                 NachweisM14.Para.Holz1.MatProp.FKL.Name = CStr(dd_FKLBauteil2.SelectedItem)
             End If
 
@@ -159,10 +159,10 @@ Partial Public Class frm_Modul14
 
         NachweisM14.Para.Holz2.MatProp.Material.HWS = MaterialVerwObj.get_MaterialListIndex(CStr(dd_MatBauteil1.SelectedItem)).HWS
 
-        NachweisM14.Para.Holz2.MatProp.FKL.Index = MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index
         If Me.dd_FKLBauteil1.SelectedIndex = -1 Then
             NachweisM14.Para.Holz2.MatProp.FKL.Name = ""
         Else
+            NachweisM14.Para.Holz2.MatProp.FKL.Index = MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index
             NachweisM14.Para.Holz2.MatProp.FKL.Name = CStr(dd_FKLBauteil1.SelectedItem)
         End If
 
