@@ -466,6 +466,7 @@ Partial Public Class frm_Modul14
         NameFormel = CStr(r1.Item("TextCode"))
         GraphObjekt.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(GraphObjekt, NameFormel, BMPCollection, LogoBMP)
+        GraphObjekt.Dispose()
 
         PicErgebnis.Refresh()
 
