@@ -203,24 +203,29 @@ Partial Public Class frm_Modul14_SOLLAVO
 
                 If CalculationDone = False Then
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+                    Call get_EingabeParameter()
+                    M14_Object.Nachweis_M14_ForAllScrews()
+                    MyTreeViewManagement.SetConnectorList(Tree_VM, M14_Object.MyConnectorList)
                     CalculationDone = True
                     Me.Cursor = System.Windows.Forms.Cursors.Default
                 End If
 
                 ' A node must be selected in Tree_VM. Its Tag is the index into NodeList, which
                 ' gives the screw to draw.
-                CurFastenerListID = MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
+                If Tree_VM.SelectedNode IsNot Nothing Then
+                    CurFastenerListID = MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
 
-                ' System Anzeigen
-                GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
-                Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CType(CurSysBMP, Bitmap))
+                    ' System Anzeigen
+                    GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
+                    Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CType(CurSysBMP, Bitmap))
 
-                ' The shared bitmap is cleared first so that no part of the previous sketch
-                ' remains.
-                PrintArea.Clear(Color.White)
-                M14_GrafikObj.PaintGraphikM14(PrintArea, M14_Object, NameOfCurTBox, True, True, CurFastenerListID, True)
+                    ' The shared bitmap is cleared first so that no part of the previous sketch
+                    ' remains.
+                    PrintArea.Clear(Color.White)
+                    M14_GrafikObj.PaintGraphikM14(PrintArea, M14_Object, NameOfCurTBox, True, True, CurFastenerListID, True)
 
-                ShowSolutions()
+                    ShowSolutions()
+                End If
             End If
 
 
