@@ -76,7 +76,7 @@ Partial Public Class frm_Modul14_SOLLAVO
                     End If
 
                     FastenerListID = MyTreeViewManagement.NodeList(Tree_VM.SelectedNode.Tag).FastenerListID
-                    If M14_Object.MyConnectorList.ConnectorList(MyTreeViewManagement.NodeList(FastenerListID).FastenerListID).ImgIndex = 1 Then
+                    If M14_Object.MyConnectorList.ConnectorList(FastenerListID).ImgIndex = 1 Then
                         MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
                     End If
                 Else
@@ -183,6 +183,7 @@ Partial Public Class frm_Modul14_SOLLAVO
 
         DerGraphics.Clear(PicErgebnis.BackColor)
         Call AusgabeFormelObj.SendOutputToDisplay(DerGraphics, JJJ, BMPCollection, LogoBMP)
+        DerGraphics.Dispose()
         PicErgebnis.Refresh()
         Me.Cursor = Cursors.Default
     End Sub
@@ -196,11 +197,11 @@ Partial Public Class frm_Modul14_SOLLAVO
         Dim IconNr As Integer
 
         Dim CheckLsr As Boolean
-        If txt_lSr.Text = "" Then
+        If txt_lSr.Text = "" OrElse Tree_VM.SelectedNode Is Nothing Then
             CheckLsr = False
         Else
             CheckLsr = True
-            ' A filled length box implies a selected tree node, whose Tag indexes NodeList.
+            ' The selected tree node's Tag indexes NodeList.
             IconNr = MyTreeViewManagement.NodeList(Tree_VM.SelectedNode.Tag).FastenerListID
         End If
 
