@@ -504,7 +504,7 @@ Partial Public Class frm_Modul14_a
             CheckedButton.ForeColor = SystemColors.ControlText
             ' This undoes the shift made on activation. With Tag "4", the active button shows
             ' image 3, and this resets it to 4.
-            If CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = CInt(Val(CheckedButton.Tag))
+            If Not CheckedButton.Tag = "NONE" AndAlso CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = CInt(Val(CheckedButton.Tag))
         End If
 
         'Den der Sub als Parameter mitgegeben Button auf aktiviert setzen
@@ -559,7 +559,11 @@ Partial Public Class frm_Modul14_a
 
             If Not CalculationDone Then
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+                get_EingabeParameter()
+
+                StatikM_Berechnung_Obj.Nachweis_M14a_ForAllScrews(NachweisM14a)
                 CalculationDone = True
+                VMTreeVerwalten.VM_TreeVerwaltenClass.CheckMainNodes(Tree_VM)
                 Me.Cursor = System.Windows.Forms.Cursors.Default
             End If
 
