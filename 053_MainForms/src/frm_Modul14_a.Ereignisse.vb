@@ -338,6 +338,7 @@ Partial Public Class frm_Modul14_a
 
         gh.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(gh, TextCode, BMPCollection, LogoBMP)
+        gh.Dispose()
 
         PicErgebnis.Refresh()
         Cursor = Cursors.Default
