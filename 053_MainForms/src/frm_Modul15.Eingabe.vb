@@ -389,8 +389,12 @@ Partial Public Class frm_Modul15
             ElseIf CurPanelNr = 5 Then
                 If CalculationDone = False Then
                     Me.Cursor = Cursors.WaitCursor
-
+                    get_EingabeParameter()
+                    '****************************************************************************
+                    StatikM13_Berechnung_Obj.Nachweis_M13_ForAllScrews(NachweisM15, ModulInitialisierenClass.CurCalModul.Key)
+                    '****************************************************************************
                     CalculationDone = True
+                    CheckMainNodes(Tree_VM)
                     Me.Cursor = Cursors.Default
                 End If
                 ' A node must be selected in Tree_VM here, and its Tag must convert to an integer.
