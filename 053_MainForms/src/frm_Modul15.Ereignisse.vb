@@ -288,6 +288,7 @@ Partial Public Class frm_Modul15
 
         DigiSolu.Clear(PicErgebnis.BackColor)
         AusgabeFormelObj.SendOutputToDisplay(DigiSolu, SoluTextCode, BMPCollection, LogoBMP)
+        DigiSolu.Dispose()
         PicErgebnis.Refresh()
 
         Me.Cursor = Cursors.Default
