@@ -291,8 +291,8 @@ Partial Public Class frm_Modul_St01
 
         StatikVV.Statik_VV.Steifigkeitsmatrix(NachweisSt01.BeamProperties.SystemDlt.vvStaebe, NachweisSt01.BeamProperties.SystemDlt.nStaebe, NachweisSt01.BeamProperties.SystemDlt.nKnoten)
 
-        ' CalculationDone is set only after the calculation finishes, so opening page 6 again does
-        ' not recalculate.
+        ' CalculationDone is set only after the calculation finishes, so opening page 6 again
+        ' without visiting another page does not recalculate.
         CalculationDone = True
         Me.Cursor = Cursors.Default
     End Sub
@@ -361,6 +361,11 @@ Partial Public Class frm_Modul_St01
                     CType(ColOfPanels(i), Panel).Visible = False
                 End If
             Next
+
+            ' Opening an input page may change the inputs, so the result is calculated again.
+            If CurPanelNr <> 6 Then
+                CalculationDone = False
+            End If
 
             ' The calculation runs only when page 6 is opened and no result exists yet.
             If CurPanelNr = 6 AndAlso Not CalculationDone Then
@@ -496,6 +501,7 @@ Partial Public Class frm_Modul_St01
         ' Assigning the text raises TextChanged only if the selection changed, and that drives the
         ' update in TBoxSt01TextChanged.
         txt_StSys.Text = SelForm.MyStaticSystem
+        SelForm.Dispose()
     End Sub
 
 #End Region
@@ -569,9 +575,9 @@ Partial Public Class frm_Modul_St01
         Dim HoehenZone As Integer
         Dim Hoehe As Double = Val(txt_H.Text)
 
-        ' Height bands: up to 8 is zone 1, up to 18 is zone 2, above is zone 3. An empty or
+        ' Height bands: up to 10 is zone 1, up to 18 is zone 2, above is zone 3. An empty or
         ' non-numeric txt_H gives 0 and zone 1.
-        If Hoehe <= 8 Then
+        If Hoehe <= 10 Then
             HoehenZone = 1
         ElseIf Hoehe <= 18 Then
             HoehenZone = 2
