@@ -332,8 +332,8 @@ Public Class frm_PositionVerwaltung
             '--------------------------------------------------------------------------
             'Positionsnamen und Beschreibung umbenennen
             '--------------------------------------------------------------------------
-            ProjektDateiSchreibenObj.aktualisierePositionName(MemOldPositionName, .Text)
             ProjektDateiSchreibenObj.aktualisierePositionBeschreibung(MemOldPositionName, txt_CurPosBeschreibung.Text)
+            ProjektDateiSchreibenObj.aktualisierePositionName(MemOldPositionName, .Text)
 
             '------------------------------------------------------------------------
             'Namen und Beschreibung in Objekt ändern
