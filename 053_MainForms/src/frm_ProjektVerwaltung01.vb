@@ -49,7 +49,7 @@ Public Class frm_ProjektVerwaltung01
     Private Sub btn_ProjektEnde_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ProjektEnde.Click
         ' Only the edition matched here runs the update check; every other edition exits at once.
         If ProjekteUndPositionenVerwaltenManagerObj.ProjektVerwaltenObj.FIRM.Equals("TORDETRO") Then
-            If UpdateVerw.SaveAbgebrochen = True Then schliesseProgramm()
+            If UpdateVerw.SaveAbgebrochen = True Then schliesseProgramm() : Exit Sub
             If UpdateVerw.DownloadErfolgreich = False Then
                 ' Exits only on a Yes to message 1027; otherwise the menu stays open.
                 If MBox.DiaResult(1027) = DialogResult.Yes Then schliesseProgramm()
