@@ -92,4 +92,25 @@ Public Class NormenTests
         Assert.Equal(0.8 / 1.3 * 1.96, VM.MainParas.R_axd, 3)
     End Sub
 
+    <Fact>
+    Public Sub Aldenia_KopfseiteKopfdurchziehen_UndFlacherWinkel()
+        Dim VM = Schraube()
+        ' head side: head pull-through 1.0·1.4² = 1.96 governs over the head thread 1.1·0.8·6 = 5.28
+        StatikSchrauben.Statik_VM_Aldenia.get_R_ax_ALDENIA(VM.MainParas, 6, 90, 350, True, 0.8, 1.3)
+        Assert.Equal(1.96, VM.MainParas.R_axk, 3)
+        Assert.Equal(0.8 / 1.3 * 1.96, VM.MainParas.R_axd, 3)
+        ' below 45° to the grain no axial capacity is left, the design value included
+        StatikSchrauben.Statik_VM_Aldenia.get_R_ax_ALDENIA(VM.MainParas, 6, 30, 350, True, 0.8, 1.3)
+        Assert.Equal(0.0F, VM.MainParas.R_axk)
+        Assert.Equal(0.0F, VM.MainParas.R_axd)
+    End Sub
+
+    <Fact>
+    Public Sub EC5_Nagelabstaende_FurnierschichtholzQuerZurFaser()
+        ' group 5, load at 90° to the grain, d 0.4 cm: loaded edge a2t = (3 + 4·sin90°)·d = 2.8 cm
+        Dim a = StatikEC5.Statik_EC5_Abs8_3_1.get_NagelAbstaendeEC5(CSng(Math.PI / 2), 500, 5, 0, 0.4, 0, True, False)
+        Assert.Equal(2.8, a.a2t, 3)
+        Assert.Equal(1.2, a.a1t, 3)
+    End Sub
+
 End Class

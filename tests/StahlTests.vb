@@ -22,6 +22,12 @@ Public Class StahlTests
         Nachweis.StressAnalysis(Flachstahl)
         Assert.Equal(25.632, Nachweis.SIGMA_V, 3)
         Assert.True(Nachweis.ETA_SigmaV > 1)
+
+        ' V_z -50 kN: tau = -1.5 · 50/20 = -3.75 kN/cm², eta = 3.75 / (24 / (√3 · 1.3)) = 0.352
+        Nachweis.Loads.V_z = -50
+        Nachweis.StressAnalysis(Flachstahl)
+        Assert.Equal(-3.75, Nachweis.TAU_Vz, 3)
+        Assert.Equal(0.352, Nachweis.ETA_Vz, 3)
     End Sub
 
 End Class
