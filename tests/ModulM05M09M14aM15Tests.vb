@@ -150,6 +150,11 @@ Public Class ModulM05M09M14aM15Tests
             .V_d = 5 : .N_d = 10
         End With
         M05.Nachweis_M05_ForAllScrews()
+        ' The tension screw's thread centre in the purlin needs a_1c = 5 · 0.82 along the grain:
+        ' l ≥ 4 · 4.1/sin30° = 32.8 cm, so the 22 cm screw is too short and a 34 cm one fits.
+        Assert.False(M05.ConnectorListV.ConnectorList(0).VM_Okay)
+        M05.ConnectorListV.ConnectorList(0).l_s = 34 : M05.ConnectorListN.ConnectorList(0).l_s = 34
+        M05.Nachweis_M05_ForAllScrews()
         ' By hand: axial force from N F = 10/sin30° = 20 kN; WT-T 8.2 head thread in the rafter
         ' (l_ef 10 cm): R_ax,d = 1.15 · (380/350)² · 0.82 · 10 · 0.8/1.3 = 6.84 kN → 3 screws.
         Dim N = M05.ConnectorListN.ConnectorList(0)
@@ -162,6 +167,11 @@ Public Class ModulM05M09M14aM15Tests
         Assert.Equal("20.00", V("F_N_ax_d"))
         Assert.Equal("17.32", V("F_V_axc_d"))  ' N_d / tan30°
         Assert.Equal("6.84", V("R_N_ax_d_Sp"))
+        ' Pure shear: no tension screw is needed and the check must not fail on 0/0.
+        M05.N_d = 0
+        M05.Nachweis_M05_ForAllScrews()
+        Assert.Equal(0, M05.erf_n_N)
+        Assert.True(M05.ConnectorListV.ConnectorList(0).VM_Okay)
     End Sub
 
     ''' <summary>
