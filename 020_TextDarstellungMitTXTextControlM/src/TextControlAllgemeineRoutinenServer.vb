@@ -110,11 +110,11 @@ Public Class TextControlAllgemeineRoutinenServer
     End Function
 
     ''' <summary>
-    ''' Inserts two characters, LF followed by CR. Any offset arithmetic that spans this break has
+    ''' Inserts two characters, CR followed by LF. Any offset arithmetic that spans this break has
     ''' to count both.
     ''' </summary>
     Public Shared Sub Zeilenumbruch(ByRef tc As ServerTextControl)
-        tc.Selection.Text = vbLf & vbCr
+        tc.Selection.Text = vbCr & vbLf
     End Sub
 
     ''' <summary>
