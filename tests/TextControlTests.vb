@@ -13,16 +13,24 @@ Public Class TextControlTests
         File.WriteAllText(Datei, "<ROOT><DOC>" &
             "<FONT SIZE=""12"" NAME=""Arial"" BOLD=""True""/><TXTID>STR-B03</TXTID>" &
             "<LINE><TEXT T=""b = ""/><VAR>Ausg_b</VAR></LINE>" &
+            "<PIC PATH=""MyPath"" VARIABLENAME=""Ausg_Bild"" SCALE=""50""/>" &
             "<TAB ROWS=""2"" COLS=""2"" BORDERS=""ALL""><COL WIDTH=""30""/><COL WIDTH=""50""/>" &
             "<ROW><CELL><TEXT T=""Breite""/></CELL><CELL><VAR>Ausg_b</VAR><TEXT T="" mm""/></CELL></ROW>" &
             "<ROW><CELL><TXTID>STR-B03</TXTID></CELL><CELL><VAR>Ausg_h</VAR></CELL></ROW></TAB>" &
             "</DOC></ROOT>")
 
+        ' A picture named by a variable, without the optional ALIGN and ENDUNG: pic<value>.bmp, left.
+        Dim Bild = Path.GetFileNameWithoutExtension(Path.GetRandomFileName())
+        Using b As New System.Drawing.Bitmap(20, 10)
+            b.Save(Path.Combine(Path.GetTempPath(), "pic" & Bild & ".bmp"), System.Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+
         Dim tc As New TXTextControl.TextControl
-        Dim Bericht As New XmlZuTextControlClient(tc, Datei, DBCom, New Spracheinstellungen(DBCom, "D", "D", "D"))
-        Bericht.OutputVariables = New System.Collections.Specialized.StringDictionary From {{"Ausg_b", "120"}, {"Ausg_h", "240"}}
+        Dim Bericht As New XmlZuTextControlClient(tc, Datei, DBCom, New Spracheinstellungen(DBCom, "D", "D", "D")) With {.MyPath = Path.GetTempPath()}
+        Bericht.OutputVariables = New System.Collections.Specialized.StringDictionary From {{"Ausg_b", "120"}, {"Ausg_h", "240"}, {"Ausg_Bild", Bild}}
         Bericht.behandleRoot()
         File.Delete(Datei)
+        File.Delete(Path.Combine(Path.GetTempPath(), "pic" & Bild & ".bmp"))
 
         tc.SelectAll()
         Dim Text = tc.Selection.Text
