@@ -148,6 +148,28 @@ Public Class ModulM10M14M0601Tests
         Assert.Equal("1", V("NKL"))
         Assert.Equal("mittel", V("LED"))
         Assert.Equal("DIN1052:2008-12", V("CodeTimber"))
+
+        ' A steel flat 1/24 cm in place of the timber reinforcement (EI_1 = 1152 · 21000) and a
+        ' 0.8x16 screw: the beam's bending check keeps its own k_mod 0.8 (LED mittel), M_d2 = 287
+        ' kNcm, 287 / 1536 / (0.8 · 2.4/1.3) = 0.13, not 0.10 as with k_mod 1.
+        Dim St = EingabeM14(Ber, 0.03)
+        St.Eingabe.VerstaerkungHolz = False
+        St.Para.V_Typ = "SH"
+        With St.Para.Stahl
+            .t = 1
+            .h = 24
+            .f_yk = 23.5
+            .Flachstahl = True
+            .Querschnittswerte.b = 1
+            .Querschnittswerte.h = 24
+            .Querschnittswerte.QuerschnittsID = 1
+        End With
+        StandardQuerschnittswerte.Statik_StandardQuerschnittswerte.get_StandardQuerschnittsParameter(St.Para.Stahl.Querschnittswerte)
+        Aus.set_OutputVariablesM14(St, Schraube("DoTec/MZS plus", 0.8, 16))
+        V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("24192000", V("EI_1"))
+        Assert.Equal("287", V("M_d2"))
+        Assert.Equal("0.13", V("Eta_M2"))
     End Sub
 
     <Fact>
