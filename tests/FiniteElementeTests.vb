@@ -26,6 +26,20 @@ Public Class FiniteElementeTests
         ' f_res is K*u: at a support row it holds the reaction plus the load lumped on that node.
         Assert.Equal(20.0, sys.f_res(1) + q * a / 2, 3)
         Assert.Equal(20.0, sys.f_res(13) + q * a / 2, 3)
+
+        ' The same beam under q as an element load, its elements listed out of chain order so that
+        ' the nodes' dof blocks don't follow one another: mid-span deflection 5*q*L^4/(384*E*I).
+        Dim n As New List(Of Node)
+        For i As Integer = 0 To 4
+            n.Add(New Node(i, i * a))
+        Next
+        Dim el As New List(Of Beam2d) From {New Beam2d(0, 100, 1000, 10, n(0), n(1)), New Beam2d(1, 100, 1000, 10, n(3), n(4)),
+                                             New Beam2d(2, 100, 1000, 10, n(1), n(2)), New Beam2d(3, 100, 1000, 10, n(2), n(3))}
+        Dim ql As New ElementLoad(0, -q, 1)
+        el.ForEach(Sub(e) ql.registerElement(e))
+        Dim sys2 As New FiniteElementeMethode.System(n, el, New List(Of Load) From {ql},
+                                                     New List(Of BC) From {New BC(0, 0, n(0)), New BC(1, 1, n(0)), New BC(2, 1, n(4))}, New List(Of Joint))
+        Assert.Equal(-5 * q * 4 ^ 4 / (384 * 1000 * 100), el(2).u(4), 6)
     End Sub
 
     ' Cantilever L = 3, clamped at node 0, tip load P = -10: clamping moment P*L, tip deflection
