@@ -22,6 +22,21 @@ Public Class NormenTests
         Assert.Equal(0.4 * 0.8902, Schnee.DF_2.si * 10000, 3)
     End Sub
 
+    <Fact>
+    Public Sub EC1_Windzone1_und_Schneefanggitter()
+        Dim EC1 As New Lastannahmen.EC1
+        For Each p In {("wlz", 1.0F), ("z", 10.0F), ("v_b0", 25.0F), ("alpha1", 30.0F), ("R", 1.0F), ("slz", 2.0F), ("A", 250.0F), ("d", 1.0F), ("bsg", 1.0F)}
+            EC1.set_para(p.Item1, p.Item2)
+        Next
+        EC1.update("alpha1")
+        ' Zone 1 is the first row (z_0 = 0.003, z_min = 1): k_r = 0.156, v_m = 31.64, l_v = 0.1233,
+        ' qp = (1 + 7·l_v)·0.5·1.25·v_m² = 1.1658 kN/m², stored / 10000.
+        Assert.Equal(1.1658, EC1.get_qp * 10000, 3)
+        ' sk = (0.642·2 + 0.009)·(1 + (250/728)²) = 1.44548 kN/m²; Fs = sk·b·sin 30°.
+        Assert.Equal(1.44548, EC1.get_sk * 10000, 4)
+        Assert.Equal(0.5 * 1.44548, EC1.get_Fs * 10000, 4)
+    End Sub
+
     ''' <summary>C24 from the code database as the modules read it, as 004 and 035 set it up.</summary>
     Private Shared Function AnhangF() As Statik_DIN.Statik_DIN_AnhangF
         Dim DBCom = NeueDBCom(Ausgabe & "\", VM_DB:=Nothing)
