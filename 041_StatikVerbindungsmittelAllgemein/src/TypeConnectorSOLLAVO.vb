@@ -192,7 +192,7 @@ Public Class TypeConnectorSOLLAVO
         End If
 
         'Body Element
-        If MyTypeConnector.ShearConnection.ConnectionTyp.Length > 2 And MyTypeConnector.ShearConnection.ConnectionTyp.Substring(1, 1) = "H" Then
+        If MyTypeConnector.ShearConnection.ConnectionTyp.Length > 2 AndAlso MyTypeConnector.ShearConnection.ConnectionTyp.Substring(1, 1) = "H" Then
             If Not IsNothing(MyTypeConnector.PointElement) Then
                 MyTypeConnector.BodyElementSpacing.get_StandardSpacings(CurDBControl.TimberCode, MyTypeConnector.ShearConnection.ConnectionTyp.Contains("S"), MyTypeConnector.BodyElement, MyTypeConnector.d_1)
                 set_ElementSpacing(MyTypeConnector.BodyElementSpacing, MyTypeConnector.BodyElement.MaterialProperties.ROH, MyTypeConnector.d_1)
