@@ -305,15 +305,14 @@ Public Class StatikM13_AusgabeIso
                         ' of the point's effective length. At 90° Cos is practically 0, so nothing
                         ' is added.
                         x_min_rand += CurFastener.AxialLoadCapacityPoint.l_ef_Fastener * Math.Cos(CurVar.AngleRAD_Fasterner)
-                        ' Zone 4 ends at mid-span and uses Floor, while zones 1 to 3 use Ceiling
-                        ' on the remaining length. CInt then rounds to nearest with ties to even,
-                        ' e.g. 1.67 becomes 2 and 2.5 becomes 2.
-                        x_max = Math.Floor((i / 8 * CurVar.L_Sys) - x_min_rand)
-                        x_max /= max_ev
+                        ' Zone 4 ends at mid-span and floors the number of spacings in the
+                        ' remaining length, while zones 1 to 3 take its ceiling.
+                        x_max = (i / 8 * CurVar.L_Sys) - x_min_rand
+                        x_max = Math.Floor(x_max / max_ev)
                         nStk = CInt(x_max)
                     Else
-                        x_max = Math.Ceiling((i / 8 * CurVar.L_Sys) - x_min_rand)
-                        x_max /= max_ev
+                        x_max = (i / 8 * CurVar.L_Sys) - x_min_rand
+                        x_max = Math.Ceiling(x_max / max_ev)
                         nStk = CInt(x_max)
                         ' Zone 1 counts one screw more than it has spacings, for the screw at the
                         ' end distance.
@@ -333,16 +332,16 @@ Public Class StatikM13_AusgabeIso
                 .Add("Staffelung", "TRUE")
             Else
                 ' Constant-spacing count, used when staggering fails. Example: n90 = 2, L_Sys =
-                ' 400, end distance 10, l_s·cos ≈ 0, eVM = 17.5 gives Floor(190) / 35 = 5.43 and 2
-                ' · 6.43 = 12.86, rounded to 13 on assignment.
-                n90 = CurVar.n90 * (1 + CInt(Math.Floor(CurVar.L_Sys / 2 - (eVM_Min_Rand + CurFastener.l_s * Math.Cos(CurVar.AngleRAD_Fasterner))) / (CurVar.n90 * eVM)))
+                ' 400, end distance 10, l_s·cos ≈ 0, eVM = 17.5 gives Floor(190 / 35) = 5 and 2
+                ' · 6 = 12.
+                n90 = CurVar.n90 * (1 + CInt(Math.Floor((CurVar.L_Sys / 2 - (eVM_Min_Rand + CurFastener.l_s * Math.Cos(CurVar.AngleRAD_Fasterner))) / (CurVar.n90 * eVM))))
                 .Add("nVM_Stk", CInt(n90 * 2).ToString("0"))
                 .Add("Staffelung", "FALSE")
 
             End If
             ' Same formula as the fallback, always written so the staggered count can be set
             ' beside the constant one. When staggering fails both keys hold the same number.
-            Dim n90_Const As Integer = CurVar.n90 * (1 + CInt(Math.Floor(CurVar.L_Sys / 2 - (eVM_Min_Rand + CurFastener.l_s * Math.Cos(CurVar.AngleRAD_Fasterner))) / (CurVar.n90 * eVM)))
+            Dim n90_Const As Integer = CurVar.n90 * (1 + CInt(Math.Floor((CurVar.L_Sys / 2 - (eVM_Min_Rand + CurFastener.l_s * Math.Cos(CurVar.AngleRAD_Fasterner))) / (CurVar.n90 * eVM))))
             .Add("nVM_StkConst", (n90_Const * 2).ToString("0"))
             .Add("n90", CurFastener.SingleParamterList1(0).ToString("0"))
 
