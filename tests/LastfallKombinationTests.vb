@@ -27,6 +27,20 @@ Public Class LastfallKombinationTests
         Assert.Equal(M_max, SG.SG.M_Stab, 1)
         Assert.Equal(KLED, SG.KLED)
         Assert.Equal(n \ 2, SG.Intervall)
+
+        ' An accidental case a = 1 (KLED 5) leads only under code 5, with q at PSI_1 = 0.5 beside it:
+        ' 20000 · (g + 0.5 · q + 1). Rows: row 0, the g row, q leading under the seven other codes,
+        ' and under code 5 q leading and a leading with q off and on.
+        ReDim Preserve LK.EinzelLastfall(3)
+        LK.EinzelLastfall(3).KLED = 5
+        LK.EinzelLastfall(3).Aussergew = True
+        LK.EinzelLastfall(2).PSI_1 = 0.5 : LK.EinzelLastfall(2).PSI_2 = 0.3
+        ReDim LK.EinzelLastfall(3).SG(1, n)
+        StatikVV.Statik_Einfeldtraeger.SchnittgroessenEinfeldbalkenAusGleichstreckenlast(1, 400, LK.EinzelLastfall(3).SG, n)
+        LK.get_LastfallKombinationen()
+        SG = LK.get_ExtremalSchnittgroessen(1, "M"c, 5, 5, 0, UBound(LK.LastfallKombination), 1, 1, 0, n, New Single() {1, 0.6, 0.8, 0.9, 1, 1})
+        Assert.Equal(20000 * (g + 0.5 * q + 1), SG.SG.M_Stab, 1)
+        Assert.Equal(12, LK.LastfallKombination.Count(Function(R) R.KombinationsBeiwert IsNot Nothing))
     End Sub
 
 End Class

@@ -245,6 +245,14 @@ Public Class ModulM05M09M14aM15Tests
         Assert.Equal("19.6", V("l_effSpitze"))
         Assert.Equal("5.00", V("LSys"))
         Assert.Equal("Muster", V("NameSB"))
+        ' Screws from a1c = 7 cm to mid-span: zone 2 (spacing 20) holds 125 - 77 = 48 cm, ceil(2.4)
+        ' = 3; zone 4 (spacing 40) holds 250 - 197 - 19.61 · cos45° = 39.1 cm, floor(0.98) = 0. At
+        ' constant spacing 1 + floor((250 - 7 - 28 · cos45°) / 17.5) = 13 per half span. The check
+        ' sets the screw force against the resistance T_d.
+        Assert.Equal("3", V("nVM_Stk2"))
+        Assert.Equal("0", V("nVM_Stk4"))
+        Assert.Equal("26", V("nVM_StkConst"))
+        Assert.Equal(6.756, CSng(V("R_hord")), 3)
     End Sub
 
 End Class
