@@ -54,9 +54,12 @@ Public Class HauptprogrammTests
 
         ' Einstellungen > Schraubenparameter... opens the screw editor on the catalogue's types. With
         ' English output, a head diameter changed and saved (Yes to the question) lands in the screw's
-        ' row, whose head form is stored by its German name.
+        ' row, whose head form is stored by its German name, and in its entry of the screw list. The
+        ' length then changed to that of another screw and saved updates that screw, in its row and
+        ' its entry, and leaves the selected screw's entry as it was.
         Dim Typen As String() = Nothing
         Dim Schrauben As Integer
+        Dim Eintraege As String() = Nothing
         Dim Offen As Form = Nothing
         Dim Editor As New Timer With {.Interval = 200}
         AddHandler Editor.Tick,
@@ -76,10 +79,20 @@ Public Class HauptprogrammTests
                     Schrauben = Blaetter.Count
                     VM.SelectedNode = Blaetter.Single(Function(l) VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(CInt(l.Tag)).ArtNr = "DMZ08160")
                     F.Controls.Find("txt_dk", True).Single().Text = "16"
+                    Dim Liste = Function() VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe
+                    Dim Eintrag = Function(Nr As Integer) Liste()(Nr).ArtNr & " " & Liste()(Nr).l_s * 10 & " " & Liste()(Nr).d_k * 10
+                    Dim Nr160 = CInt(VM.SelectedNode.Tag)
+                    Dim Nr240 = Array.FindIndex(Liste(), Function(s) s.ArtNr = "DMZ08240")
                     ' Saved from the editor's message loop: a timer doesn't tick while its own handler runs.
                     Dim Speichern = CType(F.Controls.Find("btn_11", True).Single(), Button)
                     F.BeginInvoke(Sub()
                                       Speichern.PerformClick()
+                                      Dim Erster = Eintrag(Nr160)
+                                      F.Controls.Find("txt_ls", True).Single().Text = "240"
+                                      F.Controls.Find("txt_ArtNr", True).Single().Text = "DMZ08240"
+                                      F.Controls.Find("txt_dk", True).Single().Text = "17"
+                                      Speichern.PerformClick()
+                                      Eintraege = {Erster, Eintrag(Nr160), Eintrag(Nr240)}
                                       F.Close()
                                   End Sub)
                 Next
@@ -97,13 +110,14 @@ Public Class HauptprogrammTests
         Dim Befehl As New OleDb.OleDbCommand("DELETE FROM Tab_Schrauben WHERE ArtNr='DMZ08160' AND Kopfform<>'Senkkopf'", Haupt.DBCom.ConVM_DB)
         Haupt.DBCom.ConVM_DB.Open()
         Befehl.ExecuteNonQuery()
-        Befehl.CommandText = "UPDATE Tab_Schrauben SET d_k=15 WHERE ArtNr='DMZ08160'"
+        Befehl.CommandText = "UPDATE Tab_Schrauben SET d_k=15 WHERE ArtNr IN ('DMZ08160', 'DMZ08240')"
         Befehl.ExecuteNonQuery()
         Haupt.DBCom.ConVM_DB.Close()
         Uhr.Start()
         Assert.Equal({"ASSY VG", "Componelle", "DoTec MZS Duo", "DoTec/MZS plus", "VG", "WT-T"}, Typen)
         Assert.Equal(5, Schrauben)
         Assert.Equal({"Senkkopf 16"}, Zeilen)
+        Assert.Equal({"DMZ08160 160 16", "DMZ08160 160 16", "DMZ08240 240 17"}, Eintraege)
 
         ' Closed from the message loop, which ends as the program's does.
         Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))
