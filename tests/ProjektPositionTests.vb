@@ -234,6 +234,8 @@ Public Class ProjektPositionTests
         Haupt.frmSTRUCTURE.tree_Module.SelectedNode = Haupt.frmSTRUCTURE.tree_Module.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).First()
         Menue("0205")
         Assert.Equal("Soll die Position Pos 1 gelöscht werden?", Meldungen.Last())
+        ' The deleted position's module is selected, and the panel no longer shows the position.
+        Assert.Equal({"Axial beanspruchte Verbindung", ""}, {Haupt.frmSTRUCTURE.tree_Module.SelectedNode?.Text, Panel.txt_CurPosName.Text})
         Assert.Equal(1, PosDaten(Spalte).Length)
         Assert.Equal(1, Baum().Length)
         Menue("0207")
