@@ -61,10 +61,10 @@ Partial Public Class frm_Modul01
 
         With NachweisM01.Eingabe
             .hFirst = TextBoxVerwaltung.ValSng(Me.txt_optHoehe.Text)
-            ' Ridge height bands: 8 or less gives 1, 8 to 18 gives 2, above 18 gives 3. For
+            ' Ridge height bands: 10 or less gives 1, 10 to 18 gives 2, above 18 gives 3. For
             ' example, 12.5 gives 2. Keep these in step with qWind_schreiben.
             Select Case .hFirst
-                Case Is <= 8.0!
+                Case Is <= 10.0!
                     .hID = 1
                 Case Is <= 18.0!
                     .hID = 2
@@ -325,10 +325,10 @@ Partial Public Class frm_Modul01
 
     Private Sub qWind_schreiben()
         Dim hID As Integer
-        ' These height bands must match those in get_EingabeParameter: up to 8 gives 1, up to 18
+        ' These height bands must match those in get_EingabeParameter: up to 10 gives 1, up to 18
         ' gives 2, above that 3. Unlike there, the text is read with Val.
         Select Case Val(Me.txt_optHoehe.Text)
-            Case Is <= 8.0
+            Case Is <= 10.0
                 hID = 1
             Case Is <= 18.0
                 hID = 2
