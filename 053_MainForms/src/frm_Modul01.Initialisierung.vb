@@ -650,7 +650,7 @@ Partial Public Class frm_Modul01
                 CheckedButton.ForeColor = SystemColors.ControlText
                 ' This undoes the step of minus one applied on highlighting. Any index at or below
                 ' Tag is set back to Tag.
-                If CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
+                If Not CheckedButton.Tag = "NONE" AndAlso CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
             End If
 
             'Highlighten des aktuell gewählten Button´s

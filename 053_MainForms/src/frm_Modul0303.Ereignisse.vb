@@ -301,7 +301,7 @@ Partial Public Class frm_Modul0303
                 CheckedButton.ForeColor = Drawing.SystemColors.ControlText
                 ' The previous button gets its base image from Tag back. For the two branded image
                 ' lists, the active button shows the image one below Tag.
-                If CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
+                If Not CheckedButton.Tag = "NONE" AndAlso CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
             End If
         End With
 

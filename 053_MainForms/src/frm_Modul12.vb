@@ -366,7 +366,7 @@ Public Class frm_Modul12
             CheckedButton.ForeColor = SystemColors.ControlText
             ' Restores the previous button's normal icon only if it showed Tag or the active
             ' variant Tag-1. An error icon Tag+1 stays.
-            If CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then
+            If Not CheckedButton.Tag = "NONE" AndAlso CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then
                 CheckedButton.ImageIndex = Val(CheckedButton.Tag)
             End If
         End If

@@ -213,7 +213,7 @@ Partial Public Class frm_Modul13
                     .ForeColor = SystemColors.ControlText
                     ' This undoes the lowered index set for the highlighted button, so the old
                     ' button shows its normal image again.
-                    If .ImageIndex <= Val(.Tag) Then .ImageIndex = Val(.Tag)
+                    If Not .Tag = "NONE" AndAlso .ImageIndex <= Val(.Tag) Then .ImageIndex = Val(.Tag)
                 End With
             End If
             With Button

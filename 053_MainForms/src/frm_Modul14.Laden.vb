@@ -287,7 +287,7 @@ Partial Public Class frm_Modul14
             ' This puts back the button's base image from its Tag, which is needed after the
             ' highlight below lowered it by one. Buttons whose index is already above the Tag
             ' keep their image.
-            If CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
+            If Not CheckedButton.Tag = "NONE" AndAlso CheckedButton.ImageIndex <= Val(CheckedButton.Tag) Then CheckedButton.ImageIndex = Val(CheckedButton.Tag)
         End If
         CurButton.BackColor = ActivatedButtonColor
         If FIRM = "MELLENIA" Or FIRM = "VELRETIX" Then
