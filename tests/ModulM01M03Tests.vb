@@ -253,6 +253,10 @@ Public Class ModulM01M03Tests
             Assert.False(Knopf(5).Enabled)
             Feld("txt_optHoehe").Text = "10"
             Assert.True(Knopf(5).Enabled)
+            ' Up to 10 m the first height band of DIN 1055-4 holds: zone 1 inland gives 0.50.
+            CType(Feld("opt_WLZ2"), RadioButton).Checked = True
+            CType(Feld("opt_WLZ1"), RadioButton).Checked = True
+            Assert.Equal("0.50", Feld("txt_qWind").Text)
             Feld("txt_DaeName").Text = "Steinwolle 140"
             Knopf(5).PerformClick()
             ' The design panel's calculation takes its input with the texts.
