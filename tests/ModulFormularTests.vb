@@ -182,7 +182,8 @@ Public Class ModulFormularTests
     ''' <summary>
     ''' continueCheck finds a box's panel through its GrpIndex: a value out of range (Modul07, screw angle
     ''' 120°, allowed 0..90) and an empty required box (Modul03, V_d) are marked and keep the later panels
-    ''' disabled; the results panel waits for a screw (a type node selected in the tree is none).
+    ''' disabled; the results panel waits for a screw (a type node selected in the tree is none). A cross
+    ''' check's mark (Modul08, notch height against beam height) goes once the other box makes it true.
     ''' </summary>
     <Fact>
     Public Sub FalscheOderFehlendeEingabe_SperrtFolgendePanels()
@@ -209,6 +210,17 @@ Public Class ModulFormularTests
             Assert.False(Finde(F, "btn_P05").Enabled)
             Baum.SelectedNode = ErsteGueltigeSchraube(Baum.Nodes)
             Assert.True(Finde(F, "btn_P05").Enabled)
+
+            ' Modul08, beam 24 cm high: a notch h_e = 5 < 0.3 · 24 is marked; with the beam 15 cm high
+            ' (5 >= 4.5) it is free again.
+            F = Oeffnen(Haupt, "Modul08")
+            Dim h_e As Control = Finde(F, "txt_h_e")
+            h_e.Text = "5"
+            Assert.NotEqual("", Haupt.MainErrProv.GetError(h_e))
+            Assert.False(Finde(F, "btn_P04").Enabled)
+            Finde(F, "txt_h").Text = "15"
+            Assert.Equal("", Haupt.MainErrProv.GetError(h_e))
+            Assert.True(Finde(F, "btn_P04").Enabled)
         Finally
             Beenden(Haupt)
         End Try
