@@ -183,7 +183,8 @@ Public Class ModulFormularTests
     ''' continueCheck finds a box's panel through its GrpIndex: a value out of range (Modul07, screw angle
     ''' 120°, allowed 0..90) and an empty required box (Modul03, V_d) are marked and keep the later panels
     ''' disabled; the results panel waits for a screw (a type node selected in the tree is none). A cross
-    ''' check's mark (Modul08, notch height against beam height) goes once the other box makes it true.
+    ''' check's mark (Modul08, notch height against beam height) goes once the other box makes it true. A
+    ''' screw length alone selects no screw, and the sketch draws without one.
     ''' </summary>
     <Fact>
     Public Sub FalscheOderFehlendeEingabe_SperrtFolgendePanels()
@@ -221,6 +222,16 @@ Public Class ModulFormularTests
             Finde(F, "txt_h").Text = "15"
             Assert.Equal("", Haupt.MainErrProv.GetError(h_e))
             Assert.True(Finde(F, "btn_P04").Enabled)
+
+            ' A screw length typed before the other screw boxes selects no screw: the sketch draws none.
+            For Each Modul In {"Modul08", "Modul10", "Modul12"}
+                F = Oeffnen(Haupt, Modul)
+                Finde(F, "txt_lSr").Text = "L=240mm"
+                Dim Skizze As Control = Finde(F, "PicSystemImage")
+                Using Bild As New Drawing.Bitmap(Skizze.Width, Skizze.Height)
+                    Skizze.DrawToBitmap(Bild, Skizze.ClientRectangle)
+                End Using
+            Next
         Finally
             Beenden(Haupt)
         End Try
