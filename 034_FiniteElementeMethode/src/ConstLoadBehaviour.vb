@@ -45,12 +45,8 @@ Public Class ConstLoadBehaviour
         f_loc(4) = f_y * l / 2
         f_loc(5) = (-f_y) * l ^ 2 / 12
         ' Every dof applies the transpose of Q to f_loc.
-        If dof = 0 Then
-            f_glob = MatrixVektorAlgebra.MatrixVektorRechnung.MatrixUndVektor_Multiplizieren(MatrixVektorAlgebra.MatrizenRechnung.Matrix_Transponieren(Me.Q), f_loc)
-        Else
-            Dim Q_T(,) As Double = MatrixVektorAlgebra.MatrizenRechnung.Matrix_Transponieren(Me.Q)
-            f_glob = MatrixVektorAlgebra.MatrixVektorRechnung.MatrixUndVektor_Multiplizieren(Q_T, f_loc)
-        End If
+        Dim Q_T(,) As Double = MatrixVektorAlgebra.MatrizenRechnung.Matrix_Transponieren(Me.Q)
+        f_glob = MatrixVektorAlgebra.MatrixVektorRechnung.MatrixUndVektor_Multiplizieren(Q_T, f_loc)
         Return f_glob
     End Function
 
