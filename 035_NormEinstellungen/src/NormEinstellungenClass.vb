@@ -25,47 +25,17 @@ Public Class NormEinstellungenClass
     Public Shared Sub SetCurTimberNormIntoDB(ByVal NormID As String, ByVal DBCom As MyDBCom.DBCommands, ByVal MBox As MyMsgBox.ClassMyMsgBox)
         ' Clears every active flag before setting one, so at most one row stays active. If NormID
         ' matches no row, none is active and the following read reports message 1101.
-        Dim tmpstr As String = "UPDATE Tab_Code_TIMBER SET Code=False WHERE Code=True;"
-        Dim tmpCom As New OleDbCommand(tmpstr, DBCom.ConProgrDB)
-        DBCom.ConProgrDB.Open()
-        Try
-            tmpCom.ExecuteNonQuery()
-        Finally
-            DBCom.ConProgrDB.Close()
-        End Try
-        tmpstr = "UPDATE Tab_Code_TIMBER SET Code=True WHERE KennungNAD=?;"
-        tmpCom = New OleDbCommand(tmpstr, DBCom.ConProgrDB)
+        MyDBCom.DBCommands.Ausfuehren("UPDATE Tab_Code_TIMBER SET Code=False WHERE Code=True;", DBCom.ConProgrDB)
         ' A Nothing identifier is sent as an empty string.
-        tmpCom.Parameters.AddWithValue("@KennungNAD", If(NormID, ""))
-        DBCom.ConProgrDB.Open()
-        Try
-            tmpCom.ExecuteNonQuery()
-        Finally
-            DBCom.ConProgrDB.Close()
-        End Try
+        MyDBCom.DBCommands.Ausfuehren("UPDATE Tab_Code_TIMBER SET Code=True WHERE KennungNAD=?;", DBCom.ConProgrDB, If(NormID, ""))
         'Kompletten Datensatz auswerten
         NormEinstellungenTimberLesen(DBCom, MBox)
     End Sub
 
 
     Public Shared Sub SetCurLoadsNormIntoDB(ByVal NormID As String, ByVal DBCom As MyDBCom.DBCommands, ByVal MBox As MyMsgBox.ClassMyMsgBox)
-        Dim tmpstr As String = "UPDATE Tab_Code_LOADS SET Code=False WHERE Code=True;"
-        Dim tmpCom As New OleDbCommand(tmpstr, DBCom.ConProgrDB)
-        DBCom.ConProgrDB.Open()
-        Try
-            tmpCom.ExecuteNonQuery()
-        Finally
-            DBCom.ConProgrDB.Close()
-        End Try
-        tmpstr = "UPDATE Tab_Code_LOADS SET Code=True WHERE KennungNAD=?;"
-        tmpCom = New OleDbCommand(tmpstr, DBCom.ConProgrDB)
-        tmpCom.Parameters.AddWithValue("@KennungNAD", If(NormID, ""))
-        DBCom.ConProgrDB.Open()
-        Try
-            tmpCom.ExecuteNonQuery()
-        Finally
-            DBCom.ConProgrDB.Close()
-        End Try
+        MyDBCom.DBCommands.Ausfuehren("UPDATE Tab_Code_LOADS SET Code=False WHERE Code=True;", DBCom.ConProgrDB)
+        MyDBCom.DBCommands.Ausfuehren("UPDATE Tab_Code_LOADS SET Code=True WHERE KennungNAD=?;", DBCom.ConProgrDB, If(NormID, ""))
         'Kompletten Datensatz auswerten
         NormEinstellungenLoadsLesen(DBCom, MBox)
     End Sub

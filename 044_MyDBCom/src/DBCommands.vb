@@ -100,7 +100,7 @@ Public Class DBCommands
 
 #Region "Schreiben"
 
-    Private Shared Sub Ausfuehren(ByVal SqlStr As String, ByVal Con As OleDbConnection, ByVal ParamArray Werte() As Object)
+    Public Shared Sub Ausfuehren(ByVal SqlStr As String, ByVal Con As OleDbConnection, ByVal ParamArray Werte() As Object)
         Dim Com As New OleDbCommand(SqlStr, Con)
         For Each Wert As Object In Werte
             Com.Parameters.AddWithValue("?", Wert)

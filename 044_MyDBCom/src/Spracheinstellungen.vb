@@ -146,22 +146,15 @@ Public Class Spracheinstellungen
     ''' the index stays 0, so the first item is saved.
     ''' </summary>
     Sub SpracheinstellungenSchreibenKennungFuerEingabe(ByVal MenuItemsVar As Menu.MenuItemCollection)
-        Dim SchreibeSpracheCom As OleDbCommand
         Dim MenuIt As MenuItem
         Dim CheckedID As Integer
 
         Dim SelStr As String
 
         SelStr = "UPDATE Tab_ProgrammParameter SET Wert='" & Replace(Me.LandesKennungInput, "'", "''") & "' WHERE Parameter='SpracheEingabe';"
-        SchreibeSpracheCom = New OleDbCommand(SelStr, DBCom.ConProgrDB)
         ' Each update opens and closes the connection on its own, so the key is already written if
         ' the second update fails.
-        DBCom.ConProgrDB.Open()
-        Try
-            SchreibeSpracheCom.ExecuteNonQuery()
-        Finally
-            DBCom.ConProgrDB.Close()
-        End Try
+        DBCommands.Ausfuehren(SelStr, DBCom.ConProgrDB)
 
         '-----------------
         For Each MenuIt In MenuItemsVar
@@ -173,13 +166,7 @@ Public Class Spracheinstellungen
 
         ' The index is written as text to match the read side, which converts it with CInt.
         SelStr = "UPDATE Tab_ProgrammParameter SET Wert='" & CheckedID & "' WHERE Parameter='SpracheEingabeID';"
-        SchreibeSpracheCom = New OleDbCommand(SelStr, DBCom.ConProgrDB)
-        DBCom.ConProgrDB.Open()
-        Try
-            SchreibeSpracheCom.ExecuteNonQuery()
-        Finally
-            DBCom.ConProgrDB.Close()
-        End Try
+        DBCommands.Ausfuehren(SelStr, DBCom.ConProgrDB)
 
 
     End Sub
@@ -188,7 +175,6 @@ Public Class Spracheinstellungen
     ''' Same as the input version, using LandesKennungOutput and the SpracheAusgabe parameters.
     ''' </summary>
     Sub SpracheinstellungenSchreibenKennungFuerAusgabe(ByVal MenuItemsVar As Menu.MenuItemCollection)
-        Dim SchreibeSpracheCom As OleDbCommand
         Dim MenuIt As MenuItem
         Dim CheckedID As Integer
 
@@ -196,13 +182,7 @@ Public Class Spracheinstellungen
         Dim SelStr As String
 
         SelStr = "UPDATE Tab_ProgrammParameter SET Wert='" & Replace(Me.LandesKennungOutput, "'", "''") & "' WHERE Parameter='SpracheAusgabe';"
-        SchreibeSpracheCom = New OleDbCommand(SelStr, DBCom.ConProgrDB)
-        DBCom.ConProgrDB.Open()
-        Try
-            SchreibeSpracheCom.ExecuteNonQuery()
-        Finally
-            DBCom.ConProgrDB.Close()
-        End Try
+        DBCommands.Ausfuehren(SelStr, DBCom.ConProgrDB)
 
         '-----------------
         For Each MenuIt In MenuItemsVar
@@ -213,13 +193,7 @@ Public Class Spracheinstellungen
         Next
 
         SelStr = "UPDATE Tab_ProgrammParameter SET Wert='" & CheckedID & "' WHERE Parameter='SpracheAusgabeID';"
-        SchreibeSpracheCom = New OleDbCommand(SelStr, DBCom.ConProgrDB)
-        DBCom.ConProgrDB.Open()
-        Try
-            SchreibeSpracheCom.ExecuteNonQuery()
-        Finally
-            DBCom.ConProgrDB.Close()
-        End Try
+        DBCommands.Ausfuehren(SelStr, DBCom.ConProgrDB)
 
     End Sub
 
