@@ -948,8 +948,8 @@ Public Class TextControlAllgemeineRoutinenOberklasse
             textCode = Teilstr + NachTiefstr
             LenWurzel(TiefundWurzelZaehler(1)) = 3
             ' Subtracts 13 for each TIEF pair in front, 6 for [TIEF] and 7 for [/TIEF], because
-            ' those tags are removed from the rebuilt text. Example: prefix 10, Arg1 8 and one pair give 10 + 8 -
-            ' 3 - 13 = 2.
+            ' those tags are removed from the rebuilt text. Example: prefix 10, Arg1 8 and one
+            ' pair give 10 + 8 - 3 - 13 = 2.
             aWurzel(TiefundWurzelZaehler(1)) = VorTiefstr.Length + Arg1.Length - 3 - (Anzahl * 13)
             TiefundWurzelZaehler(1) = TiefundWurzelZaehler(1) + 1
             '

@@ -36,9 +36,8 @@ Partial Public Class frm_MainMDI
 
         Try
 
-            ' Any other exception in the branding block is
-            ' swallowed by the empty Catch. Loading then continues with whatever branding was
-            ' applied before the failure.
+            ' Any other exception in the branding block is swallowed by the empty Catch. Loading
+            ' then continues with whatever branding was applied before the failure.
             Dim CurFirm As String = FIRM
 
             If CurFirm = "RENSAVIK" Then
