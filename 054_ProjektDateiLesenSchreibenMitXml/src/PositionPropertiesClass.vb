@@ -151,10 +151,10 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.EingabeDaten.Saetze) Then
-                    ' VB sizes arrays by upper bound, so New Satz(Count) {} holds Count + 1 slots.
+                    ' ReDim Preserve to upper bound Count keeps the entries in Count + 1 slots.
                     ' With 3 entries there are 4 slots, and the last one, index 3, is kept for the
                     ' new entry.
-                    .EingabeDaten.Saetze = New Satz(curPosition.EingabeDaten.Saetze.Count) {}
+                    ReDim Preserve .EingabeDaten.Saetze(curPosition.EingabeDaten.Saetze.Count)
                     For i = 0 To curPosition.EingabeDaten.Saetze.Count - 1
                         .EingabeDaten.Saetze(i) = curPosition.EingabeDaten.Saetze(i)
                     Next
@@ -192,7 +192,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.EingabeDaten.Saetze) Then
-                    .EingabeDaten.Saetze = New Satz(curPosition.EingabeDaten.Saetze.Count) {}
+                    ReDim Preserve .EingabeDaten.Saetze(curPosition.EingabeDaten.Saetze.Count)
                     For i = 0 To curPosition.EingabeDaten.Saetze.Count - 1
                         .EingabeDaten.Saetze(i).Name = curPosition.EingabeDaten.Saetze(i).Name
                         .EingabeDaten.Saetze(i).Wert = curPosition.EingabeDaten.Saetze(i).Wert
@@ -232,7 +232,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.EingabeDaten.Saetze) Then
-                    .EingabeDaten.Saetze = New Satz(curPosition.EingabeDaten.Saetze.Count) {}
+                    ReDim Preserve .EingabeDaten.Saetze(curPosition.EingabeDaten.Saetze.Count)
                     For i = 0 To curPosition.EingabeDaten.Saetze.Count - 1
                         .EingabeDaten.Saetze(i).Name = curPosition.EingabeDaten.Saetze(i).Name
                         .EingabeDaten.Saetze(i).Wert = curPosition.EingabeDaten.Saetze(i).Wert
@@ -270,7 +270,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.EingabeDaten.Saetze) Then
-                    .EingabeDaten.Saetze = New Satz(curPosition.EingabeDaten.Saetze.Count) {}
+                    ReDim Preserve .EingabeDaten.Saetze(curPosition.EingabeDaten.Saetze.Count)
                     For i = 0 To curPosition.EingabeDaten.Saetze.Count - 1
                         .EingabeDaten.Saetze(i).Name = curPosition.EingabeDaten.Saetze(i).Name
                         .EingabeDaten.Saetze(i).Wert = curPosition.EingabeDaten.Saetze(i).Wert
@@ -314,7 +314,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.EingabeDaten.Saetze) Then
-                    .EingabeDaten.Saetze = New Satz(curPosition.EingabeDaten.Saetze.Count) {}
+                    ReDim Preserve .EingabeDaten.Saetze(curPosition.EingabeDaten.Saetze.Count)
                     For i = 0 To curPosition.EingabeDaten.Saetze.Count - 1
                         .EingabeDaten.Saetze(i).Name = curPosition.EingabeDaten.Saetze(i).Name
                         .EingabeDaten.Saetze(i).Wert = curPosition.EingabeDaten.Saetze(i).Wert
@@ -372,7 +372,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.Ergebnis.Saetze) Then
-                    .Ergebnis.Saetze = New Satz(curPosition.Ergebnis.Saetze.Count) {}
+                    ReDim Preserve .Ergebnis.Saetze(curPosition.Ergebnis.Saetze.Count)
                     For i = 0 To curPosition.Ergebnis.Saetze.Count - 1
                         .Ergebnis.Saetze(i) = curPosition.Ergebnis.Saetze(i)
                     Next
@@ -407,7 +407,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.Ergebnis.Saetze) Then
-                    .Ergebnis.Saetze = New Satz(curPosition.Ergebnis.Saetze.Count) {}
+                    ReDim Preserve .Ergebnis.Saetze(curPosition.Ergebnis.Saetze.Count)
                     For i = 0 To curPosition.Ergebnis.Saetze.Count - 1
                         .Ergebnis.Saetze(i).Name = curPosition.Ergebnis.Saetze(i).Name
                         .Ergebnis.Saetze(i).Wert = curPosition.Ergebnis.Saetze(i).Wert
@@ -445,7 +445,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.Ergebnis.Saetze) Then
-                    .Ergebnis.Saetze = New Satz(curPosition.Ergebnis.Saetze.Count) {}
+                    ReDim Preserve .Ergebnis.Saetze(curPosition.Ergebnis.Saetze.Count)
                     For i = 0 To curPosition.Ergebnis.Saetze.Count - 1
                         .Ergebnis.Saetze(i).Name = curPosition.Ergebnis.Saetze(i).Name
                         .Ergebnis.Saetze(i).Wert = curPosition.Ergebnis.Saetze(i).Wert
@@ -482,7 +482,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.Ergebnis.Saetze) Then
-                    .Ergebnis.Saetze = New Satz(curPosition.Ergebnis.Saetze.Count) {}
+                    ReDim Preserve .Ergebnis.Saetze(curPosition.Ergebnis.Saetze.Count)
                     For i = 0 To curPosition.Ergebnis.Saetze.Count - 1
                         .Ergebnis.Saetze(i).Name = curPosition.Ergebnis.Saetze(i).Name
                         .Ergebnis.Saetze(i).Wert = curPosition.Ergebnis.Saetze(i).Wert
@@ -523,7 +523,7 @@ Public Class PositionPropertiesClass
         If fuegeEin Then
             With curPosition
                 If Not IsNothing(curPosition.Ergebnis.Saetze) Then
-                    .Ergebnis.Saetze = New Satz(curPosition.Ergebnis.Saetze.Count) {}
+                    ReDim Preserve .Ergebnis.Saetze(curPosition.Ergebnis.Saetze.Count)
                     For i = 0 To curPosition.Ergebnis.Saetze.Count - 1
                         .Ergebnis.Saetze(i).Name = curPosition.Ergebnis.Saetze(i).Name
                         .Ergebnis.Saetze(i).Wert = curPosition.Ergebnis.Saetze(i).Wert
