@@ -50,8 +50,8 @@ Public Class ProjektDateiLesen
     Private _SpeichereDaten As Boolean
 
     ''' <summary>
-    ''' Set when positions are cached and recounted by existPositionByName in on-demand mode.
-    ''' Index lookups are bounded by it.
+    ''' Set when positions are cached, and recounted in on-demand mode by existPositionByName and
+    ''' getPositionByIndex. Index lookups are bounded by it.
     ''' </summary>
     Private _countPositionen As Integer
     Public ReadOnly Property CountPositionen() As Integer
@@ -375,6 +375,7 @@ Public Class ProjektDateiLesen
     Public Function getPositionByIndex(ByVal posIndex As Integer) As PrivatePositionDataSetForXml
         Dim res As New PrivatePositionDataSetForXml
         ' The valid range is 0 to CountPositionen - 1. With 4 positions, index 4 is rejected.
+        If Not Me.SpeichereDaten Then Me._countPositionen = Me.XmlDoc.GetElementsByTagName("POSITION").Count
         If posIndex >= 0 And posIndex < Me.CountPositionen Then
             If Me.SpeichereDaten Then
                 Return Me.PositionenDataSet(posIndex)
