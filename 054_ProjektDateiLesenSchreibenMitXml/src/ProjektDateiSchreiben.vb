@@ -98,17 +98,10 @@ Public Class ProjektDateiSchreiben
         ' given strings; nothing checks the date or version format.
         Try
             Dim projektEigenschaftenElement As XmlNode
-            ' The StreamWriter created next opens Path with append set to False, which empties the
-            ' file as soon as it opens. The file gets its content back only from the Save call at
-            ' the end. Every public method here follows this same order.
+            ' The StreamWriter opens Path with append set to False, which empties the file as soon
+            ' as it opens, so it is created only after the tree walk, right before Save. Every
+            ' public method here follows this same order.
             Dim neuesProjektEigenschaftenElement, projektVerwaltungElement As XmlNode
-
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             ' Index 1 is ROOT only because child 0 is the XML declaration. A loaded file without a
             ' declaration, or with a comment or processing instruction before ROOT, moves ROOT to
@@ -149,6 +142,12 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
@@ -157,9 +156,10 @@ Public Class ProjektDateiSchreiben
             ' Closing the XmlTextWriter already closes SWriter underneath it; this second Close
             ' has no further effect.
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
-
+            MessageBox.Show("Die Projektdatei " & Path & " konnte nicht geschrieben werden: " & ex.Message)
         End Try
 
     End Sub
@@ -176,12 +176,6 @@ Public Class ProjektDateiSchreiben
         Try
             Dim projektEigenschaftenElement As XmlNode
             Dim neuesProjektEigenschaftenElement, projektVerwaltungElement As XmlNode
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             ' Same layout rule as above: ROOT must be document child 1 and must have at least two
             ' children.
@@ -206,12 +200,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -231,12 +232,6 @@ Public Class ProjektDateiSchreiben
             Dim projektEigenschaftenElement As XmlNode
             Dim neuesProjektEigenschaftenElement, projektVerwaltungElement As XmlNode
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             projektVerwaltungElement = XmlDoc.ChildNodes(1)
 
             For i As Integer = 0 To 1
@@ -254,12 +249,19 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -280,12 +282,6 @@ Public Class ProjektDateiSchreiben
             Dim projektEigenschaftenElement As XmlNode
             Dim neuesProjektEigenschaftenElement, projektVerwaltungElement As XmlNode 'XmlNode das einen Verweis auf einen Knoten in unserem XML Dokument darstellt
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             projektVerwaltungElement = XmlDoc.ChildNodes(1)
 
             For i As Integer = 0 To 1
@@ -303,12 +299,19 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -326,12 +329,6 @@ Public Class ProjektDateiSchreiben
         Try
             Dim projektEigenschaftenElement As XmlNode
             Dim neuesProjektEigenschaftenElement, projektVerwaltungElement As XmlNode
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             projektVerwaltungElement = XmlDoc.ChildNodes(1)
 
@@ -354,12 +351,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -404,12 +408,6 @@ Public Class ProjektDateiSchreiben
             Dim positionListe As XmlNodeList
             'XmlNodeList
             'Representiert eine Auflistung von XmlNodes
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             vorhanden = False
 
@@ -504,12 +502,19 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -539,12 +544,6 @@ Public Class ProjektDateiSchreiben
             Dim positionListe As XmlNodeList
             'XmlNodeList
             'Representiert eine Auflistung von XmlNodes
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             vorhanden = False
 
@@ -627,12 +626,19 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -660,12 +666,6 @@ Public Class ProjektDateiSchreiben
             Dim anzElement As Integer
 
             Dim vorhanden As Boolean
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             vorhanden = False
 
@@ -713,12 +713,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -745,12 +752,6 @@ Public Class ProjektDateiSchreiben
             Dim anzElement As Integer
 
             Dim vorhanden As Boolean
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             vorhanden = False
 
@@ -797,12 +798,19 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -825,12 +833,6 @@ Public Class ProjektDateiSchreiben
             Dim anzElement As Integer
 
             Dim vorhanden As Boolean
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             vorhanden = False
 
             '2. Element des Dokuments (das ist der root Knoten)
@@ -877,12 +879,19 @@ Public Class ProjektDateiSchreiben
                 End If
 
             Next
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -916,12 +925,6 @@ Public Class ProjektDateiSchreiben
             Dim vorhanden As Boolean
 
             Dim geaenderteSaetze() As Boolean
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             vorhanden = False
 
             '2. Element des Dokuments (das ist der root Knoten)
@@ -1044,12 +1047,19 @@ Public Class ProjektDateiSchreiben
                 End If
 
             Next
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -1084,12 +1094,6 @@ Public Class ProjektDateiSchreiben
             Dim vorhanden, vorhanden2 As Boolean
 
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             vorhanden = False
             vorhanden2 = False
 
@@ -1115,6 +1119,7 @@ Public Class ProjektDateiSchreiben
                         ' the record.
                         If positionElement2.ChildNodes.Item(j).Attributes.GetNamedItem("Name").InnerText.Equals(positionName) Then
                             vorhanden = True
+                            vorhanden2 = False
 
                             ' Both variables hold the POSITION node here, not the EINGABEDATEN
                             ' element.
@@ -1185,12 +1190,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -1224,12 +1236,6 @@ Public Class ProjektDateiSchreiben
             Dim vorhanden As Boolean
 
             Dim geaenderteSaetze() As Boolean
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             vorhanden = False
 
             '2. Element des Dokuments (das ist der root Knoten)
@@ -1342,12 +1348,19 @@ Public Class ProjektDateiSchreiben
                 End If
 
             Next
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -1379,12 +1392,6 @@ Public Class ProjektDateiSchreiben
 
             Dim vorhanden, vorhanden2 As Boolean
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             vorhanden = False
             vorhanden2 = False
 
@@ -1408,6 +1415,7 @@ Public Class ProjektDateiSchreiben
                     For j As Integer = 0 To anzPositionElement - 1
                         If positionElement2.ChildNodes.Item(j).Attributes.GetNamedItem("Name").InnerText.Equals(positionName) Then
                             vorhanden = True
+                            vorhanden2 = False
 
                             ' Both variables hold the POSITION node here, not the ERGEBNIS
                             ' element.
@@ -1478,12 +1486,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -1508,12 +1523,6 @@ Public Class ProjektDateiSchreiben
 
             Dim positionVorhanden, satzVorhanden As Boolean
 
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             positionVorhanden = False
             satzVorhanden = False
@@ -1606,12 +1615,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -1634,12 +1650,6 @@ Public Class ProjektDateiSchreiben
             Dim anzPositionElement, anzSatzElement As Integer
 
             Dim positionVorhanden, satzVorhanden As Boolean
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             positionVorhanden = False
             satzVorhanden = False
@@ -1729,12 +1739,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -1757,12 +1774,6 @@ Public Class ProjektDateiSchreiben
             Dim satzElement, satzElement2 As XmlNode
 
             Dim altesSatzElement, neuesSatzElement As XmlNode
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             positionVorhanden = False
             satzVorhanden = False
@@ -1855,12 +1866,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -1883,12 +1901,6 @@ Public Class ProjektDateiSchreiben
             Dim satzElement, satzElement2 As XmlNode
 
             Dim altesSatzElement, neuesSatzElement As XmlNode
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             positionVorhanden = False
             satzVorhanden = False
@@ -1979,12 +1991,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -2007,12 +2026,6 @@ Public Class ProjektDateiSchreiben
             Dim satzElement, satzElement2 As XmlNode
 
             Dim altesSatzElement, neuesSatzElement As XmlNode
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             positionVorhanden = False
             satzVorhanden = False
@@ -2103,12 +2116,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -2131,12 +2151,6 @@ Public Class ProjektDateiSchreiben
             Dim satzElement, satzElement2 As XmlNode
 
             Dim altesSatzElement, neuesSatzElement As XmlNode
-
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
             positionVorhanden = False
             satzVorhanden = False
@@ -2227,12 +2241,19 @@ Public Class ProjektDateiSchreiben
 
             Next
 
+            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+            Using SWriter As New IO.StreamWriter(Path, False)
+
+            'Einen XmlTextWriter instanzieren
+            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
+
             'Die Xml Datei auf die Festplatte schreiben
             XmlDoc.Save(XmlTxtdWriter)
 
             'Streams schliessen
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -2247,7 +2268,7 @@ Public Class ProjektDateiSchreiben
             Dim xmlEigenschaftenElement, xmlPositionElement, xmlRootElement As XmlNode 'XmlNode das einen Verweis auf einen Knoten in unserem XML Dokument darstellt
 
             'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Dim SWriter As New IO.StreamWriter(Path, False)
+            Using SWriter As New IO.StreamWriter(Path, False)
 
             'Einen XmlTextWriter instanzieren
             Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
@@ -2284,9 +2305,10 @@ Public Class ProjektDateiSchreiben
 
             XmlTxtdWriter.Close()
             SWriter.Close()
+            End Using
 
         Catch ex As Exception
-
+            MessageBox.Show("Die Projektdatei " & Path & " konnte nicht geschrieben werden: " & ex.Message)
         End Try
     End Sub
 
