@@ -190,7 +190,9 @@ ExitMe:
         ' Example: f_h0k = 0.082 * (1 - 0.12) * 350 = 25.26 for scaled d 12 and ROH 350; at
         ' KF_Winkel = 90° DIN gives k_90 = 1.35 + 0.18 = 1.53, so 25.26 / 1.53 = 16.51, stored as
         ' 1.651.
-        ParaHolz.MatProp.Lockleibung.f_hALFAk = ParaHolz.MatProp.Lockleibung.f_hALFAk / 10
+        If NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER <> "SIA265" Then
+            ParaHolz.MatProp.Lockleibung.f_hALFAk = ParaHolz.MatProp.Lockleibung.f_hALFAk / 10
+        End If
 
     End Sub
 
@@ -320,7 +322,7 @@ ExitMe:
                 If NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
                     If CurCon.ScherflaechenMultiplikator = 2 Then
                         If CurCon.VM.Vorgebohrt Then
-                            CurCon.max_l = t_eingedrungen - CurCon.Holz2.t / 2
+                            CurCon.max_l = t_eingedrungen - CurCon.Holz1.t / 2
                         Else
                             CurCon.max_l = t_eingedrungen - 4 * CurCon.VM.MainParas.d_1
                         End If
