@@ -47,11 +47,11 @@ Public Class Statik_DIN1052_Abs12_5
                 ' Prüfen, ob tHolz kleiner als erforderliche Mindestholzdicke t beim 1.te Absatz (t1) ist - wenn ja, wirkt Spalte rechtwinklig zur Faserrichtung ab
                 ' - wenn Nein, wirkt Spalte parallel zur Faserrichtung ab ca. ab Hälfte von t1 bis t1
                 If ParaSpalten.SpaltGefahr And ParaSpalten.Min_t1 > tHolz Then
-                    ' a2c doubles on every call that reaches this branch. a2t is set to 10 d_VM,
-                    ' not raised to it, even if it was larger before.
+                    ' a2c doubles on every call that reaches this branch. a2t is raised to at
+                    ' least 10 d_VM and keeps a larger value.
                     ParaSpalten.VMAbstaendeVergroessern = True
                     a2c = 2 * a2c
-                    a2t = 10 * d_VM
+                    a2t = Math.Max(a2t, 10 * d_VM)
                 Else
                     ParaSpalten.VMAbstaendeVergroessern = False
                 End If
