@@ -43,7 +43,7 @@ Public Class Statik_DIN1052_Abs12_8
                     If SrGefunden.R_axd < CurSr.R_axd Then CurSr = SrGefunden
                 End If
             Case 681, 695 'Schraube MELLENIA Taprox NBS, Piccolo
-                CurSr.xf1k = CurSr.f_headk / (CurSr.ref_ROH_ax ^ 2)
+                CurSr.xf1k = CurSr.f_axk / (CurSr.ref_ROH_ax ^ 2)
                 CurSr.xf2k = CurSr.f_headk / (CurSr.ref_ROH_head ^ 2)
 
                 CurSr.f_2k = 0
@@ -300,7 +300,7 @@ Public Class Statik_DIN1052_Abs12_8
                     CurSr.MainParas.d_k = 3.5
                 End If
 
-                If CurSr.VMSpitze.ParaWT.BETA_Grad < (Math.PI / 3) Then
+                If CurSr.VMSpitze.ParaWT.BETA_Grad * Math.PI / 180 < (Math.PI / 3) Then
                     CurSr.MainParas.R_axk = 0
                     CurSr.MainParas.R_axd = 0
                 ElseIf CurSr.MainParas.f_2k = 0 Then
@@ -484,7 +484,7 @@ Public Class Statik_DIN1052_Abs12_8
                             ' Shaft
                             If CurSr.VMKopf.Druck Then
                                 CurSr.VMSchaft.R_td = 0
-                                CurSr.VMSchaft.R_cd = Math.Min(SrGefunden.R_axd, StatikSchrauben.Statik_SchraubenTordetro.get_TORDETRO_VG_Rkid(CurSr.VMSchaft.ROH_Mat, CurSr.MainParas.d_1))
+                                CurSr.VMSchaft.R_cd = Math.Min(SrGefunden.R_axd, 0.8 * StatikSchrauben.Statik_SchraubenTordetro.get_TORDETRO_VG_Rkid(CurSr.VMSchaft.ROH_Mat, CurSr.MainParas.d_1))
                             Else
                                 CurSr.VMSchaft.R_td = SrGefunden.R_axd
                                 CurSr.VMSchaft.R_cd = 0
@@ -797,7 +797,7 @@ Public Class Statik_DIN1052_Abs12_8
                     Else
                         SrGefunden.f_1k = SrGefunden.xf1k * (CurSr.VMSpitze.ROH_Mat ^ 2)
 
-                        StatikSchrauben.Statik_VM_Aldenia.get_R_ax_ALDENIA(SrGefunden, 100, 90, CurSr.VMSpitze.k_mod, CurSr.VMKopf.ROH_Mat <> 0, 0, CurSr.VMKopf.k_mod)
+                        StatikSchrauben.Statik_VM_Aldenia.get_R_ax_ALDENIA(SrGefunden, 100, 90, CurSr.VMSpitze.ROH_Mat, CurSr.VMKopf.ROH_Mat <> 0, CurSr.VMSpitze.k_mod, 1.3)
 
                         CurSr.VMKopf.R_axd = SrGefunden.R_axd
 
