@@ -37,11 +37,12 @@ Public Class Statik_DIN1052_AnhangG
                                                         ByVal ANAHNG_G_CHAR As Boolean)
         ' Must run first, since every routine below reads the Shared fields it sets.
         Call BerechnungsParameterZuweisen(CurCon, ANAHNG_G_CHAR)
-        ' Exits when member 1, or for HH and HHH member 2, has no embedding strength. No results
-        ' are written then, and the formulas that divide by these values are never reached.
+        ' Exits when member 1, for HH and HHH member 2, or for HHH member 3 has no embedding
+        ' strength. No results are written then, and the formulas that divide by these values
+        ' are never reached.
         If (f_h1d = 0 Or _
                 ((CurCon.V_Typ = "HH" And f_h2d = 0) Or _
-                ((CurCon.V_Typ = "HHH" And f_h2d = 0)))) Then Exit Sub
+                ((CurCon.V_Typ = "HHH" And (f_h2d = 0 Or f_h3d = 0))))) Then Exit Sub
 
         'First get design values
         Select Case CurCon.V_Typ
@@ -216,7 +217,7 @@ Public Class Statik_DIN1052_AnhangG
         End If
         CurCon.BemWerte(2).dR_EC5 = False
 
-        If BETA1 * (1 + 4 * NUE1 * (tV / t1) ^ 2) + 2 * BETA1 ^ 2 * (1 + t2 / t1 + (t2 / t1) ^ 2 + 4 * (tV / t1) + 8 * (tV / t1) ^ 2 + 4 * (tV / t1) * (t2 / t1) - 2 * NUE1 * (tV / t1) ^ 2) + _
+        If BETA1 * (1 - 4 * NUE1 * (tV / t1) ^ 2) + 2 * BETA1 ^ 2 * (1 + t2 / t1 + (t2 / t1) ^ 2 + 4 * (tV / t1) + 8 * (tV / t1) ^ 2 + 4 * (tV / t1) * (t2 / t1) - 2 * NUE1 * (tV / t1) ^ 2) + _
            BETA1 ^ 3 * (t2 / t1) ^ 2 - BETA1 * (1 + 4 * (tV / t1) + t2 / t1) < 0 Then
             CurCon.BemWerte(3).R_d = 0
         Else
@@ -998,7 +999,7 @@ Public Class Statik_DIN1052_AnhangG
                                                                                                                                CurCon.R_ges.R_d, _
                                                                                                                                CurCon.FaktorRopeEffect, _
                                                                                                                                CurCon.R_axd, _
-                                                                                                                               7, _
+                                                                                                                               6, _
                                                                                                                                11)
             Call get_R_VMduennSaH_frei(CurCon.BemWerte)
             CurCon.BemWerte(3) = get_R_FormelV12Fuge1()
