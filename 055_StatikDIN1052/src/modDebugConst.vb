@@ -107,7 +107,9 @@ Public Class Statik_DIN1052_Abs7_1_2_Tab4
         ' Every item is hidden first, so only IDs listed for this module and control end up
         ' visible.
         For j = 0 To UBound(PropertiesEinwirkungen)
-            PropertiesEinwirkungen(j).MyMenuItem.Visible = False
+            If PropertiesEinwirkungen(j).MyMenuItem IsNot Nothing Then
+                PropertiesEinwirkungen(j).MyMenuItem.Visible = False
+            End If
         Next
 
         For i = 0 To UBound(CurEinwirkungen)
@@ -265,7 +267,7 @@ Public Class Statik_DIN1052_Abs8_6_2
             If .VM.VM_ParaM03.VMKopf.L_ef > (.QGeo.h) / Math.Sin(.VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI) Then
                 ' The head is capped at the path through part 1, and the cut amount goes to the
                 ' tip.
-                dummy_f = (.QGeo.h) / Math.Sin(.VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI) - .VM.VM_ParaM03.VMKopf.L_ef
+                dummy_f = .VM.VM_ParaM03.VMKopf.L_ef - (.QGeo.h) / Math.Sin(.VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI)
                 .VM.VM_ParaM03.VMKopf.L_ef = (.QGeo.h) / Math.Sin(.VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI)
                 .VM.VM_ParaM03.VMSpitze.L_ef = .VM.VM_ParaM03.VMSpitze.L_ef + dummy_f
             End If
@@ -275,14 +277,14 @@ Public Class Statik_DIN1052_Abs8_6_2
                 ' The head is raised to at least 4·d_1, and the tip gives up the same amount.
                 dummy_f = 4 * CurSr.d_1 - .VM.VM_ParaM03.VMKopf.L_ef
                 .VM.VM_ParaM03.VMKopf.L_ef = 4 * CurSr.d_1
-                .VM.VM_ParaM03.VMSpitze.L_ef = .VM.VM_ParaM03.VMSpitze.L_ef + dummy_f
+                .VM.VM_ParaM03.VMSpitze.L_ef = .VM.VM_ParaM03.VMSpitze.L_ef - dummy_f
             End If
 
             'Nachweis Spitze nicht größer als Höhe zulässig
             If .VM.VM_ParaM03.VMSpitze.L_ef > (CurTQS2.QGeo.h) / Math.Sin(CurTQS2.VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI) Then
                 ' The tip uses part 2's height and angle. Its surplus returns to the head, which
                 ' can then exceed the first cap again.
-                dummy_f = (CurTQS2.QGeo.h) / Math.Sin(CurTQS2.VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI) - .VM.VM_ParaM03.VMSpitze.L_ef
+                dummy_f = .VM.VM_ParaM03.VMSpitze.L_ef - (CurTQS2.QGeo.h) / Math.Sin(CurTQS2.VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI)
                 .VM.VM_ParaM03.VMSpitze.L_ef = (CurTQS2.QGeo.h) / Math.Sin(CurTQS2.VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI)
                 .VM.VM_ParaM03.VMKopf.L_ef = .VM.VM_ParaM03.VMKopf.L_ef + dummy_f
             End If
@@ -293,7 +295,7 @@ Public Class Statik_DIN1052_Abs8_6_2
                 ' earlier limit.
                 dummy_f = 4 * CurSr.d_1 - .VM.VM_ParaM03.VMSpitze.L_ef
                 .VM.VM_ParaM03.VMSpitze.L_ef = 4 * CurSr.d_1
-                .VM.VM_ParaM03.VMKopf.L_ef = .VM.VM_ParaM03.VMKopf.L_ef + dummy_f
+                .VM.VM_ParaM03.VMKopf.L_ef = .VM.VM_ParaM03.VMKopf.L_ef - dummy_f
             End If
 
             'L-Beiwert
