@@ -863,7 +863,7 @@ Public Class StatikM01_Berechnung
 
                     M01.Berechnung.CurSrBem(Yi).R_axdGL90 = M01.Berechnung.Sr90.k_modGL * M01.Berechnung.Sr90.R_axkGL_Zug / 1.3
                     M01.Berechnung.CurSrBem(Yi).R_axdSp90 = M01.Berechnung.Sr90.k_modSp * M01.Berechnung.Sr90.R_axkSp_Zug / 1.3
-                    M01.Berechnung.CurSrBem(Yi).R_axd90 = Min(M01.Berechnung.CurSrBem(Yi).R_axdGL_Zug, M01.Berechnung.CurSrBem(Yi).R_axdSp_Zug)
+                    M01.Berechnung.CurSrBem(Yi).R_axd90 = Min(M01.Berechnung.CurSrBem(Yi).R_axdGL90, M01.Berechnung.CurSrBem(Yi).R_axdSp90)
                 End If
             End If
 
@@ -1171,7 +1171,7 @@ Public Class StatikM01_Berechnung
 
             ' The ratio A_Dach/A_1 is 2 for the halved gable and 1 otherwise. CInt rounds half to
             ' even.
-            AnzDachSparrenVerlesen = CInt(CInt(M01.Eingabe.A_Dach / A_1) * (Math.Ceiling(A_1 / L_GL / M01.Eingabe.e_Sp) + 1))
+            If A_1 <> 0 Then AnzDachSparrenVerlesen = CInt(CInt(M01.Eingabe.A_Dach / A_1) * (Math.Ceiling(A_1 / L_GL / M01.Eingabe.e_Sp) + 1))
 
         End If
 
@@ -1203,7 +1203,7 @@ Public Class StatikM01_Berechnung
                     If M01.Berechnung.a1 > L_Sp / 4 Then M01.Berechnung.a1 = L_Sp / 4
                     If M01.Berechnung.a2 > L_Sp / 2 Then M01.Berechnung.a2 = L_Sp / 2
 
-                    If M01.Berechnung.a3 > M01.Berechnung.LTraufe / 2 Then M01.Berechnung.a1 = M01.Berechnung.LTraufe / 2
+                    If M01.Berechnung.a3 > M01.Berechnung.LTraufe / 2 Then M01.Berechnung.a3 = M01.Berechnung.LTraufe / 2
                     If M01.Berechnung.a4 > M01.Berechnung.LTraufe / 2 Then M01.Berechnung.a4 = M01.Berechnung.LTraufe / 2
 
                     ' A_3 is the edge area, A_4 the corner area and A_6 the rest. Each gets its
@@ -1231,7 +1231,7 @@ Public Class StatikM01_Berechnung
                     If M01.Berechnung.a1 > M01.Eingabe.L_Sp / 2 Then M01.Berechnung.a1 = M01.Eingabe.L_Sp / 2
                     If M01.Berechnung.a2 > M01.Eingabe.L_Sp / 2 Then M01.Berechnung.a2 = M01.Eingabe.L_Sp / 2
 
-                    If M01.Berechnung.a3 > M01.Berechnung.LTraufe / 2 Then M01.Berechnung.a1 = M01.Berechnung.LTraufe / 2
+                    If M01.Berechnung.a3 > M01.Berechnung.LTraufe / 2 Then M01.Berechnung.a3 = M01.Berechnung.LTraufe / 2
                     If M01.Berechnung.a4 > M01.Berechnung.LTraufe / 2 Then M01.Berechnung.a4 = M01.Berechnung.LTraufe / 2
 
                     Select Case FIRM
@@ -1517,6 +1517,8 @@ Public Class StatikM01_Berechnung
         sw2.Close()
         sw1.Close()
         sw.Close()
+        Status.Close()
+        Status.Dispose()
 
     End Sub
 
