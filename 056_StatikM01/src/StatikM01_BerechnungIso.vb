@@ -356,8 +356,12 @@ Public Class StatikM01_BerechnungIso
                 End If
 
             ElseIf M01_INTERN Then
-                CurConnector.ToolTipText = CurConnector.ToolTipText & "(" & VersagensUrsache & ")"
+                CurConnector.VM_Okay = False
+                CurConnector.SolutionFound = False
+                CurConnector.ToolTipText = "(" & VersagensUrsache & ")"
             Else
+                CurConnector.VM_Okay = False
+                CurConnector.SolutionFound = False
                 CurConnector.ToolTipText = ""
             End If
 
@@ -419,6 +423,8 @@ Public Class StatikM01_BerechnungIso
 
         ' Every early exit below leaves the screw marked as not suitable.
         CurConnector.VM_Okay = False
+        Cur_eSchr1 = 0
+        Cur_eSchr2 = 0
 
 
         If DaeDruckfest = True Then
@@ -937,7 +943,7 @@ NeueGrundlatteT1000F:
 
             ' und Querschnittsschwächung für M_y 
 
-            If qd(Lasti).SchnittkraefteFeld(0).ETA_Biegeknicken > 1 Or qd(Lasti).SchnittkraefteStützeDruck(0).ETA_BiegeDruck > 1 Or qd(Lasti).SchnittkraefteStützeZug(0).ETA_BiegeZug > 1 Or qd(Lasti).SchnittkraefteFeld(0).ETA_vz > 1 Or SIGMA_Dae(Lasti) / (1.1 * Sima10) > 1 Then
+            If qd(Lasti).SchnittkraefteFeld(0).ETA_Biegeknicken > 1 Or qd(Lasti).SchnittkraefteStützeDruck(0).ETA_BiegeDruck > 1 Or qd(Lasti).SchnittkraefteStützeZug(0).ETA_BiegeZug > 1 Or qd(Lasti).SchnittkraefteStützeZug(0).ETA_vz > 1 Or SIGMA_Dae(Lasti) / (1.1 * Sima10) > 1 Then
 
                 eSchr_GL(0) = eSchr_GL(0) - 5
 
@@ -1348,7 +1354,11 @@ NeueGrundlatteT1000F:
 
             '##### Zahl der nebeneinander liegenden Grundlatten
 
-            eAnz = CInt(CInt(A_Dach / LTraufe_Proj) * (Math.Ceiling(LTraufe_Proj / LTraufe_SOG / e_Sp) + 1))
+            If LTraufe_Proj = 0 Or LTraufe_SOG = 0 Then
+                eAnz = 0
+            Else
+                eAnz = CInt(CInt(A_Dach / LTraufe_Proj) * (Math.Ceiling(LTraufe_Proj / LTraufe_SOG / e_Sp) + 1))
+            End If
         End If
 
 
@@ -1391,7 +1401,7 @@ NeueGrundlatteT1000F:
 
                     If a2 > A_Dach_sog / 2 Then a2 = CSng(A_Dach_sog / 2)
 
-                    If a3 > (LTraufe) / 2 Then a1 = CSng((LTraufe) / 2)
+                    If a3 > (LTraufe) / 2 Then a3 = CSng((LTraufe) / 2)
 
                     If a4 > (LTraufe) / 2 Then a4 = CSng((LTraufe) / 2)
 
@@ -1415,7 +1425,7 @@ NeueGrundlatteT1000F:
                 Case 1
                     If a1 > L_Sp / 2 Then a1 = CSng(L_Sp / 2)
                     If a2 > L_Sp / 2 Then a2 = CSng(L_Sp / 2)
-                    If a3 > LTraufe / 2 Then a1 = CSng(LTraufe / 2)
+                    If a3 > LTraufe / 2 Then a3 = CSng(LTraufe / 2)
                     If a4 > LTraufe / 2 Then a4 = CSng(LTraufe / 2)
 
                     Select Case CurDBConnect.KennungFirma
