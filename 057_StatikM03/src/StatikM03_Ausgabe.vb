@@ -352,7 +352,7 @@ Public Class StatikM03_Ausgabe
                 Case "PRIROTO"
                     'Artikelnummnr überschreiben
                     .Add("ArtNr_VM", "(" & SrListe(SchraubenIndex).ArtNr & ")")
-                    If SrListe(SchraubenIndex).VM_Grp = 5 Then
+                    If SrListe(SchraubenIndex).VM_Grp = 5 OrElse SrListe(SchraubenIndex).VM_Node Is Nothing Then
                         .Add("Schraube", SrListe(SchraubenIndex).VM_Name)
                         .Add("SchraubePart1", SrListe(SchraubenIndex).NamePart1)
                         .Add("SchraubePart2", SrListe(SchraubenIndex).NamePart2 & " (" & CurVar.Connection.VM.MainParas.ArtNr & ")")
