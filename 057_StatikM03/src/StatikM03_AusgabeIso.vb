@@ -388,7 +388,7 @@ Public Class StatikM03_AusgabeIso
             OutputVar.Add("R_axd_Schaft", (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacityBody.R_ax_td * Faktor / 2).ToString(Rand_VR))
             OutputVar.Add("R_axd_Spitze", (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacityPoint.R_ax_td * Faktor / 2).ToString(Rand_VR))
             OutputVar.Add("R_axd_0", (2 * CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacity.R_ax_td * Faktor).ToString(Rand_VR))
-            OutputVar.Add("F_axRd", "2 · " & (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).ShearLoadCapacity.dR_R * Faktor).ToString(Rand_VR) & " = " & (2 * CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacity.R_ax_td * Faktor).ToString(Rand_VR))
+            OutputVar.Add("F_axRd", "2 · " & (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacity.R_ax_td * Faktor).ToString(Rand_VR) & " = " & (2 * CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacity.R_ax_td * Faktor).ToString(Rand_VR))
         Else
             OutputVar.Add("R_axk_Kopf", (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacityHead.R_ax_tk * Faktor).ToString(Rand_VR))
             OutputVar.Add("R_axk_Schaft", (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacityBody.R_ax_tk * Faktor).ToString(Rand_VR))
@@ -400,7 +400,7 @@ Public Class StatikM03_AusgabeIso
             OutputVar.Add("F_axRd", (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacity.R_ax_td * Faktor).ToString(Rand_VR))
         End If
 
-        OutputVar.Add("R_axk_0", (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacity.R_ax_td * Faktor).ToString(Rand_VR))
+        OutputVar.Add("R_axk_0", (CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacity.R_ax_tk * Faktor).ToString(Rand_VR))
         ' Scaled by the number of shear planes. FugenFaktor prints "2 · " whenever the
         ' multiplicator is not 1, so the text reads correctly only for values 1 and 2.
         OutputVar.Add("R_axd", (CurVar.ShearConnection.ShearPlaneMultiplicator * CurVar.MyConnectorList.ConnectorList(SchraubenIndex).AxialLoadCapacity.R_ax_td * Faktor).ToString(Rand_VR))
