@@ -172,8 +172,8 @@ Public Class StatikM03_Berechnung
                     ' where this ratio would grow without bound. Math.Acos returns NaN whenever
                     ' the ratio's magnitude exceeds 1, for example when sin of the connection
                     ' angle is larger than cos of the fastener angle.
-                    M03.Connection.VM.VMKopf.ParaWT.ALFA_Grad = Math.Acos(Math.Sin(M03.Connection.ALFA_RAD + M03.Connection.ALFA_XY_RAD) / Math.Cos(M03.Connection.VM.ALFA_VM_GRAD / 180 * Math.PI))
-                    M03.Connection.VM.VMSchaft.ParaWT.ALFA_Grad = Math.Acos(Math.Sin(M03.Connection.ALFA_XY_RAD) / Math.Cos(M03.Connection.VM.ALFA_VM_GRAD / 180 * Math.PI))
+                    M03.Connection.VM.VMKopf.ParaWT.ALFA_Grad = Math.Acos(Math.Sin(M03.Connection.ALFA_RAD + M03.Connection.ALFA_XY_RAD) / Math.Cos(M03.Connection.VM.ALFA_VM_GRAD / 180 * Math.PI)) * 180 / Math.PI
+                    M03.Connection.VM.VMSchaft.ParaWT.ALFA_Grad = Math.Acos(Math.Sin(M03.Connection.ALFA_XY_RAD) / Math.Cos(M03.Connection.VM.ALFA_VM_GRAD / 180 * Math.PI)) * 180 / Math.PI
                 End If
             End If
 
@@ -342,7 +342,7 @@ Public Class StatikM03_Berechnung
                             M03.aVM_H2 = StatikDIN1052.Statik_DIN1052_Abs12_5.get_NagelAbstaendeDIN1052(M03.Connection.Holz2.KF_Winkel, M03.Connection.Holz2.MatProp.charWerte.ROH, M03.Connection.Holz2.MatProp.Material.Index, M03.Connection.VM.MainParas.VM_Grp, M03.Connection.VM.MainParas.d_1, M03.Connection.VM.MainParas.d_k, M03.Connection.VM.Vorgebohrt, ZusatzScherfugeM09)
 
                             If M03.Connection.VerstaerkungVorh Or M03.Connection.ZwischenSchichtVorh Then
-                                M03.aVM_V = StatikDIN1052.Statik_DIN1052_Abs12_5.get_NagelAbstaendeDIN1052(M03.Connection.Verstaerkung.KF_Winkel, M03.Connection.Verstaerkung.MatProp.charWerte.ROH, M03.Connection.Verstaerkung.MatProp.Material.Index, M03.Connection.VM.MainParas.VM_Grp, M03.Connection.VM.MainParas.d_1, M03.Connection.VM.MainParas.d_k, False, ZusatzScherfugeM09)
+                                M03.aVM_V = StatikDIN1052.Statik_DIN1052_Abs12_5.get_NagelAbstaendeDIN1052(M03.Connection.Verstaerkung.KF_Winkel, M03.Connection.Verstaerkung.MatProp.charWerte.ROH, M03.Connection.Verstaerkung.MatProp.Material.Index, M03.Connection.VM.MainParas.VM_Grp, M03.Connection.VM.MainParas.d_1, M03.Connection.VM.MainParas.d_k, M03.Connection.VM.Vorgebohrt, ZusatzScherfugeM09)
                             End If
                         ElseIf NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "SIA265" Then
 
