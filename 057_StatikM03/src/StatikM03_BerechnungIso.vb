@@ -425,7 +425,7 @@ Public Class StatikM03_BerechnungIso
                             Return False
                         End If
                     End If
-                    If (CurConnector.VM_Typ <> "1glattNagel" Or My_KLED_ID > 2) And (TimberElement1.MaterialProperties.MaterialIndex <> HolzFeuchteKlassen.Stahlblech Or TimberElement1.MaterialProperties.MaterialIndex = HolzFeuchteKlassen.Stahlmaterial) Then
+                    If (CurConnector.VM_Typ <> "1glattNagel" Or My_KLED_ID > 2) And (TimberElement1.MaterialProperties.MaterialIndex <> HolzFeuchteKlassen.Stahlblech And TimberElement1.MaterialProperties.MaterialIndex <> HolzFeuchteKlassen.Stahlmaterial) Then
                         CurConnector.get_R_ax(My_NKL_ID, My_KLED_ID)
                     End If
                     CurConnector.get_R_l(My_NKL_ID, My_KLED_ID)
