@@ -232,8 +232,8 @@ Public Class StatikM03_Grafik
                 bem_03_t3 = d_03_P2.ToString(ScaleF)
                 l_03_P11 = "txt_tSt"
 
-                ' Middle steel suppresses reinforcement on the middle section and the third layer;
-                ' an intermediate layer is still drawn.
+                ' Middle steel suppresses reinforcement on both faces of the middle section; an
+                ' intermediate layer is still drawn.
                 iStahlMitte = True
         End Select
 
@@ -884,8 +884,7 @@ Public Class StatikM03_Grafik
         If Len(CurCon.Connection.V_Typ) = 3 Or CurCon.Connection.ScherflaechenMultiplikator = 2 Then
             ' Third layer: the previous layer rectangle is shifted right by the middle thickness;
             ' Y values are reused from it.
-            If ((CurCon.Connection.ZwischenSchichtVorh = True Or CurCon.Connection.VerstaerkungVorh = True) _
-                 And iStahlMitte = False) = True Then
+            If CurCon.Connection.VerstaerkungVorh = True And iStahlMitte = False Or CurCon.Connection.ZwischenSchichtVorh = True Then
                 'Schale 3
 
                 a_P02(0).X = a_P02(0).X + SHohe1_hMin * Scale_03_l
@@ -975,6 +974,8 @@ Public Class StatikM03_Grafik
 
         ' Chains are drawn last, after every slot has been filled.
         draw_Bemassung(Display, NameOfCurTBox)
+
+        SchraubenPen.Dispose()
 
     End Sub
 
