@@ -397,7 +397,7 @@ Public Class StatikM03_GrafikIso
                 Case 0.0
                     ElementA_K_Gesamt = 3 * X_H_Gesamt
                     ElementA_ges_K = ElementA_K_Gesamt
-                Case Math.PI / 2.0
+                Case CSng(Math.PI / 2.0)
                     ElementA_K_Gesamt = 1.5 * X_H_Gesamt
                     ElementA_ges_K = ElementA_ges_Z
                 Case Else
@@ -856,7 +856,7 @@ Public Class StatikM03_GrafikIso
 
             ' Right-face layer of the middle member, only in double shear.
             If (Len(M03.ShearConnection.ConnectionTyp) = 3 Or M03.ShearConnection.ShearPlaneMultiplicator = 2) _
-            And ((M03.ShearConnection.ZwischenSchichtVorh Or M03.ShearConnection.VerstaerkungVorh) And Not i_i) Then
+            And ((M03.ShearConnection.VerstaerkungVorh And Not i_i) Or M03.ShearConnection.ZwischenSchichtVorh) Then
                 Punkte(0).X = Punkte(0).X + Bauteil2_tdz * R_Faktor
                 Punkte(1).X = Punkte(0).X
                 Punkte(2).X = Punkte(0).X + Zwischen_tdz * R_Faktor
@@ -947,6 +947,7 @@ Public Class StatikM03_GrafikIso
             ' Runs last because it draws every BemKetten slot filled above.
             draw_Bemassung(Display, NameOfCurTBox)
         End With
+        BemPen.Dispose()
 
 
     End Sub
