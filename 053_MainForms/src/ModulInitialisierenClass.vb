@@ -578,6 +578,7 @@ Public Class ModulInitialisierenClass
         With statikMBerechnungObj
             .DBCom = DBCom
             .Sprache = Sprache
+            .MBox = frmMainMDI.MBox
             .Statik_DIN_AnhangF_Obj = frmMainMDI.statik_DIN_AnhangF_Obj
             .StatikM10_BerechnungObj = StatikM10BerechnungObj
             .VM_IntitialisierenObj = frmModulePropertiesClass.frmModProp.VM_InitialisierenObj

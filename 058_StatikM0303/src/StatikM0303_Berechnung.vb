@@ -189,6 +189,15 @@ Public Class StatikM0303_Berechnung
             _Sprache = Value
         End Set
     End Property
+    Private _MBox As MyMsgBox.ClassMyMsgBox
+    Public Property MBox() As MyMsgBox.ClassMyMsgBox
+        Get
+            Return _MBox
+        End Get
+        Set(ByVal Value As MyMsgBox.ClassMyMsgBox)
+            _MBox = Value
+        End Set
+    End Property
     Public ReadOnly Property FIRM() As String
         Get
             Return _FIRM
@@ -293,7 +302,8 @@ Public Class StatikM0303_Berechnung
             Case 0, 1
                 ' The lever arm grows in steps of 1 and is never reset between load cases, so
                 ' the final value satisfies all of them. There is no upper bound: a load case
-                ' is left only when both ratios are at most 1.
+                ' is left only when both ratios are at most 1. An edge ratio above 1 that a
+                ' longer lever arm cannot lower ends the search with a message.
                 For i = 0 To UBound(M0303.LF)
 NeuBerechnung:
                     M0303.Binder.GeoProp.h_Rand_Cal = CSng(M0303.Binder.GeoProp.h_Rand + x_SRBinderPlatte * Tan(M0303.Binder.GeoProp.ALFA_RAD_AUSSEN) - x_SRBinderPlatte * Tan(M0303.Binder.GeoProp.ALFA_RAD_INNEN))
@@ -309,6 +319,10 @@ NeuBerechnung:
                     ' Abs is used because the bracket turns negative when half the shear
                     ' difference exceeds dM / h_Schnitt.
                     If Max(Abs(M0303.Binder.Nachweise(i).MUE_TAU_Rand), Abs(M0303.Binder.Nachweise(i).Mue_Tau_Schnitt)) > 1 Then
+                        If h_Schnitt > 0 AndAlso Abs(M0303.Binder.Nachweise(i).MUE_TAU_Rand) > 1 AndAlso (M0303.Binder.Nachweise(i).TAU_Rand < 0 OrElse Single.IsInfinity(M0303.Binder.Nachweise(i).MUE_TAU_Rand)) Then
+                            MBox.ShowMyMessage(10103) 'Der Schubnachweis am Rand ist mit keinem Hebelarm erfuellbar.
+                            Exit For
+                        End If
                         h_Schnitt = h_Schnitt + 1
                         GoTo NeuBerechnung
                     Else
@@ -338,7 +352,7 @@ NeuBerechnung:
                 ' height. For example, l_s = 200 needs h_Rand >= 98.7. The same 30 degrees and
                 ' length go into the resistance call.
                 If M0303.Stuetze.GeoProp.h_Rand >= (VMListeStuetze(n0_ZD_Binder_Aussen).l_s - 2.6) * Sin(0.5235987755982988) Then
-                    F_axRdStuetze = StatikTechnicalApprovals.GTA614.GTA614_get_Raxd(VMListeStuetze(n0_ZD_Binder_Aussen), M0303.LF(n0_ZD_ZD_Innen).k_mod_Stuetze, VMListeStuetze(n0_ZD_Binder_Aussen).l_s - 2.6, 30, M0303.Binder.MatProp.charWerte.ROH, M0303.Binder.MatProp.charWerte.GAMMA_M)
+                    F_axRdStuetze = StatikTechnicalApprovals.GTA614.GTA614_get_Raxd(VMListeStuetze(n0_ZD_Binder_Aussen), M0303.LF(n0_ZD_ZD_Innen).k_mod_Stuetze, VMListeStuetze(n0_ZD_Binder_Aussen).l_s - 2.6, 30, M0303.Stuetze.MatProp.charWerte.ROH, M0303.Stuetze.MatProp.charWerte.GAMMA_M)
                     ' Keeps the largest resistance and gives it to both plates. If no screw
                     ' qualifies, F_axRd stays 0 and converting the resulting quotient below to
                     ' Integer throws an OverflowException.
