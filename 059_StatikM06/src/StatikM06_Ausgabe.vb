@@ -269,8 +269,8 @@ Public Class StatikM06_Ausgabe
                 Dim a2cSrNt = ((CurVar.Eingabe.MatNt.t / Sin(CurVar.Geo.Alfa_H)) - (2 * CurVar.nGrp - 1) * CurVar.Geo.a90) / 2
                 OutputVariables.Add("a2c", a2cSrNt.ToString("0.0"))
             Else
-                ' Example: t 12, 90°, nGrp 2, a90 3 gives 12 − 3 = 9.
-                Dim a2cSrNt = (CurVar.Eingabe.MatNt.t / Sin(CurVar.Geo.Alfa_H)) - (CurVar.nGrp - 1) * CurVar.Geo.a90
+                ' Example: t 12, 90°, nGrp 2, a90 3 gives (12 − 3) / 2 = 4.5.
+                Dim a2cSrNt = ((CurVar.Eingabe.MatNt.t / Sin(CurVar.Geo.Alfa_H)) - (CurVar.nGrp - 1) * CurVar.Geo.a90) / 2
                 OutputVariables.Add("a2c", a2cSrNt.ToString("0.0"))
             End If
 
@@ -328,9 +328,9 @@ Public Class StatikM06_Ausgabe
         If CurVar.Eingabe.SrPaare Then
             OutputVariables.Add("V_Ed", (Anz_Schrauben * Rd * Math.Sin(CurVar.SrALFA_GRAD * PI / 180)).ToString("0.00"))
         Else
-            ' For single screws the result is 1.25 × sin. Example: n 4, Rd 5, 45° gives 14.14
-            ' with pairs and 17.68 without.
-            OutputVariables.Add("V_Ed", (Anz_Schrauben * Rd * (Math.Sin(CurVar.SrALFA_GRAD * PI / 180) + 0.25 * Math.Sin(CurVar.SrALFA_GRAD * PI / 180))).ToString("0.00"))
+            ' For single screws the result is sin + 0.25 × cos. Example: n 4, Rd 5, 45° gives
+            ' 14.14 with pairs and 17.68 without.
+            OutputVariables.Add("V_Ed", (Anz_Schrauben * Rd * (Math.Sin(CurVar.SrALFA_GRAD * PI / 180) + 0.25 * Math.Cos(CurVar.SrALFA_GRAD * PI / 180))).ToString("0.00"))
         End If
 
         ' The tension-perpendicular check is flagged when a/h is below 0.7, for example 0.65.
