@@ -259,8 +259,7 @@ Public Class StatikM06_BerechnungIso
             Else
                 ' ID_VersagensUrsache picks the failure text: 1 for a geometric or penetration
                 ' failure, 2 for tension perpendicular to grain. AnschlussRechnen sets it
-                ' before returning False, except when the early length cap rejects the screw;
-                ' then the previous value is kept.
+                ' before returning False.
                 CurConnectorHTNT.ToolTipText = Fehlertext(ID_VersagensUrsache)
             End If
         Next
@@ -297,10 +296,12 @@ Public Class StatikM06_BerechnungIso
         'For the main beam the grain must be parallel to x either parallel to the main beam or
         'vertical to it. If it is oriented parallel to x then more fasteners can be oriented orthogonally to support direction
         If HtRiegel Then
-            ' HT grain runs along x when HtRiegel is set and along z otherwise. Only one
-            ' component is written here.
+            ' HT grain runs along x when HtRiegel is set and along z otherwise. Both
+            ' components are written here.
             vFaserRichtungHT(0) = 1
+            vFaserRichtungHT(2) = 0
         Else
+            vFaserRichtungHT(0) = 0
             vFaserRichtungHT(2) = 1
         End If
         ' NT grain as a unit vector. The horizontal angle is measured from x, and the vertical
@@ -635,6 +636,7 @@ Public Class StatikM06_BerechnungIso
         ' A screw longer than the geometric cap is rejected before any spacing or capacity
         ' work.
         If CurConnectorHTNT.l_s > SrLengthMax Then
+            ID_VersagensUrsache = 1
             Return False
         End If
 
@@ -1192,7 +1194,7 @@ Public Class StatikM06_BerechnungIso
 
                         'Auszugs- und Drucktragfähigkeit der Schraube NTHT
                         CurConnectorNTHT.AxialLoadCapacityHead.l_Fastener = CurConnectorHTNT.l_s
-                        CurConnectorNTHT.AxialLoadCapacityHead.l_ef_Fastener = Math.Min(CurFastenerPara.FastenerNTHT_NT.L_ef, CurFastenerPara.FastenerNTHT_HT.L_GeWi)
+                        CurConnectorNTHT.AxialLoadCapacityHead.l_ef_Fastener = Math.Min(CurFastenerPara.FastenerNTHT_NT.L_ef, CurFastenerPara.FastenerNTHT_NT.L_GeWi)
                         CurConnectorNTHT.AxialLoadCapacityPoint.l_ef_Fastener = Math.Min(CurFastenerPara.FastenerNTHT_HT.L_ef, CurFastenerPara.FastenerNTHT_HT.L_GeWi)
                         If CurConnectorNTHT.AxialLoadCapacityHead.l_ef_Fastener < 4 * CurConnectorNTHT.d_1 Then
                             CurConnectorNTHT.AxialLoadCapacityHead.l_ef_Fastener = 0
@@ -1251,7 +1253,9 @@ Public Class StatikM06_BerechnungIso
                                             CurFastenerPara.a90xx = (TimberElementNT.Querschnittswerte.b - 2 * Math.Ceiling(CurFastenerPara.FastenerNTHT_NT.a2c * 10) / 10 - CurFastenerPara.a90x) / (IIf(SrPaare, 2, 1) * (CurFastenerPara.nGrp - 1))
                                         End If
                                     Else
-                                        CurFastenerPara.a90xx = (TimberElementNT.Querschnittswerte.b - 2 * Math.Ceiling(CurFastenerPara.FastenerNTHT_NT.a2c * 10) / 10) / (IIf(SrPaare, 2, 1) * CurFastenerPara.nGrp - 1)
+                                        If CurFastenerPara.nGrp > 1 Then
+                                            CurFastenerPara.a90xx = (TimberElementNT.Querschnittswerte.b - 2 * Math.Ceiling(CurFastenerPara.FastenerNTHT_NT.a2c * 10) / 10) / (IIf(SrPaare, 2, 1) * CurFastenerPara.nGrp - 1)
+                                        End If
                                     End If
                                 End If
                             ElseIf SrVar = 1 Then
