@@ -323,9 +323,13 @@ Partial Public Class StatikM06_Grafik
             If M06.Eingabe.SrVar = 1 Then
                 ' For SrVar 1 the spacing spreads the width left after two rounded edge distances
                 ' over k·n_Sr − 1 gaps, with k = 2 for pairs. Example: bNt = 10, a2c = 2.4, one
-                ' pair gives (10 − 4.8) / 1 = 5.2. The divisor is zero when only one unpaired
-                ' screw is drawn.
-                GeoSr_a90 = (bHolzNt - 2 * Ceiling(GeoSr_a2C * 10) / 10) / (IIf(M06.Eingabe.SrPaare = True, 2, 1) * n_Sr - 1)
+                ' pair gives (10 − 4.8) / 1 = 5.2. With only one unpaired screw there is no gap,
+                ' so the spacing is only rounded.
+                If IIf(M06.Eingabe.SrPaare = True, 2, 1) * n_Sr > 1 Then
+                    GeoSr_a90 = (bHolzNt - 2 * Ceiling(GeoSr_a2C * 10) / 10) / (IIf(M06.Eingabe.SrPaare = True, 2, 1) * n_Sr - 1)
+                Else
+                    GeoSr_a90 = Ceiling(GeoSr_a90 * 10) / 10
+                End If
             Else
                 GeoSr_a90 = Ceiling(GeoSr_a90 * 10) / 10
             End If
@@ -365,7 +369,7 @@ Partial Public Class StatikM06_Grafik
         x_Achse_Pt.Y = 0
 
         'Trennung zwischen der linken und der rechten Ansicht
-        xVersatz = GrafikGrundeinstellungenClass.PicScale * 54 + (2 * hHolzNt + bHolzHt) / (2 * hHolzNt * Cos(alfaVAnsicht) + bHolzHt + AllgemeineRoutinen.AllgemeineRoutinenClass.Max(0.5 * bHolzNt, 2 * hHolzNt * Cos(alfaH)) + bHolzNt / Sin(alfaH) + 0.5 * bHolzNt) * displaysheetWidth
+        xVersatz = GrafikGrundeinstellungenClass.PicScale * 54 + (2 * hHolzNt + bHolzHt) / (2 * hHolzNt + bHolzHt + AllgemeineRoutinen.AllgemeineRoutinenClass.Max(0.5 * bHolzNt, 2 * hHolzNt * Cos(alfaH)) + bHolzNt / Sin(alfaH) + 0.5 * bHolzNt) * displaysheetWidth
 
         'Eckpunkte des Holzquerschnitts
         'P3   P2
@@ -461,7 +465,7 @@ Partial Public Class StatikM06_Grafik
 
             'Falls der Benutzer einen Paar-Anschluss auswählt.
             If M06.Eingabe.SrPaare = True Then
-                SchraubePlacing3DNull.X = pt(0).X + xScale * (-M06.SrNtHt.SrO.SP_O(1) + M06.Geo.vSr2(1) * sNtSr)
+                SchraubePlacing3DNull.X = pt(0).X + xScale * (-M06.SrNtHt.SrO.SP_O(1) + M06.Geo.vSr1(1) * sNtSr)
                 SchraubePlacing3DNull.Y = pt(0).Y + yScale * (M06.SrNtHt.SrO.SP_O(2) - M06.Geo.vSr1(2) * sNtSr)
                 alfaSrAnsicht = Abs(Atan(M06.Geo.vSr1(2) / M06.Geo.vSr1(1)))
                 GeoSr_lSr_Ansicht = Sqrt((M06.Geo.vSr1(2) ^ 2) + (M06.Geo.vSr1(1) ^ 2)) * GeoSr_l_Sr * MinScale
@@ -1097,7 +1101,7 @@ Partial Public Class StatikM06_Grafik
                     GeoSr_PktSP1.Y = parallelepipedNT.Point5.Y - yScale * NachweisM06.Geo.vSr2(2) * sHT * Einheit
                 Else
                     GeoSr_PktSP1.Z = parallelepipedNT.Point5.Z - xScale * (-NachweisM06.SrHtNt.SrO.SP_S(1) - NachweisM06.Geo.vSr2(1) * sHT) * Einheit
-                    GeoSr_PktSP1.Y = parallelepipedNT.Point5.Y - yScale * (NachweisM06.SrHtNt.SrO.SP_S(2) + NachweisM06.Geo.vSr2(2) * sHT)
+                    GeoSr_PktSP1.Y = parallelepipedNT.Point5.Y - yScale * (NachweisM06.SrHtNt.SrO.SP_S(2) + NachweisM06.Geo.vSr2(2) * sHT) * Einheit
                 End If
                 ALFA_Sr_ANSICHT = Abs(Atan(NachweisM06.Geo.vSr2(2) / NachweisM06.Geo.vSr2(1)))
                 lSrAnsicht = Sqrt((NachweisM06.Geo.vSr2(2) ^ 2) + (NachweisM06.Geo.vSr2(1) ^ 2)) * l_Sr * Scale
@@ -1106,7 +1110,7 @@ Partial Public Class StatikM06_Grafik
 
                 'Falls der Benutzer einen Paar-Anschluss auswählt.
                 If NachweisM06.Eingabe.SrPaare = True Then
-                    GeoSr_PktSP1.Z = parallelepipedNT.Point5.Z - xScale * (-NachweisM06.SrNtHt.SrO.SP_O(1) + NachweisM06.Geo.vSr2(1) * sNT) * Einheit
+                    GeoSr_PktSP1.Z = parallelepipedNT.Point5.Z - xScale * (-NachweisM06.SrNtHt.SrO.SP_O(1) + NachweisM06.Geo.vSr1(1) * sNT) * Einheit
                     GeoSr_PktSP1.Y = parallelepipedNT.Point5.Y - yScale * (NachweisM06.SrNtHt.SrO.SP_O(2) - NachweisM06.Geo.vSr1(2) * sNT) * Einheit
                     ALFA_Sr_ANSICHT = Abs(Atan(NachweisM06.Geo.vSr1(2) / NachweisM06.Geo.vSr1(1)))
                     lSrAnsicht = Sqrt((NachweisM06.Geo.vSr1(2) ^ 2) + (NachweisM06.Geo.vSr1(1) ^ 2)) * l_Sr * Scale
@@ -1202,10 +1206,10 @@ Partial Public Class StatikM06_Grafik
                     xSrCoord(i) = GeoSr_PktBasis.X + xScale * GeoSr_X
 
                     GeoSr_PktSP1.X = GeoSr_PktBasis.X + xScale * (GeoSr_X + (mHT - sHT * Cos(NachweisM06.Geo.AlfaV1Ht)) * Cos(ALFA_H_Ansicht)) * Einheit
-                    GeoSr_PktSP1.Z = GeoSr_PktBasis.Z - yScale * (mHT - sHT * Cos(NachweisM06.Geo.AlfaV1Ht)) * Sin(ALFA_H_Ansicht)
-                    SchraubeRichtung3D.X = GeoSr_AlfaV2 * Cos(ALFA_H_Ansicht)
+                    GeoSr_PktSP1.Z = GeoSr_PktBasis.Z - yScale * (mHT - sHT * Cos(NachweisM06.Geo.AlfaV1Ht)) * Sin(ALFA_H_Ansicht) * Einheit
+                    SchraubeRichtung3D.X = GeoSr_AlfaV2 * Cos(PI - ALFA_H_Ansicht)
                     SchraubeRichtung3D.Y = GeoSr_AlfaV1
-                    SchraubeRichtung3D.Z = GeoSr_AlfaV2 * Sin(ALFA_H_Ansicht)
+                    SchraubeRichtung3D.Z = GeoSr_AlfaV2 * Sin(PI - ALFA_H_Ansicht)
 
                     schrauben(i - 1) = GrafikGrundelementeBauteileTeil2_WPF.draw_SchraubenAnsicht_WPF(MainViewport, GeoSr_PktSP1, SchraubeRichtung3D, l_Sr / Sqrt(2) * Scale * Einheit, d_Sr * Scale * Einheit, FIRM, Segments1, Segments2, 1, -1, 1)
 
@@ -1237,11 +1241,11 @@ Partial Public Class StatikM06_Grafik
 
             If SelSr = True Then
                 n_Sr = NachweisM06.nGrp
-                ReDim xSrCoord(2 * n_Sr)
+                ReDim xSrCoord(IIf(NachweisM06.Eingabe.SrPaare = True, 2, 1) * n_Sr)
                 ReDim BemKetten2(5 + IIf(NachweisM06.Eingabe.SrPaare = True, 2, 1) * n_Sr)
             Else
                 n_Sr = 1
-                ReDim xSrCoord(n_Sr)
+                ReDim xSrCoord(IIf(NachweisM06.Eingabe.SrPaare = True, 2, 1) * n_Sr)
                 ReDim BemKetten2(3)
             End If
 
