@@ -185,7 +185,7 @@ Public Class StatikM06_GrafikIso
         PT0.Y = 0
         ' The gap between the side view and the plan view is set by the side view's share of the
         ' total width.
-        ox = PicScale * 54 + (2 * hNT + bHT) / (2 * hNT * Math.Cos(BETA_Vertical_RAD) + bHT + Math.Max(0.5 * bNT, 2 * hNT * Math.Cos(ALFA_Horizontal_RAD)) + bNT / Math.Sin(ALFA_Horizontal_RAD) + 0.5 * bNT) * rSkizze
+        ox = PicScale * 54 + (2 * hNT + bHT) / (2 * hNT + bHT + Math.Max(0.5 * bNT, 2 * hNT * Math.Cos(ALFA_Horizontal_RAD)) + bNT / Math.Sin(ALFA_Horizontal_RAD) + 0.5 * bNT) * rSkizze
         ReDim Pts(3)
         ' The rectangle runs top right, bottom right, bottom left, top left, with screen y
         ' pointing down.
@@ -294,7 +294,7 @@ Public Class StatikM06_GrafikIso
             LvSR = Math.Sqrt(M06.vSchr2(2) ^ 2 + M06.vSchr2(1) ^ 2) * sKrit * DeltaY
             Schraube.draw_SchraubenAnsicht(PtLp, 180 - (Beta_Rad * 180 / Math.PI), LvSR, dSchaft * DeltaY, 1, DeltaY)
             If M06.SrPaare Then
-                PtLp.X = Pts(0).X + DeltaY * (-1 * MyFastenerParameter.FastenerNTHT_NT.IntersectionPnt_Top(1) + 1 * M06.vSchr2(1) * LnSchrV)
+                PtLp.X = Pts(0).X + DeltaY * (-1 * MyFastenerParameter.FastenerNTHT_NT.IntersectionPnt_Top(1) + 1 * M06.vSchr1(1) * LnSchrV)
                 PtLp.Y = Pts(0).Y + DeltaX * (MyFastenerParameter.FastenerNTHT_NT.IntersectionPnt_Top(2) - 1 * M06.vSchr1(2) * LnSchrV)
                 ' The second screw of a pair takes its angle from vSchr1 and is drawn at β instead
                 ' of 180 - β, so the two screws cross.
@@ -577,11 +577,15 @@ Public Class StatikM06_GrafikIso
             Dim txtPen As Pen = New Pen(System.Drawing.Color.Black)
             Dim gPathBrush As SolidBrush = New SolidBrush(System.Drawing.Color.Black)
             Dim sf As StringFormat = StringFormat.GenericTypographic
-            sf.FormatFlags = StringFormatFlags.MeasureTrailingSpaces
-            Display.DrawString(M06.AddText, txtFont, gPathBrush, 0, 0)
-            txtFont.Dispose()
-            gPathBrush.Dispose()
-            txtPen.Dispose()
+            Try
+                sf.FormatFlags = StringFormatFlags.MeasureTrailingSpaces
+                Display.DrawString(M06.AddText, txtFont, gPathBrush, 0, 0)
+            Finally
+                sf.Dispose()
+                txtFont.Dispose()
+                gPathBrush.Dispose()
+                txtPen.Dispose()
+            End Try
         End If
 
     End Sub
