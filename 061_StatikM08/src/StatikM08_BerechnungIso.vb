@@ -120,7 +120,7 @@ Public Class StatikM08_BerechnungIso
             k_eps = 1
         Else
             Dim r_eps As Single = eps / 180 * PI
-            k_eps = CSng(1 + 1.1 / (Math.Tan(r_eps) * Math.Sqrt(TimberElement.Querschnittswerte.h * Math.Tan(r_eps))))
+            k_eps = CSng(1 + 1.1 / (Math.Tan(r_eps) * Math.Sqrt(TimberElement.Querschnittswerte.h * 10 * Math.Tan(r_eps))))
         End If
         k_v = Math.Min(1.0F, k_90 * k_eps)
         ' k_mod is indexed by KLED_ID and by NKL_ID - 1, so NKL_ID counts from 1.
