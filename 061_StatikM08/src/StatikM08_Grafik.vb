@@ -119,7 +119,11 @@ Public Class StatikM08_Grafik
         contourPnt(5).X = contourPnt(0).X
         contourPnt(5).Y = contourPnt(4).Y
 
-        basePoint.X = contourPnt(1).X + 5 * distVerSr * xRef
+        If SelSr Then
+            basePoint.X = contourPnt(1).X + Geo.SchraubenVerstaerkung.a_1c * distVerSr * xRef
+        Else
+            basePoint.X = contourPnt(1).X + 5 * distVerSr * xRef
+        End If
         ' Foot of the hidden screw inside the support, raised by distVerStartSr above the bottom
         ' edge.
         basePoint.Y = contourPnt(1).Y - distVerStartSr * yRef
@@ -175,7 +179,7 @@ Public Class StatikM08_Grafik
 
         'Set Point for PDF
         PDFInsertPoint.X = (contourPnt(3).X + contourPnt(2).X) / 2
-        PDFInsertPoint.Y = PageProperties.BruttoHeight - 28
+        PDFInsertPoint.Y = PageProperties.BruttoHeight - PicScale * 28
         ' Arrow length reaches from the insert point up to the underside of the reduced section.
         length_1 = PDFInsertPoint.Y - contourPnt(3).Y
 
