@@ -173,9 +173,13 @@ Public Class StatikM08_GrafikIso
 
 
         Dim SpitzeFrontpanel As PointF
-        ' Screw start sits 5 * d_1 from the lower left corner and alpha_SN above the
-        ' underside.
-        SpitzeFrontpanel.X = Frontpanel_RandXY(1).X + 5 * d_1 * ScaleX
+        ' Screw start sits a_1cG (without a screw 5 * d_1) from the lower left corner and
+        ' alpha_SN above the underside.
+        If SelSr Then
+            SpitzeFrontpanel.X = Frontpanel_RandXY(1).X + M08.MyConnectorList.ConnectorList(SrIndex).HeadElementSpacing.a_1cG * ScaleX
+        Else
+            SpitzeFrontpanel.X = Frontpanel_RandXY(1).X + 5 * d_1 * ScaleX
+        End If
         SpitzeFrontpanel.Y = Frontpanel_RandXY(1).Y - alpha_SN * ScaleY
 
 
@@ -241,7 +245,7 @@ Public Class StatikM08_GrafikIso
         '--->------------------------------------------------------------Frontpanel 2 zeichnen:
         Dim CenterPntF As PointF
         CenterPntF.X = (Frontpanel_RandXY(3).X + Frontpanel_RandXY(2).X) / 2
-        CenterPntF.Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - 28
+        CenterPntF.Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - GrafikGrundeinstellungenClass.PicScale * 28
 
         ' Force arrow reaches from the support point up to the level of the 2c segment.
         HoeheMitteAufl = CenterPntF.Y - Frontpanel_RandXY(3).Y
