@@ -267,7 +267,7 @@ Public Class StatikM10_BerechnungIso
         Else
             ' Einwirkung von oben
             CurConnector.AxialLoadCapacityHead.l_Fastener = Max(0, Min(h_1 - sFastener, CurConnector.bKopf))
-            CurConnector.AxialLoadCapacityPoint.l_Fastener = Max(0, Min(CurConnector.l_s - a, CurConnector.b))
+            CurConnector.AxialLoadCapacityPoint.l_Fastener = Max(0, Min(CurConnector.l_s - (h_1 - sFastener), CurConnector.b))
 
         End If
         'effektive Eindringtiefe des VM im Holz im Kopfbereich
