@@ -240,7 +240,7 @@ Public Class StatikM10_Grafik
         'Position a_r
         BemKetten(MKIndex).NameOfTextBox = "txt_ar"
         BemKetten(MKIndex).BasePnt1.X = lstpts(3).X + e1 * scale_za
-        BemKetten(MKIndex).BasePnt1.Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - 48
+        BemKetten(MKIndex).BasePnt1.Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48
         BemKetten(MKIndex).BasePnt2.X = lstpts(2).X - e1 * scale_za
         BemKetten(MKIndex).BasePnt2.Y = BemKetten(MKIndex).BasePnt1.Y
         BemKetten(MKIndex).BemText = Geo.a_r.ToString("0.0")
@@ -431,6 +431,7 @@ Public Class StatikM10_Grafik
         ' a2*d_1. b=120, d_1=8, a2c=3, a2=4 gives floor(72/32)+1 = 3. Below b = 2*a2c*d_1 this is
         ' zero or less.
         nSt2 = Math.Floor((b - 2 * aVM.a2c * d_1) / (aVM.a2 * d_1)) + 1
+        If nSt2 < 1 Then nSt2 = 1
 
         ' Columns along the grain: 4 screws with 3 across give 2. More than one screw, or a_r=0,
         ' always gives at least two columns.
@@ -464,7 +465,7 @@ Public Class StatikM10_Grafik
                     BemKetten(MasskettenIndex).BasePnt1.X = TempPnt.X - aVM.a1 * d_1 * scale_za
                     BemKetten(MasskettenIndex).BasePnt1.Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - 1.5 * h * scale_za_h
                     BemKetten(MasskettenIndex).BasePnt2 = TempPnt
-                    BemKetten(MasskettenIndex).BemText = aVM.a2c.ToString("0.0")
+                    BemKetten(MasskettenIndex).BemText = aVM.a1.ToString("0.0")
                     BemKetten(MasskettenIndex).Angle = 0
                     BemKetten(MasskettenIndex).Distance = -PicScale * 24
                     BemKetten(MasskettenIndex).AltPos = "C"c
@@ -513,7 +514,7 @@ Public Class StatikM10_Grafik
                     BemKetten(MasskettenIndex).BasePnt1.X = VM_1.X + (i - 1) * (aVM.a1 * d_1) * scale_za
                     BemKetten(MasskettenIndex).BasePnt1.Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - 1.5 * h * scale_za_h
                     BemKetten(MasskettenIndex).BasePnt2 = TempPnt
-                    BemKetten(MasskettenIndex).BemText = aVM.a2c.ToString("0.0")
+                    BemKetten(MasskettenIndex).BemText = aVM.a1.ToString("0.0")
                     BemKetten(MasskettenIndex).Angle = 0
                     BemKetten(MasskettenIndex).Distance = -PicScale * 24
                     BemKetten(MasskettenIndex).AltPos = "C"c
