@@ -325,10 +325,10 @@ Public Class StatikM12_BerechnungIso
                     End If
 
                     If NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
-                        R_190d = k_c90 * bLager * l_ef1 * kmod_K_c90d + (K * V) * Min(CurConnector.AxialLoadCapacityPoint.R_ax_td, _
+                        R_190d = k_c90 * B * l_ef1 * kmod_K_c90d + (K * V) * Min(CurConnector.AxialLoadCapacityPoint.R_ax_td, _
                                                                                       CurConnector.AxialLoadCapacityPoint.R_bucklingd)
                     Else
-                        R_190d = k_c90 * bLager * l_ef1 * kmod_K_c90d + ((K * V) ^ 1) * Min(CurConnector.AxialLoadCapacityPoint.R_ax_td, _
+                        R_190d = k_c90 * B * l_ef1 * kmod_K_c90d + ((K * V) ^ 1) * Min(CurConnector.AxialLoadCapacityPoint.R_ax_td, _
                                                                                             CurConnector.AxialLoadCapacityPoint.R_bucklingd)
                     End If
                     R_290d = TimberElement.Querschnittswerte.b * (l_ef2) * kmod_K_c90d
