@@ -297,7 +297,7 @@ Public Class StatikM12_GrafikIso
             Else
                 ' Screws are centred in the support. With lLager 12, n0 = 3 and a_1G 4 the first
                 ' offset is (12-8)/2 = 2, giving screws at 2, 6 and 10.
-                f.X = Punkte1(0).X - FaktY1 * ((M12.lLager - (n0 - 1) * a_1G) / 2 + (i - 1) * a_1G)
+                f.X = Punkte1(0).X - FaktY1 * ((l_Lager - (n0 - 1) * a_1G) / 2 + (i - 1) * a_1G)
             End If
             SchrGrafik.draw_SchraubenAnsicht(f, -90, l_s * FaktZ1, AbstStrich * FaktY1, 1, FaktZ1)
 
@@ -315,7 +315,7 @@ Public Class StatikM12_GrafikIso
                     If M12.LagerTyp = 1 Then
                         BemKetten(d_Schr).BemText = (dl_Lager + a_1cG).ToString("0.0")
                     Else
-                        BemKetten(d_Schr).BemText = ((M12.lLager - (n0 - 1) * a_1G) / 2).ToString("0.0")
+                        BemKetten(d_Schr).BemText = ((l_Lager - (n0 - 1) * a_1G) / 2).ToString("0.0")
                     End If
 
                 Else
@@ -449,7 +449,7 @@ Public Class StatikM12_GrafikIso
                 BemKetten(d_Schr).AltPos = "C"
 
                 ' The closing span runs from the last screw to the far beam edge. Its label
-                ' repeats the first edge distance rather than being computed from this span.
+                ' is the beam width less the position of the last screw.
                 If i = n90 Then
                     d_Schr = 5 + n0 + n90 + 1
                     BemKetten(d_Schr).NameOfTextBox = ""
@@ -457,7 +457,7 @@ Public Class StatikM12_GrafikIso
                     BemKetten(d_Schr).BasePnt1.X = Masst.X
                     BemKetten(d_Schr).BasePnt1.Y = StPktLi.Y
                     BemKetten(d_Schr).BasePnt2.X = StPktLi.X + FaktY1 * b_T
-                    BemKetten(d_Schr).BemText = (0.5 * s_T + a_2cG).ToString("0.0")
+                    BemKetten(d_Schr).BemText = (b_T - (0.5 * s_T + a_2cG + (i - 1) * a_2G)).ToString("0.0")
 
                     BemKetten(d_Schr).BasePnt2.Y = StPktLi.Y
                     BemKetten(d_Schr).Angle = 0
