@@ -144,13 +144,18 @@ Public Class StatikM13_AusgabeIso
                 Me.SubElementParameters(CurFastenerPara.SubTimberElements(i), i)
             Next
 
-            ' Reset so results of an earlier call cannot win. The _Con and _Combination indices
-            ' and maxF_hor_E/R are not reset and keep their previous values when no ratio exceeds
+            ' Reset so results of an earlier call cannot win. The _Con and _Combination indices,
+            ' the class and maxF_hor_E/R are reset too, as they stay in use when no ratio exceeds
             ' 0.
             maxETA_M = 0
             maxETA_N = 0
             maxETA_V = 0
             maxETA_F = 0
+            maxETA_M_Con = 0 : maxETA_M_Combination = 0
+            maxETA_N_Con = 0 : maxETA_N_Combination = 0
+            maxETA_V_Con = 0 : maxETA_V_Combination = 0
+            maxETA_F_Con = 0 : maxETA_F_Combination = 0 : maxETA_F_KLED = 0
+            maxF_hor_E = 0 : maxF_hor_R = 0
             ' Exactly four conditions are read. The maxima store each condition's MyConditionKey,
             ' and the lines below index Conditions by it, so each key must equal its position.
             For k As Integer = 0 To 3
@@ -489,8 +494,8 @@ Public Class StatikM13_AusgabeIso
 
             OutputVar.Add("ETA_V_Con" & ConditionIndex & "Ele" & ElementIndex & "Loa" & CombinationIndex, CurConditionElement.SubStresses(CombinationIndex).ETA_vz.ToString("0.00"))
 
-            ' ETA_N holds the larger of the two bending ratios.
-            OutputVar.Add("ETA_N_Con" & ConditionIndex & "Ele" & ElementIndex & "Loa" & CombinationIndex, Math.Max(CurConditionElement.SubStresses(CombinationIndex).ETA_BiegeZug, CurConditionElement.SubStresses(CombinationIndex).ETA_BiegeDruck).ToString("0.00"))
+            ' ETA_N holds the larger of the tension and compression ratios.
+            OutputVar.Add("ETA_N_Con" & ConditionIndex & "Ele" & ElementIndex & "Loa" & CombinationIndex, Math.Max(CurConditionElement.SubStresses(CombinationIndex).ETA_t0, CurConditionElement.SubStresses(CombinationIndex).ETA_c0).ToString("0.00"))
 
 
             OutputVar.Add("FhorEd_Con" & ConditionIndex & "Ele" & ElementIndex & "Loa" & CombinationIndex, CurConditionElement.F_Ed_horizontal(CombinationIndex).ToString("0.00"))
@@ -503,10 +508,10 @@ Public Class StatikM13_AusgabeIso
                 maxIndex_M_Eta = CombinationIndex
             End If
 
-            ' N selection compares the same bending ratios as M, so maxIndex_N_Eta always equals
-            ' maxIndex_M_Eta; only the values printed at that index differ.
-            If Math.Max(CurConditionElement.SubStresses(CombinationIndex).ETA_BiegeZug, CurConditionElement.SubStresses(CombinationIndex).ETA_BiegeDruck) > maxN_Eta Then
-                maxN_Eta = Math.Max(CurConditionElement.SubStresses(CombinationIndex).ETA_BiegeZug, CurConditionElement.SubStresses(CombinationIndex).ETA_BiegeDruck)
+            ' N selection compares the tension and compression ratios, so maxIndex_N_Eta can
+            ' differ from maxIndex_M_Eta.
+            If Math.Max(CurConditionElement.SubStresses(CombinationIndex).ETA_t0, CurConditionElement.SubStresses(CombinationIndex).ETA_c0) > maxN_Eta Then
+                maxN_Eta = Math.Max(CurConditionElement.SubStresses(CombinationIndex).ETA_t0, CurConditionElement.SubStresses(CombinationIndex).ETA_c0)
                 maxIndex_N_Eta = CombinationIndex
             End If
             If CurConditionElement.SubStresses(CombinationIndex).ETA_vz > maxV_Eta Then
@@ -514,11 +519,10 @@ Public Class StatikM13_AusgabeIso
                 maxIndex_V_Eta = CombinationIndex
             End If
 
-            ' The divisor is looked up by the load-duration class of the combination currently
-            ' holding the shear maximum, not of CombinationIndex. Values are compared by
-            ' magnitude, so a large negative ratio can also win.
-            If System.Math.Abs(CurConditionElement.F_Ed_horizontal(CombinationIndex) / CurFastenerCapacities.F_Rd_horizontal(CurConditionElement.SubStresses(maxIndex_V_Eta).Loads.KLED)) > Math.Abs(maxF_Ed_Horizontal) Then
-                maxF_Ed_Horizontal = CurConditionElement.F_Ed_horizontal(CombinationIndex) / CurFastenerCapacities.F_Rd_horizontal(CurConditionElement.SubStresses(maxIndex_V_Eta).Loads.KLED)
+            ' The divisor is looked up by the load-duration class of CombinationIndex. Values are
+            ' compared by magnitude, so a large negative ratio can also win.
+            If System.Math.Abs(CurConditionElement.F_Ed_horizontal(CombinationIndex) / CurFastenerCapacities.F_Rd_horizontal(CurConditionElement.SubStresses(CombinationIndex).Loads.KLED)) > Math.Abs(maxF_Ed_Horizontal) Then
+                maxF_Ed_Horizontal = CurConditionElement.F_Ed_horizontal(CombinationIndex) / CurFastenerCapacities.F_Rd_horizontal(CurConditionElement.SubStresses(CombinationIndex).Loads.KLED)
                 maxIndex_F_Ed_hor = CombinationIndex
             End If
 
@@ -560,10 +564,9 @@ Public Class StatikM13_AusgabeIso
 
         OutputVar.Add("maxFhorEd_Con" & ConditionIndex & "Ele" & ElementIndex, CurConditionElement.F_Ed_horizontal(maxIndex_V_Eta).ToString("0.00"))
 
-        ' This overwrites the loop result. The ratio compared with the class-wide maximum is the
-        ' one at the shear-governing combination, while the force, resistance and class stored
-        ' below come from maxIndex_F_Ed_hor.
-        maxF_Ed_Horizontal = CurConditionElement.F_Ed_horizontal(maxIndex_V_Eta) / CurFastenerCapacities.F_Rd_horizontal(CurConditionElement.SubStresses(maxIndex_V_Eta).Loads.KLED)
+        ' The ratio compared with the class-wide maximum and the force, resistance and class
+        ' stored below all come from maxIndex_F_Ed_hor.
+        maxF_Ed_Horizontal = CurConditionElement.F_Ed_horizontal(maxIndex_F_Ed_hor) / CurFastenerCapacities.F_Rd_horizontal(CurConditionElement.SubStresses(maxIndex_F_Ed_hor).Loads.KLED)
         If maxF_Ed_Horizontal > maxETA_F Then
             maxETA_F = maxF_Ed_Horizontal
             maxETA_F_Con = ConditionIndex
