@@ -532,7 +532,7 @@ Public Class StatikM13_Berechnung
                         (M13.Eingabe.g / M13.QuerschnittsWerte_tX.EI_ef_GTK + _
                         M13.Eingabe.q1 / M13.QuerschnittsWerte_t0.EI_ef_GTK + _
                         Me.LastfallKombinationObj.EinzelLastfall(2).PSI_2 * _
-                        (M13.Eingabe.q1 / M13.QuerschnittsWerte_t0.EI_ef_GTK - _
+                        (M13.Eingabe.q1 / M13.QuerschnittsWerte_tX.EI_ef_GTK - _
                         M13.Eingabe.q1 / M13.QuerschnittsWerte_t0.EI_ef_GTK) - _
                         M13.Eingabe.g / M13.QuerschnittsWerte_t0.EI_ef_GTK))
                     If M13.Verformungen.w_charakt_2 > M13.Eingabe.L_Sys / 200 Then
@@ -718,7 +718,7 @@ Public Class StatikM13_Berechnung
             StatikDIN1052.Statik_DIN1052_Abs8_6_2.get_QuerschnittsParameterVerbundquerschnitt(.QuerschnittsWerte_t0)
             If CurCalModul_Key = "Modul15" Then
                 StatikDIN1052.Statik_DIN1052_Abs8_6_2.get_QuerschnittsParameterVerbundquerschnitt(.QuerschnittsWerte_tX)
-                If i = 0 Then
+                If i > 0 Then
                     .QuerschnittsWerte_t0.TQS(0).QGeo.b = b_OG
                     .QuerschnittsWerte_tX.TQS(0).QGeo.b = b_OG
                 End If
