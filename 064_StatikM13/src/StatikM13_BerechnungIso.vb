@@ -158,7 +158,9 @@ Public Class StatikM13_BerechnungIso
         Next
 
         For Each CurConnector In MyConnectorList.ConnectorList
-            CurFastenerCompositeSection = FastenerCompositeSection(CurConnector.ID)
+            ' The section reads k_def by a zero-based service class, NKL_ID counts from 1.
+            CurFastenerCompositeSection = New Statik_EC5_Abs9_1_3(NKL_ID - 1, CurDBConnect.TimberCode)
+            FastenerCompositeSection(CurConnector.ID) = CurFastenerCompositeSection
             CurFastenerLoadCapicity = FastenerLoadCapicities(CurConnector.ID)
 
             CurFastenerCompositeSection.L_ef = L_Sys
@@ -263,7 +265,9 @@ Public Class StatikM13_BerechnungIso
         CurConnector.PointElement.ALFA_RAD_FastenerElement = Math.PI / 2 - AngleRAD_Fasterner
         ' This splits l_s into head and point lengths. The net cross-section values below are
         ' built from these lengths, so it has to run first.
-        DivideFastener()
+        If Not DivideFastener() Then
+            Return False
+        End If
 
         'Netto Querschnittswerte
         e = (CurConnector.HeadElement.Querschnittswerte.h - CurConnector.AxialLoadCapacityHead.l_Fastener * Math.Sin(AngleRAD_Fasterner)) / 2 'Distance from the gravity center of the reduced cross-section to the top fiber of the timber element
@@ -351,10 +355,10 @@ Public Class StatikM13_BerechnungIso
         ' failing pass first reduces the spacing by DELTA_eVM and then adds a fastener per
         ' row.
         Do
-            ' n90 fasteners across the row need (n90-1) gaps of the smaller of Min_a2 and
+            ' n90 fasteners across the row need (n90-1) gaps of the larger of Min_a2 and
             ' MinSum_a1a2/e within b_ef_Fasteners. Example: b_ef=40, Min_a2=5, MinSum_a1a2=60,
-            ' e=10 gives min(5,6)=5, so at most 9 fasteners fit.
-            If b_ef_Fasteners - (n90 - 1) * Math.Min(Min_a2, MinSum_a1a2 / eFasteners) < 0 Then
+            ' e=10 gives max(5,6)=6, so at most 7 fasteners fit.
+            If b_ef_Fasteners - (n90 - 1) * Math.Max(Min_a2, MinSum_a1a2 / eFasteners) < 0 Then
                 Return False
             End If
             ' The composite section sees the average spacing per fastener, the row spacing
@@ -470,13 +474,13 @@ Public Class StatikM13_BerechnungIso
         If 4 * CurConnector.d_1 > CurConnector.AxialLoadCapacityHead.l_Fastener Then
             CurConnector.AxialLoadCapacityHead.l_Fastener = 4 * CurConnector.d_1
             CurConnector.AxialLoadCapacityHead.l_ef_Fastener = Math.Min(CurConnector.AxialLoadCapacityHead.l_Fastener, CurConnector.bKopf)
-            CurConnector.AxialLoadCapacityPoint.l_Fastener = CurConnector.l_s - CurConnector.AxialLoadCapacityHead.l_Fastener
+            CurConnector.AxialLoadCapacityPoint.l_Fastener = CurConnector.l_s - CurConnector.LayerElement.Querschnittswerte.t_Fastener / Math.Sin(AngleRAD_Fasterner) - CurConnector.AxialLoadCapacityHead.l_Fastener
             CurConnector.AxialLoadCapacityPoint.l_ef_Fastener = Math.Min(CurConnector.AxialLoadCapacityPoint.l_Fastener, CurConnector.b)
         End If
         If 4 * CurConnector.d_1 > CurConnector.AxialLoadCapacityPoint.l_Fastener Then
             CurConnector.AxialLoadCapacityPoint.l_Fastener = 4 * CurConnector.d_1
             CurConnector.AxialLoadCapacityPoint.l_ef_Fastener = Math.Min(CurConnector.AxialLoadCapacityPoint.l_Fastener, CurConnector.b)
-            CurConnector.AxialLoadCapacityHead.l_Fastener = CurConnector.l_s - CurConnector.AxialLoadCapacityPoint.l_Fastener
+            CurConnector.AxialLoadCapacityHead.l_Fastener = CurConnector.l_s - CurConnector.LayerElement.Querschnittswerte.t_Fastener / Math.Sin(AngleRAD_Fasterner) - CurConnector.AxialLoadCapacityPoint.l_Fastener
             CurConnector.AxialLoadCapacityHead.l_ef_Fastener = Math.Min(CurConnector.AxialLoadCapacityHead.l_Fastener, CurConnector.bKopf)
         End If
         ' Both parts must reach 4*d_1 after the adjustments, otherwise the split fails.
@@ -574,6 +578,7 @@ Public Class StatikM13_BerechnungIso
 
         'Calculation of N, V and M
         CombinatedForces.Clear()
+        CombinatedLoads.Clear()
         For i = 0 To LoadFactorMatrixStressAnalysis.GetUpperBound(1)
 
             loadStateValue = 0
