@@ -265,7 +265,7 @@ Public Class StatikM13_Grafik
             e1_t = 5 * vmDistance
             ' Querrichtung 
             e2_c = wArray(0) / 2
-            ReDim BemKetten(2 * (SpaltenCount + 1) - 1)
+            ReDim BemKetten(2 * (SpaltenCount + 1))
         End If
         ' A single row is drawn in the middle of the top layer's width.
         If NumVernageln = 1 Then
@@ -303,9 +303,9 @@ Public Class StatikM13_Grafik
             PcDraw(3).Y = PcDraw(0).Y
             HoehePosOU = PcDraw(0).X
 
-            ' Holds the scaled height of the layer just drawn, plus the formwork after layer 0, so
-            ' the next layer starts below it.
-            Ystart_so = PcDraw(1).Y - PcDraw(0).Y
+            ' Accumulates the scaled heights of the layers drawn so far, plus the formwork after
+            ' layer 0, so the next layer starts below them.
+            Ystart_so += PcDraw(1).Y - PcDraw(0).Y
 
             ' Formwork is drawn only between layer 0 and layer 1, and only with exactly two
             ' layers.
@@ -448,7 +448,7 @@ Public Class StatikM13_Grafik
             BemKetten(IndexInMassketten).BemText = M13.QuerschnittsWerte_t0.TQS(2).QGeo.h.ToString("0.0")
 
             IndexInMassketten = SpaltenCount + 3
-            BemKetten(IndexInMassketten).NameOfTextBox = "txt_bT1"
+            BemKetten(IndexInMassketten).NameOfTextBox = "txt_bT3"
             BemKetten(IndexInMassketten).BemText = M13.QuerschnittsWerte_t0.TQS(2).QGeo.b.ToString("0.0")
         End If
 
