@@ -60,7 +60,7 @@ Public Class GTA614
                             ' effective lengths. For example, tip 60, head 40 and shank 50 give 30
                             ' and 20.
                             .VMSchaft.R_td = GTA614_get_Raxd(.MainParas, .VMSchaft.k_mod, .VMSpitze.L_ef / (.VMSpitze.L_ef + .VMKopf.L_ef) * .VMSchaft.L_ef, .VMSchaft.ParaWT.BETA_Grad, .VMSchaft.ROH_Mat, .VMSchaft.GAMMA_M_Mat)
-                            .VMSchaft.R_cd = Math.Min(GTA614_get_Raxd(.MainParas, .VMSchaft.k_mod, .VMKopf.L_ef / (.VMSpitze.L_ef + .VMKopf.L_ef) * .VMSchaft.L_ef, .VMSchaft.ParaWT.BETA_Grad, .VMSchaft.ROH_Mat, .VMSchaft.GAMMA_M_Mat), GTA614_get_Rkid(.VMSchaft.ROH_Mat, .MainParas.d_1))
+                            .VMSchaft.R_cd = Math.Min(GTA614_get_Raxd(.MainParas, .VMSchaft.k_mod, .VMKopf.L_ef / (.VMSpitze.L_ef + .VMKopf.L_ef) * .VMSchaft.L_ef, .VMSchaft.ParaWT.BETA_Grad, .VMSchaft.ROH_Mat, .VMSchaft.GAMMA_M_Mat), 0.8 * GTA614_get_Rkid(.VMSchaft.ROH_Mat, .MainParas.d_1))
                         Else
                             .VMSchaft.R_td = GTA614_get_Raxd(.MainParas, .VMSchaft.k_mod, .VMKopf.L_ef / (.VMSpitze.L_ef + .VMKopf.L_ef) * .VMSchaft.L_ef, .VMSchaft.ParaWT.BETA_Grad, .VMSchaft.ROH_Mat, .VMSchaft.GAMMA_M_Mat)
                             .VMSchaft.R_cd = Math.Min(GTA614_get_Raxd(.MainParas, .VMSchaft.k_mod, .VMSpitze.L_ef / (.VMSpitze.L_ef + .VMKopf.L_ef) * .VMSchaft.L_ef, .VMSchaft.ParaWT.BETA_Grad, .VMSchaft.ROH_Mat, .VMSchaft.GAMMA_M_Mat), 0.8 * GTA614_get_Rkid(.VMSchaft.ROH_Mat, .MainParas.d_1))
