@@ -128,8 +128,10 @@ Public Class VM_TreeVerwaltenClass
         cnt_Sr = 0
         With CurTree
             .Nodes.Clear()
-            If FIRM = "MELLENIA" Or FIRM = "VELRETIX" Then
+            If FIRM = "MELLENIA" Then
                 .ImageList = frmMainMDI_imgList_TreeViewVM_MELLENIA
+            ElseIf FIRM = "VELRETIX" Then
+                .ImageList = frmMainMDI_imgList_TreeViewVM_VELRETIX
             Else
                 .ImageList = frmMainMDI_imgList_TreeViewVM
             End If
