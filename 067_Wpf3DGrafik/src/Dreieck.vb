@@ -59,7 +59,7 @@ Public Class Dreieck : Inherits ContainerForWpf3DGrafik
         ' order, so this triangle faces the opposite way to the first.
         WpfAllgemeineRoutinen.WpfAllgemeineRoutinenClass. _
             SetModelToGroup(WpfAllgemeineRoutinen.WpfAllgemeineRoutinenClass. _
-                            CreateTriangleModel(Me.Point2, Me.Point1, Me.Point3, BrushAussen, Me.MainViewport), CType(Model, Model3DGroup))
+                            CreateTriangleModel(Me.Point2, Me.Point1, Me.Point3, BrushInnen, Me.MainViewport), CType(Model, Model3DGroup))
     End Sub
     ''' <summary>
     ''' Segment counts are ignored; a triangle is always built from these two faces.
