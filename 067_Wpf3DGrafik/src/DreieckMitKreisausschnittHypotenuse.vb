@@ -119,9 +119,9 @@ Public Class DreieckMitKreisausschnittHypotenuse
     Private Sub Set3DMeshDreiecksTripel(ByVal segments1 As Integer, ByVal segments2 As Integer, _
                                         ByRef mesh As MeshGeometry3D)
 
-        ' Fan from the corner over arc indices 1 to segments2 - 1. With segments2 below 3 no
+        ' Fan from the corner over arc indices 1 to segments2 + 1. With segments2 below 1 no
         ' triangle is added.
-        For i As Integer = 1 To segments2 - 2
+        For i As Integer = 1 To segments2
             mesh.TriangleIndices.Add(0)
             mesh.TriangleIndices.Add(i)
             mesh.TriangleIndices.Add(i + 1)
