@@ -93,6 +93,7 @@ Public MustInherit Class Oberklasse3DGrafik
     Public Overloads Sub Redraw(ByVal segments1 As Integer, ByVal segments2 As Integer)
         SetzeInterpolationsanzahl(segments1, segments2)
         LoescheModel()
+        ErzeugeModelNeu()
         Draw(False, segments1, segments2)
     End Sub
     Public Sub SetzeInterpolationsanzahl(ByVal segments1 As Integer, ByVal segments2 As Integer)
@@ -162,11 +163,11 @@ Public Class Kugel
     End Property
     Private Function Get3DMeshKoordinatenpunkte(ByVal segments1 As Integer, ByVal segments2 As Integer) As MeshGeometry3D
         Dim mymesh As New MeshGeometry3D
-        ' This makes segments1 rings from the top pole down, with segments2 points per ring. The
-        ' 0.0001 margin keeps PI and 2*PI out, so the bottom pole and a duplicate seam point are
-        ' never generated. Example: segments1 4 and segments2 8 give 32 positions, with point (i1,
-        ' i2) at index i2 + i1*8.
-        For theta1 As Double = 0 To PI - 0.0001 Step PI / segments1
+        ' This makes segments1 + 1 rings from the top pole down to the bottom pole, with segments2
+        ' points per ring. The 0.0001 margin lets PI in and keeps 2*PI out, so a duplicate seam
+        ' point is never generated. Example: segments1 4 and segments2 8 give 40 positions, with
+        ' point (i1, i2) at index i2 + i1*8.
+        For theta1 As Double = 0 To PI + 0.0001 Step PI / segments1
             For theta2 As Double = 0 To PI * 2 - 0.0001 Step PI * 2 / segments2
                 ' r and z are the same ring radius, R*sin(theta1). x is the height and goes into
                 ' the Y coordinate. At theta1 = 0 all segments2 points fall onto (0, R, 0).
@@ -180,12 +181,12 @@ Public Class Kugel
     End Function '3DMeshKoordinatenpunkte
     ''' <summary>
     ''' Each cell gets two triangles, which is six indices per pass, so 4 x 8 segments give 192
-    ''' indices. Both next indices wrap with Mod, so every index stays below segments1*segments2 and
-    ''' the last column joins column 0.
+    ''' indices. The next column wraps with Mod, so the last column joins column 0, and the last row
+    ''' of cells ends on the bottom pole ring.
     ''' </summary>
     Private Sub Set3DMeshDreiecksTripel(ByVal segments1 As Integer, ByVal segments2 As Integer, ByRef mesh As MeshGeometry3D)
         For i1 As Integer = 0 To segments1 - 1
-            Dim i1nextGreater As Integer = (i1 + 1) Mod (segments1)
+            Dim i1nextGreater As Integer = i1 + 1
             For i2 As Integer = 0 To segments2 - 1
                 Dim i2nextGreater As Integer = (((i2 + 1) Mod segments2))
                 mesh.TriangleIndices.Add((i2nextGreater + (i1 * segments2)))
