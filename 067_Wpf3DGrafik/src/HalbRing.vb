@@ -79,7 +79,8 @@ Public Class HalbRing
         ' Points alternate inner and outer: for step k, index 2k lies on RadiusIn and 2k + 1 on
         ' RadiusAus. The triangle pass needs segments2 + 1 such pairs, including the pair at v =
         ' π.
-        For v As Double = 0 To Math.PI Step Math.PI / segments2
+        For k As Integer = 0 To segments2
+            Dim v As Double = k * Math.PI / segments2
             xIn = Math.Cos(v) * RadiusIn
             yIn = 0
             zIn = Math.Sin(v) * RadiusIn
