@@ -57,10 +57,11 @@ Public Class Halbkugel
         Dim oMesh3D As New MeshGeometry3D
         Dim x0, y0, z0 As Double
 
-        ' The -0.0001 stops rounding in the summed Double step from adding an extra row at u = π.
-        ' That leaves exactly segments1 rows of segments2 points, which the index pass relies on.
-        For u As Double = 0 To Math.PI - 0.0001 Step Math.PI / segments1
-            For v As Double = 0 To Math.PI - 0.0001 Step Math.PI / segments2
+        ' The +0.0001 stops rounding in the summed Double step from dropping the last row at u = π
+        ' or the last column at v = π. That gives exactly segments1 + 1 rows of segments2 + 1
+        ' points, which the index pass relies on.
+        For u As Double = 0 To Math.PI + 0.0001 Step Math.PI / segments1
+            For v As Double = 0 To Math.PI + 0.0001 Step Math.PI / segments2
                 x0 = Radius * Math.Sin(u)
                 y0 = Radius * Math.Cos(u)
                 z0 = Radius * Math.Sin(u)
@@ -72,18 +73,19 @@ Public Class Halbkugel
 
     Private Sub Set3DMeshDreiecksTripel(segments1 As Integer, segments2 As Integer, ByRef mesh As MeshGeometry3D)
         Dim u1, v1 As Integer
-        ' Point (u, v) is at index v + u * segments2. With segments1 = segments2 = 4 there are 16
-        ' points, and u = 2, v = 3 is index 11. The Mod keeps every index below that point count.
+        ' Point (u, v) is at index v + u * (segments2 + 1). With segments1 = segments2 = 4 there
+        ' are 25 points, and u = 2, v = 3 is index 13. The loops stop before the last row and
+        ' column, so every index stays below that point count.
         For u As Integer = 0 To segments1 - 1
-            u1 = (u + 1) Mod segments1
+            u1 = u + 1
             For v As Integer = 0 To segments2 - 1
-                v1 = (v + 1) Mod segments2
-                mesh.TriangleIndices.Add(v + u * segments2)
-                mesh.TriangleIndices.Add(v1 + u * segments2)
-                mesh.TriangleIndices.Add(v + u1 * segments2)
-                mesh.TriangleIndices.Add(v1 + u * segments2)
-                mesh.TriangleIndices.Add(v1 + u1 * segments2)
-                mesh.TriangleIndices.Add(v + u1 * segments2)
+                v1 = v + 1
+                mesh.TriangleIndices.Add(v + u * (segments2 + 1))
+                mesh.TriangleIndices.Add(v1 + u * (segments2 + 1))
+                mesh.TriangleIndices.Add(v + u1 * (segments2 + 1))
+                mesh.TriangleIndices.Add(v1 + u * (segments2 + 1))
+                mesh.TriangleIndices.Add(v1 + u1 * (segments2 + 1))
+                mesh.TriangleIndices.Add(v + u1 * (segments2 + 1))
             Next
         Next
 
