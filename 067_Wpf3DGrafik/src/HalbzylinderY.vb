@@ -78,9 +78,10 @@ Public Class HalbzylinderY
 
         ' The k-th height row holds segments2 points, at indices k * segments2 through k *
         ' segments2 + segments2 - 1. With Height = 4, segments1 = 2 and segments2 = 4, rows lie at
-        ' Y = 0, 2 and 4, giving 12 points. The height limit has no tolerance, so the top row
-        ' relies on the summed step not rounding above Height.
-        For h As Double = 0 To Height Step Height / segments1
+        ' Y = 0, 2 and 4, giving 12 points. Counting rows by k keeps the top row, which a summed
+        ' Double step can round past.
+        For k As Integer = 0 To segments1
+            Dim h As Double = k * Height / segments1
             For v As Double = 0 To Math.PI - 0.0001 Step Math.PI / segments2
                 oMesh3D.Positions.Add(New Point3D(x0 + Math.Cos(v) * Radius, y0 + h, z0 + Math.Sin(v) * Radius))
             Next
@@ -89,8 +90,8 @@ Public Class HalbzylinderY
     End Function
 
     Private Sub Set3DMeshDreiecksTripel(segments1 As Integer, segments2 As Integer, ByRef mesh As MeshGeometry3D)
-        For h As Integer = 0 To segments1
-            For u As Integer = 0 To segments2 - 1
+        For h As Integer = 0 To segments1 - 1
+            For u As Integer = 0 To segments2 - 2
                 mesh.TriangleIndices.Add(u + 1 + h * segments2)
                 mesh.TriangleIndices.Add(u + h * segments2)
                 mesh.TriangleIndices.Add(u + 1 + (h + 1) * segments2)
