@@ -92,7 +92,7 @@ Public Class KegelRohrY
     Private Sub Set3DMeshDreiecksTripel(segments1 As Integer, segments2 As Integer, ByRef mesh As MeshGeometry3D)
         Dim u1, v1 As Integer
         For u As Integer = 0 To segments1 - 1
-            u1 = (u + 1) Mod segments1
+            u1 = u + 1
             For v As Integer = 0 To segments2 - 1
                 ' Wrapping v1 to 0 joins the last column of a ring to its first, which closes the
                 ' circle.
