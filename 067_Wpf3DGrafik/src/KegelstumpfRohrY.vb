@@ -89,7 +89,7 @@ Public Class KegelstumpfRohrY
         ' The radius at h is RadiusG scaled by the distance from h to that apex. For example,
         ' RadiusG = 3, RadiusD = 1 and Height = 4 give ay = 2 and radii 3, 2, 1 at h = 0, 2, 4. If
         ' RadiusD > RadiusG, ay is negative and the result is still linear. Equal radii divide by
-        ' zero, which makes ay infinite or NaN and every radius NaN.
+        ' zero, so ay is not used then and every ring has radius RadiusG.
         Dim ay As Double = RadiusD * Height / (RadiusG - RadiusD)
         ' The tolerance lets the last ring land on Height, giving segments1 + 1 rings of segments2
         ' points each.
@@ -97,7 +97,7 @@ Public Class KegelstumpfRohrY
             Dim yPos As Double = h
             Dim xPos As Double = 0
             Dim zPos As Double = 0
-            Dim radius As Double = RadiusG * (Height - h + ay) / (Height + ay)
+            Dim radius As Double = If(RadiusG = RadiusD, RadiusG, RadiusG * (Height - h + ay) / (Height + ay))
             For v As Double = 0 To 2 * Math.PI - 0.0001 Step 2 * Math.PI / segments2
 
                 oMesh3D.Positions.Add(New Point3D(xPos + Math.Cos(v) * radius, yPos, zPos + Math.Sin(v) * radius))
@@ -110,7 +110,7 @@ Public Class KegelstumpfRohrY
     Private Overloads Sub Set3DMeshDreiecksTripel(segments1 As Integer, segments2 As Integer, ByRef mesh As MeshGeometry3D)
         Dim u1, v1 As Integer
         For u As Integer = 0 To segments1 - 1
-            u1 = (u + 1) Mod segments1
+            u1 = u + 1
             For v As Integer = 0 To segments2 - 1
                 ' v1 wraps to 0, so the last column of each ring joins the first.
                 v1 = (v + 1) Mod segments2
