@@ -196,8 +196,8 @@ Partial Public Class Pfeil
 
 
         Dim aRotateTransform3D As Transform3D
-        ' Stays Nothing when two components are zero and the third is not exactly 1 or -1,
-        ' including the zero vector. Nothing is then assigned as the cone's transform.
+        ' Every branch below sets it before it is assigned as the cone's transform; the zero
+        ' vector takes the +Y branch.
         Dim aGroupTransform3D As Transform3DGroup = Nothing
         Dim aTranslateTransform3D As Transform3D
 
@@ -210,12 +210,13 @@ Partial Public Class Pfeil
         ' branch.
         If RichtungsVector.X = 0 And
             RichtungsVector.Z = 0 Then
-            ' +Y needs no turn, so the cone's modelled axis is +Y and it is only moved to the tip.
-            If RichtungsVector.Y = 1 Then
+            ' +Y needs no turn, so the cone's modelled axis is +Y and it is moved to the tip,
+            ' shifted back by SpitzenHoehe.
+            If RichtungsVector.Y >= 0 Then
                 aTranslateTransform3D = GetTranslate3DTransform(
-                        PunktSpitze.X, PunktSpitze.Y, PunktSpitze.Z)
+                        PunktSpitze.X, PunktSpitze.Y - SpitzenHoehe, PunktSpitze.Z)
                 aGroupTransform3D = GetTransform3DGroup(aTranslateTransform3D)
-            ElseIf RichtungsVector.Y = -1 Then
+            ElseIf RichtungsVector.Y < 0 Then
                 ' The half turn about X maps y to -y. Adding SpitzenHoehe afterwards equals
                 ' shifting by -SpitzenHoehe before the turn, as the general branch does.
                 aRotateTransform3D = GetRotate3DTransform(
@@ -229,30 +230,30 @@ Partial Public Class Pfeil
             End If
 
         ElseIf RichtungsVector.X = 0 And RichtungsVector.Y = 0 Then
-            If RichtungsVector.Z = 1 Then
+            If RichtungsVector.Z > 0 Then
                 ' Quarter turn about X, where the sign of the angle selects +Z or -Z. The X and Z
-                ' branches add no SpitzenHoehe offset.
+                ' branches shift the cone back by SpitzenHoehe along the arrow direction.
                 aRotateTransform3D = GetRotate3DTransform(
                         New Vector3D(1, 0, 0),
                         90.0,
                         New Point3D(0, 0, 0))
                 aTranslateTransform3D = GetTranslate3DTransform(
-                        PunktSpitze.X, PunktSpitze.Y, PunktSpitze.Z)
+                        PunktSpitze.X, PunktSpitze.Y, PunktSpitze.Z - SpitzenHoehe)
                 aGroupTransform3D = GetTransform3DGroup(aRotateTransform3D)
                 SetTransformToTransform3DGroup(aGroupTransform3D, aTranslateTransform3D)
-            ElseIf RichtungsVector.Z = -1 Then
+            ElseIf RichtungsVector.Z < 0 Then
                 aRotateTransform3D = GetRotate3DTransform(
                         New Vector3D(1, 0, 0),
                         -90.0,
                         New Point3D(0, 0, 0))
                 aTranslateTransform3D = GetTranslate3DTransform(
-                        PunktSpitze.X, PunktSpitze.Y, PunktSpitze.Z)
+                        PunktSpitze.X, PunktSpitze.Y, PunktSpitze.Z + SpitzenHoehe)
                 aGroupTransform3D = GetTransform3DGroup(aRotateTransform3D)
                 SetTransformToTransform3DGroup(aGroupTransform3D, aTranslateTransform3D)
             End If
 
         ElseIf RichtungsVector.Z = 0 And RichtungsVector.Y = 0 Then
-            If RichtungsVector.X = 1 Then
+            If RichtungsVector.X > 0 Then
                 ' Quarter turn about Z: -90 degrees takes +Y to +X, and +90 degrees takes +Y to
                 ' -X.
                 aRotateTransform3D = GetRotate3DTransform(
@@ -260,16 +261,16 @@ Partial Public Class Pfeil
                         -90.0,
                         New Point3D(0, 0, 0))
                 aTranslateTransform3D = GetTranslate3DTransform(
-                        PunktSpitze.X, PunktSpitze.Y, PunktSpitze.Z)
+                        PunktSpitze.X - SpitzenHoehe, PunktSpitze.Y, PunktSpitze.Z)
                 aGroupTransform3D = GetTransform3DGroup(aRotateTransform3D)
                 SetTransformToTransform3DGroup(aGroupTransform3D, aTranslateTransform3D)
-            ElseIf RichtungsVector.X = -1 Then
+            ElseIf RichtungsVector.X < 0 Then
                 aRotateTransform3D = GetRotate3DTransform(
                         New Vector3D(0, 0, 1),
                         90.0,
                         New Point3D(0, 0, 0))
                 aTranslateTransform3D = GetTranslate3DTransform(
-                        PunktSpitze.X, PunktSpitze.Y, PunktSpitze.Z)
+                        PunktSpitze.X + SpitzenHoehe, PunktSpitze.Y, PunktSpitze.Z)
                 aGroupTransform3D = GetTransform3DGroup(aRotateTransform3D)
                 SetTransformToTransform3DGroup(aGroupTransform3D, aTranslateTransform3D)
             End If
