@@ -136,7 +136,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenObenXY
 
         ' The base uses the single-brush constructor, so its front and back both get BrushAussen.
         Rechteck = New RechteckMitKreisAusschnitteXY(Laenge, Breite, Kreisausschnitte, BrushAussen, MainViewport)
-        Rechteck.KonfiguriereForm(segments2, segments2)
+        Rechteck.KonfiguriereForm(segments1, segments2)
         Add(Rechteck.Model)
 
         ' This wall lies in the plane y = 0 and spans x from 0 to Laenge and z from 0 to Hoehe.
@@ -313,7 +313,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
 
         ' The base uses the single-brush constructor, so its front and back both get BrushAussen.
         Rechteck = New RechteckMitKreisAusschnitteXY(Laenge, Breite, Kreisausschnitte, BrushAussen, MainViewport)
-        Rechteck.KonfiguriereForm(segments2, segments2)
+        Rechteck.KonfiguriereForm(segments1, segments2)
         ' Rechteck_model refers to the same object as Rechteck.Model. The transform applied
         ' through it is therefore part of what Add receives below.
         Rechteck_model = Rechteck.Model
