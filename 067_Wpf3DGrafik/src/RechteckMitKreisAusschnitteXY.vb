@@ -161,6 +161,7 @@ Public Class RechteckMitKreisAusschnitteXY
         Dim IndexKreisAusschnitte As Integer
 
         mesh = New MeshGeometry3D()
+        PunkteInMesh.Clear()
 
         ' An empty array takes the Else branch. Abstand then has no elements and every point keeps
         ' gehoert = True, which gives the same full grid as Nothing.
@@ -239,6 +240,7 @@ Public Class RechteckMitKreisAusschnitteXY
         Dim point1 As Grafik3DStructurenInterface.Punkt3D
         Dim point2 As Grafik3DStructurenInterface.Punkt3D
         Dim point3 As Grafik3DStructurenInterface.Punkt3D
+        Dim point4 As Grafik3DStructurenInterface.Punkt3D
 
         ' Rows run only to segments2 - 2 because each cell also reads the next row at +segments1.
         For IndexSegment2 = 0 To segments2 - 2
@@ -247,9 +249,10 @@ Public Class RechteckMitKreisAusschnitteXY
                 point1 = CType(PunkteInMesh(IndexSegment1 + 1 + (IndexSegment2 * segments1)), Grafik3DStructurenInterface.Punkt3D)
                 point2 = CType(PunkteInMesh(IndexSegment1 + (IndexSegment2 * segments1)), Grafik3DStructurenInterface.Punkt3D)
                 point3 = CType(PunkteInMesh(IndexSegment1 + 1 + segments1 + (IndexSegment2 * segments1)), Grafik3DStructurenInterface.Punkt3D)
+                point4 = CType(PunkteInMesh(IndexSegment1 + segments1 + (IndexSegment2 * segments1)), Grafik3DStructurenInterface.Punkt3D)
 
                 ''' Dreiecke zuweisen
-                If point1.gehoert = True And point2.gehoert = True And point3.gehoert = True Then
+                If point1.gehoert = True And point2.gehoert = True And point3.gehoert = True And point4.gehoert = True Then
                     mesh.TriangleIndices.Add(IndexSegment1 + 1 + (IndexSegment2 * segments1))
                     mesh.TriangleIndices.Add(IndexSegment1 + (IndexSegment2 * segments1))
                     mesh.TriangleIndices.Add(IndexSegment1 + 1 + segments1 + (IndexSegment2 * segments1))
