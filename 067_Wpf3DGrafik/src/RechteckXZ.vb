@@ -155,7 +155,7 @@ Public Class RechteckXZ
         Dim AbschnittAnzahl2 As Integer
         Dim AbschnittAnzahl1 As Integer
 
-        For AbschnittAnzahl2 = 0 To segments2 - 1
+        For AbschnittAnzahl2 = 0 To segments2 - 2
             ' A row of segments1 points has segments1 - 1 cells, hence the upper bound segments1 -
             ' 2.
             For AbschnittAnzahl1 = 0 To segments1 - 2
