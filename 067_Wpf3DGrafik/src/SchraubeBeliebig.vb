@@ -4,7 +4,8 @@ Imports System.Windows.Media
 Imports System.Windows.Controls
 ''' <summary>
 ''' Places a screw anywhere in the scene. It builds a SchraubeNegativeRichtungY and then turns it
-''' toward RichtungsVector and moves it so the head end sits at CenterSchraubenKopf.
+''' so that RichtungsVector points from the tip to the head, and moves it so the head end sits at
+''' CenterSchraubenKopf.
 ''' </summary>
 Public Class SchraubeBeliebig
     Inherits ContainerForWpf3DGrafik
@@ -273,8 +274,9 @@ Public Class SchraubeBeliebig
         Dim schraubeTransform3Dgroup As Transform3DGroup = Nothing
         Dim schraubeTranslate3DTransform As Transform3D
         If Me.RichtungsVector.X = 0 And Me.RichtungsVector.Z = 0 Then
-            ' A half turn about X makes the screw extend toward +Y instead of -Y.
-            If Me.RichtungsVector.Y = 1 Then
+            ' Like every branch below, the screw extends from its head against RichtungsVector.
+            ' A half turn about X makes it extend toward +Y instead of -Y.
+            If Me.RichtungsVector.Y = -1 Then
                 Dim rotationsVector As New Vector3D(1, 0, 0)
                 Dim rotationsWinkelGrad As Double = 180
                 Dim rotationsCenter As New Point3D(0, 0, 0)
@@ -285,7 +287,7 @@ Public Class SchraubeBeliebig
                 ' order the head would be swung away from that point.
                 schraubeTransform3Dgroup = GetTransform3DGroup(schraubeRotate3DTransform)
                 SetTransformToTransform3DGroup(schraubeTransform3Dgroup, schraubeTranslate3DTransform)
-            ElseIf Me.RichtungsVector.Y = -1 Then
+            ElseIf Me.RichtungsVector.Y = 1 Then
                 ' The model already extends toward -Y, so only the translation is needed.
                 schraubeTranslate3DTransform = GetTranslate3DTransform(Me.CenterSchraubenKopf.X, Me.CenterSchraubenKopf.Y, Me.CenterSchraubenKopf.Z)
                 schraubeTransform3Dgroup = GetTransform3DGroup(schraubeTranslate3DTransform)
