@@ -23,6 +23,7 @@ Partial Public Class Sechseck
         End Get
         Set(value As Double)
             _radius = value
+            berechneParameter()
         End Set
     End Property
 
@@ -147,13 +148,13 @@ Partial Public Class Sechseck
 
         ' The same six triangles with the vertex order reversed (cyclically Point0, current,
         ' next), so the other side of the hexagon also gets front-facing triangles.
-        SetModelToGroup(CreateTriangleModel(Point2, Point0, Point1, BrushAussen, MainViewport), CType(Model, Model3DGroup))
-        SetModelToGroup(CreateTriangleModel(Point3, Point0, Point2, BrushAussen, MainViewport), CType(Model, Model3DGroup))
+        SetModelToGroup(CreateTriangleModel(Point2, Point0, Point1, _brushInnen, MainViewport), CType(Model, Model3DGroup))
+        SetModelToGroup(CreateTriangleModel(Point3, Point0, Point2, _brushInnen, MainViewport), CType(Model, Model3DGroup))
 
-        SetModelToGroup(CreateTriangleModel(Point4, Point0, Point3, BrushAussen, MainViewport), CType(Model, Model3DGroup))
-        SetModelToGroup(CreateTriangleModel(Point5, Point0, Point4, BrushAussen, MainViewport), CType(Model, Model3DGroup))
-        SetModelToGroup(CreateTriangleModel(Point6, Point0, Point5, BrushAussen, MainViewport), CType(Model, Model3DGroup))
-        SetModelToGroup(CreateTriangleModel(Point1, Point0, Point6, BrushAussen, MainViewport), CType(Model, Model3DGroup))
+        SetModelToGroup(CreateTriangleModel(Point4, Point0, Point3, _brushInnen, MainViewport), CType(Model, Model3DGroup))
+        SetModelToGroup(CreateTriangleModel(Point5, Point0, Point4, _brushInnen, MainViewport), CType(Model, Model3DGroup))
+        SetModelToGroup(CreateTriangleModel(Point6, Point0, Point5, _brushInnen, MainViewport), CType(Model, Model3DGroup))
+        SetModelToGroup(CreateTriangleModel(Point1, Point0, Point6, _brushInnen, MainViewport), CType(Model, Model3DGroup))
 
     End Sub
 
