@@ -106,9 +106,10 @@ Partial Public Class SechseckigePrismaRohrY
          Return _height
       End Get
       Set(ByVal value As Double)
-         ' The setter does not run berechneParameter again, so a new height alone does not move
-         ' any of the twelve points used for the walls.
+         ' The setter runs berechneParameter again, so a new height moves the twelve points
+         ' used for the walls.
          _height = value
+         berechneParameter()
       End Set
    End Property
 
@@ -121,8 +122,9 @@ Partial Public Class SechseckigePrismaRohrY
          Return _radius
       End Get
       Set(ByVal value As Double)
-         ' As with Height, the points are not recalculated here.
+         ' As with Height, the points are recalculated here.
          _radius = value
+         berechneParameter()
       End Set
    End Property
 
@@ -267,7 +269,7 @@ Partial Public Class SechseckigePrismaRohrY
                   ByVal mainViewport As Viewport3D)
 
       ' Radius and height are stored before berechneParameter runs at the end of the
-      ' constructor. No setter calls berechneParameter afterwards.
+      ' constructor. The setters call berechneParameter again afterwards.
       _radius = radius
       _height = height
 
