@@ -55,9 +55,10 @@ Public Class SechseckigePrismaY
          Return _radius
       End Get
       Set(ByVal value As Double)
-         ' Changing Radius does not update SeiteA. KonfiguriereForm passes the current Radius
+         ' Changing Radius also updates SeiteA. KonfiguriereForm passes the current Radius
          ' to new parts, so the next build follows the new value.
          _radius = value
+         berechneParameter()
       End Set
    End Property
 
@@ -69,7 +70,7 @@ Public Class SechseckigePrismaY
       Get
          ' SeiteA is computed in berechneParameter as 2 * Radius / Sqrt(3). That is the side of
          ' a regular hexagon whose centre-to-mid-side distance is Radius; for example, Radius =
-         ' 1.732 gives SeiteA of about 2. Only the constructors compute it.
+         ' 1.732 gives SeiteA of about 2. The constructors and the Radius setter compute it.
          Return _seiteA
       End Get
    End Property
