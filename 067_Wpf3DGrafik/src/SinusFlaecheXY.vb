@@ -123,7 +123,7 @@ Public Class SinusFlaecheXY
       Set3DMeshDreiecksTripel(segments1, segments2, mesh)
 
       Set3DGeometryObjectProperties(BrushAussen, _
-                                    BrushAussen, _
+                                    _brushInnen, _
                                     mesh, Model)
 
    End Sub
@@ -144,13 +144,15 @@ Public Class SinusFlaecheXY
       Dim mesh As New MeshGeometry3D
 
       ' The rows: j runs from 0 to 1 in steps of 1/segments1 and scales the curve height, from
-      ' a flat line at j = 0 to the full curve at j = 1. Because / is floating-point division,
-      ' segments1 = 0 gives an infinite step and a single row rather than an exception.
-      For j As Double = 0 To 1 Step 1 / segments1
-         ' The columns: i runs across Laenge in steps of Laenge/segments2. The extra 0.05 on
-         ' the end bound keeps rounding in the repeated Double step from dropping the last
-         ' column. Each row gets segments2 + 1 points only while that step is larger than 0.05.
-         For i As Double = -Math.PI / 2 To (Laenge - Math.PI / 2) + 0.05 Step Laenge / segments2
+      ' a flat line at j = 0 to the full curve at j = 1. The extra 0.0001 on the end bound keeps
+      ' rounding in the repeated Double step (e.g. segments1 = 9) from dropping the last row.
+      ' Because / is floating-point division, segments1 = 0 gives an infinite step and a single
+      ' row rather than an exception.
+      For j As Double = 0 To 1 + 0.0001 Step 1 / segments1
+         ' The columns: i runs across Laenge in steps of Laenge/segments2. The extra margin on
+         ' the end bound (0.05, at most half a step) keeps rounding in the repeated Double step
+         ' from dropping the last column, so each row gets segments2 + 1 points.
+         For i As Double = -Math.PI / 2 To (Laenge - Math.PI / 2) + Math.Min(0.05, Laenge / segments2 / 2) Step Laenge / segments2
 
             ' Shifting by π/2 puts x in the range 0 to Laenge and gives y = (1 - cos x) * j,
             ' which is 0 at x = 0. For example, at j = 1 the point x = π has y = 2. Every point
@@ -175,19 +177,19 @@ Public Class SinusFlaecheXY
                                        ByVal segments2 As Integer, _
                                        ByRef mesh As MeshGeometry3D)
 
-      For j As Integer = 0 To segments1
+      For j As Integer = 0 To segments1 - 1
 
          For i As Integer = 0 To segments2 - 1
 
-            ' The two triangles share the edge from i + j * segments2 to i + 1 + (j + 1) *
-            ' segments2.
-            mesh.TriangleIndices.Add(i + j * segments2)
-            mesh.TriangleIndices.Add(i + 1 + j * segments2)
-            mesh.TriangleIndices.Add(i + 1 + (j + 1) * segments2)
+            ' The two triangles share the edge from i + j * (segments2 + 1) to i + 1 + (j + 1) *
+            ' (segments2 + 1).
+            mesh.TriangleIndices.Add(i + j * (segments2 + 1))
+            mesh.TriangleIndices.Add(i + 1 + j * (segments2 + 1))
+            mesh.TriangleIndices.Add(i + 1 + (j + 1) * (segments2 + 1))
 
-            mesh.TriangleIndices.Add(i + 1 + (j + 1) * segments2)
-            mesh.TriangleIndices.Add(i + (j + 1) * segments2)
-            mesh.TriangleIndices.Add(i + j * segments2)
+            mesh.TriangleIndices.Add(i + 1 + (j + 1) * (segments2 + 1))
+            mesh.TriangleIndices.Add(i + (j + 1) * (segments2 + 1))
+            mesh.TriangleIndices.Add(i + j * (segments2 + 1))
 
          Next
 
