@@ -48,9 +48,9 @@ Public Class SinusKante
         ' The sine is sampled from −π/2 and shifted back by π/2 in x. The strip therefore starts
         ' at x = 0 with height sin(−π/2) + 1 = 0 and peaks at 2.
         Dim mz As Double = -Math.PI / 2
-        ' The +0.05 and +0.0001 margins keep the final sample in both stepped Double loops despite
-        ' rounding.
-        Dim pz As Double = Laenge - Math.PI / 2 + 0.05
+        ' The margins (0.05, at most half a step, and 0.0001) keep the final sample in both
+        ' stepped Double loops despite rounding, and no sample beyond it.
+        Dim pz As Double = Laenge - Math.PI / 2 + Math.Min(0.05, Laenge / segments1 / 2)
         Dim ez As Double
         Dim mez As Double = 0
         Dim pez As Double = KantenBreite + 0.0001
@@ -69,15 +69,15 @@ Public Class SinusKante
     End Function
 
     Private Sub Set3DMeshDreiecksTripel(segments1 As Integer, segments2 As Integer, ByRef mesh As MeshGeometry3D)
-        For sz As Integer = 0 To segments1
+        For sz As Integer = 0 To segments1 - 1
             For sez As Integer = 0 To segments2 - 1
-                mesh.TriangleIndices.Add(sez + sz * segments2)
-                mesh.TriangleIndices.Add(sez + 1 + sz * segments2)
-                mesh.TriangleIndices.Add(sez + 1 + (sz + 1) * segments2)
+                mesh.TriangleIndices.Add(sez + sz * (segments2 + 1))
+                mesh.TriangleIndices.Add(sez + 1 + sz * (segments2 + 1))
+                mesh.TriangleIndices.Add(sez + 1 + (sz + 1) * (segments2 + 1))
 
-                mesh.TriangleIndices.Add(sez + 1 + (sz + 1) * segments2)
-                mesh.TriangleIndices.Add(sez + (sz + 1) * segments2)
-                mesh.TriangleIndices.Add(sez + sz * segments2)
+                mesh.TriangleIndices.Add(sez + 1 + (sz + 1) * (segments2 + 1))
+                mesh.TriangleIndices.Add(sez + (sz + 1) * (segments2 + 1))
+                mesh.TriangleIndices.Add(sez + sz * (segments2 + 1))
             Next
         Next
     End Sub
