@@ -56,9 +56,9 @@ Public Class ViertelKreisKante
 
     Private Function Get3DMeshKoordinatenpunkte(segments1 As Integer, segments2 As Integer) As MeshGeometry3D
         Dim myMesh As New MeshGeometry3D()
-        ' Angle step π/segments2. For example, segments2 = 8 gives π/8, so the loop yields the
-        ' angles 0, π/8, …, π/2.
-        Dim segsFaktor As Double = Math.PI / segments2
+        ' Angle step (π/2)/segments2. For example, segments2 = 8 gives π/16, so the loop yields the
+        ' angles 0, π/16, …, π/2.
+        Dim segsFaktor As Double = Math.PI / 2 / segments2
 
         ' The +0.0001 margin keeps the end angle π/2 despite rounding in the stepped Double.
         For s As Double = 0 To Math.PI / 2 + 0.0001 Step segsFaktor
