@@ -77,7 +77,8 @@ Public Class ViertelRing
 		' and outer points at odd ones. For example, segments2 = 3 gives angles 0, 30, 60, 90° and
 		' 8 positions.
 		Dim dt2 As Double = Math.PI / (2 * segments2)
-		For bogenmass_Rad_t2 As Double = 0 To Math.PI / 2 Step dt2
+		For i As Integer = 0 To segments2
+			Dim bogenmass_Rad_t2 As Double = i * dt2
 			x1 = Math.Cos(bogenmass_Rad_t2) * RadiusIn
 			z1 = Math.Sin(bogenmass_Rad_t2) * RadiusIn
 			x2 = Math.Cos(bogenmass_Rad_t2) * RadiusAus
@@ -85,7 +86,7 @@ Public Class ViertelRing
 			mesh.Positions.Add(New Point3D(x1, y1, z1))
 			mesh.Positions.Add(New Point3D(x2, y2, z2))
 
-		Next bogenmass_Rad_t2
+		Next i
 		Return mesh
 	End Function
 
