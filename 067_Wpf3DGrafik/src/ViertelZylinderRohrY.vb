@@ -79,14 +79,17 @@ Public Class ViertelZylinderRohrY
 		Dim dt2 As Double = Math.PI / (2 * segments2)
 
 		' Rows step Height / segments1 along Y. For example, Height 10 with segments1 = 5 gives y
-		' = 0, 2, 4, 6, 8, 10. Height must not be 0, because a zero step never advances the loop.
-		For y = 0 To Me.Height Step Me.Height / segments1
-			For t2 As Double = 0 To Math.PI / 2 Step dt2
+		' = 0, 2, 4, 6, 8, 10. Counting the rows and angles as integers keeps rounding from
+		' dropping the last row or angle, so every row holds segments2 + 1 points.
+		For iy As Integer = 0 To segments1
+			y = iy * Me.Height / segments1
+			For it2 As Integer = 0 To segments2
+				Dim t2 As Double = it2 * dt2
 				x = x0 + (Math.Cos(t2) * Me.Radius)
 				z = z0 + (Math.Sin(t2) * Me.Radius)
 				mesh.Positions.Add(New Point3D(x, y0 + y, z))
-			Next t2
-		Next y
+			Next it2
+		Next iy
 		Return mesh
 	End Function
 
@@ -97,14 +100,14 @@ Public Class ViertelZylinderRohrY
 	''' </summary>
 	Private Sub Set3DMeshDreiecksTripel(ByVal segments1 As Integer, ByVal segments2 As Integer, ByRef mesh As MeshGeometry3D)
 
-		For y As Integer = 0 To segments1
+		For y As Integer = 0 To segments1 - 1
 			For x As Integer = 0 To segments2 - 1
-				mesh.TriangleIndices.Add(x + 1 + y * segments2)
-				mesh.TriangleIndices.Add(x + y * segments2)
-				mesh.TriangleIndices.Add(x + 1 + (y + 1) * segments2)
-				mesh.TriangleIndices.Add(x + 1 + (y + 1) * segments2)
-				mesh.TriangleIndices.Add(x + y * segments2)
-				mesh.TriangleIndices.Add(x + (y + 1) * segments2)
+				mesh.TriangleIndices.Add(x + 1 + y * (segments2 + 1))
+				mesh.TriangleIndices.Add(x + y * (segments2 + 1))
+				mesh.TriangleIndices.Add(x + 1 + (y + 1) * (segments2 + 1))
+				mesh.TriangleIndices.Add(x + 1 + (y + 1) * (segments2 + 1))
+				mesh.TriangleIndices.Add(x + y * (segments2 + 1))
+				mesh.TriangleIndices.Add(x + (y + 1) * (segments2 + 1))
 			Next x
 		Next y
 	End Sub
