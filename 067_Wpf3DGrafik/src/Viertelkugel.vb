@@ -63,9 +63,9 @@ Public Class Viertelkugel
 		Dim dt1 As Double = Math.PI / (2 * segments1)
 		Dim dt2 As Double = Math.PI / segments2
 		For t1 As Double = 0 To Math.PI / 2 + 0.0001 Step dt1
-			' The -0.0001 leaves out t2 = 180°, so each ring holds exactly segments2 points, which
-			' the indexing below relies on.
-			For t2 As Double = 0 To Math.PI - 0.0001 Step dt2
+			' The +0.0001 keeps t2 = 180° despite summed rounding, so each ring holds exactly
+			' segments2 + 1 points, which the indexing below relies on.
+			For t2 As Double = 0 To Math.PI + 0.0001 Step dt2
 				' x and z share R·sin(t1), giving a ring at height R·cos(t1). At t1 = 0 all points
 				' of the ring meet at the pole y = R.
 				x = Me.Radius * Math.Sin(t1)
@@ -79,20 +79,20 @@ Public Class Viertelkugel
 
 
 	''' <summary>
-	''' Index j + i * segments2 assumes segments2 points per ring. Both counts must be at least 1,
-	''' since Integer Mod 0 throws.
+	''' Index j + i * (segments2 + 1) assumes segments2 + 1 points per ring. Both counts must be
+	''' at least 1.
 	''' </summary>
 	Private Sub Set3DMeshDreiecksTripel(ByVal segments1 As Integer, ByVal segments2 As Integer, ByRef mesh As MeshGeometry3D)
 		For i As Integer = 0 To segments1 - 1
-			Dim i1 As Integer = (i + 1) Mod segments1
+			Dim i1 As Integer = i + 1
 			For j As Integer = 0 To segments2 - 1
-				Dim j1 As Integer = (j + 1) Mod segments2
-				mesh.TriangleIndices.Add(j + i * segments2)
-				mesh.TriangleIndices.Add(j1 + i * segments2) ' oben dreieck links oben rechts unten  
-				mesh.TriangleIndices.Add(j + i1 * segments2)
-				mesh.TriangleIndices.Add(j1 + i * segments2) ' unten dreieck links oben rechts unten 
-				mesh.TriangleIndices.Add(j1 + i1 * segments2)
-				mesh.TriangleIndices.Add(j + i1 * segments2)
+				Dim j1 As Integer = j + 1
+				mesh.TriangleIndices.Add(j + i * (segments2 + 1))
+				mesh.TriangleIndices.Add(j1 + i * (segments2 + 1)) ' oben dreieck links oben rechts unten  
+				mesh.TriangleIndices.Add(j + i1 * (segments2 + 1))
+				mesh.TriangleIndices.Add(j1 + i * (segments2 + 1)) ' unten dreieck links oben rechts unten 
+				mesh.TriangleIndices.Add(j1 + i1 * (segments2 + 1))
+				mesh.TriangleIndices.Add(j + i1 * (segments2 + 1))
 
 			Next j
 		Next i
