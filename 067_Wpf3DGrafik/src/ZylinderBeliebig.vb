@@ -25,6 +25,8 @@ Public Class ZylinderBeliebig
         End Get
         Set(value As Point3D)
             _center1 = value
+            _height = berechneAbstand(_center1, _center2)
+            _richtungsVector = berechneRichtungsVector(_center1, _center2)
         End Set
     End Property
     Public Property Center2 As Point3D
@@ -33,6 +35,8 @@ Public Class ZylinderBeliebig
         End Get
         Set(value As Point3D)
             _center2 = value
+            _height = berechneAbstand(_center1, _center2)
+            _richtungsVector = berechneRichtungsVector(_center1, _center2)
         End Set
     End Property
     Public Property Radius As Double
@@ -59,9 +63,8 @@ Public Class ZylinderBeliebig
         _radius = radius
         _center1 = center1
         _center2 = center2
-        ' Height and RichtungsVector are computed only in the constructors. The Center1 and
-        ' Center2 setters do not update them, but KonfiguriereForm reads Center1 again for the
-        ' translation.
+        ' Height and RichtungsVector are computed in the constructors and again in the Center1
+        ' and Center2 setters; KonfiguriereForm reads Center1 again for the translation.
         _height = berechneAbstand(center1, center2)
         _richtungsVector = berechneRichtungsVector(center1, center2)
         ' With a color, the outer and inner side share one brush object.
