@@ -25,6 +25,8 @@ Public Class ZylindrischeRohrBeliebig
         End Get
         Set(value As Point3D)
             _center1 = value
+            _height = berechneAbstand(_center1, _center2)
+            _richtungsVector = berechneRichtungsVector(_center1, _center2)
         End Set
     End Property
     Public Property Center2 As Point3D
@@ -33,6 +35,8 @@ Public Class ZylindrischeRohrBeliebig
         End Get
         Set(value As Point3D)
             _center2 = value
+            _height = berechneAbstand(_center1, _center2)
+            _richtungsVector = berechneRichtungsVector(_center1, _center2)
         End Set
     End Property
     Public Property Radius As Double
@@ -59,8 +63,8 @@ Public Class ZylindrischeRohrBeliebig
         _radius = radius
         _center1 = center1
         _center2 = center2
-        ' Height and RichtungsVector are set only here. Changing Center1 or Center2 later leaves
-        ' them as they are, while the translation in KonfiguriereForm uses the current Center1.
+        ' Height and RichtungsVector are set here and again whenever Center1 or Center2 changes,
+        ' so KonfiguriereForm always builds the tube between the current end points.
         _height = berechneAbstand(center1, center2)
         _richtungsVector = berechneRichtungsVector(center1, center2)
         ' With a color, both sides of the wall get the same brush object.
