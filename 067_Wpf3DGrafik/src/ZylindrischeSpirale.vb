@@ -260,10 +260,14 @@ Public Class ZylindrischeSpirale
                 'Falls es zu weit geht dann soll der Spiralengang abgestoppt werden.
                 If y >= Laenge Then Exit For
 
+                ' The ring that this one links to must exist among the created points.
+                Dim nextStart As Integer = index2 * segments1 + If(i < segments2 - 1, offset, offset + 1) * indexProVoll
+                If nextStart >= mesh.Positions.Count Then Exit For
+
                 ' Add the triangles
                 If i < segments2 - 1 Then
                     ' normal triangle order for triangles in the same Helix
-                    For j = 0 To segments1 - 1
+                    For j = 0 To segments1 - 2
                         Dim jNext As Integer = (j + 1) Mod segments1
 
                         ' Two triangles per cell between ring i and ring index2, both with the
@@ -280,7 +284,7 @@ Public Class ZylindrischeSpirale
 
                 Else ' Link up to the next Helix circle
 
-                    For j = 0 To segments1 - 1
+                    For j = 0 To segments1 - 2
                         Dim jNext As Integer = (j + 1) Mod segments1
 
                         ' The last ring of a turn joins ring 0 of the next turn, hence (offset
