@@ -14,6 +14,8 @@ Public Class ProjektDateiTests
         Schreiben.aktuallisierePositionEigenschaften("Pos2", "M14", "Pfette", "0", "0", "", "False")
         Schreiben.aktualisiereEingabeSatz("Pos2", "T10-01", "240", "Spannweite")
         Schreiben.aktualisiereErgebnisSatz("Pos1", "eta", "0.85")
+        ' A position without input records fails to save; the file stays as it was.
+        Schreiben.aktualisiereEingabeSaetze(New PrivatePositionDataSetForXml With {.CurPosProperties = New PrivatePositionProperties With {.PositionName = "Pos1"}})
 
         Dim Lesen As New ProjektDateiLesen(Datei)
         Assert.Equal("Halle", Lesen.getProjektName())
@@ -24,6 +26,10 @@ Public Class ProjektDateiTests
         Assert.True(Lesen.getPositionStatusFlag("Pos1"))
         Assert.Equal("240", Lesen.getPositionEingabeDatenSatzWert("Pos2", "T10-01"))
         Assert.Equal("0.85", Lesen.getPositionErgebnisSatzWert(0, "eta"))
+        ' A new input record goes after the position's existing ones.
+        Dim Pos2 = Lesen.getPositionByName("Pos2")
+        PositionPropertiesClass.aktualisierePositionEingabeDatenSatzWertLokal(Pos2, "T10-02", "60")
+        Assert.Equal({"240", "60"}, Pos2.EingabeDaten.Saetze.Select(Function(s) s.Wert))
         IO.File.Delete(Datei)
     End Sub
 
