@@ -1,5 +1,6 @@
 ' Codes: DIN 1055-5 snow, DIN 1052 stress check with the timber values of the
-' code database, and the axial capacity of one screw under the approvals GTA 614 and GTA 514.
+' code database, DIN 1052 screw lengths and spacings, and the axial capacity of one screw
+' under the approvals GTA 614 and GTA 514.
 ' Units as in the program: cm, kN, kN/cm².
 Imports System.IO
 Imports StatikStrukturenDefinieren.StatikStructurenDefInterface
@@ -98,6 +99,17 @@ Public Class NormenTests
     End Sub
 
     <Fact>
+    Public Sub GTA614_SchaftKopfseitigGedrueckt_Knickgrenze()
+        Dim VM = Schraube()
+        VM.VMKopf.Druck = True
+        VM.VMSchaft.ROH_Mat = 450 : VM.VMSchaft.L_ef = 28 : VM.VMSchaft.ParaWT.BETA_Grad = 90 : VM.VMSchaft.k_mod = 0.8 : VM.VMSchaft.GAMMA_M_Mat = 1.3
+        StatikTechnicalApprovals.GTA614.GTA614_get_Rax(VM)
+        ' head share of the shank 6/14·28 = 12: 0.8/1.3·1.1·(450/350)²·0.8·12 = 10.74 is over the
+        ' buckling value 10.7 at ROH 450, so compression stops at 0.8·10.7 = 8.56
+        Assert.Equal(8.56, VM.VMSchaft.R_cd, 3)
+    End Sub
+
+    <Fact>
     Public Sub GTA514_Kopfdurchziehen()
         Dim VM = Schraube()
         StatikTechnicalApprovals.GTA514.GTA514_get_Rax(VM)
@@ -118,6 +130,42 @@ Public Class NormenTests
         StatikSchrauben.Statik_VM_Aldenia.get_R_ax_ALDENIA(VM.MainParas, 6, 30, 350, True, 0.8, 1.3)
         Assert.Equal(0.0F, VM.MainParas.R_axk)
         Assert.Equal(0.0F, VM.MainParas.R_axd)
+    End Sub
+
+    <Fact>
+    Public Sub DIN1052_StahlHolz_ZweiScherfugen_Vorgebohrt_MaxLaenge()
+        NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12"
+        Dim C As StatikParameterScherVerbindung
+        C.V_Typ = "SH" : C.ScherflaechenMultiplikator = 2 : C.VM.Vorgebohrt = True
+        C.Holz1.t = 8 : C.Stahl.t = 0.5 : C.Holz2.t = 12   ' Holz2: the other member the form swaps out
+        StatikDIN1052.Statik_DIN1052_Abs12.get_EffektiveVMLaengenInScherverbindung(C)
+        ' screws from both plates meet in the middle of the timber: 8 + 0.5 - 8/2 = 4.5 cm
+        Assert.Equal(4.5, C.max_l, 3)
+    End Sub
+
+    <Fact>
+    Public Sub DIN1052_Spaltgefahr_RandabstandWirdNurVergroessert()
+        Dim Spalten As StatikParameterHolzSpalten
+        Spalten.SpaltGefahr = True
+        Dim a2c As Single = 2, a2t As Single = 4.8
+        ' nail d 0.4 cm, ROH 380, t 2 cm below t1 = max(14·4, (13·4 - 30)·380/200)/10 = 5.6 cm:
+        ' the loaded edge 12·d = 4.8 cm stays, as it is over 10·d
+        StatikDIN1052.Statik_DIN1052_Abs12_5.check_SpaltgefahrNachDIN1052Abs12_5(4, 0, 0.4, 2, 380, Spalten, a2c, a2t, True)
+        Assert.True(Spalten.VMAbstaendeVergroessern)
+        Assert.Equal(4.8, a2t, 3)
+    End Sub
+
+    <Fact>
+    Public Sub DIN1052_Verbundquerschnitt_SchraubenlaengeBleibtErhalten()
+        Dim T1, T2 As PrivateParameterVerbundTeilquerschnitt2
+        T1.VM.VM_ParaM03.MainParas.VM_ID = 681 : T1.VM.VM_ParaM03.ALFA_VM_GRAD = 90 : T1.QGeo.h = 10
+        T2.VM.VM_ParaM03.ALFA_VM_GRAD = 90 : T2.QGeo.h = 30
+        Dim Sr As PrivateVM_Parameter
+        Sr.l_s = 30 : Sr.d_1 = 0.8
+        StatikDIN1052.Statik_DIN1052_Abs8_6_2.get_SchraubenEinteilungQuerschnitt103(0, 0, T1, T2, Sr)
+        ' halves of 15 cm: the head is cut to the 10 cm part and its 5 cm go to the tip
+        Assert.Equal(10, T1.VM.VM_ParaM03.VMKopf.L_ef, 3)
+        Assert.Equal(20, T1.VM.VM_ParaM03.VMSpitze.L_ef, 3)
     End Sub
 
     <Fact>
