@@ -49,21 +49,21 @@ Public Class ModulFormWpfTests
         ' outer plate, and the load case. By hand: x_i = 40/cos 15° = 41.41, start 41.41 - 5 = 36.41;
         ' the beam's f_vd = 0.6 · 0.25/1.3 = 0.1154 needs 1.5 · (18000/h - 60/2)/(12 · 40) <= f_vd, so
         ' h >= 268.97 -> 36.41 + 233 = 269.41 cm. DoTec/MZS plus 8x240 in the column (k_mod 0.6) with the
-        ' beam's density 380: F_ax,Rd = 0.6/1.3 · 1.15 · (380/350)² · 0.8 · 21.4/1.25 = 8.57 kN;
-        ' F = 18000/269.41 -/+ 30 = 36.81 / 96.81 kN, n = ceil(F/(3 · 8.57)) = 2 / 4.
+        ' column's density 350: F_ax,Rd = 0.6/1.3 · 1.15 · (350/350)² · 0.8 · 21.4/1.25 = 7.27 kN;
+        ' F = 18000/269.41 -/+ 30 = 36.81 / 96.81 kN, n = ceil(F/(3 · 7.27)) = 2 / 5.
         CType(Feld("btn_P06"), RadioButton).PerformClick()
         Dim V = Ausgabe.AusgabeKonstruktor.OutputVariables
         Assert.Equal({"B", "GL24h", "C24"}, {V("Variante"), V("FKL1"), V("FKL2")})
-        Assert.Equal({"269", "2", "4"}, {V("xM_eff"), V("nZD_Innen"), V("nZD_Aussen")})
+        Assert.Equal({"269", "2", "5"}, {V("xM_eff"), V("nZD_Innen"), V("nZD_Aussen")})
         Assert.Equal("DoTec/MZS plus Senkkopf 8.0x240 (DMZ08240)", V("Schraube"))
-        Assert.Equal({"TRUE", "120.00", "-60.00", "8.57", "36.81", "96.81", "2", "4", "FALSE"},
+        Assert.Equal({"TRUE", "120.00", "-60.00", "7.27", "36.81", "96.81", "2", "5", "FALSE"},
                      {V("LF1"), V("M_l1"), V("M_r1"), V("F_axRd1"), V("F_lEd_i1"), V("F_lEd_a1"), V("n_i1"), V("n_a1"), V("LF2")})
         ' All nine load cases filled (each as case 1): the result panel shows the rows of every one.
         For Each Zelle In Feld("grp51").Controls.OfType(Of TabCell.TabCell)()
             Zelle.MyText = LF1(CInt(Zelle.Name.Substring(9, 1)) - 1)
         Next
         CType(Feld("btn_P06"), RadioButton).PerformClick()
-        Assert.Equal({"TRUE", "96.81", "4"}, {V("LF9"), V("F_lEd_a9"), V("n_a9")})
+        Assert.Equal({"TRUE", "96.81", "5"}, {V("LF9"), V("F_lEd_a9"), V("n_a9")})
         ModulFormularTests.PanelZeigtAlleZeilen(Feld("PicErgebnis"), F.AusgabeFormelObj, DBCom, "M0303-D-DIN1052-08")
         F.Close()
     End Sub
