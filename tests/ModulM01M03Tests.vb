@@ -36,7 +36,7 @@ Public Class ModulM01M03Tests
     End Function
 
     Private Shared Function BerechnungM0303() As StatikM0303_Berechnung
-        Return New StatikM0303_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .Statik_DIN_AnhangF_Obj = AnhangF,
+        Return New StatikM0303_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .MBox = MBox, .Statik_DIN_AnhangF_Obj = AnhangF,
             .VM_IntitialisierenObj = New StatikVerbindungsmittelAllgemein.VerbindungsmittelInitialisieren(DBCom, Sprache)}
     End Function
 
@@ -54,6 +54,10 @@ Public Class ModulM01M03Tests
         Assert.Equal(11.43, M.LF(0).ZD_PlatteInnen.F_axRd, 2)
         Assert.Equal(2, M.nZD_Innen)
         Assert.Equal(2, M.nZD_Aussen)
+        ' A shear difference of 400 kN alone overloads the edge at every lever arm,
+        ' 1.5·200/(16·40) = 0.47 > 0.1538: a message ends the search.
+        M = EingabeM0303(30) : M.LF(0).V_Links = 200 : M.LF(0).V_Rechts = -200
+        Assert.Contains("Hebelarm", MitMeldung(Sub() BerechnungM0303().RahmenEckeDimensionieren(M)))
     End Sub
 
     <Fact>
