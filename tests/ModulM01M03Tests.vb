@@ -225,6 +225,12 @@ Public Class ModulM01M03Tests
         Assert.Equal("550", V("g"))
         Assert.Equal("FALSE", V("Druckfest"))
         Assert.Equal("(MZSD08300)", V("ArtNr"))
+        ' Pressure-resistant (E 5, sigma_10 1 N/mm²): the screw at 90° holds the edge zone's suction
+        ' q.s = -0.01198 kN/cm, R_axd = 0.9/1.3·1.225·0.8·4 = 2.71 kN: e = 226 -> 225 cm.
+        M01 = EingabeM01(12)
+        M01.Eingabe.DaeDruckfest = True : M01.Eingabe.E_Dae = 0.5 : M01.Eingabe.Sima10 = 0.1
+        Assert.True(Ber.NachweisBefestigungAufsparrenDaemmungOK(M01, VM_TreeVerwaltenClass.SrListe(Sr), 0))
+        Assert.Equal(225.0F, M01.Berechnung.e2Sr)
     End Sub
 
     <Fact>
