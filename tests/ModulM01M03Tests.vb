@@ -110,6 +110,12 @@ Public Class ModulM01M03Tests
         ' VM_ID 681): the head side holds l_ef = 5 cm, R_axd = 0.8/1.3·1.15·0.8·5 = 2.83 kN, so
         ' R_d = 2.17 + 0.25·2.83 = 2.88 kN and 2/2.88 = 0.69.
         Assert.Equal(2.88, VM_TreeVerwaltenClass.SrListe(Sr).R_d, 2)
+        ' A reinforcement of C24 is predrilled as the members are (VM_ID 620, a type without rules
+        ' of its own): a1 = (3 + 2·cos 0)·d = 4 cm, not (5 + 7·cos 0)·d = 9.6 cm.
+        Dim MV = EingabeM03(2) : MV.Connection.VerstaerkungVorh = True : MV.Connection.Verstaerkung = MV.Connection.Holz1
+        Dim VG = VM_TreeVerwaltenClass.SrListe(Sr) : VG.VM_ID = 620
+        Ber.Nachweis_M03_ForSelectedScrew(MV, VG)
+        Assert.Equal(4.0, MV.aVM_V.a1, 3)
 
         Dim Aus As New StatikM03_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
         M03 = EingabeM03(2)
