@@ -131,6 +131,11 @@ Public Class ModulM01M03Tests
         Assert.Equal("6.0", V("t1"))
         Assert.Equal("Muster", V("NameSB"))
         Assert.Equal("DIN1052:2008-12", V("CodeTimber"))
+        ' A firm that names fasteners by their tree path prints the plain name of a nail without a node.
+        Ber.FIRM = "PRIROTO" : Aus.StatikM_Berechnung_Obj = Ber
+        VM_TreeVerwaltenClass.SrListe(Sr).VM_Grp = 4 : VM_TreeVerwaltenClass.SrListe(Sr).VM_Node = Nothing
+        Aus.set_OutputVariablesM03(EingabeM03(2), Sr)
+        Assert.Equal(VM_TreeVerwaltenClass.SrListe(Sr).VM_Name, AusgabeKonstruktor.OutputVariables("Schraube"))
     End Sub
 
     <Fact>
