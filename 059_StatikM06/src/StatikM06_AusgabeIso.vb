@@ -248,10 +248,10 @@ Public Class StatikM06_AusgabeIso
             If CurVar.SrPaare Then
                 .Add("V_Ed", (n_eff * AxialCapacityR_HtNtResult * Math.Sin(CurVar.ALFA_RAD_Schr)).ToString("0.00"))
             Else
-                ' Unpaired screws add a quarter of the sine term, giving 1.25·sin. VB's 1 / 4 is
-                ' floating division (0.25), not integer division. Example: n_eff 4, R_axd 5, sin
-                ' 0.5 gives 12.50, against 10.00 when paired.
-                .Add("V_Ed", (n_eff * AxialCapacityR_HtNtResult * (Math.Sin(CurVar.ALFA_RAD_Schr) + 1 / 4 * Math.Sin(CurVar.ALFA_RAD_Schr))).ToString("0.00"))
+                ' Unpaired screws add a quarter of the cosine term, giving sin + 0.25·cos. VB's
+                ' 1 / 4 is floating division (0.25), not integer division. Example: n_eff 4,
+                ' R_axd 5, 30° gives 14.33, against 10.00 when paired.
+                .Add("V_Ed", (n_eff * AxialCapacityR_HtNtResult * (Math.Sin(CurVar.ALFA_RAD_Schr) + 1 / 4 * Math.Cos(CurVar.ALFA_RAD_Schr))).ToString("0.00"))
             End If
 
             ' Querzugtabelle NT
