@@ -164,7 +164,7 @@ Public Class StatikM08_Berechnung
             AK.NW_Querschnitt.k_eps = 1
         Else
             Dim r_eps As Double = (AK.Eingabe.eps / 180) * Math.PI
-            AK.NW_Querschnitt.k_eps = 1 + 1.1 / (Math.Tan(r_eps) * Math.Sqrt(AK.Eingabe.h * Math.Tan(r_eps)))
+            AK.NW_Querschnitt.k_eps = 1 + 1.1 / (Math.Tan(r_eps) * Math.Sqrt(AK.Eingabe.h * 10 * Math.Tan(r_eps)))
         End If
         ' Capping k_v at 1 keeps R_d at or below max_R_d.
         AK.NW_Querschnitt.k_v = AllgemeineRoutinen.AllgemeineRoutinenClass.Min(1, AK.NW_Querschnitt.k_90 * AK.NW_Querschnitt.k_eps)
