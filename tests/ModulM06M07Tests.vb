@@ -62,6 +62,8 @@ Public Class ModulM06M07Tests
         Assert.Equal("8.5", V("m_HT"))
         Assert.Equal("45.0", V("ALFA_Sr_HT"))
         Assert.Equal("2.0", V("a2"))
+        ' The two single screws sit centred in the NT width: a2c = (12 - 2.0) / 2 = 5.0.
+        Assert.Equal("5.0", V("a2c"))
         Assert.Equal("8.34", V("f_1HTd1"))
         ' The report reckons the capacity per screw the same way, with the effective lengths of its type.
         Assert.Equal("120", V("l_efNT1"))

@@ -51,6 +51,12 @@ Public Class ModulM08M12M13Tests
         Assert.Equal("2", V("n_Sr"))
         Assert.Equal("2 x ASSY VG Senkkopf 8.0x240 (Art.-Nr. AVG08240)", V("Schraube"))
         Assert.Equal(", Tel 123", V("TelSB"))
+
+        ' A notch face at 60° (h in mm): k_eps = 1 + 1.1 / (tan 60° · √(300 · tan 60°)) = 1.028.
+        AK = EingabeM08(30)
+        AK.Eingabe.eps = 60
+        Ber.Nachweis_Ausklinkung_ForAllScrews(AK)
+        Assert.Equal(1.028, AK.NW_Querschnitt.k_eps, 3)
     End Sub
 
     <Fact>
