@@ -245,9 +245,9 @@ Public Class StatikM12_Grafik
             If (M12.Input.LagerTyp = 1) Then
                 pt.X = Contour(0).X - Faktor_x * (aSr.a1c + (dx2 - 1) * aSr.a1)
             Else
-                ' The screw group is centred in the bearing. For lLager=20, n0=3, a1=5 the first
+                ' The screw group is centred in the bearing. For l_Lager=20, n0=3, a1=5 the first
                 ' offset is (20-10)/2=5, so the screws sit at 5, 10 and 15.
-                pt.X = Contour(0).X - Faktor_x * ((M12.Input.lLager - (SrIntervall0 - 1) * aSr.a1) / 2 + (dx2 - 1) * aSr.a1)
+                pt.X = Contour(0).X - Faktor_x * ((l_Lager - (SrIntervall0 - 1) * aSr.a1) / 2 + (dx2 - 1) * aSr.a1)
 
             End If
 
@@ -265,7 +265,7 @@ Public Class StatikM12_Grafik
                     If M12.Input.LagerTyp = 1 Then
                         BemKetten(TmpZaehler).BemText = (hLager + aSr.a1c).ToString("0.0")
                     Else
-                        BemKetten(TmpZaehler).BemText = ((M12.Input.lLager - (SrIntervall0 - 1) * aSr.a1) / 2).ToString("0.0")
+                        BemKetten(TmpZaehler).BemText = ((l_Lager - (SrIntervall0 - 1) * aSr.a1) / 2).ToString("0.0")
                     End If
 
                 Else
@@ -381,7 +381,7 @@ Public Class StatikM12_Grafik
                     BemKetten(TmpZaehler).BasePnt1.X = pt.X
                     BemKetten(TmpZaehler).BasePnt1.Y = Pt2.Y
                     BemKetten(TmpZaehler).BasePnt2.X = Pt2.X + Faktor * b_I
-                    BemKetten(TmpZaehler).BemText = (0.5 * Bem_l1 + aSr.a2c).ToString("0.0")
+                    BemKetten(TmpZaehler).BemText = (b_I - (0.5 * Bem_l1 + aSr.a2c + (dx2 - 1) * aSr.a2)).ToString("0.0")
                     BemKetten(TmpZaehler).BasePnt2.Y = Pt2.Y
                     BemKetten(TmpZaehler).Angle = 0
                     BemKetten(TmpZaehler).Distance = -24 * PicScale
