@@ -237,6 +237,10 @@ Public Class ModulM05M09M14aM15Tests
             Assert.Equal(6.756, .TQS(0).VM.R_horVMd, 3)
             Assert.InRange(.EI_ef_GTK, 85500000.0F, 85520000.0F)
         End With
+        ' At t∞ (concrete 900, GL24h 2/3 · 1160, K_ser 2/3): γ1 = 0.2595, EI_ef = 4.756e7 kNcm²;
+        ' w_fin - w_G,inst = 5/384 · 500⁴ · (0.012/EI_tX + 0.018/EI_t0
+        ' + 0.3 · 0.018 · (1/EI_tX - 1/EI_t0) - 0.012/EI_t0) = 0.303 cm.
+        Assert.Equal(0.303, M15.Verformungen.w_charakt_2, 3)
 
         Dim Aus As New StatikM15.StatikM15_Ausgabe With {.StatikM13_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter(Tel:="", Fax:="456"), .LastfallKombinationObj = LK}
         Aus.set_OutputVariablesM15(M15, 0, "Modul15")
@@ -253,6 +257,13 @@ Public Class ModulM05M09M14aM15Tests
         Assert.Equal("0", V("nVM_Stk4"))
         Assert.Equal("26", V("nVM_StkConst"))
         Assert.Equal(6.756, CSng(V("R_hord")), 3)
+
+        ' A slab 200 cm wide counts b_eff = 12 + 2 · min(0.2 · 94 + 0.1 · 500, 0.2 · 500, 94)
+        ' = 149.6 cm at every spacing tried and keeps its own width.
+        M15.QuerschnittsWerte_t0.TQS(0).QGeo.b = 200 : M15.QuerschnittsWerte_tX.TQS(0).QGeo.b = 200
+        Ber.Nachweis_M13_ForAllScrews(M15, "Modul15")
+        Assert.Equal(149.6, M15.b_eff, 3)
+        Assert.Equal(200, M15.QuerschnittsWerte_t0.TQS(0).QGeo.b)
     End Sub
 
 End Class
