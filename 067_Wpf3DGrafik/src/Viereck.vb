@@ -58,8 +58,8 @@ Public Class Viereck
 #Region "Routinen fuer Geometrie"
     ''' <summary>
     ''' Builds four triangles. (1,2,3) and (1,3,4) cover the quad, and (2,1,3) and (3,1,4) repeat
-    ''' them with reversed winding, so the face shows from both sides. Every triangle uses
-    ''' BrushAussen.
+    ''' them with reversed winding, so the face shows from both sides. The first pair uses
+    ''' BrushAussen, the reversed pair BrushInnen.
     ''' </summary>
     Public Overloads Sub KonfiguriereForm()
         ' Parameter definieren
@@ -86,7 +86,7 @@ Public Class Viereck
         Dim myPoint1c = Me.Point2
         Dim myPoint2c = Me.Point1
         Dim myPoint3c = Me.Point3
-        Dim myColorc = Me.BrushAussen
+        Dim myColorc = Me.BrushInnen
         Dim myViewportc = Me.MainViewport
         Dim myModelc As Model3DGroup = CreateTriangleModel(myPoint1c, myPoint2c, myPoint3c, myColorc, myViewportc)
         Me.MainViewport = myViewportc
@@ -95,7 +95,7 @@ Public Class Viereck
         Dim myPoint1d = Me.Point3
         Dim myPoint2d = Me.Point1
         Dim myPoint3d = Me.Point4
-        Dim myColord = Me.BrushAussen
+        Dim myColord = Me.BrushInnen
         Dim myViewportd = Me.MainViewport
         Dim myModeld As Model3DGroup = CreateTriangleModel(myPoint1d, myPoint2d, myPoint3d, myColord, myViewportd)
         Me.MainViewport = myViewportd
