@@ -98,9 +98,8 @@ Public Class ProjektDateiSchreiben
         ' given strings; nothing checks the date or version format.
         Try
             Dim projektEigenschaftenElement As XmlNode
-            ' The StreamWriter opens Path with append set to False, which empties the file as soon
-            ' as it opens, so it is created only after the tree walk, right before Save. Every
-            ' public method here follows this same order.
+            ' XmlDocSpeichern empties the file before it writes it again, so it runs only after
+            ' the tree walk. Every public method here follows this same order.
             Dim neuesProjektEigenschaftenElement, projektVerwaltungElement As XmlNode
 
             ' Index 1 is ROOT only because child 0 is the XML declaration. A loaded file without a
@@ -142,21 +141,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            ' Closing the XmlTextWriter already closes SWriter underneath it; this second Close
-            ' has no further effect.
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
             MessageBox.Show("Die Projektdatei " & Path & " konnte nicht geschrieben werden: " & ex.Message)
@@ -200,19 +186,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -249,19 +224,8 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -299,19 +263,8 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -351,19 +304,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -502,19 +444,8 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -626,19 +557,8 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -713,19 +633,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -798,19 +707,8 @@ Public Class ProjektDateiSchreiben
                 End If
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -879,19 +777,8 @@ Public Class ProjektDateiSchreiben
                 End If
 
             Next
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -1047,19 +934,8 @@ Public Class ProjektDateiSchreiben
                 End If
 
             Next
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -1190,19 +1066,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -1348,19 +1213,8 @@ Public Class ProjektDateiSchreiben
                 End If
 
             Next
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -1486,19 +1340,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -1615,19 +1458,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -1739,19 +1571,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -1866,19 +1687,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -1991,19 +1801,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -2116,19 +1915,8 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
             'Die Xml Datei auf die Festplatte schreiben
-            XmlDoc.Save(XmlTxtdWriter)
-
-            'Streams schliessen
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
 
@@ -2241,9 +2029,22 @@ Public Class ProjektDateiSchreiben
 
             Next
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
+            'Die Xml Datei auf die Festplatte schreiben
+            XmlDocSpeichern()
 
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes XmlDoc to Path. The StreamWriter opens Path with append set to False, which empties
+    ''' the file as soon as it opens, so the callers build their tree first.
+    ''' </summary>
+    Private Sub XmlDocSpeichern()
+        'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
+        Using SWriter As New IO.StreamWriter(Path, False)
             'Einen XmlTextWriter instanzieren
             Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
 
@@ -2252,13 +2053,7 @@ Public Class ProjektDateiSchreiben
 
             'Streams schliessen
             XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
-
-        Catch ex As Exception
-
-        End Try
-
+        End Using
     End Sub
 
     Private Sub erzeugeXml()
@@ -2267,13 +2062,7 @@ Public Class ProjektDateiSchreiben
         Try
             Dim xmlEigenschaftenElement, xmlPositionElement, xmlRootElement As XmlNode 'XmlNode das einen Verweis auf einen Knoten in unserem XML Dokument darstellt
 
-            'Ein Stream zum Zurückspeichern des FullName der Datei erzeugen
-            Using SWriter As New IO.StreamWriter(Path, False)
-
-            'Einen XmlTextWriter instanzieren
-            Dim XmlTxtdWriter As New XmlTextWriter(SWriter)
-
-            ' The StreamWriter above writes UTF-8 by default, which matches the encoding named in
+            ' The StreamWriter of XmlDocSpeichern writes UTF-8 by default, which matches the encoding named in
             ' this declaration.
             Dim xmlDeklaration As XmlDeclaration = XmlDoc.CreateXmlDeclaration("1.0", "UTF-8", Nothing)
 
@@ -2301,11 +2090,7 @@ Public Class ProjektDateiSchreiben
             xmlRootElement.PrependChild(xmlEigenschaftenElement)
             xmlRootElement.AppendChild(xmlPositionElement)
 
-            XmlDoc.Save(XmlTxtdWriter)
-
-            XmlTxtdWriter.Close()
-            SWriter.Close()
-            End Using
+            XmlDocSpeichern()
 
         Catch ex As Exception
             MessageBox.Show("Die Projektdatei " & Path & " konnte nicht geschrieben werden: " & ex.Message)
