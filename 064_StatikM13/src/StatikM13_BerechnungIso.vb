@@ -158,9 +158,9 @@ Public Class StatikM13_BerechnungIso
         Next
 
         For Each CurConnector In MyConnectorList.ConnectorList
+            CurFastenerCompositeSection = FastenerCompositeSection(CurConnector.ID)
             ' The section reads k_def by a zero-based service class, NKL_ID counts from 1.
-            CurFastenerCompositeSection = New Statik_EC5_Abs9_1_3(NKL_ID - 1, CurDBConnect.TimberCode)
-            FastenerCompositeSection(CurConnector.ID) = CurFastenerCompositeSection
+            CurFastenerCompositeSection.MyNKL = NKL_ID - 1
             CurFastenerLoadCapicity = FastenerLoadCapicities(CurConnector.ID)
 
             CurFastenerCompositeSection.L_ef = L_Sys
