@@ -334,39 +334,39 @@ Public Class PositionenVerwaltenMitXmlClass
                             ' If the text already equals the stored value, it is first set to "0"
                             ' or "". That way the final assignment is always a real change of the
                             ' text, not an assignment of the same value.
-                            If CType(myCurCon, MyTextBox).Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T10-" & String.Format("{0:00}", sTxx)) Then
-                                If CType(myCurCon, MyTextBox).Text = "" Then
-                                    CType(myCurCon, MyTextBox).Text = "0"
+                            If myCurCon.Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T10-" & String.Format("{0:00}", sTxx)) Then
+                                If myCurCon.Text = "" Then
+                                    myCurCon.Text = "0"
                                 Else
-                                    CType(myCurCon, MyTextBox).Text = ""
+                                    myCurCon.Text = ""
                                 End If
                             End If
-                            CType(myCurCon, MyTextBox).Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T10-" & String.Format("{0:00}", sTxx))
+                            myCurCon.Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T10-" & String.Format("{0:00}", sTxx))
                         Case "T50"
                             If myCurCon.InputTyp = EINGABE_PARA Then
                                 ValueForControl.set_ValueToSearchedControl(myCurCon, PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T50-" & String.Format("{0:00}", sTxx)), ModulInitialisierenClass.CurCalModul)
                             End If
-                            If CType(myCurCon, MyTextBox).Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T50-" & String.Format("{0:00}", sTxx)) Then
-                                If CType(myCurCon, MyTextBox).Text = "" Then
-                                    CType(myCurCon, MyTextBox).Text = "0"
+                            If myCurCon.Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T50-" & String.Format("{0:00}", sTxx)) Then
+                                If myCurCon.Text = "" Then
+                                    myCurCon.Text = "0"
                                 Else
-                                    CType(myCurCon, MyTextBox).Text = ""
+                                    myCurCon.Text = ""
                                 End If
                             End If
-                            CType(myCurCon, MyTextBox).Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T50-" & String.Format("{0:00}", sTxx))
+                            myCurCon.Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T50-" & String.Format("{0:00}", sTxx))
 
                         Case "MEM"
                             If myCurCon.InputTyp = EINGABE_PARA Then
                                 ValueForControl.set_ValueToSearchedControl(myCurCon, PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "MEMO-" & String.Format("{0:00}", sTxx)), ModulInitialisierenClass.CurCalModul)
                             End If
-                            If CType(myCurCon, MyTextBox).Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "MEMO-" & String.Format("{0:00}", sTxx)) Then
-                                If CType(myCurCon, MyTextBox).Text = "" Then
-                                    CType(myCurCon, MyTextBox).Text = "0"
+                            If myCurCon.Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "MEMO-" & String.Format("{0:00}", sTxx)) Then
+                                If myCurCon.Text = "" Then
+                                    myCurCon.Text = "0"
                                 Else
-                                    CType(myCurCon, MyTextBox).Text = ""
+                                    myCurCon.Text = ""
                                 End If
                             End If
-                            CType(myCurCon, MyTextBox).Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "MEMO-" & String.Format("{0:00}", sTxx))
+                            myCurCon.Text = PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "MEMO-" & String.Format("{0:00}", sTxx))
 
                     End Select
                 End If
@@ -495,17 +495,17 @@ Public Class PositionenVerwaltenMitXmlClass
                 Select Case Microsoft.VisualBasic.Left(myCurCon.Linked, 3)
 
                     Case "T10"
-                        If PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T10-" & String.Format("{0:00}", sTxx)) <> CType(myCurCon, MyTextBox).Text Then
+                        If PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T10-" & String.Format("{0:00}", sTxx)) <> myCurCon.Text Then
                             Return True
                         End If
 
                     Case "T50"
-                        If PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T50-" & String.Format("{0:00}", sTxx)) <> CType(myCurCon, MyTextBox).Text Then
+                        If PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "T50-" & String.Format("{0:00}", sTxx)) <> myCurCon.Text Then
                             Return True
                         End If
 
                     Case "MEM"
-                        If PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "MEMO-" & String.Format("{0:00}", sTxx)) <> CType(myCurCon, MyTextBox).Text Then
+                        If PositionPropertiesClass.getCurPositionEingabeDatenSatzWert(CurPosition, "MEMO-" & String.Format("{0:00}", sTxx)) <> myCurCon.Text Then
                             Return True
                         End If
 
