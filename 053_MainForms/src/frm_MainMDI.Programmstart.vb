@@ -217,7 +217,7 @@ Partial Public Class frm_MainMDI
                 ' divides in floating point, so the ratio isn't truncated. For example, a
                 ' 200x100 source becomes 140x70.
                 PicLogoBMPinfo.Width = CInt(70 / PicLogoBMP.Height * PicLogoBMP.Width)
-                PicLogoBMPinfo.Height = CInt(70)
+                PicLogoBMPinfo.Height = 70
 
                 'PicLogo
                 With PicLogo
