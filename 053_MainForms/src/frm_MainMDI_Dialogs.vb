@@ -594,7 +594,7 @@ Partial Public Class frm_MainMDI
             .DefaultExt = DialogTitle_and_CurExt.CurExtension
             ' CurExtension is used as it stands, so it must be one extension without a dot, e.g.
             ' "Typ(*.xpp)|*.xpp".
-            .Filter = CStr(DialogTitle_and_CurExt.CurDateiTyp & "(*." & DialogTitle_and_CurExt.CurExtension & ")|*." & DialogTitle_and_CurExt.CurExtension)
+            .Filter = DialogTitle_and_CurExt.CurDateiTyp & "(*." & DialogTitle_and_CurExt.CurExtension & ")|*." & DialogTitle_and_CurExt.CurExtension
             .Title = DialogTitle_and_CurExt.CurTitle
             ' Only OK returns True; the chosen path stays in SaveFileDialog.FileName for the
             ' caller.
@@ -628,9 +628,9 @@ Partial Public Class frm_MainMDI
             ' without XML only the first one is.
             If XMLDatenhaltung = True And CurExtArray.Length > 1 Then
                 'neue Statik1-Statik6 Formatierung --> XPP und XPP2:
-                .Filter = CStr(DialogTitle_and_CurExt.CurDateiTyp & "(*." & CurExtArray(0) & ";*." & CurExtArray(1) & ")|*." & CurExtArray(0) & ";*." & CurExtArray(1))
+                .Filter = DialogTitle_and_CurExt.CurDateiTyp & "(*." & CurExtArray(0) & ";*." & CurExtArray(1) & ")|*." & CurExtArray(0) & ";*." & CurExtArray(1)
             Else
-                .Filter = CStr(DialogTitle_and_CurExt.CurDateiTyp & "(*." & CurExtArray(0) & ")|*." & CurExtArray(0))
+                .Filter = DialogTitle_and_CurExt.CurDateiTyp & "(*." & CurExtArray(0) & ")|*." & CurExtArray(0)
             End If
             .Title = DialogTitle_and_CurExt.CurTitle
             Dim Result As DialogResult = .ShowDialog
