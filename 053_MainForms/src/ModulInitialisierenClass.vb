@@ -101,9 +101,7 @@ Public Class ModulInitialisierenClass
         SteuerelementeInitialisierenObj.SteuerelementeInitialisieren(frmMainMDI)
 
         'Modul anzeigen und Ergebnis weitergeben
-        Dim result As DialogResult
-        result = DialogAnzeigen()
-        Return result
+        Return DialogAnzeigen()
     End Function
     ''' <summary>
     ''' Opens a calculation module modeless and makes it the current calculation module in
