@@ -371,8 +371,7 @@ Partial Public Class ProgrammUpdateVerwalten
     Public Function ErmittleHashUrl() As String
 
         Dim indexslash As Integer = VersionsUrl.LastIndexOf("/")
-        Dim result As String = VersionsUrl.Substring(0, indexslash + 1)
-        Return result
+        Return VersionsUrl.Substring(0, indexslash + 1)
     End Function
 
 
