@@ -182,16 +182,16 @@ Public Class frm_EditVM_DB
         'Ist die Schraube schon vorhanden ? 
         '-------------------------------------
         Dim tmpDatatable As DataTable
-        Dim sprache As String
+        Dim SqlString As String
         ' SrTyp, Kopfform, d_1 and l_s together identify a screw. Changing l_s in the form
         ' therefore leads to the INSERT branch and creates a new screw, not an update.
-        sprache = "SELECT * FROM Tab_Schrauben WHERE " _
+        SqlString = "SELECT * FROM Tab_Schrauben WHERE " _
         & "(SrTyp='" & SqlText(txt_Type.Text) & "' AND " _
         & "Kopfform='" & SqlText(txt_KopfForm.Text) & "' AND " _
         & "d_1=" & KommaInPunkt(CStr(Val(txt_d1.Text))) & " AND " _
         & "l_s=" & KommaInPunkt(CStr(Val(txt_ls.Text))) & ");"
 
-        tmpDatatable = MyDBCom.DBCommands.getDataTableFromDB(sprache, DBCom.ConVM_DB)
+        tmpDatatable = MyDBCom.DBCommands.getDataTableFromDB(SqlString, DBCom.ConVM_DB)
 
         If tmpDatatable.Rows.Count > 0 Then
             ' die Schraube gibt es schon in der Datenbank -> Werte aktualisieren
@@ -207,7 +207,7 @@ Public Class frm_EditVM_DB
 
                 ' l_s is set to the same value it is matched on in the WHERE clause, so the key of
                 ' the row stays the same.
-                sprache = "UPDATE Tab_Schrauben SET " _
+                SqlString = "UPDATE Tab_Schrauben SET " _
                 & "ArtNR='" & SqlText(txt_ArtNr.Text) & "', " _
                 & "NKL='" & SqlText(txt_NKL.Text) & "', " _
                 & "d_k=" & KommaInPunkt(CStr(Val(txt_dk.Text))) & ", " _
@@ -221,7 +221,7 @@ Public Class frm_EditVM_DB
                 & "d_1=" & KommaInPunkt(CStr(Val(txt_d1.Text))) & " AND " _
                 & "l_s=" & KommaInPunkt(CStr(Val(txt_ls.Text))) & ");"
 
-                cmd = New OleDb.OleDbCommand(sprache, DBCom.ConVM_DB)
+                cmd = New OleDb.OleDbCommand(SqlString, DBCom.ConVM_DB)
                 ' The connection is opened only for the duration of this command and then closed
                 ' again.
                 DBCom.ConVM_DB.Open()
@@ -292,14 +292,14 @@ Public Class frm_EditVM_DB
         'Ist die Schraube schon vorhanden ? 
         '-------------------------------------
         Dim tmpDatatable As DataTable
-        Dim sprache As String
-        sprache = "SELECT * FROM Tab_Schrauben WHERE " _
+        Dim SqlString As String
+        SqlString = "SELECT * FROM Tab_Schrauben WHERE " _
         & "(SrTyp='" & SqlText(txt_Type.Text) & "' AND " _
         & "Kopfform='" & SqlText(txt_KopfForm.Text) & "' AND " _
         & "d_1=" & KommaInPunkt(CStr(Val(txt_d1.Text))) & " AND " _
         & "l_s=" & KommaInPunkt(CStr(Val(txt_ls.Text))) & ");"
 
-        tmpDatatable = MyDBCom.DBCommands.getDataTableFromDB(sprache, DBCom.ConVM_DB)
+        tmpDatatable = MyDBCom.DBCommands.getDataTableFromDB(SqlString, DBCom.ConVM_DB)
 
         If tmpDatatable.Rows.Count = 0 Then
             ' die Schraube gibt es noch nicht in der Datenbank -> Exit Sub
