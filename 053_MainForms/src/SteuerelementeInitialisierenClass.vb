@@ -105,18 +105,18 @@ Partial Public Class SteuerelementeInitialisierenClass
     ''' that name on the current module's form.
     ''' </summary>
     Private Sub LabelInitialisieren(ByVal DB_Table_ControlInfo As DataTable, ByRef frmMainMDI As MainForms.frm_MainMDI)
-        Dim CurForm As Control
+        Dim CurControl As Control
         Dim CurFont As String
         Dim CurSize As Single
         Dim CurFontStyle As FontStyle
         Dim DB_Row_ControlInfo As DataRow
 
         For Each DB_Row_ControlInfo In DB_Table_ControlInfo.Rows
-            CurForm = SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurModul.CurForm, DB_Row_ControlInfo("ControlName"))
+            CurControl = SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(ModulInitialisierenClass.CurModul.CurForm, DB_Row_ControlInfo("ControlName"))
             ' A missing translation gives an empty label text.
-            CurForm.Text = IIf(IsDBNull(DB_Row_ControlInfo("Tab_Language." & Sprache.LandesKennungInput)), "", DB_Row_ControlInfo("Tab_Language." & Sprache.LandesKennungInput))
-            CurForm.Visible = DB_Row_ControlInfo("Visible")               'Label sichtbar oder nicht
-            CurForm.Enabled = DB_Row_ControlInfo("Enable")
+            CurControl.Text = IIf(IsDBNull(DB_Row_ControlInfo("Tab_Language." & Sprache.LandesKennungInput)), "", DB_Row_ControlInfo("Tab_Language." & Sprache.LandesKennungInput))
+            CurControl.Visible = DB_Row_ControlInfo("Visible")               'Label sichtbar oder nicht
+            CurControl.Enabled = DB_Row_ControlInfo("Enable")
 
             CurFont = DB_Row_ControlInfo("Font")
             CurSize = DB_Row_ControlInfo("Size")
@@ -134,9 +134,9 @@ Partial Public Class SteuerelementeInitialisierenClass
                     CurFontStyle = FontStyle.Italic
                 End If
 
-                CurForm.Font = New Font(CurFont, CurSize, CurFontStyle)
+                CurControl.Font = New Font(CurFont, CurSize, CurFontStyle)
             Else
-                CurForm.Font = New Font(CurFont, CurSize)
+                CurControl.Font = New Font(CurFont, CurSize)
             End If
 
             ' Only the tooltip step runs under Resume Next. GoTo 0 switches it off again on each
@@ -145,7 +145,7 @@ Partial Public Class SteuerelementeInitialisierenClass
             If Not IsDBNull(DB_Row_ControlInfo("Tab_Language_1." & Sprache.LandesKennungInput)) Then
                 ' The tooltip is attached through the MDI form's ToolTip component, not one on the
                 ' module form.
-                frmMainMDI.ToolTip.SetToolTip(CurForm, DB_Row_ControlInfo("Tab_Language_1." & Sprache.LandesKennungInput))
+                frmMainMDI.ToolTip.SetToolTip(CurControl, DB_Row_ControlInfo("Tab_Language_1." & Sprache.LandesKennungInput))
             End If
             On Error GoTo 0
         Next
