@@ -28,7 +28,7 @@ Public Class frm_Legend2DScrewGrafics
 
     End Sub
 
-    Private Sub frm_MainMDI_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frm_Legend2DScrewGrafics_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         ' Closing only hides the form, so the instance survives and Load does not run again to
         ' reload texts.
