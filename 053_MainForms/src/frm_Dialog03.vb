@@ -270,13 +270,13 @@ Public Class frm_Dialog03
 
             ' Project update without oder als Neu anzeigen : TreeView Baum:= Projektname als Wurzel und die zugehoerigen Positionen
             _ProjektDateiLesenObj = New ProjektDateiLesenSchreibenMitXml.ProjektDateiLesen(ProjekteVerwaltenOberklasse.CurProject.FileName, True)
-            Dim DataRow As StructurenDefinieren.SructurenDefInterface.PrivatePositionDataSetForXml
+            Dim posDataSet As StructurenDefinieren.SructurenDefInterface.PrivatePositionDataSetForXml
             ' The file is read again through a new reader, so the tree receives the position as it
             ' was just saved. The lookup by name relies on the uniqueness check at the start of
             ' this handler.
-            DataRow = ProjektDateiLesenObj.getPositionByName(PositionenVerwaltenMitXmlClass.CurPosition.CurPosProperties.PositionName)
+            posDataSet = ProjektDateiLesenObj.getPositionByName(PositionenVerwaltenMitXmlClass.CurPosition.CurPosProperties.PositionName)
 
-            ProjektTreeVerwaltenClass.add_PositionIntoTree(DataRow, True, frmMainMDI.frmSTRUCTURE)
+            ProjektTreeVerwaltenClass.add_PositionIntoTree(posDataSet, True, frmMainMDI.frmSTRUCTURE)
 
         Else
             ' check if Positionname already exist
