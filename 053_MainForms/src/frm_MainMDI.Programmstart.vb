@@ -391,18 +391,18 @@ Partial Public Class frm_MainMDI
         ' visible for some distributors.
         lab_CurCode.Text = NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER
 
-        Dim EN1995Aktiv As Boolean = True
+        Dim DIN1052Aktiv As Boolean = True
         ' Item 050301 is enabled only when the timber code is exactly "DIN1052:2008-12". Items
         ' 050305 and 050307 are enabled only for every other timber code.
         If NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12" Then
-            EN1995Aktiv = True
+            DIN1052Aktiv = True
         Else
-            EN1995Aktiv = False
+            DIN1052Aktiv = False
         End If
 
-        MenuItem_050301.Enabled = EN1995Aktiv
-        MenuItem_050305.Enabled = Not EN1995Aktiv
-        MenuItem_050307.Enabled = Not EN1995Aktiv
+        MenuItem_050301.Enabled = DIN1052Aktiv
+        MenuItem_050305.Enabled = Not DIN1052Aktiv
+        MenuItem_050307.Enabled = Not DIN1052Aktiv
 
         If (NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "DIN1052:2008-12") Then
 
