@@ -221,7 +221,7 @@ T_800_Text:
         With Graph
             .ResetTransform()
             '*****************************************
-            .TranslateTransform(CSng(Pnt_L.X), CSng(Pnt_L.Y))
+            .TranslateTransform(Pnt_L.X, Pnt_L.Y)
             ' Only Direction "Q" turns the block; other values keep it horizontal.
             If Direction = "Q" Then _
                             .RotateTransform(StreckenAngle)
