@@ -144,8 +144,7 @@ Public Class WpfAllgemeineRoutinenClass
         mesh.TextureCoordinates.Add(New Point(1, 1))
         mesh.TextureCoordinates.Add(New Point(0, 1))
 
-        Dim brush As Brush = brushVar
-        Dim geo3D As GeometryModel3D = Get3DGeometryObject(brush, mesh)
+        Dim geo3D As GeometryModel3D = Get3DGeometryObject(brushVar, mesh)
 
         Dim group As New Model3DGroup
         SetModelToGroup(geo3D, group)
@@ -172,8 +171,7 @@ Public Class WpfAllgemeineRoutinenClass
             mesh.TextureCoordinates.Add(TextureCoordinatesArray(i))
         Next i
 
-        Dim brush As Brush = brushVar
-        Dim geo3D As GeometryModel3D = Get3DGeometryObject(brush, mesh)
+        Dim geo3D As GeometryModel3D = Get3DGeometryObject(brushVar, mesh)
 
         Dim group As New Model3DGroup
         SetModelToGroup(geo3D, group)
@@ -212,8 +210,7 @@ Public Class WpfAllgemeineRoutinenClass
     ''' </summary>
     Public Shared Function berechneRichtungsVector(ByVal punkt1 As Point3D, ByVal punkt2 As Point3D) As Vector3D
         Dim abstandZweierPunkte As Double = berechneAbstand(punkt1, punkt2)
-        Dim richtungsVector As Vector3D = New Vector3D((punkt2.X - punkt1.X) / abstandZweierPunkte, (punkt2.Y - punkt1.Y) / abstandZweierPunkte, (punkt2.Z - punkt1.Z) / abstandZweierPunkte)
-        Return richtungsVector
+        Return New Vector3D((punkt2.X - punkt1.X) / abstandZweierPunkte, (punkt2.Y - punkt1.Y) / abstandZweierPunkte, (punkt2.Z - punkt1.Z) / abstandZweierPunkte)
     End Function
 
     Public Shared Function berechneVectorLaenge(ByVal vectorVar As Vector3D) As Double
@@ -513,8 +510,7 @@ Public Class WpfAllgemeineRoutinenClass
     End Sub
 
     Public Shared Sub Scale3DTransform(ByRef model3DObject As Model3D, ByVal scaleX As Double, ByVal scaleY As Double, ByVal scaleZ As Double)
-        Dim temp2 As New ScaleTransform3D(scaleX, scaleY, scaleZ)
-        model3DObject.Transform = temp2
+        model3DObject.Transform = New ScaleTransform3D(scaleX, scaleY, scaleZ)
     End Sub
 
     Public Shared Sub Rotate3DTransform(ByRef model3DObject As Model3D, ByVal axis As Vector3D, ByVal angle As Double, ByVal center As Point3D)
@@ -532,8 +528,7 @@ Public Class WpfAllgemeineRoutinenClass
         Return temp
     End Function
     Public Shared Function GetScale3DTransform(ByVal scaleX As Double, ByVal scaleY As Double, ByVal scaleZ As Double) As Transform3D
-        Dim temp2 As New ScaleTransform3D(scaleX, scaleY, scaleZ)
-        Return temp2
+        Return New ScaleTransform3D(scaleX, scaleY, scaleZ)
     End Function
     Public Shared Function GetRotate3DTransform(ByVal axis As Vector3D, ByVal angle As Double, ByVal center As Point3D) As Transform3D
         Dim temp As Rotation3D = New AxisAngleRotation3D(axis, angle)
