@@ -273,13 +273,13 @@ Public Class WpfAllgemeineRoutinenClass
         mainViewport.Camera = myPerspectiveCamera
     End Sub
     Public Shared Sub SetOrthographicCamera(ByVal position As Point3D, ByVal lookDirection As Vector3D, ByRef mainViewport As Viewport3D)
-        Dim myPerspectiveCamera As New OrthographicCamera
-        myPerspectiveCamera.Position = position
-        myPerspectiveCamera.LookDirection = lookDirection
+        Dim myOrthographicCamera As New OrthographicCamera
+        myOrthographicCamera.Position = position
+        myOrthographicCamera.LookDirection = lookDirection
         ' The view always spans 8 world units across the viewport's width, whatever the scene
         ' size.
-        myPerspectiveCamera.Width = 8.0
-        mainViewport.Camera = myPerspectiveCamera
+        myOrthographicCamera.Width = 8.0
+        mainViewport.Camera = myOrthographicCamera
     End Sub
 
     Public Shared Sub SetOrthographicCamera(ByVal position As Point3D, ByVal lookDirection As Vector3D, ByVal width As Integer, ByRef mainViewport As Viewport3D)
@@ -294,11 +294,11 @@ Public Class WpfAllgemeineRoutinenClass
     Public Shared Sub SetOrthographicCamera(ByVal cameraPositionX As Double, ByVal cameraPositionY As Double, ByVal cameraPositionZ As Double, ByVal lookAtX As Double, ByVal lookAtY As Double, ByVal lookAtZ As Double, ByVal mainViewport As Viewport3D)
         Dim position As Point3D = New Point3D(cameraPositionX, cameraPositionY, cameraPositionZ)
         Dim lookDirection As Vector3D = New Vector3D(lookAtX, lookAtY, lookAtZ)
-        Dim myPerspectiveCamera As New OrthographicCamera
-        myPerspectiveCamera.Position = position
-        myPerspectiveCamera.LookDirection = lookDirection
-        myPerspectiveCamera.Width = 8.0
-        mainViewport.Camera = myPerspectiveCamera
+        Dim myOrthographicCamera As New OrthographicCamera
+        myOrthographicCamera.Position = position
+        myOrthographicCamera.LookDirection = lookDirection
+        myOrthographicCamera.Width = 8.0
+        mainViewport.Camera = myOrthographicCamera
     End Sub
 
     ''' <summary>
