@@ -540,9 +540,9 @@ Public Class WpfAllgemeineRoutinenClass
     ''' the model.
     ''' </summary>
     Public Shared Function GetTransform3DGroup(ByVal transform As Transform3D) As Transform3DGroup
-        Dim myNewThing As New Transform3DGroup()
-        myNewThing.Children.Add(transform)
-        Return myNewThing
+        Dim transformGroup As New Transform3DGroup()
+        transformGroup.Children.Add(transform)
+        Return transformGroup
     End Function
     Public Shared Sub SetTransformToTransform3DGroup(ByRef transformGroup As Transform3DGroup, ByVal transform As Transform3D)
         transformGroup.Children.Add(transform)
