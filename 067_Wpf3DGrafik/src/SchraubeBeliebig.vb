@@ -562,8 +562,7 @@ Public Class SchraubeNegativeRichtungY
         SchraubeY.KonfiguriereForm(segments1, segments2)
         ' The head top of SchraubeY is at y = Laenge, so shifting by -Laenge puts it at the
         ' origin.
-        Dim rotate3DTransform As Transform3D = GetTranslate3DTransform(0, -Me.Laenge, 0)
-        SchraubeY.Model.Transform = rotate3DTransform
+        SchraubeY.Model.Transform = GetTranslate3DTransform(0, -Me.Laenge, 0)
 
         Add(SchraubeY.Model)
     End Sub
