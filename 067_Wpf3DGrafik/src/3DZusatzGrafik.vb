@@ -187,9 +187,8 @@ Partial Public Class MyLine
                       ByVal brushObj As Brush, _
                       ByRef mainViewport As Viewport3D)
         If clearViewportVar Then ClearViewport(mainViewport)
-        Dim brush As Brush = brushObj
         Dim rohr As New ZylindrischeRohrBeliebig(breite * Einheit / 2, punkt1, punkt2, _
-        brush, mainViewport)
+        brushObj, mainViewport)
         rohr.KonfiguriereForm(50, 50)
         Set3DVisual(rohr.Model, mainViewport)
     End Sub
