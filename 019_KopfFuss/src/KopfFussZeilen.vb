@@ -21,7 +21,7 @@ Public Class KopfFussZeilen
             _AusgabeFormelObj = Value
             ' CurFnt is set only here, and TextHight and MeasureString both use it. This property
             ' must therefore be assigned before any call to KopfFussZeile.
-            CurFnt = CType(AusgabeFormelObj.set_FontProperties("NAME=Microsoft Sans Serif,SIZE=10"), Font)
+            CurFnt = AusgabeFormelObj.set_FontProperties("NAME=Microsoft Sans Serif,SIZE=10")
         End Set
     End Property
     Public Property SingleModulKey() As String
@@ -68,13 +68,13 @@ Public Class KopfFussZeilen
         CurOutputArea = PrinterArea
 
         ' FIRM selects the layout. Any name not listed below gets KopfFussZeileStandard.
-        Select Case CType(AusgabeFormelObj.AusgabeKonstruktorObj.FIRM, String)
+        Select Case AusgabeFormelObj.AusgabeKonstruktorObj.FIRM
 
             Case "SOLLAVO"
                 ' An empty SingleModulKey selects the full SOLLAVO layout, which has a header and a
                 ' footer. Any other value selects the single version, which draws only header
                 ' cells and no rule lines.
-                If CType(SingleModulKey, String) = "" Then
+                If SingleModulKey = "" Then
                     KopfFussZeileSOLLAVO(Pages, BMPCollection, LogoBMP, CurPosition)
                 Else
                     KopfFussZeileSingleVersionSOLLAVO(Pages, BMPCollection, LogoBMP, CurPosition)
@@ -103,7 +103,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         ' The three column widths add up to 100. The cells below address the columns by
         ' SpaltenIndex 0 to 2.
         set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
@@ -120,7 +120,7 @@ Public Class KopfFussZeilen
         Dim aRec As Rectangle = set_KopfFussZeilenZellen(0, 2)
         CurCursorPos.Y = aRec.Y
         PrintCell(CurOutputArea, 0, CurCursorPos, aRec, False)
-        If CType(SingleModulKey, String) = "" Then
+        If SingleModulKey = "" Then
             AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, "[FONT]NAME=Microsoft Sans Serif,SIZE=10[/FONT]" & AusgabeFormelObj.AusgabeKonstruktorObj.DBCom.CurProject.ProjectName & " [" & CurPosition.CurPosProperties.PositionName & "]", CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
         Else
             AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, "[FONT]NAME=Microsoft Sans Serif,SIZE=10[/FONT]" & AusgabeFormelObj.AusgabeKonstruktorObj.DBCom.CurProject.ProjectName, CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
@@ -148,7 +148,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
@@ -158,7 +158,7 @@ Public Class KopfFussZeilen
         Dim aRec As Rectangle = set_KopfFussZeilenZellen(0, 1)
         CurCursorPos.Y = aRec.Y
         PrintCell(CurOutputArea, 0, CurCursorPos, aRec, False)
-        If CType(SingleModulKey, String) = "" Then
+        If SingleModulKey = "" Then
             AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, "[FONT]NAME=Microsoft Sans Serif,SIZE=10[/FONT]" & AusgabeFormelObj.AusgabeKonstruktorObj.DBCom.CurProject.ProjectName & " [" & CurPosition.CurPosProperties.PositionName & "]", CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
         Else
             AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, "[FONT]NAME=Microsoft Sans Serif,SIZE=10[/FONT]" & AusgabeFormelObj.AusgabeKonstruktorObj.DBCom.CurProject.ProjectName, CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
@@ -184,7 +184,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
@@ -236,7 +236,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         ' This layout has a wider middle column and a narrower last column than the others. The
         ' widths still add up to 100.
         set_SeitenTabs("[COL]40/L,40/C,20/R[/COL]")
@@ -289,7 +289,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         set_SeitenTabs("[COL]35/L,55/L,10/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
@@ -333,7 +333,7 @@ Public Class KopfFussZeilen
     Private Function set_KopfFussZeilenZellen(ByVal SpaltenIndex As Integer, ByVal ZeilenIndex As Integer, Optional ByVal CellText As String = "") As Rectangle
 
         Dim CurRec As Rectangle
-        Dim CurSF As StringFormat = CType(StringFormat.GenericTypographic, StringFormat)
+        Dim CurSF As StringFormat = StringFormat.GenericTypographic
         ' Assigning FormatFlags replaces all the flags the generic typographic format came with.
         ' Only MeasureTrailingSpaces applies, so trailing blanks count toward the width.
         CurSF.FormatFlags = StringFormatFlags.MeasureTrailingSpaces
@@ -342,7 +342,7 @@ Public Class KopfFussZeilen
         ' An empty CellText gives the cell the full width of its column. This includes the default
         ' "" for Pages. Any other text gives a cell only as wide as the measured text, starting at
         ' the column's left edge.
-        If CType(CellText, String) = "" Then
+        If CellText = "" Then
             CurRec.Width = CInt(xRightOfTab(SpaltenIndex) - CurRec.X)
         Else
             CurRec.Width = CInt(CurOutputArea.MeasureString(CellText, CurFnt, 0, CurSF).Width)
@@ -400,10 +400,10 @@ Public Class KopfFussZeilen
 
         CurOutputArea = PrinterArea
 
-        Select Case CType(AusgabeFormelObj.AusgabeKonstruktorObj.FIRM, String)
+        Select Case AusgabeFormelObj.AusgabeKonstruktorObj.FIRM
 
             Case "SOLLAVO"
-                If CType(SingleModulKey, String) = "" Then
+                If SingleModulKey = "" Then
                     KopfFussZeileSOLLAVO(Pages, BMPCollection, LogoBMP, CurPosition)
                 Else
                     KopfFussZeileSingleVersionSOLLAVO(Pages, BMPCollection, LogoBMP, CurPosition)
@@ -428,7 +428,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
@@ -439,7 +439,7 @@ Public Class KopfFussZeilen
         Dim aRec As Rectangle = set_KopfFussZeilenZellen(0, 2)
         CurCursorPos.Y = aRec.Y
         PrintCell(CurOutputArea, 0, CurCursorPos, aRec, False)
-        If CType(SingleModulKey, String) = "" Then
+        If SingleModulKey = "" Then
             AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, "[FONT]NAME=Microsoft Sans Serif,SIZE=10[/FONT]" & AusgabeFormelObj.AusgabeKonstruktorObj.DBCom.CurProject.ProjectName & " [" & CurPosition.CurPosProperties.PositionName & "]", CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
         Else
             AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, "[FONT]NAME=Microsoft Sans Serif,SIZE=10[/FONT]" & AusgabeFormelObj.AusgabeKonstruktorObj.DBCom.CurProject.ProjectName, CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
@@ -466,7 +466,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
@@ -477,7 +477,7 @@ Public Class KopfFussZeilen
         Dim aRec As Rectangle = set_KopfFussZeilenZellen(0, 1)
         CurCursorPos.Y = aRec.Y
         PrintCell(CurOutputArea, 0, CurCursorPos, aRec, False)
-        If CType(SingleModulKey, String) = "" Then
+        If SingleModulKey = "" Then
             AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, "[FONT]NAME=Microsoft Sans Serif,SIZE=10[/FONT]" & AusgabeFormelObj.AusgabeKonstruktorObj.DBCom.CurProject.ProjectName & " [" & CurPosition.CurPosProperties.PositionName & "]", CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
         Else
             AusgabeFormelObj.DirektausgabeFormel(CurOutputArea, "[FONT]NAME=Microsoft Sans Serif,SIZE=10[/FONT]" & AusgabeFormelObj.AusgabeKonstruktorObj.DBCom.CurProject.ProjectName, CurCursorPos, True, CurPropertiesOfBox, BMPCollection, LogoBMP)
@@ -499,7 +499,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         set_SeitenTabs("[COL]40/L,20/C,40/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
@@ -545,7 +545,7 @@ Public Class KopfFussZeilen
         'Kopf-Fusszeile Standard
         '----------------------------------------------
 
-        CurTextHeight = CType(AusgabeFormel.TextHight(CurOutputArea, CurFnt), Single)
+        CurTextHeight = AusgabeFormel.TextHight(CurOutputArea, CurFnt)
         set_SeitenTabs("[COL]40/L,40/C,20/R[/COL]")
 
         CurCursorPos.Y = CInt(PageProperties.BorderTop)
