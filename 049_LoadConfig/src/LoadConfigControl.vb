@@ -514,7 +514,7 @@ Public Class LoadConfigControl
                     ' highlight is recomputed from the new ID.
                     MyLoadControl.ID = MyLoadControl.ID - 1
                     MyLoadControl.Top = (MyLoadControl.ID - 1) * 25
-                    If IsZahlGerade(CInt(MyLoadControl.ID)) Then
+                    If IsZahlGerade(MyLoadControl.ID) Then
                         MyLoadControl.Highlight = True
                     Else
                         MyLoadControl.Highlight = False
@@ -549,7 +549,7 @@ Public Class LoadConfigControl
         With MyTabLoadRows(_MyCurRow)
             .Top = (_MyCurRow - 1) * 25
             .ID = _MyCurRow
-            If IsZahlGerade(CInt(_MyCurRow)) Then
+            If IsZahlGerade(_MyCurRow) Then
                 .Highlight = True
             Else
                 .Highlight = False
@@ -559,7 +559,7 @@ Public Class LoadConfigControl
         With MyTabLoadRows(_MyCurRow + Delta)
             .Top = (_MyCurRow + Delta - 1) * 25
             .ID = _MyCurRow + Delta
-            If IsZahlGerade(CInt(_MyCurRow + Delta)) Then
+            If IsZahlGerade(_MyCurRow + Delta) Then
                 .Highlight = True
             Else
                 .Highlight = False
