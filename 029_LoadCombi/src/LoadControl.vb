@@ -883,10 +883,10 @@ Partial Public Class LoadControl
         Dim CurColor As Color
         Dim CurFont As Font
         If Marking Then
-            CurFont = New Font("Microsoft Sans Serif", 8.25, CType(FontStyle.Bold Or FontStyle.Italic, System.Drawing.FontStyle), GraphicsUnit.Point)
+            CurFont = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point)
             CurColor = Color.FromKnownColor(KnownColor.White)
         Else
-            CurFont = New Font("Microsoft Sans Serif", 8.25, CType(FontStyle.Regular, System.Drawing.FontStyle), GraphicsUnit.Point)
+            CurFont = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point)
             CurColor = SystemColors.ControlText
         End If
         lab_ID.Font = CurFont
