@@ -204,11 +204,8 @@ Public Class DBManagement
     ''' </summary>
     Public ReadOnly Property get_MyPath As String
         Get
-            Dim MyPath As String
-
             ' Path of the currently running program
-            MyPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location) & "\"
-            Return MyPath
+            Return System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location) & "\"
         End Get
     End Property
 
