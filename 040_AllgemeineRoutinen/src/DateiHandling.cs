@@ -78,8 +78,7 @@ namespace AllgemeineRoutinen
 			// the length of -1 makes Mid throw. For example, "C:\a\b.txt" gives "C:\a".
 			string POS = Conversions.ToString(Math.Max(SelectedFile.LastIndexOf('\\'), SelectedFile.LastIndexOf('/')) + 1);
 
-			string Teil = Strings.Mid(SelectedFile, 1, (int)(Conversions.ToDouble(POS) - 1));
-			return Teil;
+			return Strings.Mid(SelectedFile, 1, (int)(Conversions.ToDouble(POS) - 1));
 
 		}
 
