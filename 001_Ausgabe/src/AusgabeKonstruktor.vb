@@ -89,12 +89,12 @@ Public Class AusgabeKonstruktor
 	''' <returns>Formelcode</returns>
 	Public Function get_FormulaCodeFromDB(ByVal CurFormulaNr As String) As String
 		' Single quotes in the number are doubled so it stays one SQL string literal.
-		Dim Quellcode As String
+		Dim SQLbefehl As String
 		Dim rw As DataRow
 		'die OP Formel wird ausgelesen
-		Quellcode = "SELECT * FROM Tab_Formeln WHERE FormelNr='" + Replace(CurFormulaNr, "'", "''") + "';"
+		SQLbefehl = "SELECT * FROM Tab_Formeln WHERE FormelNr='" + Replace(CurFormulaNr, "'", "''") + "';"
 		'die zugehörigen Daten werden anhand des Inhalts der Zeichenkette gesucht und ausgelesen 
-		rw = getDataTableFromDB(Quellcode, DBCom.ConNormDB).Rows(0)
+		rw = getDataTableFromDB(SQLbefehl, DBCom.ConNormDB).Rows(0)
 
 		' Only the first matching row is used; with no match Rows(0) throws.
 		get_FormulaCodeFromDB = rw.Item("FormelCode")
@@ -106,7 +106,7 @@ Public Class AusgabeKonstruktor
 	''' <param name="CurTextID">Textschlüssel, dessen Bezeichner gesucht wird</param>
 	''' <returns>die buchstabelere Auflistung des gesuchten Bezeichners</returns>
 	Public Function get_TextElement(ByVal CurTextID As String) As String
-		Dim Quellcode As String
+		Dim SQLbefehl As String
 		Dim rw As DataRow
 		Dim rws As DataRow
 
@@ -114,19 +114,19 @@ Public Class AusgabeKonstruktor
 		' the output column.
 		If FIRM = "TORDETRO" Or FIRM = "ELBETIA" Or FIRM = "ELBETIAMERK" Or FIRM = "MELLENIA" Or FIRM = "VELRETIX" Or FIRM = "PRIROTO" Then
 			'die Textdaten werden aufgesucht
-			Quellcode = "SELECT " + Sprache.LandesKennungInput + " FROM Tab_Language WHERE TextIndex='" + Replace(CurTextID, "'", "''") + "';"
+			SQLbefehl = "SELECT " + Sprache.LandesKennungInput + " FROM Tab_Language WHERE TextIndex='" + Replace(CurTextID, "'", "''") + "';"
 
 			'die Datenzeile mit den benötigten Informationen wird eingelesen
-			rws = getDataTableFromDB(Quellcode, DBCom.ConProgrDB).Rows(0)
+			rws = getDataTableFromDB(SQLbefehl, DBCom.ConProgrDB).Rows(0)
 			' A database NULL yields an empty string.
 			get_TextElement = IIf(IsDBNull(rws.Item(Sprache.LandesKennungInput)), "", rws.Item(Sprache.LandesKennungInput))
 		Else
 
 			'die Textdaten werden aufgesucht
-			Quellcode = "SELECT " + Sprache.LandesKennungOutput + " FROM Tab_Language WHERE TextIndex='" + Replace(CurTextID, "'", "''") + "';"
+			SQLbefehl = "SELECT " + Sprache.LandesKennungOutput + " FROM Tab_Language WHERE TextIndex='" + Replace(CurTextID, "'", "''") + "';"
 
 			'die Datenzeile mit den benötigten Informationen wird eingelesen
-			rw = getDataTableFromDB(Quellcode, DBCom.ConProgrDB).Rows(0)
+			rw = getDataTableFromDB(SQLbefehl, DBCom.ConProgrDB).Rows(0)
 			get_TextElement = IIf(IsDBNull(rw.Item(Sprache.LandesKennungOutput)), "", rw.Item(Sprache.LandesKennungOutput))
 		End If
 
