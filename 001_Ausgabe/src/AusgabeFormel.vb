@@ -333,7 +333,7 @@ Public Class AusgabeFormel
         Dim TmpText As String
         Dim CurText, CurZaehler, CurNenner As String
         Dim NennerSize, ZaehlerSize, BruchBreite, Hoch_H, Tief_H As Single
-        Dim NennerText, ZaehlerText, CurVarName As String
+        Dim NennerText, ZaehlerText, CurVarValue As String
         Dim TmpPnt1, TmpPnt2 As Point
         Dim KlammernTxt As String
         Dim TmpVal1, TmpVal2, TmpVal3, WurzelH_Besser, WurzelB, W_KA_L, W_KA_H, BrueckenH As Single
@@ -478,9 +478,9 @@ Public Class AusgabeFormel
                 EndLoop = InStr(Content, "[/VAR]")
                 Content = Strings.Left(Content, EndLoop - 1)
                 ' The resolved value is rendered as markup, so a variable may contain tags.
-                CurVarName = AusgabeKonstruktor.VariableValueForOutput(Content)
+                CurVarValue = AusgabeKonstruktor.VariableValueForOutput(Content)
                 TopLeftPnt = CurPnt
-                DirektausgabeFormel(Display, CurVarName, CurPnt, OutPut, Box, BMPCollection, LogoBMP)
+                DirektausgabeFormel(Display, CurVarValue, CurPnt, OutPut, Box, BMPCollection, LogoBMP)
 
                 cntLoop = cntLoop + 4 + EndLoop + 5
                 CurPnt.Y = TopLeftPnt.Y
