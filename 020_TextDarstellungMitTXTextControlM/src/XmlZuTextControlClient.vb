@@ -908,7 +908,7 @@ Public Class XmlZuTextControlClient
         Dim bottom, top, left, right As Integer         'Werte für die Tabellenrand Einstellung
         Dim bottom2, top2, left2, right2 As Integer
         Dim alignment As String
-        Dim margging As String
+        Dim horAusrichtung As String
 
         If node.ChildNodes.Count > 0 Then
 
@@ -1179,20 +1179,20 @@ Public Class XmlZuTextControlClient
                 End If
 
             ElseIf node.Attributes.GetNamedItem("ALIGNMENT") Is Nothing = False Then
-                margging = node.Attributes.GetNamedItem("ALIGNMENT").InnerText
-                If margging.Equals("L") Then
+                horAusrichtung = node.Attributes.GetNamedItem("ALIGNMENT").InnerText
+                If horAusrichtung.Equals("L") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Left, curCell, TextControlObj)
 
-                ElseIf margging.Equals("C") Then
+                ElseIf horAusrichtung.Equals("C") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Center, curCell, TextControlObj)
 
-                ElseIf margging.Equals("R") Then
+                ElseIf horAusrichtung.Equals("R") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Right, curCell, TextControlObj)
 
-                ElseIf margging.Equals("J") Then
+                ElseIf horAusrichtung.Equals("J") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Justify, curCell, TextControlObj)
 
@@ -1223,20 +1223,20 @@ Public Class XmlZuTextControlClient
 
             ElseIf node.Attributes.GetNamedItem("ALIGNMENT") Is Nothing = False Then
 
-                margging = node.Attributes.GetNamedItem("ALIGNMENT").InnerText
-                If margging.Equals("L") Then
+                horAusrichtung = node.Attributes.GetNamedItem("ALIGNMENT").InnerText
+                If horAusrichtung.Equals("L") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Left, curCell, TextControlObj)
 
-                ElseIf margging.Equals("C") Then
+                ElseIf horAusrichtung.Equals("C") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Center, curCell, TextControlObj)
 
-                ElseIf margging.Equals("R") Then
+                ElseIf horAusrichtung.Equals("R") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Right, curCell, TextControlObj)
 
-                ElseIf margging.Equals("J") Then
+                ElseIf horAusrichtung.Equals("J") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Justify, curCell, TextControlObj)
 
@@ -1286,20 +1286,20 @@ Public Class XmlZuTextControlClient
 
             ElseIf node.Attributes.GetNamedItem("ALIGNMENT") Is Nothing = False Then
 
-                margging = node.Attributes.GetNamedItem("ALIGNMENT").InnerText
-                If margging.Equals("L") Then
+                horAusrichtung = node.Attributes.GetNamedItem("ALIGNMENT").InnerText
+                If horAusrichtung.Equals("L") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Left, curCell, TextControlObj)
 
-                ElseIf margging.Equals("C") Then
+                ElseIf horAusrichtung.Equals("C") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Center, curCell, TextControlObj)
 
-                ElseIf margging.Equals("R") Then
+                ElseIf horAusrichtung.Equals("R") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Right, curCell, TextControlObj)
 
-                ElseIf margging.Equals("J") Then
+                ElseIf horAusrichtung.Equals("J") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Justify, curCell, TextControlObj)
 
@@ -1336,20 +1336,20 @@ Public Class XmlZuTextControlClient
 
             ElseIf node.Attributes.GetNamedItem("ALIGNMENT") Is Nothing = False Then
 
-                margging = node.Attributes.GetNamedItem("ALIGNMENT").InnerText
-                If margging.Equals("L") Then
+                horAusrichtung = node.Attributes.GetNamedItem("ALIGNMENT").InnerText
+                If horAusrichtung.Equals("L") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Left, curCell, TextControlObj)
 
-                ElseIf margging.Equals("C") Then
+                ElseIf horAusrichtung.Equals("C") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Center, curCell, TextControlObj)
 
-                ElseIf margging.Equals("R") Then
+                ElseIf horAusrichtung.Equals("R") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Right, curCell, TextControlObj)
 
-                ElseIf margging.Equals("J") Then
+                ElseIf horAusrichtung.Equals("J") Then
 
                     TextControlAllgemeineRoutinenClient.TabellenzelleEinrichten(TXTextControl.HorizontalAlignment.Justify, curCell, TextControlObj)
 
