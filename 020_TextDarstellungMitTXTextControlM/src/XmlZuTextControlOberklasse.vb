@@ -19,7 +19,7 @@ Public MustInherit Class XmlZuTextControlOberklasse
     'Proberty setzt "StringDictionary
     Protected _outputVariables As Collections.Specialized.StringDictionary
 
-    Protected b As TextControlAllgemeineRoutinenOberklasse
+    Protected _allgemeineRoutinenObj As TextControlAllgemeineRoutinenOberklasse
     Protected _LastfallKombinationObj As LastfallKombination.LastfallKombinationClass
 
 #End Region 'Deklaration
@@ -147,7 +147,7 @@ Public MustInherit Class XmlZuTextControlOberklasse
     '''+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     Public ReadOnly Property TextControlAllgemeineRoutinenObj() As TextControlAllgemeineRoutinenOberklasse
         Get
-            Return b
+            Return _allgemeineRoutinenObj
         End Get
     End Property
 
