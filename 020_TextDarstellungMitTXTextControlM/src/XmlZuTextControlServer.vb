@@ -618,7 +618,7 @@ Public Class XmlZuTextControlServer
         rowanz = Integer.Parse(node.Attributes.GetNamedItem("ROWS").Value)
         colanz = Integer.Parse(node.Attributes.GetNamedItem("COLS").Value)
         ' Sized COLS + 1 so that 1-based column numbers index it directly.
-        Dim colWidthArr(colanz) As String
+        Dim alignments(colanz) As String
 
         Dim maxWertObenInteger As Integer
         Dim maxWertUntenInteger As Integer
@@ -670,17 +670,17 @@ Public Class XmlZuTextControlServer
         If node.ChildNodes.Item(0).Name.Equals("FONT") Then
             behandleFONT(node.ChildNodes.Item(0), curTable)
             For wa = 0 To colanz - 1
-                behandleCOL(node.ChildNodes.Item(wa + 1), curTable, wa + 1, colWidthArr)
+                behandleCOL(node.ChildNodes.Item(wa + 1), curTable, wa + 1, alignments)
             Next wa
             For wa = 0 To rowanz - 1
-                behandleROW(node.ChildNodes.Item(colanz + wa + 1), curTable, wa + 1, colWidthArr)
+                behandleROW(node.ChildNodes.Item(colanz + wa + 1), curTable, wa + 1, alignments)
             Next wa
         Else
             For wa = 0 To colanz - 1
-                behandleCOL(node.ChildNodes.Item(wa), curTable, wa + 1, colWidthArr)
+                behandleCOL(node.ChildNodes.Item(wa), curTable, wa + 1, alignments)
             Next wa
             For wa = 0 To rowanz - 1
-                behandleROW(node.ChildNodes.Item(colanz + wa), curTable, wa + 1, colWidthArr)
+                behandleROW(node.ChildNodes.Item(colanz + wa), curTable, wa + 1, alignments)
             Next wa
         End If
 
@@ -703,7 +703,7 @@ Public Class XmlZuTextControlServer
         rowanz = Integer.Parse(node.Attributes.GetNamedItem("ROWS").Value)
         colanz = Integer.Parse(node.Attributes.GetNamedItem("COLS").Value)
         ' Sized COLS + 1 so that 1-based column numbers index it directly.
-        Dim colWidthArr(colanz) As String
+        Dim alignments(colanz) As String
 
         Dim maxWertObenInteger As Integer
         Dim maxWertUntenInteger As Integer
@@ -751,17 +751,17 @@ Public Class XmlZuTextControlServer
         If node.ChildNodes.Item(0).Name.Equals("FONT") Then
             behandleFONT(node.ChildNodes.Item(0), curTable)
             For wa = 0 To colanz - 1
-                behandleCOL(node.ChildNodes.Item(wa + 1), curTable, wa + 1, colWidthArr)
+                behandleCOL(node.ChildNodes.Item(wa + 1), curTable, wa + 1, alignments)
             Next wa
             For wa = 0 To rowanz - 1
-                behandleROW(node.ChildNodes.Item(colanz + wa + 1), curTable, wa + 1, colWidthArr)
+                behandleROW(node.ChildNodes.Item(colanz + wa + 1), curTable, wa + 1, alignments)
             Next wa
         Else
             For wa = 0 To colanz - 1
-                behandleCOL(node.ChildNodes.Item(wa), curTable, wa + 1, colWidthArr)
+                behandleCOL(node.ChildNodes.Item(wa), curTable, wa + 1, alignments)
             Next wa
             For wa = 0 To rowanz - 1
-                behandleROW(node.ChildNodes.Item(colanz + wa), curTable, wa + 1, colWidthArr)
+                behandleROW(node.ChildNodes.Item(colanz + wa), curTable, wa + 1, alignments)
             Next wa
         End If
         TextControlAllgemeineRoutinenServer.ZeilenumbruchMinimal(TextControlObj)
