@@ -331,16 +331,16 @@ Public Class StatikM01_Berechnung
             If AuSparrenNachweisOk = True Then
                 ' The spacing in the tooltip is in cm. The cause is added only in internal mode.
                 ' Even on success it holds the last combination that governed the spacing.
-                CurSr.ToolTipText = "e_Sr=" & CStr(M01.Berechnung.Min_eSr) & "cm, n_Sr=" & CStr(M01.Berechnung.AnzSr) & IIf(M01_INTERN = True, "(" & CStr(M01.Berechnung.VersagensUrsache) & ")", "")
+                CurSr.ToolTipText = "e_Sr=" & CStr(M01.Berechnung.Min_eSr) & "cm, n_Sr=" & CStr(M01.Berechnung.AnzSr) & IIf(M01_INTERN = True, "(" & M01.Berechnung.VersagensUrsache & ")", "")
             Else
-                CurSr.ToolTipText = IIf(M01_INTERN = True, CStr(M01.Berechnung.VersagensUrsache), "")
+                CurSr.ToolTipText = IIf(M01_INTERN = True, M01.Berechnung.VersagensUrsache, "")
             End If
         Else
             M01.VarId = 1
             If AuSparrenNachweisOk = True Then
-                CurSr.ToolTipText = ControlText_EINSCHICHTIG & "e_Sr=" & CStr(M01.Berechnung.Min_eSr) & "cm, n_Sr=" & CStr(M01.Berechnung.AnzSr) & IIf(M01_INTERN = True, "(" & CStr(M01.Berechnung.VersagensUrsache) & ")", "")
+                CurSr.ToolTipText = ControlText_EINSCHICHTIG & "e_Sr=" & CStr(M01.Berechnung.Min_eSr) & "cm, n_Sr=" & CStr(M01.Berechnung.AnzSr) & IIf(M01_INTERN = True, "(" & M01.Berechnung.VersagensUrsache & ")", "")
             Else
-                CurSr.ToolTipText = IIf(M01_INTERN = True, CStr(M01.Berechnung.VersagensUrsache), "")
+                CurSr.ToolTipText = IIf(M01_INTERN = True, M01.Berechnung.VersagensUrsache, "")
             End If
         End If
 
@@ -353,9 +353,9 @@ Public Class StatikM01_Berechnung
                 ' The tooltip is empty only when the first check failed outside internal mode. The
                 ' second result then stands alone, without the "; " separator.
                 If CurSr.ToolTipText = "" Then
-                    CurSr.ToolTipText = ControlText_ZWEISCHICHTIG & "e_Sr=" & CStr(M01.Berechnung.Min_eSr) & "cm, n_Sr=" & CStr(M01.Berechnung.AnzSr) & IIf(M01_INTERN = True, "(" & CStr(M01.Berechnung.VersagensUrsache) & ")", "")
+                    CurSr.ToolTipText = ControlText_ZWEISCHICHTIG & "e_Sr=" & CStr(M01.Berechnung.Min_eSr) & "cm, n_Sr=" & CStr(M01.Berechnung.AnzSr) & IIf(M01_INTERN = True, "(" & M01.Berechnung.VersagensUrsache & ")", "")
                 Else
-                    CurSr.ToolTipText = CurSr.ToolTipText & "; " & ControlText_ZWEISCHICHTIG & "e_Sr=" & CStr(M01.Berechnung.Min_eSr) & "cm, n_Sr=" & CStr(M01.Berechnung.AnzSr) & IIf(M01_INTERN = True, "(" & CStr(M01.Berechnung.VersagensUrsache) & ")", "")
+                    CurSr.ToolTipText = CurSr.ToolTipText & "; " & ControlText_ZWEISCHICHTIG & "e_Sr=" & CStr(M01.Berechnung.Min_eSr) & "cm, n_Sr=" & CStr(M01.Berechnung.AnzSr) & IIf(M01_INTERN = True, "(" & M01.Berechnung.VersagensUrsache & ")", "")
                 End If
             End If
 
