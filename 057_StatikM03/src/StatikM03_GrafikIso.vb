@@ -557,7 +557,7 @@ Public Class StatikM03_GrafikIso
                 If (.MyConnectorList.ConnectorList(SrIndex).VM_Grp = 6) Then 'Stiftverbinder
                     Dim OldTransform As Drawing2D.Matrix = Display.Transform
                     Display.ResetTransform()
-                    Display.TranslateTransform(CSng(PosOben.X), CSng(PosOben.Y))
+                    Display.TranslateTransform(PosOben.X, PosOben.Y)
                     Display.RotateTransform(-Alfa_tan * 180 / Math.PI)
                     Display.DrawEllipse(BemPen, (-.MyConnectorList.ConnectorList(SrIndex).d_k / 2) * XA_Ges, (-Graphik_d1 / 2) * XA_Ges, Graphik_d1 * XA_Ges, Graphik_d1 * XA_Ges)
                     Display.DrawEllipse(BemPen, ((.MyConnectorList.ConnectorList(SrIndex).d_k / 2) - Graphik_d1) * XA_Ges, (-Graphik_d1 / 2) * XA_Ges, Graphik_d1 * XA_Ges, Graphik_d1 * XA_Ges)
