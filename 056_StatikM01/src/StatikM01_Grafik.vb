@@ -49,14 +49,14 @@ Public Class StatikM01_Grafik
     Dim DN_Winkel As Single
     Dim Ueberstand As Single
 
-    Dim DN_Ext As Single
-    Dim tfarbe As Single
-    Dim bfarbe As Single
+    Dim dDae As Single
+    Dim eSp As Single
+    Dim tUK As Single
 
     Dim WidthProz As Single = 200
-    Dim hEbene As Single
+    Dim hGL As Single
     Dim hSchmelz As Single = 16
-    Dim bSparren As Single
+    Dim bGL As Single
     Dim hSparren As Single = 30
     Dim tKon As Single
     Dim Abstand As Single
@@ -81,38 +81,38 @@ Public Class StatikM01_Grafik
     ' Insulation thickness and rafter spacing fall back to 12 and 60 whenever they are zero,
     ' whichever box is being edited.
     If CurPara.Eingabe.d_Dae = 0 Then
-      DN_Ext = 12
+      dDae = 12
     Else
-      DN_Ext = CurPara.Eingabe.d_Dae
+      dDae = CurPara.Eingabe.d_Dae
     End If
     If CurPara.Eingabe.e_Sp = 0 Then
-      tfarbe = 60
+      eSp = 60
     Else
-      tfarbe = CurPara.Eingabe.e_Sp
+      eSp = CurPara.Eingabe.e_Sp
     End If
     ' tUK1 falls back to 2 only while txt_t1UK is being edited, so the boarding stays visible
     ' there. Elsewhere a zero keeps zero thickness and the layer collapses onto the rafter.
     If NameOfCurTBox = "txt_t1UK" And CurPara.Eingabe.tUK1 = 0 Then
-      bfarbe = 2
+      tUK = 2
     Else
-      bfarbe = CurPara.Eingabe.tUK1
+      tUK = CurPara.Eingabe.tUK1
     End If
     ' bGL and hGL fall back to 6 and 4 only while one of their two boxes is edited. Otherwise
     ' the entered values are drawn even when zero.
     If (NameOfCurTBox = "txt_hGL" Or NameOfCurTBox = "txt_bGL") And (CurPara.Eingabe.bGL = 0 Or CurPara.Eingabe.hGL = 0) Then
       If CurPara.Eingabe.bGL = 0 Then
-        bSparren = 6
+        bGL = 6
       Else
-        bSparren = CurPara.Eingabe.bGL
+        bGL = CurPara.Eingabe.bGL
       End If
       If CurPara.Eingabe.hGL = 0 Then
-        hEbene = 4
+        hGL = 4
       Else
-        hEbene = CurPara.Eingabe.hGL
+        hGL = CurPara.Eingabe.hGL
       End If
     Else
-      bSparren = CurPara.Eingabe.bGL
-      hEbene = CurPara.Eingabe.hGL
+      bGL = CurPara.Eingabe.bGL
+      hGL = CurPara.Eingabe.hGL
     End If
 
 
@@ -145,7 +145,7 @@ Public Class StatikM01_Grafik
     ' degrees the layer stack is 38 and the denominators are about 266.9, 266.4 and 191.0. An
     ' 800 × 600 area then gives min(3.00, 2.25, 3.14) = 2.25. Near 90 degrees 1/cos and tan grow
     ' without bound, so Faktor tends to zero.
-    Faktor = Math.Min(Width / (1.1 * ((HTK + bfarbe + DN_Ext + hEbene) * Math.Sin(DN_Winkel) + hSchmelz + BTK * Math.Cos(DN_Winkel))), Math.Min(Height / (1.0 * (3 / 2 * hSparren + (HTK + bfarbe + DN_Ext + hEbene) / Math.Cos(DN_Winkel) + BTK * Math.Tan(DN_Winkel))), Height / (1.0 * (3 / 2 * hSparren + (HTK + bfarbe + DN_Ext + hEbene) * (1 + 1 / Math.Cos(DN_Winkel)) + 1.1 * (2 * tKon + tfarbe) * Math.Tan(DN_Winkel)))))
+    Faktor = Math.Min(Width / (1.1 * ((HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel) + hSchmelz + BTK * Math.Cos(DN_Winkel))), Math.Min(Height / (1.0 * (3 / 2 * hSparren + (HTK + tUK + dDae + hGL) / Math.Cos(DN_Winkel) + BTK * Math.Tan(DN_Winkel))), Height / (1.0 * (3 / 2 * hSparren + (HTK + tUK + dDae + hGL) * (1 + 1 / Math.Cos(DN_Winkel)) + 1.1 * (2 * tKon + eSp) * Math.Tan(DN_Winkel)))))
 
 
     Rasterpoint.X = 0
@@ -153,10 +153,10 @@ Public Class StatikM01_Grafik
     ReDim Sparren(3)
     ' This leaves 5 percent of the section width as a margin, plus room left of the rafter's
     ' lower corner for the tilted layer stack and half a post.
-    Sparren(0).X = 0.05 * Faktor * (hSchmelz / 2 + BTK * Math.Cos(DN_Winkel) + (HTK + bfarbe + DN_Ext + hEbene) * Math.Sin(DN_Winkel)) + Faktor * (hSchmelz / 2 + (HTK + bfarbe + DN_Ext + hEbene) * Math.Sin(DN_Winkel))
+    Sparren(0).X = 0.05 * Faktor * (hSchmelz / 2 + BTK * Math.Cos(DN_Winkel) + (HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel)) + Faktor * (hSchmelz / 2 + (HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel))
     ' The lower corner sits low enough that the rise over BTK, the vertical thickness of the
     ' stack and a quarter post height all fit above it.
-    Sparren(0).Y = Faktor * (0.25 * hSparren + BTK * Math.Tan(DN_Winkel) + (HTK + bfarbe + DN_Ext + hEbene) / Math.Cos(DN_Winkel))
+    Sparren(0).Y = Faktor * (0.25 * hSparren + BTK * Math.Tan(DN_Winkel) + (HTK + tUK + dDae + hGL) / Math.Cos(DN_Winkel))
     ' Point 1 is offset perpendicular to the slope by HTK, which gives a square-cut lower end.
     ' Points 2 and 3 lie on a vertical cut, so the layer is HTK / cos thick there. Screen Y
     ' grows downward, so subtracting moves up and the roof rises to the right.
@@ -175,20 +175,20 @@ Public Class StatikM01_Grafik
     ' insulation and battens must be built in this order.
     DreiPnts(0) = Sparren(1)
     DreiPnts(3) = Sparren(2)
-    DreiPnts(1).X = DreiPnts(0).X - Faktor * bfarbe * Math.Sin(DN_Winkel)
-    DreiPnts(1).Y = DreiPnts(0).Y - Faktor * bfarbe * Math.Cos(DN_Winkel)
+    DreiPnts(1).X = DreiPnts(0).X - Faktor * tUK * Math.Sin(DN_Winkel)
+    DreiPnts(1).Y = DreiPnts(0).Y - Faktor * tUK * Math.Cos(DN_Winkel)
     DreiPnts(2).X = DreiPnts(3).X
-    DreiPnts(2).Y = DreiPnts(3).Y - Faktor * bfarbe / Math.Cos(DN_Winkel)
+    DreiPnts(2).Y = DreiPnts(3).Y - Faktor * tUK / Math.Cos(DN_Winkel)
     draw_Balkenabschnitt(Display, Rasterpoint, 0, DreiPnts, "2222", ColorEinstellungen.MyColorTimberSchalung, ColorEinstellungen.MyColorBlack, False, 0)
 
     ' Daemmstreifen
     ReDim Daemmung(3)
     Daemmung(0) = DreiPnts(1)
     Daemmung(3) = DreiPnts(2)
-    Daemmung(1).X = Daemmung(0).X - Faktor * DN_Ext * Math.Sin(DN_Winkel)
-    Daemmung(1).Y = Daemmung(0).Y - Faktor * DN_Ext * Math.Cos(DN_Winkel)
+    Daemmung(1).X = Daemmung(0).X - Faktor * dDae * Math.Sin(DN_Winkel)
+    Daemmung(1).Y = Daemmung(0).Y - Faktor * dDae * Math.Cos(DN_Winkel)
     Daemmung(2).X = Daemmung(3).X
-    Daemmung(2).Y = Daemmung(3).Y - Faktor * DN_Ext / Math.Cos(DN_Winkel)
+    Daemmung(2).Y = Daemmung(3).Y - Faktor * dDae / Math.Cos(DN_Winkel)
     draw_Daemmstreifen(Display, Rasterpoint, 0, Daemmung, "2222", ColorEinstellungen.MyColorInsulation, ColorEinstellungen.MyColorBlack)
 
 
@@ -196,10 +196,10 @@ Public Class StatikM01_Grafik
     ReDim Schmelzdraht(3)
     Schmelzdraht(0) = Daemmung(1)
     Schmelzdraht(3) = Daemmung(2)
-    Schmelzdraht(1).X = Schmelzdraht(0).X - Faktor * hEbene * Math.Sin(DN_Winkel)
-    Schmelzdraht(1).Y = Schmelzdraht(0).Y - Faktor * hEbene * Math.Cos(DN_Winkel)
+    Schmelzdraht(1).X = Schmelzdraht(0).X - Faktor * hGL * Math.Sin(DN_Winkel)
+    Schmelzdraht(1).Y = Schmelzdraht(0).Y - Faktor * hGL * Math.Cos(DN_Winkel)
     Schmelzdraht(2).X = Schmelzdraht(3).X
-    Schmelzdraht(2).Y = Schmelzdraht(3).Y - Faktor * hEbene / Math.Cos(DN_Winkel)
+    Schmelzdraht(2).Y = Schmelzdraht(3).Y - Faktor * hGL / Math.Cos(DN_Winkel)
     draw_Balkenabschnitt(Display, Rasterpoint, 0, Schmelzdraht, "2222", ColorEinstellungen.MyColorTimberSH, ColorEinstellungen.MyColorBlack, False, 0)
 
     ReDim NurTempHoelzerUndSchaltstab(3)
@@ -238,14 +238,14 @@ Public Class StatikM01_Grafik
 
     ' The flat detail goes just right of the section when its width plus 10 percent fits.
     ' Otherwise it is pinned to the right edge and may overlap the section.
-    If Width - Sparren(2).X > Faktor * 1.1 * (2 * tKon + tfarbe) Then
-      CurPosPnt.X = Sparren(2).X + 0.05 * Faktor * (2 * tKon + tfarbe)
+    If Width - Sparren(2).X > Faktor * 1.1 * (2 * tKon + eSp) Then
+      CurPosPnt.X = Sparren(2).X + 0.05 * Faktor * (2 * tKon + eSp)
     Else
-      CurPosPnt.X = Width - 1.1 * Faktor * (tfarbe + 2 * tKon)
+      CurPosPnt.X = Width - 1.1 * Faktor * (eSp + 2 * tKon)
     End If
     CurPosPnt.Y = 0.95 * Height
 
-    ' The two rafters are tKon wide and tfarbe apart centre to centre. The first centre is at
+    ' The two rafters are tKon wide and eSp apart centre to centre. The first centre is at
     ' CurPosPnt.X + tKon, which is where dimension 0 starts.
     Sparren(0).X = CurPosPnt.X + Faktor * tKon / 2
     Sparren(0).Y = CurPosPnt.Y
@@ -258,18 +258,18 @@ Public Class StatikM01_Grafik
     draw_Balkenabschnitt(Display, Rasterpoint, 0, Sparren, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
 
     CurPosPnt.Y = Sparren(1).Y
-    Sparren(0).X = Sparren(0).X + Faktor * tfarbe
+    Sparren(0).X = Sparren(0).X + Faktor * eSp
     Sparren(1).X = Sparren(0).X
     Sparren(2).X = Sparren(1).X + Faktor * tKon
     Sparren(3).X = Sparren(2).X
     draw_Balkenabschnitt(Display, Rasterpoint, 0, Sparren, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
 
-    ' The boarding is tfarbe + 2 × tKon wide, so it overhangs each rafter by tKon / 2.
+    ' The boarding is eSp + 2 × tKon wide, so it overhangs each rafter by tKon / 2.
     DreiPnts(0).X = CurPosPnt.X
     DreiPnts(0).Y = CurPosPnt.Y
     DreiPnts(1).X = DreiPnts(0).X
-    DreiPnts(1).Y = DreiPnts(0).Y - Faktor * bfarbe
-    DreiPnts(2).X = DreiPnts(1).X + Faktor * (tfarbe + 2 * tKon)
+    DreiPnts(1).Y = DreiPnts(0).Y - Faktor * tUK
+    DreiPnts(2).X = DreiPnts(1).X + Faktor * (eSp + 2 * tKon)
     DreiPnts(2).Y = DreiPnts(1).Y
     DreiPnts(3).X = DreiPnts(2).X
     DreiPnts(3).Y = DreiPnts(0).Y
@@ -279,31 +279,31 @@ Public Class StatikM01_Grafik
     Daemmung(0).X = CurPosPnt.X
     Daemmung(0).Y = DreiPnts(1).Y
     Daemmung(1).X = Daemmung(0).X
-    Daemmung(1).Y = Daemmung(0).Y - Faktor * DN_Ext
-    Daemmung(2).X = Daemmung(1).X + Faktor * (tfarbe + 2 * tKon)
+    Daemmung(1).Y = Daemmung(0).Y - Faktor * dDae
+    Daemmung(2).X = Daemmung(1).X + Faktor * (eSp + 2 * tKon)
     Daemmung(2).Y = Daemmung(1).Y
     Daemmung(3).X = Daemmung(2).X
     Daemmung(3).Y = Daemmung(0).Y
     draw_Daemmstreifen(Display, Rasterpoint, 0, Daemmung, "2222", ColorEinstellungen.MyColorInsulation, ColorEinstellungen.MyColorBlack)
 
     ' Sparren für Schmelzdraht
-    Schmelzdraht(0).X = CurPosPnt.X + Faktor * (tKon - bSparren / 2)
-    ' The battens are bSparren wide, centred over the rafter centres and tfarbe apart like the
+    Schmelzdraht(0).X = CurPosPnt.X + Faktor * (tKon - bGL / 2)
+    ' The battens are bGL wide, centred over the rafter centres and eSp apart like the
     ' rafters.
     Schmelzdraht(0).Y = Daemmung(1).Y
     Schmelzdraht(1).X = Schmelzdraht(0).X
-    Schmelzdraht(1).Y = Schmelzdraht(0).Y - Faktor * hEbene
-    Schmelzdraht(2).X = Schmelzdraht(1).X + Faktor * bSparren
+    Schmelzdraht(1).Y = Schmelzdraht(0).Y - Faktor * hGL
+    Schmelzdraht(2).X = Schmelzdraht(1).X + Faktor * bGL
     Schmelzdraht(2).Y = Schmelzdraht(1).Y
     Schmelzdraht(3).X = Schmelzdraht(2).X
-    Schmelzdraht(3).Y = Schmelzdraht(1).Y + Faktor * hEbene
+    Schmelzdraht(3).Y = Schmelzdraht(1).Y + Faktor * hGL
 
     draw_Balkenabschnitt(Display, Rasterpoint, 0, Schmelzdraht, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
 
     CurPosPnt.Y = Schmelzdraht(1).Y
-    Schmelzdraht(0).X = Schmelzdraht(0).X + Faktor * tfarbe
+    Schmelzdraht(0).X = Schmelzdraht(0).X + Faktor * eSp
     Schmelzdraht(1).X = Schmelzdraht(0).X
-    Schmelzdraht(2).X = Schmelzdraht(1).X + Faktor * bSparren
+    Schmelzdraht(2).X = Schmelzdraht(1).X + Faktor * bGL
     Schmelzdraht(3).X = Schmelzdraht(2).X
 
     draw_Balkenabschnitt(Display, Rasterpoint, 0, Schmelzdraht, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
@@ -313,7 +313,7 @@ Public Class StatikM01_Grafik
     BemKetten(CurMasstabCount).NameOfTextBox = "txt_eSp"
     BemKetten(CurMasstabCount).BasePnt1.X = CurPosPnt.X + Faktor * tKon
     BemKetten(CurMasstabCount).BasePnt1.Y = Schmelzdraht(1).Y
-    BemKetten(CurMasstabCount).BasePnt2.X = BemKetten(CurMasstabCount).BasePnt1.X + Faktor * tfarbe
+    BemKetten(CurMasstabCount).BasePnt2.X = BemKetten(CurMasstabCount).BasePnt1.X + Faktor * eSp
     BemKetten(CurMasstabCount).BasePnt2.Y = Schmelzdraht(1).Y
     ' Dimension texts print the entered values, so a field drawn with a fallback is labelled
     ' 0.0.
