@@ -55,9 +55,9 @@ Public Class StatikM01_Grafik
 
     Dim WidthProz As Single = 200
     Dim hGL As Single
-    Dim hSchmelz As Single = 16
+    Dim bAuflager As Single = 16
     Dim bGL As Single
-    Dim hSparren As Single = 30
+    Dim hAuflager As Single = 30
     Dim tKon As Single
     Dim Abstand As Single
 
@@ -69,11 +69,11 @@ Public Class StatikM01_Grafik
     Dim Zaehler As Integer
 
     Dim Rasterpoint As PointF
-    Dim DreiPnts() As PointF
+    Dim Schalung() As PointF
     Dim Daemmung() As PointF
     Dim Sparren() As PointF
-    Dim Schmelzdraht() As PointF
-    Dim NurTempHoelzerUndSchaltstab() As PointF
+    Dim Grundlatte() As PointF
+    Dim Auflager() As PointF
     Dim CurPosPnt As PointF
 
     Dim Faktor As Single
@@ -145,7 +145,7 @@ Public Class StatikM01_Grafik
     ' degrees the layer stack is 38 and the denominators are about 266.9, 266.4 and 191.0. An
     ' 800 × 600 area then gives min(3.00, 2.25, 3.14) = 2.25. Near 90 degrees 1/cos and tan grow
     ' without bound, so Faktor tends to zero.
-    Faktor = Math.Min(Width / (1.1 * ((HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel) + hSchmelz + BTK * Math.Cos(DN_Winkel))), Math.Min(Height / (1.0 * (3 / 2 * hSparren + (HTK + tUK + dDae + hGL) / Math.Cos(DN_Winkel) + BTK * Math.Tan(DN_Winkel))), Height / (1.0 * (3 / 2 * hSparren + (HTK + tUK + dDae + hGL) * (1 + 1 / Math.Cos(DN_Winkel)) + 1.1 * (2 * tKon + eSp) * Math.Tan(DN_Winkel)))))
+    Faktor = Math.Min(Width / (1.1 * ((HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel) + bAuflager + BTK * Math.Cos(DN_Winkel))), Math.Min(Height / (1.0 * (3 / 2 * hAuflager + (HTK + tUK + dDae + hGL) / Math.Cos(DN_Winkel) + BTK * Math.Tan(DN_Winkel))), Height / (1.0 * (3 / 2 * hAuflager + (HTK + tUK + dDae + hGL) * (1 + 1 / Math.Cos(DN_Winkel)) + 1.1 * (2 * tKon + eSp) * Math.Tan(DN_Winkel)))))
 
 
     Rasterpoint.X = 0
@@ -153,10 +153,10 @@ Public Class StatikM01_Grafik
     ReDim Sparren(3)
     ' This leaves 5 percent of the section width as a margin, plus room left of the rafter's
     ' lower corner for the tilted layer stack and half a post.
-    Sparren(0).X = 0.05 * Faktor * (hSchmelz / 2 + BTK * Math.Cos(DN_Winkel) + (HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel)) + Faktor * (hSchmelz / 2 + (HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel))
+    Sparren(0).X = 0.05 * Faktor * (bAuflager / 2 + BTK * Math.Cos(DN_Winkel) + (HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel)) + Faktor * (bAuflager / 2 + (HTK + tUK + dDae + hGL) * Math.Sin(DN_Winkel))
     ' The lower corner sits low enough that the rise over BTK, the vertical thickness of the
     ' stack and a quarter post height all fit above it.
-    Sparren(0).Y = Faktor * (0.25 * hSparren + BTK * Math.Tan(DN_Winkel) + (HTK + tUK + dDae + hGL) / Math.Cos(DN_Winkel))
+    Sparren(0).Y = Faktor * (0.25 * hAuflager + BTK * Math.Tan(DN_Winkel) + (HTK + tUK + dDae + hGL) / Math.Cos(DN_Winkel))
     ' Point 1 is offset perpendicular to the slope by HTK, which gives a square-cut lower end.
     ' Points 2 and 3 lie on a vertical cut, so the layer is HTK / cos thick there. Screen Y
     ' grows downward, so subtracting moves up and the roof rises to the right.
@@ -170,21 +170,21 @@ Public Class StatikM01_Grafik
 
 
     ' Schalung
-    ReDim DreiPnts(3)
+    ReDim Schalung(3)
     ' Each layer starts on the top edge (points 1 and 2) of the layer below, so boarding,
     ' insulation and battens must be built in this order.
-    DreiPnts(0) = Sparren(1)
-    DreiPnts(3) = Sparren(2)
-    DreiPnts(1).X = DreiPnts(0).X - Faktor * tUK * Math.Sin(DN_Winkel)
-    DreiPnts(1).Y = DreiPnts(0).Y - Faktor * tUK * Math.Cos(DN_Winkel)
-    DreiPnts(2).X = DreiPnts(3).X
-    DreiPnts(2).Y = DreiPnts(3).Y - Faktor * tUK / Math.Cos(DN_Winkel)
-    draw_Balkenabschnitt(Display, Rasterpoint, 0, DreiPnts, "2222", ColorEinstellungen.MyColorTimberSchalung, ColorEinstellungen.MyColorBlack, False, 0)
+    Schalung(0) = Sparren(1)
+    Schalung(3) = Sparren(2)
+    Schalung(1).X = Schalung(0).X - Faktor * tUK * Math.Sin(DN_Winkel)
+    Schalung(1).Y = Schalung(0).Y - Faktor * tUK * Math.Cos(DN_Winkel)
+    Schalung(2).X = Schalung(3).X
+    Schalung(2).Y = Schalung(3).Y - Faktor * tUK / Math.Cos(DN_Winkel)
+    draw_Balkenabschnitt(Display, Rasterpoint, 0, Schalung, "2222", ColorEinstellungen.MyColorTimberSchalung, ColorEinstellungen.MyColorBlack, False, 0)
 
     ' Daemmstreifen
     ReDim Daemmung(3)
-    Daemmung(0) = DreiPnts(1)
-    Daemmung(3) = DreiPnts(2)
+    Daemmung(0) = Schalung(1)
+    Daemmung(3) = Schalung(2)
     Daemmung(1).X = Daemmung(0).X - Faktor * dDae * Math.Sin(DN_Winkel)
     Daemmung(1).Y = Daemmung(0).Y - Faktor * dDae * Math.Cos(DN_Winkel)
     Daemmung(2).X = Daemmung(3).X
@@ -192,17 +192,17 @@ Public Class StatikM01_Grafik
     draw_Daemmstreifen(Display, Rasterpoint, 0, Daemmung, "2222", ColorEinstellungen.MyColorInsulation, ColorEinstellungen.MyColorBlack)
 
 
-    ' Sparren für Schmelzdraht
-    ReDim Schmelzdraht(3)
-    Schmelzdraht(0) = Daemmung(1)
-    Schmelzdraht(3) = Daemmung(2)
-    Schmelzdraht(1).X = Schmelzdraht(0).X - Faktor * hGL * Math.Sin(DN_Winkel)
-    Schmelzdraht(1).Y = Schmelzdraht(0).Y - Faktor * hGL * Math.Cos(DN_Winkel)
-    Schmelzdraht(2).X = Schmelzdraht(3).X
-    Schmelzdraht(2).Y = Schmelzdraht(3).Y - Faktor * hGL / Math.Cos(DN_Winkel)
-    draw_Balkenabschnitt(Display, Rasterpoint, 0, Schmelzdraht, "2222", ColorEinstellungen.MyColorTimberSH, ColorEinstellungen.MyColorBlack, False, 0)
+    ' Grundlatte
+    ReDim Grundlatte(3)
+    Grundlatte(0) = Daemmung(1)
+    Grundlatte(3) = Daemmung(2)
+    Grundlatte(1).X = Grundlatte(0).X - Faktor * hGL * Math.Sin(DN_Winkel)
+    Grundlatte(1).Y = Grundlatte(0).Y - Faktor * hGL * Math.Cos(DN_Winkel)
+    Grundlatte(2).X = Grundlatte(3).X
+    Grundlatte(2).Y = Grundlatte(3).Y - Faktor * hGL / Math.Cos(DN_Winkel)
+    draw_Balkenabschnitt(Display, Rasterpoint, 0, Grundlatte, "2222", ColorEinstellungen.MyColorTimberSH, ColorEinstellungen.MyColorBlack, False, 0)
 
-    ReDim NurTempHoelzerUndSchaltstab(3)
+    ReDim Auflager(3)
     CurPosPnt = Sparren(0)
     Zaehler = 0
     For Stelle = 1 To 2
@@ -213,19 +213,19 @@ Public Class StatikM01_Grafik
         Abstand = (Stelle - 1) * BTK
         CurPosPnt.X = CurPosPnt.X + Faktor * Abstand
         CurPosPnt.Y = CurPosPnt.Y - Faktor * Abstand * Math.Tan(DN_Winkel)
-        ' The post's right edge sits hSchmelz minus min(hSchmelz / 2, Mindestmass / sin) to the
+        ' The post's right edge sits bAuflager minus min(bAuflager / 2, Mindestmass / sin) to the
         ' right of the slope point. At 35 degrees that is 16 − 3.49 = 12.51, so 3.49 of the post
         ' lies left of the point. On flat slopes Mindestmass / sin grows large and the
         ' half-width cap applies.
-        NurTempHoelzerUndSchaltstab(0).X = CurPosPnt.X + Faktor * (hSchmelz - Math.Min(hSchmelz / 2, Mindestmass / Math.Sin(DN_Winkel)))
-        NurTempHoelzerUndSchaltstab(0).Y = CurPosPnt.Y
-        NurTempHoelzerUndSchaltstab(1).X = NurTempHoelzerUndSchaltstab(0).X
-        NurTempHoelzerUndSchaltstab(1).Y = NurTempHoelzerUndSchaltstab(0).Y + Faktor * hSparren
-        NurTempHoelzerUndSchaltstab(2).X = NurTempHoelzerUndSchaltstab(1).X - Faktor * hSchmelz
-        NurTempHoelzerUndSchaltstab(2).Y = NurTempHoelzerUndSchaltstab(1).Y
-        NurTempHoelzerUndSchaltstab(3).X = NurTempHoelzerUndSchaltstab(2).X
-        NurTempHoelzerUndSchaltstab(3).Y = NurTempHoelzerUndSchaltstab(2).Y - Faktor * hSparren
-        draw_Balkenabschnitt(Display, Rasterpoint, 0, NurTempHoelzerUndSchaltstab, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
+        Auflager(0).X = CurPosPnt.X + Faktor * (bAuflager - Math.Min(bAuflager / 2, Mindestmass / Math.Sin(DN_Winkel)))
+        Auflager(0).Y = CurPosPnt.Y
+        Auflager(1).X = Auflager(0).X
+        Auflager(1).Y = Auflager(0).Y + Faktor * hAuflager
+        Auflager(2).X = Auflager(1).X - Faktor * bAuflager
+        Auflager(2).Y = Auflager(1).Y
+        Auflager(3).X = Auflager(2).X
+        Auflager(3).Y = Auflager(2).Y - Faktor * hAuflager
+        draw_Balkenabschnitt(Display, Rasterpoint, 0, Auflager, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
       End If
     Next
 
@@ -265,19 +265,19 @@ Public Class StatikM01_Grafik
     draw_Balkenabschnitt(Display, Rasterpoint, 0, Sparren, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
 
     ' The boarding is eSp + 2 × tKon wide, so it overhangs each rafter by tKon / 2.
-    DreiPnts(0).X = CurPosPnt.X
-    DreiPnts(0).Y = CurPosPnt.Y
-    DreiPnts(1).X = DreiPnts(0).X
-    DreiPnts(1).Y = DreiPnts(0).Y - Faktor * tUK
-    DreiPnts(2).X = DreiPnts(1).X + Faktor * (eSp + 2 * tKon)
-    DreiPnts(2).Y = DreiPnts(1).Y
-    DreiPnts(3).X = DreiPnts(2).X
-    DreiPnts(3).Y = DreiPnts(0).Y
-    draw_Balkenabschnitt(Display, Rasterpoint, 0, DreiPnts, "2222", ColorEinstellungen.MyColorTimberSchalung, ColorEinstellungen.MyColorBlack, False, 0)
+    Schalung(0).X = CurPosPnt.X
+    Schalung(0).Y = CurPosPnt.Y
+    Schalung(1).X = Schalung(0).X
+    Schalung(1).Y = Schalung(0).Y - Faktor * tUK
+    Schalung(2).X = Schalung(1).X + Faktor * (eSp + 2 * tKon)
+    Schalung(2).Y = Schalung(1).Y
+    Schalung(3).X = Schalung(2).X
+    Schalung(3).Y = Schalung(0).Y
+    draw_Balkenabschnitt(Display, Rasterpoint, 0, Schalung, "2222", ColorEinstellungen.MyColorTimberSchalung, ColorEinstellungen.MyColorBlack, False, 0)
 
     ' Daemmstreifen
     Daemmung(0).X = CurPosPnt.X
-    Daemmung(0).Y = DreiPnts(1).Y
+    Daemmung(0).Y = Schalung(1).Y
     Daemmung(1).X = Daemmung(0).X
     Daemmung(1).Y = Daemmung(0).Y - Faktor * dDae
     Daemmung(2).X = Daemmung(1).X + Faktor * (eSp + 2 * tKon)
@@ -286,35 +286,35 @@ Public Class StatikM01_Grafik
     Daemmung(3).Y = Daemmung(0).Y
     draw_Daemmstreifen(Display, Rasterpoint, 0, Daemmung, "2222", ColorEinstellungen.MyColorInsulation, ColorEinstellungen.MyColorBlack)
 
-    ' Sparren für Schmelzdraht
-    Schmelzdraht(0).X = CurPosPnt.X + Faktor * (tKon - bGL / 2)
+    ' Grundlatte
+    Grundlatte(0).X = CurPosPnt.X + Faktor * (tKon - bGL / 2)
     ' The battens are bGL wide, centred over the rafter centres and eSp apart like the
     ' rafters.
-    Schmelzdraht(0).Y = Daemmung(1).Y
-    Schmelzdraht(1).X = Schmelzdraht(0).X
-    Schmelzdraht(1).Y = Schmelzdraht(0).Y - Faktor * hGL
-    Schmelzdraht(2).X = Schmelzdraht(1).X + Faktor * bGL
-    Schmelzdraht(2).Y = Schmelzdraht(1).Y
-    Schmelzdraht(3).X = Schmelzdraht(2).X
-    Schmelzdraht(3).Y = Schmelzdraht(1).Y + Faktor * hGL
+    Grundlatte(0).Y = Daemmung(1).Y
+    Grundlatte(1).X = Grundlatte(0).X
+    Grundlatte(1).Y = Grundlatte(0).Y - Faktor * hGL
+    Grundlatte(2).X = Grundlatte(1).X + Faktor * bGL
+    Grundlatte(2).Y = Grundlatte(1).Y
+    Grundlatte(3).X = Grundlatte(2).X
+    Grundlatte(3).Y = Grundlatte(1).Y + Faktor * hGL
 
-    draw_Balkenabschnitt(Display, Rasterpoint, 0, Schmelzdraht, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
+    draw_Balkenabschnitt(Display, Rasterpoint, 0, Grundlatte, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
 
-    CurPosPnt.Y = Schmelzdraht(1).Y
-    Schmelzdraht(0).X = Schmelzdraht(0).X + Faktor * eSp
-    Schmelzdraht(1).X = Schmelzdraht(0).X
-    Schmelzdraht(2).X = Schmelzdraht(1).X + Faktor * bGL
-    Schmelzdraht(3).X = Schmelzdraht(2).X
+    CurPosPnt.Y = Grundlatte(1).Y
+    Grundlatte(0).X = Grundlatte(0).X + Faktor * eSp
+    Grundlatte(1).X = Grundlatte(0).X
+    Grundlatte(2).X = Grundlatte(1).X + Faktor * bGL
+    Grundlatte(3).X = Grundlatte(2).X
 
-    draw_Balkenabschnitt(Display, Rasterpoint, 0, Schmelzdraht, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
+    draw_Balkenabschnitt(Display, Rasterpoint, 0, Grundlatte, "2222", ColorEinstellungen.MyColorTimberHH, ColorEinstellungen.MyColorBlack, False, 0)
 
     CurMasstabCount = 0
     'Create new Massstab
     BemKetten(CurMasstabCount).NameOfTextBox = "txt_eSp"
     BemKetten(CurMasstabCount).BasePnt1.X = CurPosPnt.X + Faktor * tKon
-    BemKetten(CurMasstabCount).BasePnt1.Y = Schmelzdraht(1).Y
+    BemKetten(CurMasstabCount).BasePnt1.Y = Grundlatte(1).Y
     BemKetten(CurMasstabCount).BasePnt2.X = BemKetten(CurMasstabCount).BasePnt1.X + Faktor * eSp
-    BemKetten(CurMasstabCount).BasePnt2.Y = Schmelzdraht(1).Y
+    BemKetten(CurMasstabCount).BasePnt2.Y = Grundlatte(1).Y
     ' Dimension texts print the entered values, so a field drawn with a fallback is labelled
     ' 0.0.
     BemKetten(CurMasstabCount).BemText = CurPara.Eingabe.e_Sp.ToString("0.0")
@@ -325,8 +325,8 @@ Public Class StatikM01_Grafik
     CurMasstabCount = 1
     'Create new Massstab
     BemKetten(CurMasstabCount).NameOfTextBox = "txt_t1UK"
-    BemKetten(CurMasstabCount).BasePnt1 = DreiPnts(0)
-    BemKetten(CurMasstabCount).BasePnt2 = DreiPnts(1)
+    BemKetten(CurMasstabCount).BasePnt1 = Schalung(0)
+    BemKetten(CurMasstabCount).BasePnt2 = Schalung(1)
     BemKetten(CurMasstabCount).BemText = CurPara.Eingabe.tUK1.ToString("0.0")
     BemKetten(CurMasstabCount).Angle = 90
     BemKetten(CurMasstabCount).Distance = -24
@@ -347,9 +347,9 @@ Public Class StatikM01_Grafik
     'Create new Massstab
     BemKetten(CurMasstabCount).NameOfTextBox = "txt_bGL"
     BemKetten(CurMasstabCount).BasePnt1.X = CurPosPnt.X
-    BemKetten(CurMasstabCount).BasePnt1.Y = Schmelzdraht(0).Y
+    BemKetten(CurMasstabCount).BasePnt1.Y = Grundlatte(0).Y
     BemKetten(CurMasstabCount).BasePnt2.X = CurPosPnt.X
-    BemKetten(CurMasstabCount).BasePnt2.Y = Schmelzdraht(1).Y
+    BemKetten(CurMasstabCount).BasePnt2.Y = Grundlatte(1).Y
     BemKetten(CurMasstabCount).BemText = CurPara.Eingabe.hGL.ToString("0.0")
     BemKetten(CurMasstabCount).Angle = 90
     BemKetten(CurMasstabCount).Distance = -24
@@ -359,8 +359,8 @@ Public Class StatikM01_Grafik
     CurMasstabCount = 4
     'Create new Massstab
     BemKetten(CurMasstabCount).NameOfTextBox = "txt_hGL"
-    BemKetten(CurMasstabCount).BasePnt1 = Schmelzdraht(1)
-    BemKetten(CurMasstabCount).BasePnt2 = Schmelzdraht(2)
+    BemKetten(CurMasstabCount).BasePnt1 = Grundlatte(1)
+    BemKetten(CurMasstabCount).BasePnt2 = Grundlatte(2)
     BemKetten(CurMasstabCount).BemText = CurPara.Eingabe.bGL.ToString("0.0")
     BemKetten(CurMasstabCount).Angle = 0
     BemKetten(CurMasstabCount).Distance = -18
