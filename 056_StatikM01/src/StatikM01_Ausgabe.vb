@@ -71,7 +71,7 @@ Public Class StatikM01_Ausgabe
                                      ByVal CurProject_ProjectName As String)
 
         Dim FIRM As String
-        Dim DominoName As Single
+        Dim aSr4 As Single
         Dim tmp As String
 
         'Teil Steuern
@@ -327,7 +327,7 @@ Public Class StatikM01_Ausgabe
                 .Add("ZulNr", VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(SchraubenIndex).ZulNr)
             End If
 
-            DominoName = IIf(CurVar.Eingabe.DaeDruckfest, 0, IIf(CurVar.Berechnung.V_Div = 2, 5, 0))
+            aSr4 = IIf(CurVar.Eingabe.DaeDruckfest, 0, IIf(CurVar.Berechnung.V_Div = 2, 5, 0))
 
             .Add("eSr", CurVar.Berechnung.Min_eSr.ToString("0"))
             .Add("nSr60", CurVar.Berechnung.AnzSrSchub.ToString("0"))
