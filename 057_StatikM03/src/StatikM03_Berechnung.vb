@@ -717,12 +717,12 @@ Public Class StatikM03_Berechnung
                 ' 2.5·d_1. Example: d_1 = 0.8 and t = 1.6 give 7·0.8·0.8·100/1000 = 0.448.
                 If M03.Connection.VM.MainParas.VM_ID = 472 And M03.Connection.V_Typ = "HH" And M03.Connection.Holz1.MatProp.Material.HWS = True And 1.5 * M03.Connection.VM.MainParas.d_1 <= M03.Connection.Holz1.t And M03.Connection.Holz1.t <= 2.5 * M03.Connection.VM.MainParas.d_1 Then
                     'Zusatzbedingung muss in der GTA stehen 
-                    Dim R_ax1_IN_KGBLABUR As Single = 7 * M03.Connection.VM.MainParas.d_1 * (M03.Connection.Holz1.t - M03.Connection.VM.MainParas.d_1) * 100 / 1000
+                    Dim R_axk_HWS As Single = 7 * M03.Connection.VM.MainParas.d_1 * (M03.Connection.Holz1.t - M03.Connection.VM.MainParas.d_1) * 100 / 1000
                     ' The cap can only lower R_axk. The design value follows as k_mod·R/γ, for
                     ' example 0.8·0.448/1.3 = 0.276.
-                    If R_ax1_IN_KGBLABUR < M03.Connection.R_axk Then
-                        M03.Connection.R_axk = R_ax1_IN_KGBLABUR
-                        M03.Connection.R_axd = M03.Connection.Holz1.MatProp.k_mod * R_ax1_IN_KGBLABUR / M03.Connection.Holz1.MatProp.charWerte.GAMMA_M
+                    If R_axk_HWS < M03.Connection.R_axk Then
+                        M03.Connection.R_axk = R_axk_HWS
+                        M03.Connection.R_axd = M03.Connection.Holz1.MatProp.k_mod * R_axk_HWS / M03.Connection.Holz1.MatProp.charWerte.GAMMA_M
                     End If
                 End If
                 Call StatikDIN1052.Statik_DIN1052_Abs12.get_BemessungswerteScherbeanspruchteVerbindung(M03.Connection, Me.ANAHNG_G_CHAR, MBox)
