@@ -564,12 +564,12 @@ Public Class StatikM14a_Grafik
 
 
                 Pen1.DashStyle = Drawing2D.DashStyle.Solid
-                Display.DrawLine(Pen1, CSng(PointArr4(0).X), PointArr4(0).Y - Skala_Y *
-                             M14a.Para.Stahl.Querschnittswerte.t_Gurt, CSng(PointArr4(2).X), PointArr4(0).Y -
+                Display.DrawLine(Pen1, PointArr4(0).X, PointArr4(0).Y - Skala_Y *
+                             M14a.Para.Stahl.Querschnittswerte.t_Gurt, PointArr4(2).X, PointArr4(0).Y -
                              Skala_Y * M14a.Para.Stahl.Querschnittswerte.t_Gurt)
 
-                Display.DrawLine(Pen1, CSng(PointArr4(0).X), PointArr4(1).Y + Skala_Y *
-                             M14a.Para.Stahl.Querschnittswerte.t_Gurt, CSng(PointArr4(2).X), PointArr4(1).Y +
+                Display.DrawLine(Pen1, PointArr4(0).X, PointArr4(1).Y + Skala_Y *
+                             M14a.Para.Stahl.Querschnittswerte.t_Gurt, PointArr4(2).X, PointArr4(1).Y +
                              Skala_Y * M14a.Para.Stahl.Querschnittswerte.t_Gurt)
 
             End If
@@ -582,13 +582,13 @@ Public Class StatikM14a_Grafik
 
         If dy_UK < 0 Then
 
-            Display.DrawLine(Pen1, CSng(PointArr1(3).X), CSng(PointArr1(3).Y), CSng(PointArr4(0).X), CSng(PointArr1(3).Y))
+            Display.DrawLine(Pen1, PointArr1(3).X, PointArr1(3).Y, PointArr4(0).X, PointArr1(3).Y)
 
         End If
 
         If h1 + dy_UK > h2 Then
 
-            Display.DrawLine(Pen1, CSng(PointArr1(2).X), CSng(PointArr1(2).Y), CSng(PointArr4(1).X), CSng(PointArr1(2).Y))
+            Display.DrawLine(Pen1, PointArr1(2).X, PointArr1(2).Y, PointArr4(1).X, PointArr1(2).Y)
 
         End If
 
@@ -596,11 +596,11 @@ Public Class StatikM14a_Grafik
 
             If (h1 + dy_UK) > h2 Then
 
-                Display.DrawLine(Pen1, CSng(PointArr1(3).X), CSng(PointArr1(3).Y), CSng(PointArr1(2).X), CSng(PointArr1(2).Y))
+                Display.DrawLine(Pen1, PointArr1(3).X, PointArr1(3).Y, PointArr1(2).X, PointArr1(2).Y)
 
             Else
 
-                Display.DrawLine(Pen1, CSng(PointArr1(3).X), CSng(PointArr1(3).Y), CSng(PointArr1(2).X), CSng(PointArr4(2).Y))
+                Display.DrawLine(Pen1, PointArr1(3).X, PointArr1(3).Y, PointArr1(2).X, PointArr4(2).Y)
 
             End If
 
@@ -608,11 +608,11 @@ Public Class StatikM14a_Grafik
 
             If (h1 + dy_UK) > h2 Then
 
-                Display.DrawLine(Pen1, CSng(PointArr1(3).X), CSng(PointArr4(3).Y), CSng(PointArr1(2).X), CSng(PointArr1(2).Y))
+                Display.DrawLine(Pen1, PointArr1(3).X, PointArr4(3).Y, PointArr1(2).X, PointArr1(2).Y)
 
             Else
 
-                Display.DrawLine(Pen1, CSng(PointArr1(3).X), CSng(PointArr1(3).Y), CSng(PointArr1(2).X), CSng(PointArr4(2).Y))
+                Display.DrawLine(Pen1, PointArr1(3).X, PointArr1(3).Y, PointArr1(2).X, PointArr4(2).Y)
 
             End If
 
