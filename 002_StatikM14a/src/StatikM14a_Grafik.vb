@@ -100,7 +100,7 @@ Public Class StatikM14a_Grafik
         If FIRM = "TORDETRO" Or FIRM = "FINNFOREST" Then
 
             ' A value other than -1 makes draw_SchraubenAnsicht draw the fibre direction, as the
-            ' comment on FD describes. With no screw selected it is reset to -1 at 280.
+            ' comment on FD describes. With no screw selected it is reset to -1 further down.
             FD = SrIndex
 
         End If
@@ -255,7 +255,7 @@ Public Class StatikM14a_Grafik
         '-------------  bestimme Anzahl der Bemassungselemente ----------------
         NrOfBem = 8
 
-        ' This counts only the stored support length. The L_Lager entry at 896 is written whenever
+        ' This counts only the stored support length. The L_Lager entry below is written whenever
         ' the local L_Lager is above 0. Base count 8 covers a_V, L_V, LSys, the three widths and
         ' the two heights.
         If M14a.Eingabe.L_Lager > 0 Then
@@ -471,7 +471,7 @@ Public Class StatikM14a_Grafik
         P1.Y = 0
 
         ' The cross-section starts to the right of the side view. The side view's width comes from
-        ' the same terms as the width sum at 395 plus the left margin of 73 * PicScale.
+        ' the same terms as the width sum in Skala_X plus the left margin of 73 * PicScale.
         X_Start = (PicScale * 73) + ((2.25 * BaseValue1 + 2 * L_Lager + dL + L_Kopplung) * Skala_X)
         '-----------------------------------------------------------------------
 
@@ -697,7 +697,7 @@ Public Class StatikM14a_Grafik
         Else  'L-förmiger Stahl
 
             ' The section polygon has eight corners. Its web lies against the middle member and
-            ' its flanges point away from it; the copy at 645 is mirrored onto the other face.
+            ' its flanges point away from it; the copy drawn next is mirrored onto the other face.
             ReDim PointArr6(7)
 
             PointArr6(0).X = X_Start + (PicScale * 1.5 * 32) + (Skala_X * b1)
@@ -756,7 +756,7 @@ Public Class StatikM14a_Grafik
             PointArr7(1).X = PointArr7(0).X + (Skala_X * L_Lager)
             PointArr7(1).Y = PointArr7(0).Y
             PointArr7(2).X = PointArr7(1).X
-            ' Skala_X is also used for Y because both scales are equal from 398 on, so the support
+            ' Skala_X is also used for Y because both scales were made equal, so the support
             ' is a square of L_Lager.
             PointArr7(2).Y = PointArr7(1).Y + (Skala_X * L_Lager)
             PointArr7(3).X = PointArr7(0).X
@@ -1257,7 +1257,7 @@ Public Class StatikM14a_Grafik
 
             End If
 
-            ' This keeps the end of the left screw group so the middle gap at 1260 can span from
+            ' This keeps the end of the left screw group so the middle gap below can span from
             ' there to the start of the right group.
             P2 = BemKetten(i - 1).BasePnt2
 
