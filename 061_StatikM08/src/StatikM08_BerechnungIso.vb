@@ -126,7 +126,7 @@ Public Class StatikM08_BerechnungIso
         ' k_mod is indexed by KLED_ID and by NKL_ID - 1, so NKL_ID counts from 1.
         max_R_d = TimberElement.MaterialProperties.f_vk * TimberElement.MaterialProperties.k_mod(KLED_ID, NKL_ID - 1) / TimberElement.MaterialProperties.GAMMA_M * TimberElement.Querschnittswerte.b_TAU * h_e / 1.5
 
-        R_d = CSng(k_v * max_R_d)
+        R_d = k_v * max_R_d
         F_t90d = CSng(1.3 * V_d * (3 * (1 - ALFA_Parameter) ^ 2 - 2 * (1 - ALFA_Parameter) ^ 3))
 
         ' max_l uses the sVM field as it stands when this runs.
