@@ -285,7 +285,7 @@ Public Class StatikM08_GrafikIso
 
 
         '--------------------------------Schrauben abtragen-------------------------------------------------------------------
-        GrafikSchraube.draw_SchraubenAnsicht(CType(SpitzeFrontpanel, Drawing.PointF), -90, CType(l_s * ScaleX, Single), CType(d_1 * ScaleY, Single), CType(1, Single), ScaleY)
+        GrafikSchraube.draw_SchraubenAnsicht(SpitzeFrontpanel, -90, l_s * ScaleX, d_1 * ScaleY, CType(1, Single), ScaleY)
 
         ' Leftover width after the minimum edge and inner spacings; may be negative.
         LaengeMitteAufl = b - (2 * a_2cG + (n90 - 1) * a_2G_min)
@@ -317,12 +317,12 @@ Public Class StatikM08_GrafikIso
 
         End If
 
-        GrafikSchraube.draw_SchraubenAnsicht(CType(SpitzeFrontpanel, Drawing.PointF), -90, CType(l_s * ScaleX, Single), CType(d_1 * ScaleY, Single), CType(1, Single), ScaleY)
+        GrafikSchraube.draw_SchraubenAnsicht(SpitzeFrontpanel, -90, l_s * ScaleX, d_1 * ScaleY, CType(1, Single), ScaleY)
 
         For i = 1 To n90 - 1
 
             SpitzeFrontpanel.X = SpitzeFrontpanel.X + LaengeMitteAufl * ScaleX
-            GrafikSchraube.draw_SchraubenAnsicht(CType(SpitzeFrontpanel, Drawing.PointF), -90, CType(l_s * ScaleX, Single), CType(d_1 * ScaleY, Single), CType(1, Single), ScaleY)
+            GrafikSchraube.draw_SchraubenAnsicht(SpitzeFrontpanel, -90, l_s * ScaleX, d_1 * ScaleY, CType(1, Single), ScaleY)
 
 
             If SelSr Then
