@@ -504,7 +504,7 @@ Public Class StatikM10_Grafik
             TempPnt.X = (BemKetten(1).BasePnt1.X + BemKetten(1).BasePnt2.X) / 2 - (SpaltenAnz - 1) / 2 * aVM.a1 * d_1 * scale_za
 
             For i = 0 To SpaltenAnz - 1
-                TempPnt.X = VM_1.X + CSng(i * (aVM.a1 * d_1) * scale_za)
+                TempPnt.X = VM_1.X + i * (aVM.a1 * d_1) * scale_za
                 TempPnt.Y = VM_1.Y
                 draw_SchraubenAnsicht(Display, TempPnt, -90, l_1 * scale_za, d_1 * scale_za_h, FIRM, 1, VM_index, scale_za_h)
 
