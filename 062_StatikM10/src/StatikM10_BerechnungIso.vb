@@ -88,12 +88,12 @@ Public Class StatikM10_BerechnungIso
     Sub get_Statik_M10_Einwirkung()
         '======================
 
-        Dim ServiceClass As Single
+        Dim f_t90d As Single
         Dim i As Integer
 
         ' This is the design strength f_t90,k · k_mod / γ_M. k_mod takes a zero-based column,
         ' hence NKL_ID − 1.
-        ServiceClass = TimberElement.MaterialProperties.f_t90k _
+        f_t90d = TimberElement.MaterialProperties.f_t90k _
                         * TimberElement.MaterialProperties.k_mod(KLED_ID, NKL_ID - 1) _
                         / TimberElement.MaterialProperties.GAMMA_M
 
@@ -188,7 +188,7 @@ Public Class StatikM10_BerechnungIso
 
         'calculation  is given for dtot,N in [mm], t,ef in [m], a in [mm] and h in [cm] :
         F_90Rd = (k_g * k_g2 * k_s * k_r * (6.5 + 18 * a ^ 2 / TimberElement.Querschnittswerte.h ^ 2) * _
-                (t_ef * TimberElement.Querschnittswerte.h * 100) ^ 0.8 * ServiceClass * 10) / 1000  '... [kN]
+                (t_ef * TimberElement.Querschnittswerte.h * 100) ^ 0.8 * f_t90d * 10) / 1000  '... [kN]
 
 
     End Sub
