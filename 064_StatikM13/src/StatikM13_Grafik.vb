@@ -192,14 +192,14 @@ Public Class StatikM13_Grafik
 
 
         For j = 0 To SpaltenCount
-            If CSng(hArray(j)) < hBalken_Min Or hBalken_Min = 0 Then
-                hBalken_Min = CSng(hArray(j))
+            If hArray(j) < hBalken_Min Or hBalken_Min = 0 Then
+                hBalken_Min = hArray(j)
             End If
-            If CSng(hArray(j)) > hSparren Then
-                hSparren = CSng(hArray(j))
+            If hArray(j) > hSparren Then
+                hSparren = hArray(j)
             End If
-            If CSng(wArray(0) - wArray(j)) > Ax_Min Then
-                Ax_Min = CSng(wArray(0) - wArray(j))
+            If wArray(0) - wArray(j) > Ax_Min Then
+                Ax_Min = wArray(0) - wArray(j)
             End If
         Next j
         If SelSr = True Then
@@ -280,7 +280,7 @@ Public Class StatikM13_Grafik
         ' minimum keeps the aspect ratio.
         ScaleX = breite1 / (2.1 * (2 * e1_t + e1 + SchraubenlaengeAchsabstand) + twmax)
         ScaleY = hoehe1 / (1.15 * hges_max)
-        ScaleAgens = CSng(Math.Min(ScaleX, ScaleY))
+        ScaleAgens = Math.Min(ScaleX, ScaleY)
         ScaleX = ScaleAgens
         ScaleY = ScaleAgens
         pt.X = 0
