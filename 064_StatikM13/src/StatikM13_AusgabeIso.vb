@@ -340,7 +340,7 @@ Public Class StatikM13_AusgabeIso
                 ' 400, end distance 10, l_s·cos ≈ 0, eVM = 17.5 gives Floor(190 / 35) = 5 and 2
                 ' · 6 = 12.
                 n90 = CurVar.n90 * (1 + CInt(Math.Floor((CurVar.L_Sys / 2 - (eVM_Min_Rand + CurFastener.l_s * Math.Cos(CurVar.AngleRAD_Fasterner))) / (CurVar.n90 * eVM))))
-                .Add("nVM_Stk", CInt(n90 * 2).ToString("0"))
+                .Add("nVM_Stk", (n90 * 2).ToString("0"))
                 .Add("Staffelung", "FALSE")
 
             End If
@@ -441,7 +441,7 @@ Public Class StatikM13_AusgabeIso
     ''' condition, e.g. "EIef_Con2".
     ''' </summary>
     Private Sub WriteCondition(ByVal CurCondition As Statik_EC5_Abs9_1_3_Annex1)
-        Dim ConditionIndex As Integer = CInt(CurCondition.MyConditionKey)
+        Dim ConditionIndex As Integer = CurCondition.MyConditionKey
 
         For Each Element As Statik_EC5_Abs9_1_3_Annex2 In CurCondition.SubElements
             Call Me.WriteElementStresses(Element, ConditionIndex)
