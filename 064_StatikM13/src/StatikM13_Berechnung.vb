@@ -386,8 +386,8 @@ Public Class StatikM13_Berechnung
         End Select
         ' And binds tighter than Or. Part 0's height is checked only in Modul13, part 1's height
         ' in both modules.
-        If CurCalModul_Key = "Modul13" And A_Ten2 > CSng(M13.QuerschnittsWerte_t0.TQS(0).QGeo.h) _
-            Or A_Ten2 > CSng(M13.QuerschnittsWerte_t0.TQS(1).QGeo.h) Then
+        If CurCalModul_Key = "Modul13" And A_Ten2 > M13.QuerschnittsWerte_t0.TQS(0).QGeo.h _
+            Or A_Ten2 > M13.QuerschnittsWerte_t0.TQS(1).QGeo.h Then
             Return False
         End If
 
@@ -568,7 +568,7 @@ Public Class StatikM13_Berechnung
                     ' the new eVM, stays above a1. Example: n90 = 1, eVM = 12.5 and a1 = 8 give 10
                     ' > 8, so eVM becomes 10.
                     If M13.n90 * (M13.QuerschnittsWerte_t0.TQS(i).VM.eVM - DELTA_eVM / M13.n90) > M13.aVM.a1 Then
-                        eVMn90 = CSng(M13.QuerschnittsWerte_t0.TQS(i).VM.eVM - DELTA_eVM / M13.n90)
+                        eVMn90 = M13.QuerschnittsWerte_t0.TQS(i).VM.eVM - DELTA_eVM / M13.n90
                         For j = 0 To UBound(M13.QuerschnittsWerte_t0.TQS)
                             M13.QuerschnittsWerte_t0.TQS(j).VM.eVM = eVMn90
 
@@ -665,7 +665,7 @@ Public Class StatikM13_Berechnung
             End If
             'wenn Gurt zweigeteilt ist => Gurtbreite des Obergurtes berechnen
             If i = 0 And CurCalModul_Key = "Modul15" Then
-                b_OG = CSng((M13.QuerschnittsWerte_t0.TQS(0).QGeo.b))
+                b_OG = M13.QuerschnittsWerte_t0.TQS(0).QGeo.b
                 b_eff = System.Math.Max(0, (M13.QuerschnittsWerte_t0.TQS(0).QGeo.b - M13.QuerschnittsWerte_t0.TQS(1).QGeo.b) / 2)
                 ' The overhang on each side counts at most min(0.2·overhang + 0.1·L_Sys,
                 ' 0.2·L_Sys, overhang). Example: b0 = 100, b1 = 20 and L_Sys = 100 give an
@@ -674,7 +674,7 @@ Public Class StatikM13_Berechnung
                 M13.b_eff = CSng((M13.QuerschnittsWerte_t0.TQS(1).QGeo.b + 2 * System.Math.Min(0.2 * b_eff + 0.1 * M13.Eingabe.L_Sys, _
                     System.Math.Min(0.2 * M13.Eingabe.L_Sys, b_eff))))
                 ' b_eff never exceeds the real width of part 0.
-                M13.b_eff = CSng(System.Math.Min(M13.b_eff, b_OG))
+                M13.b_eff = System.Math.Min(M13.b_eff, b_OG)
                 ' The width of part 0 is replaced by b_eff in both t0 and tX before the section
                 ' values are computed.
                 M13.QuerschnittsWerte_t0.TQS(0).QGeo.b = M13.b_eff
@@ -766,20 +766,20 @@ Public Class StatikM13_Berechnung
                 Else
                     'Bemessung nach DIN 1045 kd-Verfahren ausführen, um Momentenbewehrung für OG oben zu bestimmen
                     'Werte in plate überführen
-                    .Plate_X_t0.h = CSng(.QuerschnittsWerte_t0.TQS(0).QGeo.h)
-                    .Plate_X_t0.b = CSng(.QuerschnittsWerte_t0.TQS(0).QGeo.b)
+                    .Plate_X_t0.h = .QuerschnittsWerte_t0.TQS(0).QGeo.h
+                    .Plate_X_t0.b = .QuerschnittsWerte_t0.TQS(0).QGeo.b
                     ' The effective depth is taken as half the plate height.
-                    .Plate_X_t0.d = CSng(.Plate_X_t0.h / 2)
+                    .Plate_X_t0.d = .Plate_X_t0.h / 2
                     'Biegemoment
-                    .Plate_X_t0.M_Ed = CSng(.Spannungen_t0(0).M_id - .Spannungen_t0(0).N_id * .Plate_X_t0.z_s1)
-                    .Plate_X_t0.N_Ed = CSng(.Spannungen_t0(0).N_id)
+                    .Plate_X_t0.M_Ed = .Spannungen_t0(0).M_id - .Spannungen_t0(0).N_id * .Plate_X_t0.z_s1
+                    .Plate_X_t0.N_Ed = .Spannungen_t0(0).N_id
                     .Plate_X_t0.FKL = "C20/25"
                     'Bemessung nach DIN 1045
                     StatikDIN1045.Statik_DIN1045_kd.DIN1045_kd_Biegebemessung(.Plate_X_t0)
                     ' The reinforcement is scaled to a width of 100; for example, 4.0 over b = 80
                     ' becomes 5.0. The minimum applied next reduces to about 0.163·h because d =
                     ' h/2, so h = 10 gives 1.63.
-                    .Plate_X_t0.A_s1 = CSng(.Plate_X_t0.A_s1 / (.QuerschnittsWerte_t0.TQS(0).QGeo.b / 100))
+                    .Plate_X_t0.A_s1 = .Plate_X_t0.A_s1 / (.QuerschnittsWerte_t0.TQS(0).QGeo.b / 100)
                     'Mindestbewehrung überprüfen
                     .Plate_X_t0.A_s1 = CSng(System.Math.Max(.Plate_X_t0.A_s1, 22 * .Plate_X_t0.h ^ 2 / ((5.4) * .Plate_X_t0.d * 50)))
                     'Spannungen im OG für LF=>M15 ermitteln und bemessen
@@ -790,26 +790,26 @@ Public Class StatikM13_Berechnung
                     Else
                         'Bemessung nach DIN 1045 kd-Verfahren ausführen, um Momentenbewehrung für OG oben zu bestimmen
                         'Werte in plate überführen
-                        .Plate_X_tX.h = CSng(.QuerschnittsWerte_tX.TQS(0).QGeo.h)
-                        .Plate_X_tX.b = CSng(.QuerschnittsWerte_tX.TQS(0).QGeo.b)
-                        .Plate_X_tX.d = CSng(.Plate_X_tX.h / 2)
+                        .Plate_X_tX.h = .QuerschnittsWerte_tX.TQS(0).QGeo.h
+                        .Plate_X_tX.b = .QuerschnittsWerte_tX.TQS(0).QGeo.b
+                        .Plate_X_tX.d = .Plate_X_tX.h / 2
                         'Biegemoment
-                        .Plate_X_tX.M_Ed = CSng(.Spannungen_tX(0).M_id - .Spannungen_tX(0).N_id * .Plate_X_tX.z_s1)
-                        .Plate_X_tX.N_Ed = CSng(.Spannungen_tX(0).N_id)
+                        .Plate_X_tX.M_Ed = .Spannungen_tX(0).M_id - .Spannungen_tX(0).N_id * .Plate_X_tX.z_s1
+                        .Plate_X_tX.N_Ed = .Spannungen_tX(0).N_id
                         .Plate_X_tX.FKL = "C20/25"
                         'Bemessung nach DIN 1045
                         StatikDIN1045.Statik_DIN1045_kd.DIN1045_kd_Biegebemessung(.Plate_X_tX)
-                        .Plate_X_tX.A_s1 = CSng(.Plate_X_tX.A_s1 / (.QuerschnittsWerte_tX.TQS(0).QGeo.b / 100))
+                        .Plate_X_tX.A_s1 = .Plate_X_tX.A_s1 / (.QuerschnittsWerte_tX.TQS(0).QGeo.b / 100)
                         'Mindestbewehrung überprüfen
                         .Plate_X_tX.A_s1 = CSng(System.Math.Max(.Plate_X_tX.A_s1, 22 * .Plate_X_tX.h ^ 2 / ((5.4) * .Plate_X_tX.d * 50)))
                     End If
                     'Untergurt
-                    .Plate_Y.h = CSng(.QuerschnittsWerte_t0.TQS(0).QGeo.h)
+                    .Plate_Y.h = .QuerschnittsWerte_t0.TQS(0).QGeo.h
                     ' Plate_Y is designed for a strip of width 100. Its moment weights g by 1.35
                     ' and q1 by 1.5, taken per width b times 100 over a span b. Example: g = 1, q1
                     ' = 2 and b = 80 give 4.35 · 100 · 80 / 8 = 4350.
                     .Plate_Y.b = 100.0F
-                    .Plate_Y.d = CSng(.Plate_Y.h / 2)
+                    .Plate_Y.d = .Plate_Y.h / 2
                     'Biegemoment
                     .Plate_Y.M_Ed = CSng((1.35 * .Eingabe.g + 1.5 * .Eingabe.q1) / .QuerschnittsWerte_t0.TQS(0).QGeo.b * 100 * _
                                     .QuerschnittsWerte_t0.TQS(0).QGeo.b ^ 2 / 8)
@@ -909,12 +909,12 @@ Public Class StatikM13_Berechnung
                             End If
                             ' Each design strength is the characteristic value times k_mod divided
                             ' by gammaM.
-                            fht0 = CSng(.ScherVerbindung.Connection.Holz1.MatProp.Lockleibung.f_hALFAk _
+                            fht0 = .ScherVerbindung.Connection.Holz1.MatProp.Lockleibung.f_hALFAk _
                                 * .ScherVerbindung.Connection.Holz1.MatProp.k_mod _
-                                / .ScherVerbindung.Connection.Holz1.MatProp.charWerte.GAMMA_M)
-                            fhs = CSng(.ScherVerbindung.Connection.Holz2.MatProp.Lockleibung.f_hALFAk _
+                                / .ScherVerbindung.Connection.Holz1.MatProp.charWerte.GAMMA_M
+                            fhs = .ScherVerbindung.Connection.Holz2.MatProp.Lockleibung.f_hALFAk _
                                 * .ScherVerbindung.Connection.Holz2.MatProp.k_mod _
-                                / .ScherVerbindung.Connection.Holz2.MatProp.charWerte.GAMMA_M)
+                                / .ScherVerbindung.Connection.Holz2.MatProp.charWerte.GAMMA_M
                             MsTr = CSng(1.67 / NormEinstellungen.NormEinstellungenClass.GAMMA_SteelBend)
                             ' With t_Schalung = 0 this reduces to 2.5·sqrt(MsTr·fhs·d_1).
                             .QuerschnittsWerte_t0.TQS(0).VM.R_horVMd = CSng(1.25 * fhs * CurSr.d_1 * (System.Math.Sqrt _
@@ -954,16 +954,16 @@ Public Class StatikM13_Berechnung
                                         ' The design withdrawal capacity is the smaller of the tip
                                         ' side in the bottom part and the head side in the top
                                         ' part.
-                                        CurSr.R_axd = CSng(System.Math.Min( _
+                                        CurSr.R_axd = System.Math.Min( _
                                             StatikTechnicalApprovals.GTA614.GTA614_get_Raxd(CurSr, .Spannungen_t0(BottomIndex).k_mod_V, _
                                                 .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.VMSpitze.L_ef, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.ALFA_VM_GRAD, _
                                                 .QuerschnittsWerte_t0.TQS(BottomIndex).CharWerte.ROH, .QuerschnittsWerte_t0.TQS(BottomIndex).CharWerte.GAMMA_M), _
                                             StatikTechnicalApprovals.GTA614.GTA614_get_Raxd(CurSr, .Spannungen_t0(TopIndex).k_mod_V, _
                                                 .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.VMKopf.L_ef, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.ALFA_VM_GRAD, _
-                                                .QuerschnittsWerte_t0.TQS(TopIndex).CharWerte.ROH, .QuerschnittsWerte_t0.TQS(TopIndex).CharWerte.GAMMA_M)))
-                                        CurSr.R_axk = CSng(System.Math.Min( _
+                                                .QuerschnittsWerte_t0.TQS(TopIndex).CharWerte.ROH, .QuerschnittsWerte_t0.TQS(TopIndex).CharWerte.GAMMA_M))
+                                        CurSr.R_axk = System.Math.Min( _
                                             StatikTechnicalApprovals.GTA614.GTA614_get_Raxk(CurSr, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.VMSpitze.L_ef, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.ALFA_VM_GRAD, .QuerschnittsWerte_t0.TQS(BottomIndex).CharWerte.ROH), _
-                                            StatikTechnicalApprovals.GTA614.GTA614_get_Raxk(CurSr, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.VMKopf.L_ef, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.ALFA_VM_GRAD, .QuerschnittsWerte_t0.TQS(TopIndex).CharWerte.ROH)))
+                                            StatikTechnicalApprovals.GTA614.GTA614_get_Raxk(CurSr, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.VMKopf.L_ef, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03.ALFA_VM_GRAD, .QuerschnittsWerte_t0.TQS(TopIndex).CharWerte.ROH))
                                     Else
                                         StatikDIN1052.Statik_DIN1052_Abs12_8.get_R_ax(CurSr, .QuerschnittsWerte_t0.TQS(TopIndex).VM.VM_ParaM03, _
                                             .QuerschnittsWerte_t0.TQS(BottomIndex).CharWerte.ROH, .Spannungen_t0(BottomIndex).k_mod_V, .QuerschnittsWerte_t0.TQS(TopIndex).CharWerte.ROH, .Spannungen_t0(TopIndex).k_mod_V)
@@ -995,14 +995,14 @@ Public Class StatikM13_Berechnung
                     ' 10·d_1·sin α; otherwise the layout in the else branch is used.
                     If .QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD = 90.0# Or _
                         System.Math.Min(.QuerschnittsWerte_t0.TQS(0).QGeo.h, .QuerschnittsWerte_t0.TQS(1).QGeo.h) _
-                        < CSng(10 * CurSr.d_1) * Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI) Then
+                        < 10 * CurSr.d_1 * Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI) Then
                         ' Timber denser than 420 takes the larger distances in the else branch.
                         If System.Math.Max(.QuerschnittsWerte_t0.TQS(0).CharWerte.ROH, .QuerschnittsWerte_t0.TQS(1).CharWerte.ROH) <= 420 Then
                             'größter Achsabstand a_min
-                            a_min = CSng(5 * CurSr.d_1)
+                            a_min = 5 * CurSr.d_1
 
                             'in 1045-1 aufgenommen und Q-Laschen bevorzugt (normal aber auch a2c = 1.5)
-                            .aVM.a2c = CSng(5 * CurSr.d_1)
+                            .aVM.a2c = 5 * CurSr.d_1
                             .aVM.a1 = CSng(12 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
                             'für t/4-Verbinder (ø=0,6)
                             .aVM.a1t = CSng(15 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
@@ -1014,17 +1014,17 @@ Public Class StatikM13_Berechnung
                                 ' The rows share the width left after both edge distances.
                                 ' Example: Min_b = 16, a2c = 4 and n90 = 3 give 4, which passes
                                 ' against a_min = 4; n90 = 4 gives 2.67 and fails.
-                                .aVM.a2 = CSng((.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1))
+                                .aVM.a2 = (.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1)
                                 If .aVM.a2 < a_min Then
                                     Return False
                                 End If
                             End If
                         Else
                             'größter Achsabstand a_min
-                            a_min = CSng(7 * CurSr.d_1)
+                            a_min = 7 * CurSr.d_1
 
                             'in 1045-1 aufgenommen und Q-Laschen bevorzugt (normal aber auch a2c = 1.5)
-                            .aVM.a2c = CSng(7 * CurSr.d_1)
+                            .aVM.a2c = 7 * CurSr.d_1
                             .aVM.a1 = CSng(15 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
                             'für t/4-Verbinder (ø=0,6)
                             .aVM.a1t = CSng(20 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
@@ -1033,7 +1033,7 @@ Public Class StatikM13_Berechnung
                             If .n90 = 1 Then
                                 .aVM.a2 = a_min
                             Else
-                                .aVM.a2 = CSng((.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1))
+                                .aVM.a2 = (.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1)
                                 If .aVM.a2 < a_min Then
                                     Return False
                                 End If
@@ -1043,7 +1043,7 @@ Public Class StatikM13_Berechnung
                         'Anordnung nach Kap. 5.2
                         Dim a_lim As Single
                         'größter Achsabstand a_min
-                        a_min = CSng(5 * CurSr.d_1)
+                        a_min = 5 * CurSr.d_1
                         a_lim = CSng(2.5 * CurSr.d_1)
 
                         'kleinster Randabstand zum gezogenen Hirnholzende (ansonsten 7 * d (Ringzugnormal))
@@ -1060,7 +1060,7 @@ Public Class StatikM13_Berechnung
                         If .n90 = 1 Then
                             .aVM.a2 = a_min
                         Else
-                            .aVM.a2 = CSng((.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1))
+                            .aVM.a2 = (.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1)
                         End If
                         ' a2 must be at least a_lim = 2.5·d_1, otherwise the current number of
                         ' rows does not fit.
@@ -1074,7 +1074,7 @@ Public Class StatikM13_Berechnung
                                 'angenommener Achsabstand ist größer als größt-zulässiger Achsabstand => auf achsabstand a_min begrenzen
                                 .aVM.a2 = a_min
                                 ' Example: Min_b = 16, n90 = 2 and a2 = 4 give a2c = 6.
-                                .aVM.a2c = CSng((.Eingabe.Min_b - (.n90 - 1) * .aVM.a2) / 2)
+                                .aVM.a2c = (.Eingabe.Min_b - (.n90 - 1) * .aVM.a2) / 2
                                 .aVM.a1 = CSng(5 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
                             Else
                                 'angenommener Achsabstand ist größer als mind-zulässiger Achsabstand => Randabstand = 5 * d kontrollieren
@@ -1089,12 +1089,12 @@ Public Class StatikM13_Berechnung
                     'belastet ansonsten kann der vorhandene Achsabstand angesetzt werden
                     If .QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD = 90.0# Or _
                         System.Math.Min(.QuerschnittsWerte_t0.TQS(0).QGeo.h, .QuerschnittsWerte_t0.TQS(1).QGeo.h) _
-                        < CSng(10 * CurSr.d_1) Then
+                        < 10 * CurSr.d_1 Then
                         'a_min größter Achsabstand
-                        a_min = CSng(3 * CurSr.d_1)
+                        a_min = 3 * CurSr.d_1
 
                         'kleiner Randabstand, ansonsten a1 = 7.5 * d
-                        .aVM.a2c = CSng(3 * CurSr.d_1)
+                        .aVM.a2c = 3 * CurSr.d_1
                         .aVM.a1 = CSng(5 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
 
                         'für t/4-Verbinder (ø=0,6)
@@ -1104,7 +1104,7 @@ Public Class StatikM13_Berechnung
                         If .n90 = 1 Then
                             .aVM.a2 = a_min
                         Else
-                            .aVM.a2 = CSng((.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1))
+                            .aVM.a2 = (.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1)
                             If .aVM.a2 < a_min Then
                                 Return False
                             End If
@@ -1113,18 +1113,18 @@ Public Class StatikM13_Berechnung
                         'Anordnung nach Kap. 5.2
                         Dim a_lim As Single
                         'größter Achsabstand a_min
-                        a_min = CSng(5 * CurSr.d_1)
+                        a_min = 5 * CurSr.d_1
                         a_lim = CSng(2.5 * CurSr.d_1)
 
                         'kleinster Randabstand zum gezogenen Hirnholzende (ansonsten 7 * d (Ringzugnormal))
                         .aVM.a1t = CSng(5 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
                         .aVM.a1c = CSng(5 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
 
-                        .aVM.a2c = CSng(4 * CurSr.d_1)
+                        .aVM.a2c = 4 * CurSr.d_1
                         If .n90 = 1 Then
                             .aVM.a2 = a_min
                         Else
-                            .aVM.a2 = CSng((.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1))
+                            .aVM.a2 = (.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1)
                             ' Here a_lim is checked only when there is more than one row.
                             If .aVM.a2 < a_lim Then
                                 Return False
@@ -1133,7 +1133,7 @@ Public Class StatikM13_Berechnung
                         If .aVM.a2 >= a_min Then
                             'angenommener Achsabstand ist größer als größt-zulässiger Achsabstand => auf achsabstand a_min begrenzen
                             .aVM.a2 = a_min
-                            .aVM.a2c = CSng((.Eingabe.Min_b - (.n90 - 1) * .aVM.a2) / 2)
+                            .aVM.a2c = (.Eingabe.Min_b - (.n90 - 1) * .aVM.a2) / 2
                             .aVM.a1 = CSng(5 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
                         Else
                             'angenommener Achsabstand ist größer als mind-zulässiger Achsabstand => Randabstand = 5 * d kontrollieren
@@ -1143,10 +1143,10 @@ Public Class StatikM13_Berechnung
                     End If
                 Case 600, 620, 670, 514
                     'größter Achsabstand a_min
-                    a_min = CSng(5 * CurSr.d_1)
+                    a_min = 5 * CurSr.d_1
 
                     'in 1045-1 aufgenommen und Q-Laschen bevorzugt (normal aber auch a2c = 1.5)
-                    .aVM.a2c = CSng(5 * CurSr.d_1)
+                    .aVM.a2c = 5 * CurSr.d_1
                     .aVM.a1 = CSng(12 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
                     'für t/4-Verbinder (ø=0,6)
                     .aVM.a1t = CSng(15 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
@@ -1155,7 +1155,7 @@ Public Class StatikM13_Berechnung
                     If .n90 = 1 Then
                         .aVM.a2 = a_min
                     Else
-                        .aVM.a2 = CSng((.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1))
+                        .aVM.a2 = (.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1)
                         If .aVM.a2 < a_min Then
                             Return False
                         End If
@@ -1168,9 +1168,9 @@ Public Class StatikM13_Berechnung
                         System.Math.Min(.QuerschnittsWerte_t0.TQS(0).QGeo.h, .QuerschnittsWerte_t0.TQS(1).QGeo.h) _
                         < CSng(12.5 * CurSr.d_1) Then
                         'a_min größter Achsabstand
-                        a_min = CSng(5 * CurSr.d_1)
+                        a_min = 5 * CurSr.d_1
 
-                        .aVM.a2c = CSng(5 * CurSr.d_1)
+                        .aVM.a2c = 5 * CurSr.d_1
                         .aVM.a1 = CSng(12 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
 
                         'Randabstände für t/4-Verbinder
@@ -1180,7 +1180,7 @@ Public Class StatikM13_Berechnung
                         If .n90 = 1 Then
                             .aVM.a2 = a_min
                         Else
-                            .aVM.a2 = CSng((.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1))
+                            .aVM.a2 = (.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1)
                             If .aVM.a2 < a_min Then
                                 Return False
                             End If
@@ -1189,17 +1189,17 @@ Public Class StatikM13_Berechnung
                         'Anordnung nach Kap. 5.2
                         Dim a_lim As Single
                         'größter Achsabstand a_min
-                        a_min = CSng(5 * CurSr.d_1)
+                        a_min = 5 * CurSr.d_1
                         a_lim = CSng(2.5 * CurSr.d_1)
 
                         'kleinster Randabstand zum gezogenen Hirnholzende
                         .aVM.a1t = CSng(10 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
                         .aVM.a1c = CSng(10 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
-                        .aVM.a2c = CSng(4 * CurSr.d_1)
+                        .aVM.a2c = 4 * CurSr.d_1
                         If .n90 = 1 Then
                             .aVM.a2 = a_min
                         Else
-                            .aVM.a2 = CSng((.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1))
+                            .aVM.a2 = (.Eingabe.Min_b - 2 * .aVM.a2c) / (.n90 - 1)
                             If .aVM.a2 < a_lim Then
                                 Return False
                             End If
@@ -1207,7 +1207,7 @@ Public Class StatikM13_Berechnung
                         If .aVM.a2 >= a_min Then
                             'angenommener Achsabstand ist größer als größt-zulässiger Achsabstand => auf achsabstand a_min begrenzen
                             .aVM.a2 = a_min
-                            .aVM.a2c = CSng((.Eingabe.Min_b - (.n90 - 1) * .aVM.a2) / 2)
+                            .aVM.a2c = (.Eingabe.Min_b - (.n90 - 1) * .aVM.a2) / 2
                             .aVM.a1 = CSng(5 * CurSr.d_1 / System.Math.Sin(.QuerschnittsWerte_t0.TQS(0).VM.VM_ParaM03.ALFA_VM_GRAD / 180 * Math.PI))
                         Else
                             'angenommener Achsabstand ist größer als mind-zulässiger Achsabstand => Randabstand = 5 * d kontrollieren
