@@ -538,8 +538,7 @@ Public Class HBVSchnittstelle : Implements HBVIface
 
     [As] = C * l / E
 
-    Dim qs As New Querschnitt(-1, [As], contr.SSBean.getQuerschnitt(0).getI, 21000)
-    Return qs
+    Return New Querschnitt(-1, [As], contr.SSBean.getQuerschnitt(0).getI, 21000)
 
   End Function
 
@@ -557,9 +556,7 @@ Public Class HBVSchnittstelle : Implements HBVIface
 
     Dim q As Querschnitt = contr.SSBean.getQuerschnitt(1)
     [As] = q.getb * dx * l / q.geth
-    Dim qs As Querschnitt
-    qs = New Querschnitt(-1, [As], contr.SSBean.getQuerschnitt(1).getI, q.getE90)
-    Return qs
+    Return New Querschnitt(-1, [As], contr.SSBean.getQuerschnitt(1).getI, q.getE90)
 
   End Function
 
