@@ -228,7 +228,7 @@ Public Class TypeConnectorSOLLAVO
         CurSpacingElement.a_1G = 5 * d_1
         CurSpacingElement.a_1cG = 5 * d_1
         CurSpacingElement.a_2G = 5 * d_1
-        Select Case CSng(d_1)
+        Select Case d_1
             Case 0.65F
                 CurSpacingElement.a_2cG = 1.5
                 CurSpacingElement.a_2G_X = 1.5 * d_1
