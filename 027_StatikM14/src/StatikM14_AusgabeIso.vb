@@ -581,13 +581,13 @@ Public Class StatikM14_AusgabeIso
             For j = 0 To 2
                 ' Keys look like LoadFactor1-03 for factor row 1 of combination 4.
                 OutputVar.Add("LoadFactor" & j & "-" & i.ToString("00"), CurVar.LoadFactorMatrixStressAnalysis(j, i).ToString("0.00"))
-                Ausgabe &= CStr(CurVar.LoadFactorMatrixStressAnalysis(j, i).ToString("0.00")) & "|"
+                Ausgabe &= CurVar.LoadFactorMatrixStressAnalysis(j, i).ToString("0.00") & "|"
             Next
 
             ' qComb keeps the unscaled load while the table cell prints 100 times it. For example,
             ' 0.0412 gives qComb 0.04 and a cell of 4.12.
             OutputVar.Add("qComb" & i.ToString("00"), CurVar.CombinatedLoads(i)(0).ToString("0.00"))
-            Ausgabe &= CStr((100 * CurVar.CombinatedLoads(i)(0)).ToString("0.00")) & "|"
+            Ausgabe &= (100 * CurVar.CombinatedLoads(i)(0)).ToString("0.00") & "|"
             ' Val has slots 0 to 5 and slot 0 is never filled. Class 0 prints an empty cell,
             ' because Nothing concatenates as empty, and any class above 5 throws.
             Ausgabe &= Val(CInt(CurVar.CombinatedLoads(i)(1))) & "[/LINE]"
