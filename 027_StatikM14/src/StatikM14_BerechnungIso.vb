@@ -886,8 +886,8 @@ Public Class StatikM14_BerechnungIso
                     B_Stahl = Max(CurConnector.PointElementSpacing.min_t_Axial, 2 * LStahlPlatte * Cos(AngleFastenerRAD))
                 End If
                 If l_s > 0 Then
-                    a_2_Kopf_min = Max(a_2_Kopf_min, CType(0.5 * CurConnector.l_s * Sin(AngleFastenerRAD), Double))
-                    B_Stahl = Max(B_Stahl, CType(1 * CurConnector.l_s * Cos(AngleFastenerRAD), Double))
+                    a_2_Kopf_min = Max(a_2_Kopf_min, 0.5 * CurConnector.l_s * Sin(AngleFastenerRAD))
+                    B_Stahl = Max(B_Stahl, 1 * CurConnector.l_s * Cos(AngleFastenerRAD))
                 End If
 
                 If CurConnector.PointElement.Querschnittswerte.b < a_2_Kopf_min Or CurConnector.PointElement.Querschnittswerte.h < B_Stahl Then
