@@ -482,7 +482,7 @@ Public Class StatikM14_Berechnung
                 ' left from before this block, which equals t after the first screw.
                 .Querschnittswerte.b = .t
                 .Querschnittswerte.h = .h
-                .Querschnittswerte.nBauteile = CInt(M14.Eingabe.nBauteile)
+                .Querschnittswerte.nBauteile = M14.Eingabe.nBauteile
                 get_StandardQuerschnittsParameter(.Querschnittswerte)
                 get_NettoQuerschnittsParameter(.Querschnittswerte, CurVM, M14.Eingabe.ALFA_Sr_GRAD, dx1, dy1, L_ef1)
 
@@ -1180,9 +1180,9 @@ Public Class StatikM14_Berechnung
                 Case 5
 
                     ' The effective length is limited to the thread length on each segment.
-                    M14.Para.VM.VMKopf.L_ef = CSng(Min(M14.Para.VM.VMKopf.s, CurVM.bKopf))
-                    M14.Para.VM.VMSpitze.L_ef = CSng(Min(M14.Para.VM.VMSpitze.s, CurVM.b))
-                    M14.Para.VM.VMSchaft.L_ef = CSng(Min(M14.Para.VM.VMSchaft.s, CurVM.b))
+                    M14.Para.VM.VMKopf.L_ef = Min(M14.Para.VM.VMKopf.s, CurVM.bKopf)
+                    M14.Para.VM.VMSpitze.L_ef = Min(M14.Para.VM.VMSpitze.s, CurVM.b)
+                    M14.Para.VM.VMSchaft.L_ef = Min(M14.Para.VM.VMSchaft.s, CurVM.b)
 
                     Select Case CurVM.VM_ID
                         Case 472 'SPAX
