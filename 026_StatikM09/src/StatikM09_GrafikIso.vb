@@ -171,7 +171,7 @@ Public Class StatikM09_GrafikIso
         ScaleY = (Picture_Height_Left / (h))
 
 
-        Scale = CType(Min(ScaleX, ScaleY), Single)
+        Scale = Min(ScaleX, ScaleY)
         ScaleX = Scale
         ScaleY = Scale
         ' Right end of the beam in x: a 62*PicScale margin plus the beam's share of the width. The
@@ -231,22 +231,22 @@ Public Class StatikM09_GrafikIso
         ' Left screw sits a_1cG_a*l_s before the opening. It is raised by s when the lower
         ' residual height is larger, otherwise by b_s. When h_ru and h_ro are equal, both screws
         ' use b_s.
-        PosOfYCs.X = CType(MAtt(1).X + ((l_f - a_1cG_a * l_s) * ScaleX), Single)
+        PosOfYCs.X = MAtt(1).X + ((l_f - a_1cG_a * l_s) * ScaleX)
 
         If h_ru > h_ro Then
-            PosOfYCs.Y = CType(MAtt(1).Y - (s * ScaleY), Single)
+            PosOfYCs.Y = MAtt(1).Y - (s * ScaleY)
         Else
-            PosOfYCs.Y = CType(MAtt(1).Y - (b_s * ScaleY), Single)
+            PosOfYCs.Y = MAtt(1).Y - (b_s * ScaleY)
 
         End If
 
         ' Mirror of the left screw: after the opening and measured down from the top edge.
-        dPosOfYCs.X = CType(MAtt(1).X + ((l_f + a + a_1cG_a * l_s) * ScaleX), Single)
+        dPosOfYCs.X = MAtt(1).X + ((l_f + a + a_1cG_a * l_s) * ScaleX)
 
         If h_ro > h_ru Then
-            dPosOfYCs.Y = CType(MAtt(2).Y + (s * ScaleY), Single)
+            dPosOfYCs.Y = MAtt(2).Y + (s * ScaleY)
         Else
-            dPosOfYCs.Y = CType(MAtt(2).Y + (b_s * ScaleY), Single)
+            dPosOfYCs.Y = MAtt(2).Y + (b_s * ScaleY)
 
         End If
 
@@ -260,10 +260,10 @@ Public Class StatikM09_GrafikIso
         ' Chains closer to the beam use 24*PicScale. L_V and h overlap the inner chains and
         ' therefore lie at 48*PicScale.
         BemKetten(i1).NameOfTextBox = "txt_L_A"
-        BemKetten(i1).BasePnt1.X = CType(MAtt(1).X + (l_f - l_a) * ScaleX, Single)
-        BemKetten(i1).BasePnt1.Y = CType((MAtt(1).Y), Single)
-        BemKetten(i1).BasePnt2.X = CType(MAtt(1).X + l_f * ScaleX, Single)
-        BemKetten(i1).BasePnt2.Y = CType((MAtt(1).Y), Single)
+        BemKetten(i1).BasePnt1.X = MAtt(1).X + (l_f - l_a) * ScaleX
+        BemKetten(i1).BasePnt1.Y = MAtt(1).Y
+        BemKetten(i1).BasePnt2.X = MAtt(1).X + l_f * ScaleX
+        BemKetten(i1).BasePnt2.Y = MAtt(1).Y
         BemKetten(i1).BemText = M09.L_A.ToString("0.0")
         BemKetten(i1).Angle = 0
         BemKetten(i1).Distance = 24 * PicScale
@@ -273,10 +273,10 @@ Public Class StatikM09_GrafikIso
 
         i1 = 1
         BemKetten(i1).NameOfTextBox = "txt_a"
-        BemKetten(i1).BasePnt1.X = CType(MAtt(1).X + l_f * ScaleX, Single)
-        BemKetten(i1).BasePnt1.Y = CType((MAtt(1).Y), Single)
-        BemKetten(i1).BasePnt2.X = CType(BemKetten(i1).BasePnt1.X + a * ScaleX, Single)
-        BemKetten(i1).BasePnt2.Y = CType((MAtt(1).Y), Single)
+        BemKetten(i1).BasePnt1.X = MAtt(1).X + l_f * ScaleX
+        BemKetten(i1).BasePnt1.Y = MAtt(1).Y
+        BemKetten(i1).BasePnt2.X = BemKetten(i1).BasePnt1.X + a * ScaleX
+        BemKetten(i1).BasePnt2.Y = MAtt(1).Y
         BemKetten(i1).BemText = M09.a.ToString("0.0")
         BemKetten(i1).Angle = 0
         BemKetten(i1).Distance = 24 * PicScale
@@ -287,8 +287,8 @@ Public Class StatikM09_GrafikIso
         i1 = 2
         BemKetten(i1).NameOfTextBox = "txt_L_V"
         BemKetten(i1).BasePnt1 = MAtt(1)
-        BemKetten(i1).BasePnt2.X = CType(MAtt(1).X + l_f * ScaleX, Single)
-        BemKetten(i1).BasePnt2.Y = CType((MAtt(1).Y), Single)
+        BemKetten(i1).BasePnt2.X = MAtt(1).X + l_f * ScaleX
+        BemKetten(i1).BasePnt2.Y = MAtt(1).Y
         BemKetten(i1).BemText = M09.L_V.ToString("0.0")
         BemKetten(i1).Angle = 0
         BemKetten(i1).Distance = 48 * PicScale
@@ -301,8 +301,8 @@ Public Class StatikM09_GrafikIso
         ' The vertical chains run up the right end, stacked h_ru, h_d, h_ro from the bottom edge.
         BemKetten(i1).NameOfTextBox = "txt_h_ru"
         BemKetten(i1).BasePnt1 = MAtt(0)
-        BemKetten(i1).BasePnt2.X = CType(MAtt(0).X, Single)
-        BemKetten(i1).BasePnt2.Y = CType(MAtt(0).Y - h_ru * ScaleY, Single)
+        BemKetten(i1).BasePnt2.X = MAtt(0).X
+        BemKetten(i1).BasePnt2.Y = MAtt(0).Y - h_ru * ScaleY
         BemKetten(i1).BemText = M09.h_ru.ToString("0.0")
         BemKetten(i1).Angle = 90
         BemKetten(i1).Distance = 24 * PicScale
@@ -312,10 +312,10 @@ Public Class StatikM09_GrafikIso
 
         i1 = 4
         BemKetten(i1).NameOfTextBox = "txt_h_d"
-        BemKetten(i1).BasePnt1.X = CType(MAtt(0).X, Single)
-        BemKetten(i1).BasePnt1.Y = CType(MAtt(0).Y - h_ru * ScaleY, Single)
-        BemKetten(i1).BasePnt2.X = CType(MAtt(0).X, Single)
-        BemKetten(i1).BasePnt2.Y = CType(MAtt(0).Y - (h_ru + h_d) * ScaleY, Single)
+        BemKetten(i1).BasePnt1.X = MAtt(0).X
+        BemKetten(i1).BasePnt1.Y = MAtt(0).Y - h_ru * ScaleY
+        BemKetten(i1).BasePnt2.X = MAtt(0).X
+        BemKetten(i1).BasePnt2.Y = MAtt(0).Y - (h_ru + h_d) * ScaleY
         BemKetten(i1).BemText = M09.h_d.ToString("0.0")
         BemKetten(i1).Angle = 90
         BemKetten(i1).Distance = 24 * PicScale
@@ -325,8 +325,8 @@ Public Class StatikM09_GrafikIso
 
         i1 = 5
         BemKetten(i1).NameOfTextBox = "txt_h_ro"
-        BemKetten(i1).BasePnt1.X = CType(MAtt(0).X, Single)
-        BemKetten(i1).BasePnt1.Y = CType(MAtt(0).Y - (h_ru + h_d) * ScaleY, Single)
+        BemKetten(i1).BasePnt1.X = MAtt(0).X
+        BemKetten(i1).BasePnt1.Y = MAtt(0).Y - (h_ru + h_d) * ScaleY
         BemKetten(i1).BasePnt2 = MAtt(3)
         BemKetten(i1).BemText = M09.h_ro.ToString("0.0")
         BemKetten(i1).Angle = 90
@@ -350,10 +350,10 @@ Public Class StatikM09_GrafikIso
             ' is used, unlike the length chains along the lower edge.
             i1 = 8
             BemKetten(i1).NameOfTextBox = ""
-            BemKetten(i1).BasePnt1.X = CType(PosOfYCs.X, Single)
-            BemKetten(i1).BasePnt1.Y = CType(MAtt(2).Y, Single)
-            BemKetten(i1).BasePnt2.X = CType(MAtt(1).X + l_f * ScaleX, Single)
-            BemKetten(i1).BasePnt2.Y = CType(MAtt(2).Y, Single)
+            BemKetten(i1).BasePnt1.X = PosOfYCs.X
+            BemKetten(i1).BasePnt1.Y = MAtt(2).Y
+            BemKetten(i1).BasePnt2.X = MAtt(1).X + l_f * ScaleX
+            BemKetten(i1).BasePnt2.Y = MAtt(2).Y
             BemKetten(i1).BemText = (a_1cG_a * l_s).ToString("0.0")
             BemKetten(i1).Angle = 0
             BemKetten(i1).Distance = -24 * PicScale
@@ -361,10 +361,10 @@ Public Class StatikM09_GrafikIso
 
             i1 = 9
             BemKetten(i1).NameOfTextBox = ""
-            BemKetten(i1).BasePnt1.X = CType(MAtt(1).X + (l_f + a) * ScaleX, Single)
-            BemKetten(i1).BasePnt1.Y = CType(MAtt(2).Y, Single)
-            BemKetten(i1).BasePnt2.X = CType(dPosOfYCs.X, Single)
-            BemKetten(i1).BasePnt2.Y = CType(MAtt(2).Y, Single)
+            BemKetten(i1).BasePnt1.X = MAtt(1).X + (l_f + a) * ScaleX
+            BemKetten(i1).BasePnt1.Y = MAtt(2).Y
+            BemKetten(i1).BasePnt2.X = dPosOfYCs.X
+            BemKetten(i1).BasePnt2.Y = MAtt(2).Y
             BemKetten(i1).BemText = (a_1cG_a * l_s).ToString("0.0")
             BemKetten(i1).Angle = 0
             BemKetten(i1).Distance = -24 * PicScale
@@ -374,38 +374,38 @@ Public Class StatikM09_GrafikIso
 
         ' Drawing of bending moments
 
-        PointOfSection.X = CType(MAtt(0).X - (h / 2 - 5 * l_s) * ScaleX, Single)
-        PointOfSection.Y = CType(MAtt(0).Y - (h_ru + h_d / 2) * ScaleY, Single)
+        PointOfSection.X = MAtt(0).X - (h / 2 - 5 * l_s) * ScaleX
+        PointOfSection.Y = MAtt(0).Y - (h_ru + h_d / 2) * ScaleY
 
-        GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleMoment(Display, PointOfSection, CType(h_d * ScaleY, Single), 90, CType(IIf(NameOfCurTBox = "txt_M_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), Drawing.Color), False)
+        GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleMoment(Display, PointOfSection, h_d * ScaleY, 90, CType(IIf(NameOfCurTBox = "txt_M_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), Drawing.Color), False)
 
         ' The force arrows sit h_d/3 above and below mid-height, pointing in opposite directions
         ' on the two sides.
-        PointOfSection.Y = CType(MAtt(0).Y - (h_ru + h_d / 2 + h_d / 3) * ScaleY, Single)
+        PointOfSection.Y = MAtt(0).Y - (h_ru + h_d / 2 + h_d / 3) * ScaleY
         GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleForce(Display, PointOfSection, CType(2 / 3 * h_d * ScaleY, Single), -90, CType(IIf(NameOfCurTBox = "txt_V_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), Drawing.Color), "")
 
-        PointOfSection.X = CType(MAtt(0).X - (h / 2 + a + 5 * l_s) * ScaleX, Single)
-        PointOfSection.Y = CType(MAtt(0).Y - (h_ru + h_d / 2) * ScaleY, Single)
+        PointOfSection.X = MAtt(0).X - (h / 2 + a + 5 * l_s) * ScaleX
+        PointOfSection.Y = MAtt(0).Y - (h_ru + h_d / 2) * ScaleY
 
-        GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleMoment(Display, PointOfSection, CType(h_d * ScaleY, Single), 90, CType(IIf(NameOfCurTBox = "txt_M_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), _
+        GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleMoment(Display, PointOfSection, h_d * ScaleY, 90, CType(IIf(NameOfCurTBox = "txt_M_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), _
                                                   Drawing.Color), True)
-        PointOfSection.Y = CType(MAtt(0).Y - (h_ru + h_d / 2 - h_d / 3) * ScaleY, Single)
+        PointOfSection.Y = MAtt(0).Y - (h_ru + h_d / 2 - h_d / 3) * ScaleY
         GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleForce(Display, PointOfSection, CType(2 / 3 * h_d * ScaleY, Single), 90, CType(IIf(NameOfCurTBox = "txt_V_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), Drawing.Color), "")
 
         ' *******************************************************************
         ' Draw the main girder
         ' *******************************************************************
 
-        PointOfSection.X = CType((MAtt(3).X + MAtt(2).X) / 2, Single)
-        PointOfSection.Y = CType(Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - 28, Single)
+        PointOfSection.X = (MAtt(3).X + MAtt(2).X) / 2
+        PointOfSection.Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - 28
 
-        Temp = CType(PointOfSection.Y - MAtt(3).Y, Single)
+        Temp = PointOfSection.Y - MAtt(3).Y
         ReDim Preserve MAtt(3)
 
         ' MAtt(0).Y still holds the beam's bottom edge, so the girder section stands on the same
         ' base line. It is drawn with the same b and h.
-        MAtt(0).X = CType(Distance + PicScale * 32, Single)
-        MAtt(0).Y = CType((MAtt(0).Y), Single)
+        MAtt(0).X = Distance + PicScale * 32
+        MAtt(0).Y = MAtt(0).Y
         MAtt(1).X = MAtt(0).X
         MAtt(1).Y = MAtt(0).Y - (h * ScaleY)
         MAtt(2).X = MAtt(1).X + (b * ScaleX)
@@ -431,9 +431,9 @@ Public Class StatikM09_GrafikIso
                                                          MAtt, "2222", MyColorEinstellungen.ColorEinstellungen.MyColorTimberHH, MyColorEinstellungen.ColorEinstellungen.MyColorBlack, False, 0)
 
         ' Both beam screws must be drawn before PosOfYCs is reused for the girder.
-        Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, CType(b_m * ScaleX, Single), CType(l_s * ScaleY, Single), 1, ScaleY)
+        Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, b_m * ScaleX, l_s * ScaleY, 1, ScaleY)
 
-        Call TempSr.draw_SchraubenAnsicht(dPosOfYCs, 90, CType(b_m * ScaleX, Single), CType(l_s * ScaleY, Single), 1, ScaleY)
+        Call TempSr.draw_SchraubenAnsicht(dPosOfYCs, 90, b_m * ScaleX, l_s * ScaleY, 1, ScaleY)
 
         ' D = 2*a_2G_a + (n90-1)*a_1cG_add must not be zero. M is the width left over or missing
         ' after D, and it is spread over the edges and spacings in proportion, so 2*L_Edge +
@@ -446,9 +446,9 @@ Public Class StatikM09_GrafikIso
         ' Zeichne die Verbindungsmittel
         If n90 = 1 Then
             ' For one screw L_Edge equals b/2 as well.
-            PosOfYCs.X = CType(MAtt(0).X + ((b * ScaleX) / 2), Single)
+            PosOfYCs.X = MAtt(0).X + ((b * ScaleX) / 2)
         Else
-            PosOfYCs.X = CType(MAtt(0).X + (L_Edge * ScaleX), Single)
+            PosOfYCs.X = MAtt(0).X + (L_Edge * ScaleX)
         End If
 
         ' Measure
@@ -457,8 +457,8 @@ Public Class StatikM09_GrafikIso
             i1 = 10
             BemKetten(i1).NameOfTextBox = ""
             BemKetten(i1).BasePnt1 = MAtt(1)
-            BemKetten(i1).BasePnt2.X = CType(PosOfYCs.X, Single)
-            BemKetten(i1).BasePnt2.Y = CType(MAtt(1).Y, Single)
+            BemKetten(i1).BasePnt2.X = PosOfYCs.X
+            BemKetten(i1).BasePnt2.Y = MAtt(1).Y
             BemKetten(i1).BemText = L_Edge.ToString("0.0")
             BemKetten(i1).Angle = 0
             BemKetten(i1).Distance = -24 * PicScale
@@ -466,21 +466,21 @@ Public Class StatikM09_GrafikIso
 
         End If
 
-        Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, CType(b_m * ScaleX, Single), CType(l_s * ScaleY, Single), 1, ScaleY)
+        Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, b_m * ScaleX, l_s * ScaleY, 1, ScaleY)
 
         ' Chain 10+i starts where chain 9+i ended, so chain 10 must already be set.
         For i = 1 To n90 - 1
 
             PosOfYCs.X = PosOfYCs.X + (X * ScaleX)
-            Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, CType(b_m * ScaleX, Single), CType(l_s * ScaleY, Single), 1, ScaleY)
+            Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, b_m * ScaleX, l_s * ScaleY, 1, ScaleY)
 
             If SelSr Then
 
                 i1 = 10 + i
                 BemKetten(i1).NameOfTextBox = ""
                 BemKetten(i1).BasePnt1 = BemKetten(9 + i).BasePnt2
-                BemKetten(i1).BasePnt2.X = CType(PosOfYCs.X, Single)
-                BemKetten(i1).BasePnt2.Y = CType(BemKetten(9 + i).BasePnt2.Y, Single)
+                BemKetten(i1).BasePnt2.X = PosOfYCs.X
+                BemKetten(i1).BasePnt2.Y = BemKetten(9 + i).BasePnt2.Y
                 BemKetten(i1).BemText = X.ToString("0.0")
                 BemKetten(i1).Angle = 0
                 BemKetten(i1).Distance = -24 * PicScale
