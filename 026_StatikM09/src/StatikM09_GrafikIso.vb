@@ -28,8 +28,8 @@ Public Class StatikM09_GrafikIso
 
         Dim b As Single
         Dim h As Single
+        Dim d_1 As Single
         Dim l_s As Single
-        Dim b_m As Single
         Dim Temp As Single
         Dim n90 As Integer
 
@@ -117,8 +117,8 @@ Public Class StatikM09_GrafikIso
         If SelSr Then
 
             ' SingleParamterList1 must hold at least two entries here.
-            l_s = M09.MyConnectorList.ConnectorList(SrIndex).d_1
-            b_m = M09.MyConnectorList.ConnectorList(SrIndex).l_s
+            d_1 = M09.MyConnectorList.ConnectorList(SrIndex).d_1
+            l_s = M09.MyConnectorList.ConnectorList(SrIndex).l_s
             n90 = M09.MyConnectorList.ConnectorList(SrIndex).ShearConnection.n90
             b_s = M09.MyConnectorList.ConnectorList(SrIndex).SingleParamterList1(0)
             s = M09.MyConnectorList.ConnectorList(SrIndex).SingleParamterList1(1)
@@ -129,10 +129,10 @@ Public Class StatikM09_GrafikIso
 
         Else
 
-            l_s = 0.6
+            d_1 = 0.6
             ' s and b_s stay 0 in this branch, so the screws sit on the lower and upper beam
-            ' edges. Example: h_ro=h_ru=6, h=24 gives b_m=12.
-            b_m = Min(2 * (Max(h_ro, h_ru)), h)
+            ' edges. Example: h_ro=h_ru=6, h=24 gives l_s=12.
+            l_s = Min(2 * (Max(h_ro, h_ru)), h)
             n90 = 1
             a_1cG_a = M09.MyConnectorList.ConnectorList(SrIndex).HeadElementSpacing.a_1cG
             a_2G_a = M09.MyConnectorList.ConnectorList(SrIndex).HeadElementSpacing.a_2cG
@@ -228,10 +228,10 @@ Public Class StatikM09_GrafikIso
         End If
 
 
-        ' Left screw sits a_1cG_a*l_s before the opening. It is raised by s when the lower
+        ' Left screw sits a_1cG_a*d_1 before the opening. It is raised by s when the lower
         ' residual height is larger, otherwise by b_s. When h_ru and h_ro are equal, both screws
         ' use b_s.
-        PosOfYCs.X = MAtt(1).X + ((l_f - a_1cG_a * l_s) * ScaleX)
+        PosOfYCs.X = MAtt(1).X + ((l_f - a_1cG_a * d_1) * ScaleX)
 
         If h_ru > h_ro Then
             PosOfYCs.Y = MAtt(1).Y - (s * ScaleY)
@@ -241,7 +241,7 @@ Public Class StatikM09_GrafikIso
         End If
 
         ' Mirror of the left screw: after the opening and measured down from the top edge.
-        dPosOfYCs.X = MAtt(1).X + ((l_f + a + a_1cG_a * l_s) * ScaleX)
+        dPosOfYCs.X = MAtt(1).X + ((l_f + a + a_1cG_a * d_1) * ScaleX)
 
         If h_ro > h_ru Then
             dPosOfYCs.Y = MAtt(2).Y + (s * ScaleY)
@@ -354,7 +354,7 @@ Public Class StatikM09_GrafikIso
             BemKetten(i1).BasePnt1.Y = MAtt(2).Y
             BemKetten(i1).BasePnt2.X = MAtt(1).X + l_f * ScaleX
             BemKetten(i1).BasePnt2.Y = MAtt(2).Y
-            BemKetten(i1).BemText = (a_1cG_a * l_s).ToString("0.0")
+            BemKetten(i1).BemText = (a_1cG_a * d_1).ToString("0.0")
             BemKetten(i1).Angle = 0
             BemKetten(i1).Distance = -24 * PicScale
             BemKetten(i1).AltPos = "L"c
@@ -365,7 +365,7 @@ Public Class StatikM09_GrafikIso
             BemKetten(i1).BasePnt1.Y = MAtt(2).Y
             BemKetten(i1).BasePnt2.X = dPosOfYCs.X
             BemKetten(i1).BasePnt2.Y = MAtt(2).Y
-            BemKetten(i1).BemText = (a_1cG_a * l_s).ToString("0.0")
+            BemKetten(i1).BemText = (a_1cG_a * d_1).ToString("0.0")
             BemKetten(i1).Angle = 0
             BemKetten(i1).Distance = -24 * PicScale
             BemKetten(i1).AltPos = "R"c
@@ -374,7 +374,7 @@ Public Class StatikM09_GrafikIso
 
         ' Drawing of bending moments
 
-        PointOfSection.X = MAtt(0).X - (h / 2 - 5 * l_s) * ScaleX
+        PointOfSection.X = MAtt(0).X - (h / 2 - 5 * d_1) * ScaleX
         PointOfSection.Y = MAtt(0).Y - (h_ru + h_d / 2) * ScaleY
 
         GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleMoment(Display, PointOfSection, h_d * ScaleY, 90, CType(IIf(NameOfCurTBox = "txt_M_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), Drawing.Color), False)
@@ -384,7 +384,7 @@ Public Class StatikM09_GrafikIso
         PointOfSection.Y = MAtt(0).Y - (h_ru + h_d / 2 + h_d / 3) * ScaleY
         GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleForce(Display, PointOfSection, CType(2 / 3 * h_d * ScaleY, Single), -90, CType(IIf(NameOfCurTBox = "txt_V_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), Drawing.Color), "")
 
-        PointOfSection.X = MAtt(0).X - (h / 2 + a + 5 * l_s) * ScaleX
+        PointOfSection.X = MAtt(0).X - (h / 2 + a + 5 * d_1) * ScaleX
         PointOfSection.Y = MAtt(0).Y - (h_ru + h_d / 2) * ScaleY
 
         GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_SingleMoment(Display, PointOfSection, h_d * ScaleY, 90, CType(IIf(NameOfCurTBox = "txt_M_d", MyColorEinstellungen.ColorEinstellungen.MyColorHighlight, MyColorEinstellungen.ColorEinstellungen.MyColorBlack), _
@@ -431,9 +431,9 @@ Public Class StatikM09_GrafikIso
                                                          MAtt, "2222", MyColorEinstellungen.ColorEinstellungen.MyColorTimberHH, MyColorEinstellungen.ColorEinstellungen.MyColorBlack, False, 0)
 
         ' Both beam screws must be drawn before PosOfYCs is reused for the girder.
-        Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, b_m * ScaleX, l_s * ScaleY, 1, ScaleY)
+        Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, l_s * ScaleX, d_1 * ScaleY, 1, ScaleY)
 
-        Call TempSr.draw_SchraubenAnsicht(dPosOfYCs, 90, b_m * ScaleX, l_s * ScaleY, 1, ScaleY)
+        Call TempSr.draw_SchraubenAnsicht(dPosOfYCs, 90, l_s * ScaleX, d_1 * ScaleY, 1, ScaleY)
 
         ' D = 2*a_2G_a + (n90-1)*a_1cG_add must not be zero. M is the width left over or missing
         ' after D, and it is spread over the edges and spacings in proportion, so 2*L_Edge +
@@ -466,13 +466,13 @@ Public Class StatikM09_GrafikIso
 
         End If
 
-        Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, b_m * ScaleX, l_s * ScaleY, 1, ScaleY)
+        Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, l_s * ScaleX, d_1 * ScaleY, 1, ScaleY)
 
         ' Chain 10+i starts where chain 9+i ended, so chain 10 must already be set.
         For i = 1 To n90 - 1
 
             PosOfYCs.X = PosOfYCs.X + (X * ScaleX)
-            Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, b_m * ScaleX, l_s * ScaleY, 1, ScaleY)
+            Call TempSr.draw_SchraubenAnsicht(PosOfYCs, -90, l_s * ScaleX, d_1 * ScaleY, 1, ScaleY)
 
             If SelSr Then
 
