@@ -66,10 +66,10 @@ Public Class StatikM09_Grafik
         Dim g_h As Single
         Dim g_h_ro As Single
         Dim g_h_ru As Single
-        Dim g_V_d As Single
+        Dim g_h_d As Single
         Dim g_AnzMsr As Single
-        Dim g_A_o As Single
-        Dim g_A_u As Single
+        Dim g_a As Single
+        Dim g_L_A As Single
         Dim Sr_ls As Single
 
         Pen1 = New Pen(Color.Black, 2)
@@ -88,10 +88,10 @@ Public Class StatikM09_Grafik
             g_h = M09.Eingabe.h
             g_h_ro = M09.Eingabe.h_ro
             g_h_ru = M09.Eingabe.h_ru
-            g_V_d = M09.Eingabe.h_d
-            g_A_o = M09.Eingabe.a
+            g_h_d = M09.Eingabe.h_d
+            g_a = M09.Eingabe.a
             Lv = M09.Eingabe.L_V
-            g_A_u = M09.Eingabe.L_A
+            g_L_A = M09.Eingabe.L_A
         Else
             ' Placeholder proportions used when no input geometry is wanted. With h = 24, the
             ' elevation length g_AnzMsr becomes 24 + 12 + 12 = 48.
@@ -99,13 +99,13 @@ Public Class StatikM09_Grafik
             g_d = g_h / 2
             g_h_ro = g_h / 4
             g_h_ru = g_h / 4
-            g_V_d = g_h / 2
-            g_A_o = g_V_d
+            g_h_d = g_h / 2
+            g_a = g_h_d
             Lv = g_h
-            g_A_u = g_h / 2
+            g_L_A = g_h / 2
         End If
 
-        g_AnzMsr = Lv + g_A_o + g_h / 2
+        g_AnzMsr = Lv + g_a + g_h / 2
 
         If SelSr Then
             ' SrIndex must be a valid index into SrListe when SelSr is set.
@@ -167,7 +167,7 @@ Public Class StatikM09_Grafik
         RectPathLast = New Drawing2D.GraphicsPath
 
         ' The opening starts Lv from the left end and h_ro below the top edge.
-        rectf = New Rectangle(PointList(2).X + Lv * SF_1, PointList(2).Y + g_h_ro * SF_2, g_A_o * SF_1, g_V_d * SF_2)
+        rectf = New Rectangle(PointList(2).X + Lv * SF_1, PointList(2).Y + g_h_ro * SF_2, g_a * SF_1, g_h_d * SF_2)
 
         If M09.Eingabe.RechteckForm = True Then
             RectPathLast.AddRectangle(rectf)
@@ -201,7 +201,7 @@ Public Class StatikM09_Grafik
             Pkt1.Y = PointList(1).Y - SrDistY_u * SF_2
         End If
 
-        Pkt2.X = PointList(1).X + (Lv + g_A_o + M09.SchraubenVerstaerkung.a_1c * Dy) * SF_1
+        Pkt2.X = PointList(1).X + (Lv + g_a + M09.SchraubenVerstaerkung.a_1c * Dy) * SF_1
 
         If g_h_ro > g_h_ru Then
             Pkt2.Y = PointList(2).Y + SrDistY_o * SF_2
@@ -211,7 +211,7 @@ Public Class StatikM09_Grafik
 
         'Bemassungen einstellen--------------------------------------------------
         BemKetten(0).NameOfTextBox = "txt_L_A"
-        BemKetten(0).BasePnt1.X = PointList(1).X + (Lv - g_A_u) * SF_1
+        BemKetten(0).BasePnt1.X = PointList(1).X + (Lv - g_L_A) * SF_1
         BemKetten(0).BasePnt1.Y = PointList(1).Y
         BemKetten(0).BasePnt2.X = PointList(1).X + (Lv) * SF_1
         BemKetten(0).BasePnt2.Y = PointList(1).Y
@@ -224,7 +224,7 @@ Public Class StatikM09_Grafik
         BemKetten(1).NameOfTextBox = "txt_a"
         BemKetten(1).BasePnt1.X = PointList(1).X + (Lv) * SF_1
         BemKetten(1).BasePnt1.Y = PointList(1).Y
-        BemKetten(1).BasePnt2.X = BemKetten(1).BasePnt1.X + g_A_o * SF_1
+        BemKetten(1).BasePnt2.X = BemKetten(1).BasePnt1.X + g_a * SF_1
         BemKetten(1).BasePnt2.Y = PointList(1).Y
         BemKetten(1).BemText = M09.Eingabe.a.ToString("0.0")
         BemKetten(1).Angle = 0
@@ -254,7 +254,7 @@ Public Class StatikM09_Grafik
         BemKetten(4).BasePnt1.X = PointList(0).X
         BemKetten(4).BasePnt1.Y = PointList(0).Y - g_h_ru * SF_2
         BemKetten(4).BasePnt2.X = PointList(0).X
-        BemKetten(4).BasePnt2.Y = PointList(0).Y - (g_h_ru + g_V_d) * SF_2
+        BemKetten(4).BasePnt2.Y = PointList(0).Y - (g_h_ru + g_h_d) * SF_2
         BemKetten(4).BemText = M09.Eingabe.h_d.ToString("0.0")
         BemKetten(4).Angle = 90
         BemKetten(4).Distance = 24 * PicScale
@@ -262,7 +262,7 @@ Public Class StatikM09_Grafik
 
         BemKetten(5).NameOfTextBox = "txt_h_ro"
         BemKetten(5).BasePnt1.X = PointList(0).X
-        BemKetten(5).BasePnt1.Y = PointList(0).Y - (g_h_ru + g_V_d) * SF_2
+        BemKetten(5).BasePnt1.Y = PointList(0).Y - (g_h_ru + g_h_d) * SF_2
         BemKetten(5).BasePnt2 = PointList(3)
         BemKetten(5).BemText = M09.Eingabe.h_ro.ToString("0.0")
         BemKetten(5).Angle = 90
@@ -292,7 +292,7 @@ Public Class StatikM09_Grafik
             BemKetten(8).AltPos = "L"c
 
             BemKetten(9).NameOfTextBox = ""
-            BemKetten(9).BasePnt1.X = PointList(1).X + (Lv + g_A_o) * SF_1
+            BemKetten(9).BasePnt1.X = PointList(1).X + (Lv + g_a) * SF_1
             BemKetten(9).BasePnt1.Y = PointList(2).Y
             BemKetten(9).BasePnt2.X = Pkt2.X
             BemKetten(9).BasePnt2.Y = PointList(2).Y
@@ -305,19 +305,19 @@ Public Class StatikM09_Grafik
 
         'Einzelkraefte und Momente einzeichnen-----------------------------------
         POS2.X = PointList(0).X - (g_h / 2 - 5 * Dy) * SF_1
-        POS2.Y = PointList(0).Y - (g_h_ru + g_V_d / 2) * SF_2
+        POS2.Y = PointList(0).Y - (g_h_ru + g_h_d / 2) * SF_2
 
         ' The symbol is highlighted while its input box is the current one.
-        draw_SingleMoment(Display, POS2, g_V_d * SF_2, 90, IIf(NameOfCurTBox = "txt_M_d", MyColorHighlight, MyColorBlack), False)
-        POS2.Y = PointList(0).Y - (g_h_ru + g_V_d / 2 + g_V_d / 3) * SF_2
-        draw_SingleForce(Display, POS2, 2 / 3 * g_V_d * SF_2, -90, IIf(NameOfCurTBox = "txt_V_d", MyColorHighlight, MyColorBlack), "")
+        draw_SingleMoment(Display, POS2, g_h_d * SF_2, 90, IIf(NameOfCurTBox = "txt_M_d", MyColorHighlight, MyColorBlack), False)
+        POS2.Y = PointList(0).Y - (g_h_ru + g_h_d / 2 + g_h_d / 3) * SF_2
+        draw_SingleForce(Display, POS2, 2 / 3 * g_h_d * SF_2, -90, IIf(NameOfCurTBox = "txt_V_d", MyColorHighlight, MyColorBlack), "")
 
-        POS2.X = PointList(0).X - (g_h / 2 + g_A_o + 5 * Dy) * SF_1
-        POS2.Y = PointList(0).Y - (g_h_ru + g_V_d / 2) * SF_2
+        POS2.X = PointList(0).X - (g_h / 2 + g_a + 5 * Dy) * SF_1
+        POS2.Y = PointList(0).Y - (g_h_ru + g_h_d / 2) * SF_2
 
-        draw_SingleMoment(Display, POS2, g_V_d * SF_2, 90, IIf(NameOfCurTBox = "txt_M_d", MyColorHighlight, MyColorBlack), True)
-        POS2.Y = PointList(0).Y - (g_h_ru + g_V_d / 2 - g_V_d / 3) * SF_2
-        draw_SingleForce(Display, POS2, 2 / 3 * g_V_d * SF_2, 90, IIf(NameOfCurTBox = "txt_V_d", MyColorHighlight, MyColorBlack), "")
+        draw_SingleMoment(Display, POS2, g_h_d * SF_2, 90, IIf(NameOfCurTBox = "txt_M_d", MyColorHighlight, MyColorBlack), True)
+        POS2.Y = PointList(0).Y - (g_h_ru + g_h_d / 2 - g_h_d / 3) * SF_2
+        draw_SingleForce(Display, POS2, 2 / 3 * g_h_d * SF_2, 90, IIf(NameOfCurTBox = "txt_V_d", MyColorHighlight, MyColorBlack), "")
 
         POS2.X = (PointList(3).X + PointList(2).X) / 2
         POS2.Y = Ausgabe.AusgabeTabulator.PageProperties.BruttoHeight - 28
