@@ -1131,42 +1131,42 @@ Public Class StatikM14_Berechnung
         ' At 90° the screw acts in shear. The connection is rebuilt with the head-side part as
         ' Holz1, and Holz3 is used for three layers.
         If M14.Eingabe.ALFA_Sr_GRAD = 90 Then
-            Dim Ordner As StatikM03_Berechnung.Statik_M03
-            Ordner.Connection = M14.Para
+            Dim M03 As StatikM03_Berechnung.Statik_M03
+            M03.Connection = M14.Para
             If M14.Eingabe.nBauteile = 1 Then
                 If M14.Eingabe.RichtungVH Then
                     If M14.Eingabe.VerstaerkungHolz Then
                         If M14.Ergebnisse.SchraubeDurchgehend Then
-                            Ordner.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
-                            Ordner.Connection.Holz2.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
-                            Ordner.Connection.Holz3.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
+                            M03.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
+                            M03.Connection.Holz2.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
+                            M03.Connection.Holz3.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
                         Else
-                            Ordner.Connection.Holz1 = M14.Para.Holz1
-                            Ordner.Connection.Holz2 = M14.Para.Holz2
-                            Ordner.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
-                            Ordner.Connection.Holz2.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
+                            M03.Connection.Holz1 = M14.Para.Holz1
+                            M03.Connection.Holz2 = M14.Para.Holz2
+                            M03.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
+                            M03.Connection.Holz2.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
                         End If
                     Else
-                        Ordner.Connection.Holz1 = M14.Para.Holz2
-                        Ordner.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
+                        M03.Connection.Holz1 = M14.Para.Holz2
+                        M03.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
                     End If
                 Else
-                    Ordner.Connection.Holz1 = M14.Para.Holz2
-                    Ordner.Connection.Holz2 = M14.Para.Holz1
-                    Ordner.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
-                    Ordner.Connection.Holz2.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
+                    M03.Connection.Holz1 = M14.Para.Holz2
+                    M03.Connection.Holz2 = M14.Para.Holz1
+                    M03.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
+                    M03.Connection.Holz2.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
                 End If
             Else
-                Ordner.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
-                Ordner.Connection.Holz2.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
-                Ordner.Connection.Holz3.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
+                M03.Connection.Holz1.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
+                M03.Connection.Holz2.MatProp.k_mod = M14.Ergebnisse.k_mod2_q
+                M03.Connection.Holz3.MatProp.k_mod = M14.Ergebnisse.k_mod1_q
             End If
 
-            Ordner.Connection.VM.ALFA_VM_GRAD = 90
-            Call StatikM03_BerechnungObj.ScherkraftBerechnungM03_ForSelectedScrew(Ordner, CurVM)
+            M03.Connection.VM.ALFA_VM_GRAD = 90
+            Call StatikM03_BerechnungObj.ScherkraftBerechnungM03_ForSelectedScrew(M03, CurVM)
             ' The connection returned by the shear calculation replaces M14.Para. Any values it
             ' writes (R_ges, k_mod, parts) are what later steps see.
-            M14.Para = Ordner.Connection
+            M14.Para = M03.Connection
             ' A zero design shear capacity rejects the screw. Without this, the spacing
             ' Floor(R_90d/q_d_VM) would become 0.
             If M14.Para.R_ges.R_d = 0 Then Return False
