@@ -63,7 +63,7 @@ Public Class StatikM14_Grafik
         Dim Abst_h As Single
         Dim aSA As Single
         Dim Abst_vert As Single
-        Dim d1 As Single
+        Dim alpha_Sr_GRAD As Single
         Dim alpha_Sr As Single
         Dim aVerst As Single
 
@@ -145,11 +145,12 @@ Public Class StatikM14_Grafik
         AllowedLength = AusgabeTabulator.PageProperties.BruttoWidth - GrafikGrundeinstellungenClass.PicScale * 159
         AllowedHeight = AusgabeTabulator.PageProperties.BruttoHeight - GrafikGrundeinstellungenClass.PicScale * 152
 
-        ' d1 is the complement of the screw angle in degrees, and alpha_Sr is d1 in radians. For
-        ' example, 60 deg gives d1 = 30 and alpha_Sr = 0.524. 90 deg, a shear connector, gives 0
-        ' for both, which makes r zero and the screws horizontal.
-        d1 = 90 - M14.Eingabe.ALFA_Sr_GRAD
-        alpha_Sr = d1 / 180 * PI
+        ' alpha_Sr_GRAD is the complement of the screw angle in degrees, and alpha_Sr is
+        ' alpha_Sr_GRAD in radians. For example, 60 deg gives alpha_Sr_GRAD = 30 and alpha_Sr =
+        ' 0.524. 90 deg, a shear connector, gives 0 for both, which makes r zero and the screws
+        ' horizontal.
+        alpha_Sr_GRAD = 90 - M14.Eingabe.ALFA_Sr_GRAD
+        alpha_Sr = alpha_Sr_GRAD / 180 * PI
         h2 = M14.Para.Holz2.h
         ' The label texts are taken from the calculation input before the defaults below are
         ' applied, so a sketch drawn with substitute sizes still labels the entered values, for
@@ -660,10 +661,10 @@ Public Class StatikM14_Grafik
         If M14.Eingabe.RichtungVH = True Then '-----------------------
             ' r is the vertical offset of the screw where it crosses the joint, limited to half
             ' the member height. For example, b1 = 6 at 30 deg gives 6*tan(30 deg) = 3.46, below
-            ' 0.5*h1 = 12. At 90 deg d1 is 0 and r is 0.
-            r = Min(b1 * IIf(d1 = 0, 0, Tan(alpha_Sr)), 0.5 * h1)
+            ' 0.5*h1 = 12. At 90 deg alpha_Sr_GRAD is 0 and r is 0.
+            r = Min(b1 * IIf(alpha_Sr_GRAD = 0, 0, Tan(alpha_Sr)), 0.5 * h1)
         Else
-            r = Min(b2 * IIf(d1 = 0, 0, Tan(alpha_Sr)), 0.5 * h2)
+            r = Min(b2 * IIf(alpha_Sr_GRAD = 0, 0, Tan(alpha_Sr)), 0.5 * h2)
         End If
 
         If M14.Eingabe.ALFA_Sr_GRAD = 90 Then
@@ -953,7 +954,7 @@ Public Class StatikM14_Grafik
                     End If
 
                     '------- Schraubenabbildung ---------
-                    draw_SchraubenAnsicht(Display, NewBasePnt, -i * d1, CDbl(lSr_LH * Scale), CDbl(d1_Gurt * Scale), FIRM, 1, ProductID, Scale)
+                    draw_SchraubenAnsicht(Display, NewBasePnt, -i * alpha_Sr_GRAD, CDbl(lSr_LH * Scale), CDbl(d1_Gurt * Scale), FIRM, 1, ProductID, Scale)
                 End If
 
                 '------------------------------------------
@@ -965,14 +966,14 @@ Public Class StatikM14_Grafik
                         Points(j).Y = yMitte - ScaleY * i * r
 
                         NewBasePnt.X = xBasis + PicScale * 1.5 * 32 + ScaleX * (b1 + Min(b2, 0.5 * h2 * IIf(alpha_Sr = CSng(PI / 2), 0, (1 / Tan(alpha_Sr)))) - Setztiefe * Cos(alpha_Sr))
-                        draw_SchraubenAnsicht(Display, NewBasePnt, i * (180 - d1), CDbl(lSr_LH * Scale), CDbl(d1_Gurt * Scale), FIRM, 1, ProductID, Scale)
+                        draw_SchraubenAnsicht(Display, NewBasePnt, i * (180 - alpha_Sr_GRAD), CDbl(lSr_LH * Scale), CDbl(d1_Gurt * Scale), FIRM, 1, ProductID, Scale)
 
                     Else
                         ' With two reinforcements the opposite screw starts at the outer face of
                         ' the second one, 2*b1 + b2 from the left edge.
                         NewBasePnt.X = xBasis + PicScale * 1.5 * 32 + ScaleX * (2 * b1 + b2 - Setztiefe * Cos(alpha_Sr))
                         '------- Schraubenabbildung ---------
-                        draw_SchraubenAnsicht(Display, NewBasePnt, -i * (180 - d1), CDbl(lSr_LH * Scale), CDbl(d1_Gurt * Scale), FIRM, 1, ProductID, Scale)
+                        draw_SchraubenAnsicht(Display, NewBasePnt, -i * (180 - alpha_Sr_GRAD), CDbl(lSr_LH * Scale), CDbl(d1_Gurt * Scale), FIRM, 1, ProductID, Scale)
                     End If
                 End If
 
