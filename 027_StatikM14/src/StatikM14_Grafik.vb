@@ -443,7 +443,7 @@ Public Class StatikM14_Grafik
         End If
         '-----------
 
-        'DrawTicket A: Draw dashed line for enabling an idea for the point on the steel profile, where punching shear on the main timber beam (loads perpendicular to the grain) has to be carried out
+        'Draw dashed line for enabling an idea for the point on the steel profile, where punching shear on the main timber beam (loads perpendicular to the grain) has to be carried out
         If h2 < hmax Then
             TempPen.DashStyle = Drawing2D.DashStyle.Dash
             Display.DrawLine(TempPen, Points(0).X, yKette, Points(2).X, yKette)
@@ -472,7 +472,7 @@ Public Class StatikM14_Grafik
             End If
         End If
 
-        'DrawTicket A: Draw dashed line for enabling an idea for the point on the steel profile, where punching shear on the main timber beam (loads perpendicular to the grain) has to be carried out
+        'Draw dashed line for enabling an idea for the point on the steel profile, where punching shear on the main timber beam (loads perpendicular to the grain) has to be carried out
         If h2 < hmax Then
             TempPen.DashStyle = Drawing2D.DashStyle.Dash
             Display.DrawLine(TempPen, Points(0).X, yKette, Points(2).X, yKette)
