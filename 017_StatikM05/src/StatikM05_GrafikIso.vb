@@ -28,7 +28,7 @@ Public Class StatikM05_GrafikIso
                         ByVal PrintSrBem As Boolean, _
                         ByVal SrIndex As Integer, _
                         ByVal GeoFromInput As Boolean)
-        Dim alpha, e11, e21, a_1G, a_1L, a_n, e12, e13, hRed, s, h1, h2, beta As Single
+        Dim alpha, d_1, e21, b_Sp, h_Sp, b_Kb, h_Kb, e13, hRed, s, h1, h2, beta As Single
         Dim SrIndexLoc As Integer
         Dim Pfeil_1(), Pfeil_2() As PointF
         Dim b_h, b_n, b_s As Single
@@ -72,23 +72,23 @@ Public Class StatikM05_GrafikIso
         ' down.
         If GeoFromInput Then
             'Querschnittswerte in die Zeichenroutinen übertragen
-            a_1G = M05.TimberElementSp.Querschnittswerte.b
-            a_1L = M05.TimberElementSp.Querschnittswerte.h
-            a_n = M05.TimberElementKb.Querschnittswerte.b
-            e12 = M05.TimberElementKb.Querschnittswerte.h
+            b_Sp = M05.TimberElementSp.Querschnittswerte.b
+            h_Sp = M05.TimberElementSp.Querschnittswerte.h
+            b_Kb = M05.TimberElementKb.Querschnittswerte.b
+            h_Kb = M05.TimberElementKb.Querschnittswerte.h
             hRed = M05.h_red
         Else
-            a_1G = 10
-            a_1L = 20
-            a_n = 10
-            e12 = 18
+            b_Sp = 10
+            h_Sp = 20
+            b_Kb = 10
+            h_Kb = 18
         End If
         If SelSr Then
             'Verbindungsmitteldaten für die Zeichnung
-            e11 = M05.ConnectorListV.ConnectorList(SrIndex).d_1
+            d_1 = M05.ConnectorListV.ConnectorList(SrIndex).d_1
 
             ' When l_s is longer than b + bKopf, every screw length is split at half of l_s.
-            ' Otherwise it is split at the member heights: with l_s = 30 and a_1L = 20 this gives
+            ' Otherwise it is split at the member heights: with l_s = 30 and h_Sp = 20 this gives
             ' b_h = 20 and b_n = 10.
             If (M05.ConnectorListV.ConnectorList(SrIndex).l_s - _
                 (M05.ConnectorListV.ConnectorList(SrIndex).b + _
@@ -98,10 +98,10 @@ Public Class StatikM05_GrafikIso
                 b_s = M05.ConnectorListV.ConnectorList(SrIndex).l_s / 2
                 e21 = M05.ConnectorListV.ConnectorList(SrIndex).l_s / 2
             Else
-                b_h = a_1L
-                b_n = M05.ConnectorListV.ConnectorList(SrIndex).l_s - a_1L
-                b_s = M05.ConnectorListV.ConnectorList(SrIndex).l_s - e12
-                e21 = e12
+                b_h = h_Sp
+                b_n = M05.ConnectorListV.ConnectorList(SrIndex).l_s - h_Sp
+                b_s = M05.ConnectorListV.ConnectorList(SrIndex).l_s - h_Kb
+                e21 = h_Kb
             End If
             ' CInt rounds half values to the nearest even integer. The results serve as loop
             ' counts, and a count of 0 leaves its row loop empty.
@@ -125,16 +125,16 @@ Public Class StatikM05_GrafikIso
             'Verbindungsmitteldaten für Abbund setzten
             M05_FastenersIso.Fastener = M05.ConnectorListN.ConnectorList(SrIndex)
         Else
-            e11 = 0.82
-            b_h = 0.7 * Min(a_1L, e12)
-            b_n = 0.7 * Min(a_1L, e12)
-            b_s = 0.7 * Min(a_1L, e12)
-            e21 = 0.7 * Min(a_1L, e12)
+            d_1 = 0.82
+            b_h = 0.7 * Min(h_Sp, h_Kb)
+            b_n = 0.7 * Min(h_Sp, h_Kb)
+            b_s = 0.7 * Min(h_Sp, h_Kb)
+            e21 = 0.7 * Min(h_Sp, h_Kb)
             WczUL = 1
             WczlUL = 1
             SpCountNtie = 1
             SpCountVtie = 1
-            e22 = Min(a_1G, a_n) / 3
+            e22 = Min(b_Sp, b_Kb) / 3
             e13 = e22
             h1 = e22
             h2 = e22
@@ -145,8 +145,8 @@ Public Class StatikM05_GrafikIso
         'Grundwerte berechnen
         If hRed = 0 Then
             ' When hRed is still 0 (never set from input, or given as 0), it is derived from the
-            ' brace height. With e12 = 18, e11 = 0.82 and 30° this gives 18 − 0.41 = 17.59.
-            hRed = e12 - (e11 * Sin(alpha))
+            ' brace height. With h_Kb = 18, d_1 = 0.82 and 30° this gives 18 − 0.41 = 17.59.
+            hRed = h_Kb - (d_1 * Sin(alpha))
         End If
         ' Pfeil_2 holds the WczUL upper rows first and then the WczlUL lower rows. Pfeil_1 holds
         ' the SpCountNtie rows first and then the SpCountVtie rows. The chains below index these
@@ -154,28 +154,28 @@ Public Class StatikM05_GrafikIso
         ReDim Pfeil_2(WczlUL + WczUL - 1), Pfeil_1(SpCountVtie + SpCountNtie - 1)
         L_h = b_h + b_n
         L_n = b_s + e21
-        L_s = Max(a_1G, a_n)
-        L_ges = Max(a_1L * Sin(alpha), e12 * Cos(alpha))
+        L_s = Max(b_Sp, b_Kb)
+        L_ges = Max(h_Sp * Sin(alpha), h_Kb * Cos(alpha))
 
         'Koordinaten der Ansicht berechnen
         Ansicht(0, 0).X = 0
         ' Coordinates in member units with y pointing up. Row 0 is a sloped band of thickness
-        ' a_1L, row 1 is the member with its end cut at alpha, row 2 is a rectangle a_1G by a_1L
-        ' turned by alpha, and row 3 is a rectangle a_n by e12.
-        Ansicht(0, 0).Y = a_1L * Cos(alpha)
+        ' h_Sp, row 1 is the member with its end cut at alpha, row 2 is a rectangle b_Sp by h_Sp
+        ' turned by alpha, and row 3 is a rectangle b_Kb by h_Kb.
+        Ansicht(0, 0).Y = h_Sp * Cos(alpha)
         ' The sloped band is made long enough along the pitch to reach past the horizontal member
         ' and its sloped end.
-        Ansicht(0, 1).X = (L_s + L_ges + e12 / Sin(alpha)) * Cos(alpha)
-        Ansicht(0, 1).Y = Ansicht(0, 0).Y + (L_s + L_ges + e12 / Sin(alpha)) * Sin(alpha)
-        Ansicht(0, 2).X = Ansicht(0, 1).X + a_1L * Sin(alpha)
-        Ansicht(0, 2).Y = Ansicht(0, 1).Y - a_1L * Cos(alpha)
-        Ansicht(0, 3).X = a_1L * Sin(alpha)
+        Ansicht(0, 1).X = (L_s + L_ges + h_Kb / Sin(alpha)) * Cos(alpha)
+        Ansicht(0, 1).Y = Ansicht(0, 0).Y + (L_s + L_ges + h_Kb / Sin(alpha)) * Sin(alpha)
+        Ansicht(0, 2).X = Ansicht(0, 1).X + h_Sp * Sin(alpha)
+        Ansicht(0, 2).Y = Ansicht(0, 1).Y - h_Sp * Cos(alpha)
+        Ansicht(0, 3).X = h_Sp * Sin(alpha)
         Ansicht(0, 3).Y = 0
 
         Ansicht(1, 0).X = Ansicht(0, 3).X + L_s * Cos(alpha)
         Ansicht(1, 0).Y = L_s * Sin(alpha)
-        Ansicht(1, 1).X = Ansicht(1, 0).X + e12 / Tan(alpha)
-        Ansicht(1, 1).Y = Ansicht(1, 0).Y + e12
+        Ansicht(1, 1).X = Ansicht(1, 0).X + h_Kb / Tan(alpha)
+        Ansicht(1, 1).Y = Ansicht(1, 0).Y + h_Kb
         Ansicht(1, 2).X = Ansicht(1, 1).X + L_ges
         Ansicht(1, 2).Y = Ansicht(1, 1).Y
         Ansicht(1, 3).X = Ansicht(1, 2).X
@@ -183,18 +183,18 @@ Public Class StatikM05_GrafikIso
 
         Ansicht(2, 0).X = Ansicht(0, 1).X + 0.5 * L_s * Cos(alpha)
         Ansicht(2, 0).Y = Ansicht(0, 1).Y + 0.5 * L_s * Sin(alpha)
-        Ansicht(2, 1).X = Ansicht(2, 0).X + a_1G * Cos(alpha)
-        Ansicht(2, 1).Y = Ansicht(2, 0).Y + a_1G * Sin(alpha)
-        Ansicht(2, 2).X = Ansicht(2, 1).X + a_1L * Sin(alpha)
-        Ansicht(2, 2).Y = Ansicht(2, 1).Y - a_1L * Cos(alpha)
-        Ansicht(2, 3).X = Ansicht(2, 2).X - a_1G * Cos(alpha)
-        Ansicht(2, 3).Y = Ansicht(2, 2).Y - a_1G * Sin(alpha)
+        Ansicht(2, 1).X = Ansicht(2, 0).X + b_Sp * Cos(alpha)
+        Ansicht(2, 1).Y = Ansicht(2, 0).Y + b_Sp * Sin(alpha)
+        Ansicht(2, 2).X = Ansicht(2, 1).X + h_Sp * Sin(alpha)
+        Ansicht(2, 2).Y = Ansicht(2, 1).Y - h_Sp * Cos(alpha)
+        Ansicht(2, 3).X = Ansicht(2, 2).X - b_Sp * Cos(alpha)
+        Ansicht(2, 3).Y = Ansicht(2, 2).Y - b_Sp * Sin(alpha)
 
         Ansicht(3, 0).X = Ansicht(1, 3).X + 0.5 * L_s
         Ansicht(3, 0).Y = Ansicht(1, 3).Y
         Ansicht(3, 1).X = Ansicht(3, 0).X
         Ansicht(3, 1).Y = Ansicht(1, 1).Y
-        Ansicht(3, 2).X = Ansicht(3, 1).X + a_n
+        Ansicht(3, 2).X = Ansicht(3, 1).X + b_Kb
         Ansicht(3, 2).Y = Ansicht(3, 1).Y
         Ansicht(3, 3).X = Ansicht(3, 2).X
         Ansicht(3, 3).Y = Ansicht(3, 0).Y
@@ -269,11 +269,11 @@ Public Class StatikM05_GrafikIso
             ' Each further row steps h1 down the slope from the sloped corner of the view and is
             ' offset b_h across it. After drawing, the point moves b_h along the arrow, because
             ' the chain at the upper rows measures from that moved point.
-            Pfeil_2(nN).X = PicScale * 38 + VergroessFak * (Ansicht(1, 0).X + e12 / Tan(alpha) - e11 / 2 * Cos(alpha) - (i - 1) * h1 * Cos(alpha) - b_h * Sin(alpha))
-            Pfeil_2(nN).Y = AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - VergroessFak * (Ansicht(1, 0).Y + e12 - e11 / 2 * Sin(alpha) - (i - 1) * h1 * Sin(alpha) + b_h * Cos(alpha))
+            Pfeil_2(nN).X = PicScale * 38 + VergroessFak * (Ansicht(1, 0).X + h_Kb / Tan(alpha) - d_1 / 2 * Cos(alpha) - (i - 1) * h1 * Cos(alpha) - b_h * Sin(alpha))
+            Pfeil_2(nN).Y = AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - VergroessFak * (Ansicht(1, 0).Y + h_Kb - d_1 / 2 * Sin(alpha) - (i - 1) * h1 * Sin(alpha) + b_h * Cos(alpha))
 
             'Verbindungsmittel Nebentragglied (oben)
-            M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_2(nN), 90 - beta, VergroessFak * L_h, e11 * VergroessFak, 1, VergroessFak)
+            M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_2(nN), 90 - beta, VergroessFak * L_h, d_1 * VergroessFak, 1, VergroessFak)
 
             'Verschiebung in Pfeilrichtung
             Pfeil_2(nN).X = Pfeil_2(nN).X + VergroessFak * b_h * Sin(alpha)
@@ -313,7 +313,7 @@ Public Class StatikM05_GrafikIso
                 Pfeil_1(nv).Y = AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - VergroessFak * ((Ansicht(2, 3).Y + Ansicht(2, 2).Y) / 2 + (VarSchraub - ((SpCountNtie - 1) / 2 - (i - 1)) * h2) * Sin(alpha) + b_h * Cos(alpha))
 
                 'Verbindungsmittel Nebentragglied
-                M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_1(nv), 90 - beta, VergroessFak * L_h, e11 * VergroessFak, b_h / (b_h + b_n), VergroessFak)
+                M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_1(nv), 90 - beta, VergroessFak * L_h, d_1 * VergroessFak, b_h / (b_h + b_n), VergroessFak)
 
                 'Verschiebung in Pfeilrichtung
                 Pfeil_1(nv).X = Pfeil_1(nv).X + VergroessFak * b_h * Sin(alpha)
@@ -333,7 +333,7 @@ Public Class StatikM05_GrafikIso
             Else
                 Pfeil_2(nN).Y = AusgabeTabulator.PageProperties.BruttoHeight - PicScale * 48 - VergroessFak * Ansicht(1, 0).Y
             End If
-            M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_2(nN), -90, VergroessFak * L_n, e11 * VergroessFak, 1, VergroessFak)
+            M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_2(nN), -90, VergroessFak * L_n, d_1 * VergroessFak, 1, VergroessFak)
             ' The first lower-row Y is kept so that every brace-side screw drawn later shares this
             ' baseline.
             If i = 1 Then
@@ -361,7 +361,7 @@ Public Class StatikM05_GrafikIso
                 Pfeil_1(nv).Y = tv
 
                 'Verbindungsmittel Vorholz (unten)
-                M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_1(nv), -90, VergroessFak * L_n, e11 * VergroessFak, e21 / (b_s + e21), VergroessFak)
+                M05_FastenersIso.draw_SchraubenAnsicht(Pfeil_1(nv), -90, VergroessFak * L_n, d_1 * VergroessFak, e21 / (b_s + e21), VergroessFak)
                 nv = nv + 1
             End If
         Next
@@ -428,15 +428,15 @@ Public Class StatikM05_GrafikIso
                 PP = VerschInd
                 BemKetten(PP).NameOfTextBox = ""
                 If P_n = 1 Then
-                    BemKetten(PP).BasePnt1.X = (Ansicht(1, 0).X - VergroessFak * (a_1L * Sin(alpha)))
-                    BemKetten(PP).BasePnt1.Y = (Ansicht(1, 0).Y - VergroessFak * (a_1L * Cos(alpha)))
+                    BemKetten(PP).BasePnt1.X = (Ansicht(1, 0).X - VergroessFak * (h_Sp * Sin(alpha)))
+                    BemKetten(PP).BasePnt1.Y = (Ansicht(1, 0).Y - VergroessFak * (h_Sp * Cos(alpha)))
                     BemKetten(PP).AltPos = "L"
                 Else
                     BemKetten(PP).BasePnt1 = BemKetten(VerschInd - 1).BasePnt2
                     BemKetten(PP).AltPos = "C"
                 End If
-                BemKetten(PP).BasePnt2.X = (Pfeil_2(WczUL - P_n).X - VergroessFak * (a_1L * Sin(alpha)))
-                BemKetten(PP).BasePnt2.Y = (Pfeil_2(WczUL - P_n).Y - VergroessFak * (a_1L * Cos(alpha)))
+                BemKetten(PP).BasePnt2.X = (Pfeil_2(WczUL - P_n).X - VergroessFak * (h_Sp * Sin(alpha)))
+                BemKetten(PP).BasePnt2.Y = (Pfeil_2(WczUL - P_n).Y - VergroessFak * (h_Sp * Cos(alpha)))
                 BemKetten(PP).BemText = (Sqrt((BemKetten(PP).BasePnt2.X - BemKetten(PP).BasePnt1.X) ^ 2 + (BemKetten(PP).BasePnt2.Y - BemKetten(PP).BasePnt1.Y) ^ 2) / VergroessFak).ToString("0.0")
                 BemKetten(PP).Angle = beta
                 BemKetten(PP).Distance = -0.8 * PicScale * 24
@@ -453,8 +453,8 @@ Public Class StatikM05_GrafikIso
                     BemKetten(PP).BasePnt1 = BemKetten(VerschInd - 1).BasePnt2
                     BemKetten(PP).AltPos = "C"
                 End If
-                BemKetten(PP).BasePnt2.X = Pfeil_1(P_n - 1).X - VergroessFak * (a_1L * Sin(alpha))
-                BemKetten(PP).BasePnt2.Y = Pfeil_1(P_n - 1).Y - VergroessFak * (a_1L * Cos(alpha))
+                BemKetten(PP).BasePnt2.X = Pfeil_1(P_n - 1).X - VergroessFak * (h_Sp * Sin(alpha))
+                BemKetten(PP).BasePnt2.Y = Pfeil_1(P_n - 1).Y - VergroessFak * (h_Sp * Cos(alpha))
 
                 BemKetten(PP).BemText = (Sqrt((BemKetten(PP).BasePnt2.X - BemKetten(PP).BasePnt1.X) ^ 2 + (BemKetten(PP).BasePnt2.Y - BemKetten(PP).BasePnt1.Y) ^ 2) / VergroessFak).ToString("0.0")
                 BemKetten(PP).Angle = beta
