@@ -533,13 +533,13 @@ Public Class StatikM05_GrafikIso
         draw_Bemassung(Display, NameOfCurTBox)
 
         'Dachneigungswinkel eintragen------------------------------------------------------------------------------------------------
-        Dim Ecken As PointF, Winkel As Single, Abstand As Single, NormalDruck As String
+        Dim Ecken As PointF, Winkel As Single, Abstand As Single, WinkelText As String
         Ecken = Ansicht(1, 1)
         Winkel = 0
         Abstand = VergroessFak * L_ges
-        NormalDruck = M05.DN_GRAD.ToString("0") & "°"
+        WinkelText = M05.DN_GRAD.ToString("0") & "°"
 
-        WinkelBemassung(Display, Ecken, Winkel, beta, Abstand, NormalDruck, IIf(NameOfCurTBox = "txt_DN", MyColorHighlight, MyColorBlack))
+        WinkelBemassung(Display, Ecken, Winkel, beta, Abstand, WinkelText, IIf(NameOfCurTBox = "txt_DN", MyColorHighlight, MyColorBlack))
 
         'Querkraft eintragen
         TextPnt.X = (Ansicht(1, 0).X + Ansicht(1, 1).X) / 2
