@@ -260,11 +260,11 @@ Public Class StatikM14_BerechnungIso
         Dim bol_Nachweis As Boolean
         Dim bolSpalte, bolZeile As Boolean
 
-        Dim imaxVM_Grp As Single
+        Dim sFastenerInput As Single
         Dim SteelSpacingInput As StatikVerbindungsmittelAllgemein.FastenerSpacings = SteelSpacing
 
         '---setzen der Weiteren Parameter
-        imaxVM_Grp = sFastener
+        sFastenerInput = sFastener
 
         ' Converts degrees to radians. 90 gives π/2, so ALFA_RAD_FastenerElement below is 0
         ' for a fastener at 90°.
@@ -345,7 +345,7 @@ Public Class StatikM14_BerechnungIso
             End If
 
             ' This resets sFastener to the value saved before the loop.
-            sFastener = imaxVM_Grp
+            sFastener = sFastenerInput
         Next
 
     End Sub
