@@ -495,7 +495,7 @@ Public Class TestXMLFEM
         Console.WriteLine("######################################")
         For Each _node As Node In nodes
             ' elements(0) requires every node to belong to at least one element.
-            Console.WriteLine("node " & _node.ind & " - x:" & CSng(_node.x) & "; y:" & CSng(_node.y) & " - el:" & _node.elements(0).ind)
+            Console.WriteLine("node " & _node.ind & " - x:" & _node.x & "; y:" & _node.y & " - el:" & _node.elements(0).ind)
         Next
         Console.WriteLine("######################################")
     End Sub
