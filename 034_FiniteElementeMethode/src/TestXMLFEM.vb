@@ -448,8 +448,8 @@ Public Class TestXMLFEM
                 nodel = xdoc.CreateElement("nodes")
                 If el.nodes.Count > 0 Then
                     subString = ""
-                    For Each _load As Node In el.nodes
-                        subString = subString & _load.ind & ";"
+                    For Each _node As Node In el.nodes
+                        subString = subString & _node.ind & ";"
                     Next
                     nodel.InnerText = subString
                 End If
