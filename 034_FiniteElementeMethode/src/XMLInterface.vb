@@ -508,9 +508,9 @@ Public Class XMLInterface
                 Dim ele As XmlElement
                 ele = xdoc.CreateElement("elements")
                 Dim eletext As String = ""
-                For Each kp As Beam2d In stru.getElement()
-                    eletext = eletext + kp.ind.ToString() + ";"
-                Next kp
+                For Each el As Beam2d In stru.getElement()
+                    eletext = eletext + el.ind.ToString() + ";"
+                Next el
                 ele.InnerText = eletext
                 node.AppendChild(ele)
         End Select
