@@ -165,8 +165,8 @@ Public Class XMLInterface
             Case "Joint"
                 d = Me.getAttributes(node)
                 Dim kp As Integer = d.Item("kp")
-                Dim judging_node As Node = Me.kps(kp).node
-                Me.joints.Add(New Joint(d.Item("id"), d.Item("dof"), judging_node))
+                Dim node_joint As Node = Me.kps(kp).node
+                Me.joints.Add(New Joint(d.Item("id"), d.Item("dof"), node_joint))
                 Me.kps(kp).addJoint(Me.joints(Me.joints.Count - 1))
             Case "KeypointID"
 
