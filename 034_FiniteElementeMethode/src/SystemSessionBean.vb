@@ -155,10 +155,10 @@ Public Class SystemSessionBean
         'u[element][node1_dof,node1_displacment,node2_dof,node2_displacement]
         'u([EBENE],[Knotenfreiheitsgrad])
         '1.
-        For Each kvppul2 As KeyValuePair(Of Integer, Single()) In udict
-            ergebnismatrix(0, kvppul2.Key) = kvppul2.Key
+        For Each kvp As KeyValuePair(Of Integer, Single()) In udict
+            ergebnismatrix(0, kvp.Key) = kvp.Key
             For i As Integer = 0 To 5
-                ergebnismatrix(i + 1, kvppul2.Key) = kvppul2.Value(i)
+                ergebnismatrix(i + 1, kvp.Key) = kvp.Value(i)
             Next
 
         Next
@@ -166,9 +166,9 @@ Public Class SystemSessionBean
 
         '2.
         'f[element][node1_dof,node1_force,node2_dof,node2_force]
-        For Each kvppul2 As KeyValuePair(Of Integer, Single()) In fdict
+        For Each kvp As KeyValuePair(Of Integer, Single()) In fdict
             For i As Integer = 0 To 5
-                ergebnismatrix(i + 7, kvppul2.Key) = kvppul2.Value(i)
+                ergebnismatrix(i + 7, kvp.Key) = kvp.Value(i)
             Next
 
         Next
