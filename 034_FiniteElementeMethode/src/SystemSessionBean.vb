@@ -146,11 +146,10 @@ Public Class SystemSessionBean
 
 
         Dim anzahl_ele As Integer = udict.Count
-        Dim arrsize As Integer = anzahl_ele
         ' Row 0 holds the element index, rows 1 to 6 the six displacements and rows 7 to 12 the
         ' six forces. There is one column per element index, so the inds must lie between 0 and
         ' the element count. Example: 3 elements give a 13x4 array.
-        Dim ergebnismatrix(0 To 12, 0 To arrsize) As Single
+        Dim ergebnismatrix(0 To 12, 0 To anzahl_ele) As Single
 
         'u[element][node1_dof,node1_displacment,node2_dof,node2_displacement]
         'u([EBENE],[Knotenfreiheitsgrad])
