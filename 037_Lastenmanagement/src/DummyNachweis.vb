@@ -31,7 +31,7 @@ Public Class DummyNachweis
         ' needs at least that many columns.
         upper = erg_list.Item(0).GetUpperBound(1)
         ' Rows 0 to 3 receive sigma, tau, sigma/W and tau/A. Row 4 is never written and stays 0.
-        Dim bortel(4, upper) As Single
+        Dim stresses(4, upper) As Single
         Dim sigma_ges As Single = 0
         Dim tau_ges As Single = 0
         Dim sigma_ges_rat As Single = 0
@@ -79,28 +79,28 @@ Public Class DummyNachweis
             ' The extreme with the larger magnitude governs and keeps its sign; on equal magnitude
             ' the minimum wins. Example: max 3 and min -5 give -5.
             If Math.Abs(sigma_list.Max) > Math.Abs(sigma_list.Min) Then
-                bortel(0, jj) = sigma_list.Max
+                stresses(0, jj) = sigma_list.Max
             Else
-                bortel(0, jj) = sigma_list.Min
+                stresses(0, jj) = sigma_list.Min
             End If
 
             If Math.Abs(tau_list.Max) > Math.Abs(tau_list.Min) Then
-                bortel(1, jj) = tau_list.Max
+                stresses(1, jj) = tau_list.Max
             Else
-                bortel(1, jj) = tau_list.Min
+                stresses(1, jj) = tau_list.Min
             End If
 
             If Math.Abs(sigma_list_rat.Max) > Math.Abs(sigma_list_rat.Min) Then
-                bortel(2, jj) = sigma_list_rat.Max
+                stresses(2, jj) = sigma_list_rat.Max
             Else
-                bortel(2, jj) = sigma_list_rat.Min
+                stresses(2, jj) = sigma_list_rat.Min
             End If
 
 
             If Math.Abs(tau_list_rat.Max) > Math.Abs(tau_list_rat.Min) Then
-                bortel(3, jj) = tau_list_rat.Max
+                stresses(3, jj) = tau_list_rat.Max
             Else
-                bortel(3, jj) = tau_list_rat.Min
+                stresses(3, jj) = tau_list_rat.Min
             End If
 
             sw.WriteLine(strOutputLine)
@@ -122,7 +122,7 @@ Public Class DummyNachweis
         sw.Close()
         swPerm.Flush()
         swPerm.Close()
-        Return bortel
+        Return stresses
         Finally
             swMTest.Dispose()
             sw.Dispose()
