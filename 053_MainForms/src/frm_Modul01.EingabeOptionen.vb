@@ -119,7 +119,7 @@ Partial Public Class frm_Modul01
             .LOrtgang = 0.0!
             ' The factor is 10 000, e.g. 80 gives 800 000.
             .A_Dach = TextBoxVerwaltung.ValSng(Me.txt_A.Text) * 10000.0!
-            .SattelDach = CBool(Me.opt24.Checked)
+            .SattelDach = Me.opt24.Checked
             .Dachform = CStr(IIf(Me.opt24.Checked = True, Me.opt24.Text, Me.opt25.Text))
             .ExponierteLage = Me.chk_expoLage.Checked
 
@@ -224,7 +224,7 @@ Partial Public Class frm_Modul01
                 ' Under DIN1055, chk_31 means the North German lowland. Under every other load
                 ' standard it means a wind-sheltered site. Keep this in step with the
                 ' NorddtTiefebene line.
-                .WindgeschuetzteLage = CBool(Me.chk_31.Checked)
+                .WindgeschuetzteLage = Me.chk_31.Checked
 
                 Cur_EC1.get_Schneelast_EC1_2004(NachweisM01.Berechnung.Schnee)
             End If
