@@ -173,7 +173,7 @@ Partial Public Class frm_Modul01_DIN
                         ' The selected button's Tag carries the width in characters 1 to 3 and the
                         ' height in characters 5 to 7. A Tag "100 200" gives 100 here and 200 for
                         ' txt_hGL. Val stops at the first non-digit.
-                        CurTBox.Text = Val(Mid(CType(RadioButtonsVerwalten.SelectedRadioButton(P_GL_NH), RadioButton).Tag, 1, 3))
+                        CurTBox.Text = Val(Mid(RadioButtonsVerwalten.SelectedRadioButton(P_GL_NH).Tag, 1, 3))
                     End If
 
                 End If
@@ -181,7 +181,7 @@ Partial Public Class frm_Modul01_DIN
                 If CurTBox.Name = "txt_hGL" Then
 
                     If CurTBox.Text = "" And opt_GL15.Checked = False Then
-                        CurTBox.Text = Val(Mid(CType(RadioButtonsVerwalten.SelectedRadioButton(P_GL_NH), RadioButton).Tag, 5, 3))
+                        CurTBox.Text = Val(Mid(RadioButtonsVerwalten.SelectedRadioButton(P_GL_NH).Tag, 5, 3))
                     End If
 
                 End If
