@@ -672,7 +672,7 @@ Partial Public Class frm_Modul01_GALDETRA
             myEingabeM01.LOrtgang = 0.0#
             ' Scaled by 10000, so an entry of 1.2 gives 12000.
             myEingabeM01.A_Dach = CSng(Val(txt_A.Text) * 10000.0#)
-            myEingabeM01.SattelDach = CBool(opt24.Checked)
+            myEingabeM01.SattelDach = opt24.Checked
             myEingabeM01.Dachform = CStr(IIf(opt24.Checked, Me.opt24.Text, Me.opt25.Text))
             ' g and s_0 are divided by 1000, so an entry of 750 gives 0.75.
             myEingabeM01.g = CSng(Val(txt_g.Text) / 1000.0#)
