@@ -424,7 +424,7 @@ Partial Public Class frm_Modul01_SOLLAVO
 
     Private Sub tree_VM_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Tree_VM.MouseMove
 
-        Dim NodeAtPoint As TreeNode = CType(Tree_VM.GetNodeAt(Tree_VM.PointToClient(System.Windows.Forms.Control.MousePosition)), TreeNode)
+        Dim NodeAtPoint As TreeNode = Tree_VM.GetNodeAt(Tree_VM.PointToClient(System.Windows.Forms.Control.MousePosition))
         Static v As TreeNode
 
         ' With no node under the cursor, v is set to Nothing so the next node entered is treated
