@@ -539,7 +539,7 @@ Partial Public Class frm_Modul03
         If Get_EingabeParameter.LED = 0 Then
             Get_EingabeParameter.LED_Text = ""
         Else
-            Get_EingabeParameter.LED_Text = SteuerelementIdentifizierenClass.Get_Control(Me, CStr(txt_LED.Text)).Text
+            Get_EingabeParameter.LED_Text = SteuerelementIdentifizierenClass.Get_Control(Me, txt_LED.Text).Text
         End If
         Get_EingabeParameter.NKL = StatikM_Berechnung_Obj.Statik_DIN_AnhangF_Obj.Get_NKL(txt_NKL.Text, ModulInitialisierenClass.CurCalModul.CurForm)
         ' The same rule applies as for the load duration: the caption is read from the button
@@ -547,7 +547,7 @@ Partial Public Class frm_Modul03
         If Get_EingabeParameter.NKL = 0 Then
             Get_EingabeParameter.NKL_Text = ""
         Else
-            Get_EingabeParameter.NKL_Text = SteuerelementIdentifizierenClass.Get_Control(Me, CStr(txt_NKL.Text)).Text
+            Get_EingabeParameter.NKL_Text = SteuerelementIdentifizierenClass.Get_Control(Me, txt_NKL.Text).Text
         End If
 
 
