@@ -385,10 +385,10 @@ Public Class frm_Modul05_SOLLAVO
 
             'Materialeigenschaften
             .MatKeyTimberElementSp = CStr(MaterialVerwObj.get_MaterialListIndex(dd_MatBauteil1.SelectedItem).Index)
-            .FKLKeyTimberElementSp = MaterialVerwObj.Liste1FKL(CInt(dd_FKLBauteil1.SelectedIndex)).Index
+            .FKLKeyTimberElementSp = MaterialVerwObj.Liste1FKL(dd_FKLBauteil1.SelectedIndex).Index
             .TimberElementSp.Predrilled = False
             .MatKeyTimberElementKb = CStr(MaterialVerwObj.get_MaterialListIndex(dd_MatBauteil2.SelectedItem).Index)
-            .FKLKeyTimberElementKb = MaterialVerwObj.Liste2FKL(CInt(dd_FKLBauteil2.SelectedIndex)).Index
+            .FKLKeyTimberElementKb = MaterialVerwObj.Liste2FKL(dd_FKLBauteil2.SelectedIndex).Index
             .TimberElementKb.Predrilled = False
 
             Dim CurControl As Control
@@ -584,10 +584,10 @@ Public Class frm_Modul05_SOLLAVO
                 txt_lSr.Text = "") Then
 
 				'Positionieren auf der TreeView
-				Dim myNode As TreeNode = MyTreeViewManagement.get_TreeNodeToBeSelected(CStr(txt_SrTyp.Text),
-																			CStr(txt_Kopfform.Text),
-																			CStr(txt_dSr.Text),
-																			CStr(txt_lSr.Text))
+				Dim myNode As TreeNode = MyTreeViewManagement.get_TreeNodeToBeSelected(txt_SrTyp.Text,
+																			txt_Kopfform.Text,
+																			txt_dSr.Text,
+																			txt_lSr.Text)
                 If Not IsNothing(myNode) Then
                     get_EingabeParameter()
                     myNode.EnsureVisible()
