@@ -368,7 +368,7 @@ Partial Public Class frm_Modul06_SOLLAVO
                 ' Tree_VM must have a selected node here. Its Tag indexes NodeList, and
                 ' FastenerListID gives the position in the connector list that the drawing
                 ' uses.
-                conListIndex = CType(MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID, Integer)
+                conListIndex = MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
                 GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
                 AusgabeTabulator.InitialisierePrinterPicDisplay(CType(CurSysBMP, Bitmap))
                 PrintArea.Clear(Color.White)
@@ -454,7 +454,7 @@ Partial Public Class frm_Modul06_SOLLAVO
 
 
         'prüfen ob Elemente im haupttragrichtung
-        M06_Object.HtRiegel = CBool(opt11A.Checked)
+        M06_Object.HtRiegel = opt11A.Checked
 
         'Mindestschraubenanzahl oben und unten
         M06_Object.Min_sSchrOK = 0
