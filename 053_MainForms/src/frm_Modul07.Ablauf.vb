@@ -381,13 +381,13 @@ Partial Public Class frm_Modul07
         If NachweisM07.Nutzung.LED = 0 Then
             NachweisM07.Nutzung.LED_Text = ""
         Else
-            NachweisM07.Nutzung.LED_Text = CStr(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(Me, txt_LED.Text).Text)
+            NachweisM07.Nutzung.LED_Text = SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(Me, txt_LED.Text).Text
         End If
         NachweisM07.Nutzung.NKL = StatikM_Berechnung_Obj.Statik_DIN_AnhangF_Obj.get_NKL(txt_NKL.Text, CurCalModul.CurForm)
         If NachweisM07.Nutzung.NKL = 0 Then
             NachweisM07.Nutzung.NKL_Text = ""
         Else
-            NachweisM07.Nutzung.NKL_Text = CStr(SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(Me, txt_NKL.Text).Text)
+            NachweisM07.Nutzung.NKL_Text = SteuerelementeIdentifizieren.SteuerelementIdentifizierenClass.Get_Control(Me, txt_NKL.Text).Text
         End If
 
         '-------------------------------------------------------------------------
