@@ -396,7 +396,7 @@ Public Class frm_Modul08_SOLLAVO
                     Me.Cursor = Cursors.Default
                 End If
                 ' This needs a selected tree node whose Tag indexes NodeList.
-                Dim CurNodeIndex As Integer = CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)
+                Dim CurNodeIndex As Integer = MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID
                 ' The system is drawn into CurSysBMP, the bitmap held in BMPCollection, before the
                 ' results are written.
                 PrintArea.Clear(Color.White)
@@ -536,12 +536,12 @@ Public Class frm_Modul08_SOLLAVO
                     ' An opening height below 0.3 h gives error 801, and one not below h gives
                     ' error 802. For h = 40, h_e = 10 is below 12, so it gives 801. A code is
                     ' written only while ErrorNr is 0, so the first error found stays.
-                    If CDbl(Val(txt_h_e.Text)) < 0.3 * CDbl(Val(txt_h.Text)) Then
+                    If Val(txt_h_e.Text) < 0.3 * Val(txt_h.Text) Then
                         If txt_h_e.ErrorNr = 0 Then txt_h_e.ErrorNr = 801
                     Else
                         If txt_h_e.ErrorNr >= 801 Then txt_h_e.ErrorNr = 0
                     End If
-                    If Not (CDbl(Val(txt_h_e.Text)) < CDbl(Val(txt_h.Text))) Then
+                    If Not (Val(txt_h_e.Text) < Val(txt_h.Text)) Then
                         If txt_h_e.ErrorNr = 0 Then txt_h_e.ErrorNr = 802
                     Else
                         If txt_h_e.ErrorNr > 802 Then txt_h_e.ErrorNr = 0
@@ -558,7 +558,7 @@ Public Class frm_Modul08_SOLLAVO
                     If txt_h.ErrorNr = 0 And txt_h_e.ErrorNr = 0 And txt_eps.ErrorNr = 0 Then
                         ' At 90 degrees, tan of the converted angle is very large but not
                         ' infinite, so the result is set to exactly 0.0 instead.
-                        If CDbl(Val(txt_eps.Text)) = 90 Then
+                        If Val(txt_eps.Text) = 90 Then
                             txt_l_eps.Text = "0.0"
                         Else
                             ' The overlap is (h - h_e) / tan(eps), with eps in degrees. For h =
@@ -568,8 +568,8 @@ Public Class frm_Modul08_SOLLAVO
                             AllgemeineRoutinenClass.KommaInPunkt(String.Format("{0:" & _
                                                              txt_l_eps.Format & _
                                                              "}", _
-                                                             (CDbl(Val(txt_h.Text)) - CDbl(Val(txt_h_e.Text))) / _
-                                                             Math.Tan(CDbl(Val(txt_eps.Text)) / 180 * Math.PI)))
+                                                             (Val(txt_h.Text) - Val(txt_h_e.Text)) / _
+                                                             Math.Tan(Val(txt_eps.Text) / 180 * Math.PI)))
 
                         End If
                     Else
@@ -593,7 +593,7 @@ Public Class frm_Modul08_SOLLAVO
                      txt_dSr.Text = "" Or _
                      txt_lSr.Text = "") Then
 
-                Dim tmpNode As TreeNode = MyTreeViewManagement.get_TreeNodeToBeSelected(CStr(txt_SrTyp.Text), CStr(txt_Kopfform.Text), CStr(txt_dSr.Text), CStr(txt_lSr.Text))
+                Dim tmpNode As TreeNode = MyTreeViewManagement.get_TreeNodeToBeSelected(txt_SrTyp.Text, txt_Kopfform.Text, txt_dSr.Text, txt_lSr.Text)
                 If Not IsNothing(tmpNode) Then
                     get_EingabeParameter()
                     tmpNode.EnsureVisible()
@@ -609,7 +609,7 @@ Public Class frm_Modul08_SOLLAVO
                         CalculationDone = True
                         Me.Cursor = Cursors.Default
                     End If
-                    Dim CurNodeIndex As Integer = CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)
+                    Dim CurNodeIndex As Integer = MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID
                     If M08_Object.MyConnectorList.ConnectorList(CurNodeIndex).ImgIndex = 1 Then
                         MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
                     End If
@@ -745,7 +745,7 @@ Public Class frm_Modul08_SOLLAVO
             boolFastenerBild = False
         Else
             boolFastenerBild = True
-            CurNodeIndex = CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)
+            CurNodeIndex = MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID
         End If
         PrintArea.Clear(Color.FromName("Control"))
         ' The remainder is 0 for image index 0 and 1 for image 1. The full drawing is used only
@@ -775,7 +775,7 @@ Public Class frm_Modul08_SOLLAVO
         '##############################################
         '### Übergabe der Berechnungsdexte an StatikMS
         '##############################################
-        AusgabeKonstruktor.OutputVariables = M08_Object.OutputObj.OutputVariablesM08(M08_Object, CInt(MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID))
+        AusgabeKonstruktor.OutputVariables = M08_Object.OutputObj.OutputVariablesM08(M08_Object, MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID)
 
         '##############################################
         '### Einlesen des Titels "Aufnehmbare_Kräfte"
