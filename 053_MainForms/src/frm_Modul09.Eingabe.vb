@@ -668,7 +668,7 @@ Partial Public Class frm_Modul09
 
         'Textbox-Zeilenweitergabe durchführen.
         If CurTbox.GrpIndex <> 0 Then
-            continueCheck(CInt(CurTbox.GrpIndex))
+            continueCheck(CurTbox.GrpIndex)
         End If
 
     End Sub
