@@ -159,7 +159,7 @@ Partial Public Class frm_Modul10
                 OldButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
             End If
         End If
-        If Not CBool(Button.Checked) Then
+        If Not Button.Checked Then
             Button.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         End If
         OldButton = Button
