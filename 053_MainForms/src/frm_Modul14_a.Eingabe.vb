@@ -445,9 +445,9 @@ Partial Public Class frm_Modul14_a
         Next
         If TypeOf CurControl Is MyControls.MyTextBox Then
             curKlasseM14 = CType(CurControl, MyControls.MyTextBox)
-            AddHandler CType(curKlasseM14, MyControls.MyTextBox).Enter, AddressOf TBoxM14Enter
-            AddHandler CType(curKlasseM14, MyControls.MyTextBox).TextChanged, AddressOf TBoxM14TextChanged
-            AddHandler CType(curKlasseM14, MyControls.MyTextBox).Leave, AddressOf TBoxM14Leave
+            AddHandler curKlasseM14.Enter, AddressOf TBoxM14Enter
+            AddHandler curKlasseM14.TextChanged, AddressOf TBoxM14TextChanged
+            AddHandler curKlasseM14.Leave, AddressOf TBoxM14Leave
             ColOfMyControlInM14.Add(curKlasseM14)
         End If
     End Sub
