@@ -436,7 +436,7 @@ Partial Public Class frm_Modul14_a
         Dim CurButton As Button = DirectCast(sender, Button)
         Dim KLED_Button_TagArr() As String
 
-        KLED_Button_TagArr = CType(Strings.Split(CStr(CurButton.Tag), "|"), String())
+        KLED_Button_TagArr = Strings.Split(CStr(CurButton.Tag), "|")
 
         Dim PropEinwirkung As StatikStructurenDefInterface.PrivatePropertiesContextMenuEinwirkungen = Statik_DIN1052_Abs7_1_2_Tab4_Obj.get_EinwirkungByID(CInt(KLED_Button_TagArr(0)))
         Dim Index As Integer
