@@ -133,13 +133,13 @@ Partial Public Class frm_Modul15
         NameOfCurTBox = tb.Name 'Important to paint the selected Textbox
         PicSystemImage.Invalidate()
 
-        TextBoxVerwaltungObj.TextBoxesEnter(CType(tb, MyTextBox))
+        TextBoxVerwaltungObj.TextBoxesEnter(tb)
     End Sub
 
     Private Sub TBoxM15TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim tb As MyTextBox = DirectCast(sender, MyTextBox)
 
-        TextBoxVerwaltungObj.TextBoxesChange(CType(tb, MyTextBox))
+        TextBoxVerwaltungObj.TextBoxesChange(tb)
 
         If CheckCurrentTextBox Then
 
@@ -197,7 +197,7 @@ Partial Public Class frm_Modul15
                 End If
             End If
         End If
-        frmMainMDI.SET_ErrorProvider(CType(tb, MyTextBox), tb.ErrorNr)
+        frmMainMDI.SET_ErrorProvider(tb, tb.ErrorNr)
 
         ' Any input other than the four screw boxes invalidates the chosen screw. The screw boxes
         ' are emptied, the tree is collapsed and CalculationDone is reset, so the all-screws proof
@@ -212,14 +212,14 @@ Partial Public Class frm_Modul15
         End If
         ' GrpIndex 0 means the box belongs to no panel button, so there is nothing to recheck.
         If tb.GrpIndex <> 0 Then
-            continueCheck(CInt(tb.GrpIndex))
+            continueCheck(tb.GrpIndex)
         End If
     End Sub
 
     Private Sub TBoxM15Leave(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim tb As MyTextBox = DirectCast(sender, MyTextBox)
 
-        TextBoxVerwaltungObj.TextBoxesLeave(CType(tb, MyTextBox))
+        TextBoxVerwaltungObj.TextBoxesLeave(tb)
 
         NameOfCurTBox = ""
         PicSystemImage.Invalidate()
