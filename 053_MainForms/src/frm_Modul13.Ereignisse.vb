@@ -288,10 +288,10 @@ Partial Public Class frm_Modul13
     End Sub
 
     ''' <summary>
-    ''' aa holds the node that was under the pointer at the last move, so the tooltip is only
+    ''' LastMovedTreeNode holds the node that was under the pointer at the last move, so the tooltip is only
     ''' rebuilt when the pointer reaches a different node.
     ''' </summary>
-    Private aa As TreeNode
+    Private LastMovedTreeNode As TreeNode
     Private Sub tree_VM_MouseMove(ByVal sender As System.Object, _
                        ByVal e As System.Windows.Forms.MouseEventArgs) Handles Tree_VM.MouseMove
 
@@ -304,16 +304,16 @@ Partial Public Class frm_Modul13
 
         If IsNothing(CurNode) Then
             ' CurNode point to nothing
-            If CurNode Is aa Then
+            If CurNode Is LastMovedTreeNode Then
                 Exit Sub
             Else
                 ' Moving over empty tree space stores Nothing. Returning to the same node
                 ' afterwards therefore sets its tooltip again.
-                aa = CurNode
+                LastMovedTreeNode = CurNode
             End If
         Else
             ' Curnode points to a spezific treenode
-            If CurNode Is aa Then
+            If CurNode Is LastMovedTreeNode Then
                 ' Still there
                 Exit Sub
             End If
@@ -325,7 +325,7 @@ Partial Public Class frm_Modul13
                 Else
                     frmMainMDI.ToolTip.RemoveAll()
                 End If
-                aa = CurNode
+                LastMovedTreeNode = CurNode
 
             Else
                 frmMainMDI.ToolTip.RemoveAll()
