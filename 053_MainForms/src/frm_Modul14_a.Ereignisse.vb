@@ -75,7 +75,7 @@ Partial Public Class frm_Modul14_a
         PicSystemImage.Invalidate()
     End Sub
 
-    Dim ad As TreeNode
+    Dim LastMovedTreeNode As TreeNode
 
     Private Sub Tree_VM_AfterSelect(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles Tree_VM.AfterSelect
         If CheckCurrentTextBox = True Then
@@ -104,15 +104,15 @@ Partial Public Class frm_Modul14_a
 
         Dim NodeAtPos As TreeNode = Tree_VM.GetNodeAt(Tree_VM.PointToClient(Control.MousePosition))
         If IsNothing(NodeAtPos) Then
-            ' Leaving all nodes resets ad, so moving back onto the same node shows its tooltip
+            ' Leaving all nodes resets LastMovedTreeNode, so moving back onto the same node shows its tooltip
             ' again.
-            If Not NodeAtPos Is ad Then
-                ad = NodeAtPos
+            If Not NodeAtPos Is LastMovedTreeNode Then
+                LastMovedTreeNode = NodeAtPos
             End If
         Else
-            ' The tooltip is updated only when the mouse reaches a different screw node. ad is not
+            ' The tooltip is updated only when the mouse reaches a different screw node. LastMovedTreeNode is not
             ' set for nodes without a numeric Tag, so those clear the tooltip on every move.
-            If Not NodeAtPos Is ad Then
+            If Not NodeAtPos Is LastMovedTreeNode Then
                 If IsNumeric(NodeAtPos.Tag) Then
                     AktElement = CInt(NodeAtPos.Tag)
                     If VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(AktElement).ToolTipText <> "" Then
@@ -120,7 +120,7 @@ Partial Public Class frm_Modul14_a
                     Else
                         frmMainMDI.ToolTip.RemoveAll()
                     End If
-                    ad = NodeAtPos
+                    LastMovedTreeNode = NodeAtPos
                 Else
                     frmMainMDI.ToolTip.RemoveAll()
                 End If
