@@ -80,17 +80,17 @@ Partial Public Class frm_Modul15
         End If
     End Sub
 
-    Private af As TreeNode
+    Private LastMovedTreeNode As TreeNode
     Private Sub tree_VM_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Tree_VM.MouseMove
         Dim tnLoopNode As TreeNode = Tree_VM.GetNodeAt(Tree_VM.PointToClient(Control.MousePosition))
         Dim NodeIndex As Integer
         If IsNothing(tnLoopNode) Then
-            ' With no node under the mouse, af is reset to Nothing, so returning to the same node
+            ' With no node under the mouse, LastMovedTreeNode is reset to Nothing, so returning to the same node
             ' shows its tooltip again.
-            If tnLoopNode IsNot af Then
-                af = tnLoopNode
+            If tnLoopNode IsNot LastMovedTreeNode Then
+                LastMovedTreeNode = tnLoopNode
             End If
-        ElseIf tnLoopNode IsNot af Then
+        ElseIf tnLoopNode IsNot LastMovedTreeNode Then
 
             'call Tooltips
 
@@ -101,7 +101,7 @@ Partial Public Class frm_Modul15
                 Else
                     frmMainMDI.ToolTip.RemoveAll()
                 End If
-                af = tnLoopNode
+                LastMovedTreeNode = tnLoopNode
             Else
                 frmMainMDI.ToolTip.RemoveAll()
             End If
