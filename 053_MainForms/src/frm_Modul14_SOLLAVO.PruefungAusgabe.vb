@@ -179,10 +179,10 @@ Partial Public Class frm_Modul14_SOLLAVO
         tblTextCode = DBCommands.getDataTableFromDB(SQL, DBCom.ConProgrDB)
         ' Zeilen übertragen   (Datenzeile Objekt vom Typ Datarow)
         RowTextCode = tblTextCode.Rows(0)
-        Dim JJJ As String = RowTextCode.Item("TextCode")
+        Dim Ausgabetext As String = RowTextCode.Item("TextCode")
 
         DerGraphics.Clear(PicErgebnis.BackColor)
-        Call AusgabeFormelObj.SendOutputToDisplay(DerGraphics, JJJ, BMPCollection, LogoBMP)
+        Call AusgabeFormelObj.SendOutputToDisplay(DerGraphics, Ausgabetext, BMPCollection, LogoBMP)
         DerGraphics.Dispose()
         PicErgebnis.Refresh()
         Me.Cursor = Cursors.Default
