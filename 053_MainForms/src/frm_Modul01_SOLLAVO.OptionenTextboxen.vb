@@ -574,12 +574,12 @@ Partial Public Class frm_Modul01_SOLLAVO
             ' the fields are cleared again.
             If txt_SrTyp.Text <> "" And txt_Kopfform.Text <> "" And txt_dSr.Text <> "" And txt_lSr.Text <> "" Then
 
-                Dim JsttNode As TreeNode
-                JsttNode = MyTreeViewManagement.get_TreeNodeToBeSelected(txt_SrTyp.Text, txt_Kopfform.Text, txt_dSr.Text, txt_lSr.Text)
-                If Not IsNothing(JsttNode) Then
+                Dim myNode As TreeNode
+                myNode = MyTreeViewManagement.get_TreeNodeToBeSelected(txt_SrTyp.Text, txt_Kopfform.Text, txt_dSr.Text, txt_lSr.Text)
+                If Not IsNothing(myNode) Then
                     get_EingabeParameter()
-                    JsttNode.EnsureVisible()
-                    Tree_VM.SelectedNode = JsttNode
+                    myNode.EnsureVisible()
+                    Tree_VM.SelectedNode = myNode
                     MyTreeViewManagement.set_SelectedTreeNodeIntoInfoBoxes(Tree_VM.SelectedNode, txt_SrTyp, txt_Kopfform, txt_dSr, txt_lSr, CheckCurrentTextBox)
 
                     If CalculationDone = False Then
