@@ -292,7 +292,7 @@ Partial Public Class frm_Modul01_DIN
 
         Dim curRadioButton As RadioButton
         Dim check As Boolean
-        Dim square As Boolean
+        Dim AktStatusP05 As Boolean
         Dim i As Integer
 
         Try
@@ -323,7 +323,7 @@ Partial Public Class frm_Modul01_DIN
 
         End If
 
-        square = True
+        AktStatusP05 = True
         check = True
 
         ' btn_P05 needs the first four groups free of errors. btn_P06 additionally needs the
@@ -331,7 +331,7 @@ Partial Public Class frm_Modul01_DIN
         For i = 1 To 4
             curRadioButton = ColOfPanelButtons.Item(i - 1)
             If curRadioButton.ImageIndex = Val(curRadioButton.Tag) + 1 Then
-                square = False
+                AktStatusP05 = False
                 check = False
                 Exit For
             End If
@@ -343,7 +343,7 @@ Partial Public Class frm_Modul01_DIN
 
         End If
 
-        btn_P05.Enabled = square
+        btn_P05.Enabled = AktStatusP05
 
         btn_P06.Enabled = check
 
