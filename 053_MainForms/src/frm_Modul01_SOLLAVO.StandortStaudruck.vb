@@ -94,10 +94,10 @@ Partial Public Class frm_Modul01_SOLLAVO
     Private Sub Staudruck_Schreiben()
 
         Dim Zone As Integer
-        Dim qrefAus As Double = Val(Me.txt_optHoehe.Text)
-        If qrefAus <= 8.0 Then   'Zone 1
+        Dim Hoehe As Double = Val(Me.txt_optHoehe.Text)
+        If Hoehe <= 8.0 Then   'Zone 1
             Zone = 1
-        ElseIf qrefAus <= 18.0 Then ' Zone 2
+        ElseIf Hoehe <= 18.0 Then ' Zone 2
             Zone = 2
         Else
             Zone = 3
