@@ -111,22 +111,22 @@ Partial Public Class frm_Modul01_GALDETRA
         'erfassen von Änderungen der TextBoxes (opt_g1-4)
         'Änderungen der Checked Eigenschaft
         If TypeOf sender Is RadioButton Then
-            Dim grpBox As RadioButton = sender
-            If grpBox.Checked And Not (txt_optg.Text = grpBox.Name) Then
-                txt_optg.Text = grpBox.Name
+            Dim rb As RadioButton = sender
+            If rb.Checked And Not (txt_optg.Text = rb.Name) Then
+                txt_optg.Text = rb.Name
             End If
             Dim g_Text As String, g_vorgabe As String, deaktiv As Boolean
             ' opt_g4 is free entry with cleared, enabled fields. Other buttons take the caption
             ' from character 17 on and the value from Tag, and lock both fields.
-            If grpBox.Name = "opt_g4" Then
+            If rb.Name = "opt_g4" Then
                 'sonst (andere Auswahl)
                 g_Text = ""
                 g_vorgabe = ""
                 deaktiv = True
             Else
-                g_Text = grpBox.Text
+                g_Text = rb.Text
                 g_Text = Mid(g_Text, 17)
-                g_vorgabe = grpBox.Tag
+                g_vorgabe = rb.Tag
                 deaktiv = False
             End If
 
@@ -135,7 +135,7 @@ Partial Public Class frm_Modul01_GALDETRA
             txt_gText.Enabled = deaktiv
             txt_g.Text = g_vorgabe
             txt_g.Enabled = deaktiv
-            RadioButtonCheckedChanced(grpBox)
+            RadioButtonCheckedChanced(rb)
         End If
 
     End Sub
