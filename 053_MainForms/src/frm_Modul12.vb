@@ -265,8 +265,8 @@ Public Class frm_Modul12
         Me.ColOfPanels.Add(Me.P05)
         'Optionen der Buttonpanels inititialisieren
         For i = 0 To Me.ColOfPanels.Count - 1
-            Dim Btn As Panel = ColOfPanels(i)
-            With Btn
+            Dim ActPanel As Panel = ColOfPanels(i)
+            With ActPanel
                 ' All panels share one position to the right of the button column. Only the one
                 ' for the clicked button is made visible.
                 .Top = 0
