@@ -292,7 +292,7 @@ Partial Public Class frm_Modul09_SOLLAVO
             If TypeOf (sender) Is System.Windows.Forms.Button Then
                 Dim MyPanelButton As System.Windows.Forms.Button = DirectCast(sender, System.Windows.Forms.Button)
                 Dim j As Integer
-                Dim Step_Renamed As Integer
+                Dim CurStep As Integer
                 Dim CurPanel As System.Windows.Forms.Panel
 
                 ' The panel number comes from the last two characters of the button name, so
@@ -305,7 +305,7 @@ Partial Public Class frm_Modul09_SOLLAVO
                 ' down if they are up (Tag 0). Headers sit 25 px apart and a panel is 290 px high.
                 ' A panel that moved down therefore starts at 25 + 270 = 295 px below the one
                 ' above it, leaving a 5 px gap under the open panel.
-                For Step_Renamed = 1 To 54
+                For CurStep = 1 To 54
                     For j = 1 To ColOfPanels.Count
                         If j <= CurPanelNr Then
                             CurPanel = ColOfPanels(j - 1)
@@ -313,17 +313,17 @@ Partial Public Class frm_Modul09_SOLLAVO
                                 CurPanel.Top = CurPanel.Top - 5
                                 ' The Tag flips only on the last step. The test above must see the
                                 ' old state for all 54 steps.
-                                If Step_Renamed = 54 Then CurPanel.Tag = 0
+                                If CurStep = 54 Then CurPanel.Tag = 0
                             End If
                         Else
                             CurPanel = ColOfPanels(j - 1)
                             If CurPanel.Tag = 0 Then
                                 CurPanel.Top = CurPanel.Top + 5
-                                If Step_Renamed = 54 Then CurPanel.Tag = 1
+                                If CurStep = 54 Then CurPanel.Tag = 1
                             End If
                         End If
                     Next j
-                Next Step_Renamed
+                Next CurStep
 
                 ' The calculation runs once per input state. CalculationDone is reset in
                 ' TBoxM09TextChanged whenever a non-screw input changes.
