@@ -65,4 +65,28 @@ Public Class ProjektDateiTests
         IO.Directory.Delete(Projekt.FileDirectory, True)
     End Sub
 
+    <Fact>
+    Public Sub VersionsKonverter_AlteSollavoVorlageBehaeltProjektBeschreibung()
+        Dim Ordner As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        For Each Datei In {"struc_dbb.pbdb", "file_temp.pbdb"}
+            IO.File.Copy(AppDomain.CurrentDomain.BaseDirectory & "\" & Datei, Ordner & "\" & Datei)
+        Next
+        Dim DBCom = NeueDBCom(Ordner & "\", VM_DB:=Nothing)
+        DBCom.FIRM = "SOLLAVO"
+        DBCommands.Ausfuehren("ALTER TABLE Tab_KonvertPosData ADD COLUMN [V-SOLLAVO-14-09-2011] TEXT", DBCom.ConProgrDB)
+        DBCommands.Ausfuehren("ALTER TABLE Tab_KonvertPosData ADD COLUMN [V-SOLLAVO-30-07-2007] TEXT", DBCom.ConProgrDB)
+        Dim Projekt As New PrivateProjectProperties With {.ProjectName = "Alt", .FileDirectory = Ordner, .FileName = Ordner & "\Alt.pbdb"}
+        IO.File.Copy(Ordner & "\file_temp.pbdb", Projekt.FileName)
+        DBCom.ProjektDatenbankenInitialisieren(Projekt.FileName)
+        DBCommands.Ausfuehren("DROP TABLE Tab_ProjektEigenschaften", DBCom.ConProjectDB)
+        DBCommands.Ausfuehren("CREATE TABLE Tab_ProjektEigenschaften (ProjektName TEXT, ProjektBeschreibung TEXT, ErstellungsDatum TEXT)", DBCom.ConProjectDB)
+        DBCommands.Ausfuehren("INSERT INTO Tab_ProjektEigenschaften (ProjektName, ProjektBeschreibung) VALUES ('Alt', 'Halle Nord')", DBCom.ConProjectDB)
+
+        Dim Konverter As New VersionsKonverterClass With {.DBCom = DBCom}
+        Konverter.ProjektInAktuelleVersionKonvertieren(Projekt)
+        Assert.Equal("V-SOLLAVO-14-09-2011", Konverter.get_ProjectTemplateVersion())
+        Assert.Equal("Halle Nord", DBCommands.getDataTableFromDB("SELECT Wert FROM Tab_ProjektEigenschaften WHERE ProjektEigenschaft='ProjektBeschreibung'", DBCom.ConProjectDB).Rows(0)(0))
+        IO.Directory.Delete(Ordner, True)
+    End Sub
+
 End Class

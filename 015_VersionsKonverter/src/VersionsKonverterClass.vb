@@ -116,7 +116,7 @@ Public Class VersionsKonverterClass
             ' A missing creation date falls back to today.
             ObjDate = IIf(IsDBNull(_DataTable.Rows(0).Item("ErstellungsDatum")), Today, _DataTable.Rows(0).Item("ErstellungsDatum"))
             DBCom.ProjektEigenschaftSetzen("ErstellungsDatum", ObjDate.ToString("dd.MM.yyyy"))
-            DBCom.ProjektEigenschaftSetzen("ProjektBeschreibung", Today.ToString("dd.MM.yyyy"))
+            DBCom.ProjektEigenschaftSetzen("BearbeitungsDatum", Today.ToString("dd.MM.yyyy"))
         End If
 
         For Each _Item As DataRow In _DataTabelleName.Rows()
