@@ -309,7 +309,8 @@ Public Class Beam2d
             Return _u
         End Get
         Set(ByVal value As Double())
-            Array.Copy(value, _pos(0), _u, 0, _pos(1) - _pos(0))
+            Array.Copy(value, _pos(0), _u, 0, _dof)
+            Array.Copy(value, _pos(1), _u, _dof, _dof)
         End Set
     End Property
 
