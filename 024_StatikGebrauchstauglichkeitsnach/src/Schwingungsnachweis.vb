@@ -176,6 +176,9 @@ Public Class Schwingungsnachweis
         My_EI_By = 0
         ' Ermittlung der Verbindungsmittel
         S_Connector = a ^ 2 * 1.0 * K_ser
+        ' 1. Berechnung von EI_ef
+        My_EI_Bef = My_EI_Bx / (1 + PI ^ 2 * My_EI_Bx / (S_Connector * L_0 ^ 2))
+        My_EI_ef = My_EI_Ax + My_EI_Bef
         ' 2. Berechung von ALPHA
         My_ALFA = b_Feld / L_0 * (My_EI_ef / EI_1) ^ 0.25
         ' 3. Berechung von f_0
