@@ -171,8 +171,8 @@ Public Class Schwingungsnachweis
         ' Steifigkeiten
         My_EI_Ax = EI_1 + EI_2
         My_EI_Ay = EI_1
-        ' With EA_1 = EA_2 = EA this reduces to EA·a/2.
-        My_EI_Bx = EA_1 * EA_2 * a / (EA_1 + EA_2)
+        ' With EA_1 = EA_2 = EA this reduces to EA·a²/2.
+        My_EI_Bx = EA_1 * EA_2 * a ^ 2 / (EA_1 + EA_2)
         My_EI_By = 0
         ' Ermittlung der Verbindungsmittel
         S_Connector = a ^ 2 * 1.0 * K_ser
