@@ -104,10 +104,10 @@ Public Class Schwingungsnachweis
         My_wF = L_0 ^ 3 / (48 * EI_2)
         ' ^ -1 takes the reciprocal of the whole bracket.
         My_vImpuls = (m * e_Balken * L_0 / 2 * My_GAMMA + 50) ^ -1
-        ' By precedence the exponent is Xi/f1 − 1, not 1/(f1·Xi − 1).
-        My_bImpuls = My_vImpuls ^ (1 / My_f1 * My_Xi - 1)
+        ' From v ≤ b^(f1·Xi − 1): b = v^(1/(f1·Xi − 1)).
+        My_bImpuls = My_vImpuls ^ (1 / (My_f1 * My_Xi - 1))
         My_vFerse = 55 * My_vImpuls
-        My_bFerse = (My_vFerse / 6) ^ (1 / My_f1 * My_Xi - 1)
+        My_bFerse = (My_vFerse / 6) ^ (1 / (My_f1 * My_Xi - 1))
         ' Same formula as in the slab case. It depends on Xi, GAMMA and the inputs, not on the
         ' frequency.
         My_aBschleunigung = 56 / (m * b_Feld * L_0 * My_GAMMA * My_Xi)
@@ -190,9 +190,9 @@ Public Class Schwingungsnachweis
         ' 6. Ermittlung von w_f
         My_wF = L_0 ^ 3 / (48 * My_b_F * My_EI_ef)
         My_vImpuls = Sqrt(40 / My_f0) * (2.4 * My_ALFA / (m * b_Feld * L_0 * My_GAMMA))
-        My_bImpuls = My_vImpuls ^ (1 / My_f1 * My_Xi - 1)
+        My_bImpuls = My_vImpuls ^ (1 / (My_f1 * My_Xi - 1))
         My_vFerse = 950 * My_ALFA / (My_f0 * m * b_Feld * L_0 * My_GAMMA)
-        My_bFerse = (My_vFerse / 6) ^ (1 / My_f1 * My_Xi - 1)
+        My_bFerse = (My_vFerse / 6) ^ (1 / (My_f1 * My_Xi - 1))
         My_aBschleunigung = 56 / (m * b_Feld * L_0 * My_GAMMA * My_Xi)
 
     End Sub
