@@ -100,6 +100,28 @@ Public Class ModulM0601Tests
         Assert.Equal(1800000.0F, Ber.SchwingungsNachweis.EA_1)
     End Sub
 
+    <Fact>
+    Public Sub Schwingungsnachweis_Flaechendecke_Handwert()
+        ' A slab per mm of width (N, mm): concrete EI 2.5e9, EA 3e6 on a board stack EI 7.5e9, EA 3e6,
+        ' centroids a = 150 apart, K_ser 2, span 5 m, m 2.5e-7, field 4 m wide, wet screed (Xi 0.01).
+        ' EI_A = 1e10, EI_B = 3e6 · 3e6 / 6e6 · 150² = 3.375e10, S = 150² · 2 = 45000, EI_ef = 1e10 +
+        ' 3.375e10 / (1 + π² · 3.375e10 / (45000 · 5000²)) = 3.604e10; f_0 = π / (2 · 5000²) ·
+        ' √(3.604e10 / 2.5e-7) = 23.86 Hz, alpha = 0.8 · (3.604e10 / 2.5e9)^0.25 = 1.5588, f_1 = f_0 ·
+        ' √(1 + 1 / alpha) = 30.56 Hz; v = √(40 / f_0) · 2.4 · alpha / (m · b · L) = 0.9689, b = v^(1 /
+        ' (f_1 · 0.01 - 1)) = 1.047.
+        Dim S As New StatikGebrauchstauglichkeitsnachweise.Schwingungsnachweis With {.EI_1 = 2500000000.0F, .EA_1 = 3000000, .EI_2 = 7500000000.0F, .EA_2 = 3000000, .a = 150, .K_ser = 2, .L_0 = 5000, .m = 0.00000025F, .b_Feld = 4000}
+        S.SchwingungsnachweisFlaechendecke()
+        Assert.Equal(23.86, S.f_0, 2)
+        Assert.Equal(30.56, S.f_1, 2)
+        Assert.Equal(1.047, S.bImpuls, 3)
+        ' A beam floor, C24 about 12/24 at e = 625: f_1 = π / (2 · 5000²) · √(1.5e12 / (2.5e-7 · 625))
+        ' = 6.156 Hz, v = 1 / (2.5e-7 · 625 · 2500 + 50) = 0.019845, b = v^(1 / (f_1 · 0.01 - 1)) = 65.17.
+        S = New StatikGebrauchstauglichkeitsnachweise.Schwingungsnachweis With {.EI_2 = 1.5E+12F, .e_Balken = 625, .L_0 = 5000, .m = 0.00000025F, .b_Feld = 4000}
+        S.SchwingungsnachweisBalkendecke()
+        Assert.Equal(6.156, S.f_1, 3)
+        Assert.Equal(65.17, S.bImpuls, 2)
+    End Sub
+
     Private Shared Function Feld(ByVal Obj As Object, ByVal Name As String) As Object
         Return Obj.GetType().GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(Obj)
     End Function
