@@ -256,7 +256,10 @@ Partial Public Class frm_Modul13
             ElseIf CurPanelNr = 5 Then
                 If Not (CalculationDone) Then
                     Me.Cursor = Cursors.WaitCursor
+                    Call get_EingabeParameter()
+                    StatikM_Berechnung_Obj.Nachweis_M13_ForAllScrews(NachweisM13, ModulInitialisierenClass.CurCalModul.Key)
                     CalculationDone = True
+                    VM_TreeVerwaltenClass.CheckMainNodes(Tree_VM)
                     Me.Cursor = Cursors.Default
                 End If
                 ' This needs a selected node in Tree_VM. If SelectedNode is Nothing, reading Tag
