@@ -272,7 +272,7 @@ Partial Public Class frm_Modul03_PRIROTO
             End If
         Next
         opt16A.Checked = True
-        Me.txt_Schichtfolge.Text = "opt16A"
+        Me.txt_Vorgebohrt.Text = "opt16A"
 
         For Each tmp_Control In grp15.Controls
             If TypeOf (tmp_Control) Is RadioButton Then
