@@ -99,8 +99,8 @@ Partial Public Class frm_Modul03_SOLLAVO
             End If
         Next
         '***********************************************************************************************
-        opt11A.Checked = True
-        Me.txt_Schnittigkeit.Text = "opt11A"
+        opt12A.Checked = True
+        Me.txt_Scherfugen.Text = "opt12A"
 
 
         '***********************************************************************************************
