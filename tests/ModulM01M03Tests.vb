@@ -249,10 +249,19 @@ Public Class ModulM01M03Tests
         Initialisieren("Modul01")
         ' 4 + 20 + 2.4 = 26.4 cm at 30° need 30.5 + 4 cm: longer than every screw.
         Dim M01 = EingabeM01(20)
+        Dim Ber = BerechnungM01()
         ' Message 10101 follows ("no solution"); it is closed if it shows.
-        MitMeldung(Sub() BerechnungM01().Nachweis_M01_ForAllScrews(M01, 0, 0, ""))
-        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec MZS Duo", 0.8, 30)).VM_Node.ImageIndex)
+        MitMeldung(Sub() Ber.Nachweis_M01_ForAllScrews(M01, 0, 0, ""))
+        Dim Sr = Schraube("DoTec MZS Duo", 0.8, 30)
+        Assert.Equal(1, VM_TreeVerwaltenClass.SrListe(Sr).VM_Node.ImageIndex)
         Assert.Equal("Schraubengeometrie", M01.Berechnung.VersagensUrsache)
+        ' Neither the chosen nor the other arrangement holds: the report says so and stays empty.
+        Dim Aus As New StatikM01_Ausgabe With {.StatikM_Berechnung_Obj = Ber, .CurSachbearbeiter = Sachbearbeiter()}
+        For Each VarId In {1, 3}
+            M01.VarId = VarId
+            Assert.Contains("keine Lösung", MitMeldung(Sub() Aus.set_OutputVariablesM01(M01, Sr, "Haus")))
+            Assert.Equal(0, AusgabeKonstruktor.OutputVariables.Count)
+        Next
     End Sub
 
     ''' <summary>

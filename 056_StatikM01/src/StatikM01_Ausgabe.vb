@@ -73,15 +73,16 @@ Public Class StatikM01_Ausgabe
         Dim FIRM As String
         Dim aSr4 As Single
         Dim tmp As String
+        Dim CheckNachweis As Boolean
 
         'Teil Steuern
         If CurVar.VarId = 3 Then
             ' Variant 3 runs its own proof and is never switched to another variant.
-            StatikM_Berechnung_Obj.NachweisM01Steuern(CurVar, VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(SchraubenIndex))
+            CheckNachweis = StatikM_Berechnung_Obj.NachweisM01Steuern(CurVar, VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(SchraubenIndex))
         Else
             ' SchraubenIndex must be a valid index into SrListe, since every screw value below is
             ' read through it.
-            Dim CheckNachweis As Boolean = StatikM_Berechnung_Obj.NachweisBefestigungAufsparrenDaemmungOK(CurVar, VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(SchraubenIndex), CurVar.VarId)
+            CheckNachweis = StatikM_Berechnung_Obj.NachweisBefestigungAufsparrenDaemmungOK(CurVar, VMTreeVerwalten.VM_TreeVerwaltenClass.SrListe(SchraubenIndex), CurVar.VarId)
             If CheckNachweis = False Then
                 'Variante passt nicht, folglich auf die andere Variante wechseln
                 Call StatikM_Berechnung_Obj.MBox.ShowMyMessage(10102)
@@ -99,6 +100,12 @@ Public Class StatikM01_Ausgabe
 
         'OutputVariabeln Liste löschen
         Ausgabe.AusgabeKonstruktor.OutputVariables.Clear()
+        ' If no variant passes for this screw, the list stays empty after the "no solution"
+        ' message.
+        If CheckNachweis = False Then
+            Call StatikM_Berechnung_Obj.MBox.ShowMyMessage(10101)
+            Exit Sub
+        End If
         ' The list is cleared first, so each call writes a fresh set of keys for the template.
         With Ausgabe.AusgabeKonstruktor.OutputVariables
             .Add("HeadLine1", CurVar.Eingabe.SrAnordnung)
