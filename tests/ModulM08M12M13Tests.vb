@@ -321,6 +321,44 @@ Public Class ModulM08M12M13Tests
         Assert.Equal("Muster", V("NameSB"))
     End Sub
 
+    ''' <summary>
+    ''' As frm_Modul13_SOLLAVO.get_EingabeParameter fills it: GL24h 12/12 cm on GL24h 12/24 cm, screws at
+    ''' 90°, span 4 m, g = 1 and q = 2 kN/m, NKL 1 (the SOLLAVO databases are not shipped, so the
+    ''' calculation opens the MELLENIA ones).
+    ''' </summary>
+    <Fact>
+    Public Sub M13Iso_Verbundtraeger_NettoquerschnittInDerAusgabe()
+        Initialisieren("Modul13")
+        Dim M13 As StatikM13.StatikM13_BerechnungIso
+        With NormEinstellungen.NormEinstellungenClass.CurrentNorm
+            M13 = New StatikM13.StatikM13_BerechnungIso("MELLENIA", "D", "D", "D", .NormKennung_TIMBER, .KennungNAD_EC5, .NormKennung_LOADS, .KennungNAD_EC1)
+        End With
+        With M13
+            .TimberElementSub.Querschnittswerte.b = 12 : .TimberElementSub.Querschnittswerte.h = 24 : .TimberElementSub.Querschnittswerte.t_Fastener = 24
+            .TimberElementTop.Querschnittswerte.b = 12 : .TimberElementTop.Querschnittswerte.h = 12 : .TimberElementTop.Querschnittswerte.t_Fastener = 12
+            .MatKeyTimberElementSub = "3" : .FKLKeyTimberElementSub = "4"
+            .MatKeyTimberElementTop = "3" : .FKLKeyTimberElementTop = "4"
+            .MatKeyTimberElementLayer = "0" : .FKLKeyTimberElementLayer = "5"
+            .NKL_ID = 1 : .NKL_Text = "NKL 1"
+            .ExternalLoads(0) = 0.01 : .ExternalLoads(1) = 0.02
+            .StandardLoadEffectsIndexList(0) = 201 : .StandardLoadEffectsIndexList(1) = 305 : .StandardLoadEffectsIndexList(2) = 305
+            .TopToBottom = True : .AngleGRAD_Fasterner = 90 : .FastenerPosition = 2 : .L_Sys = 400
+        End With
+        ' The screws are rated as the full-thread type 614, as in M13_Verbundtraeger_HandwertUndAusgabe.
+        For Each C In M13.MyConnectorList.ConnectorList
+            C.VM_ID = 614
+        Next
+        M13.Nachweis_M13_ForAllScrews()
+        Dim Sr = M13.MyConnectorList.ConnectorList.FindIndex(Function(c) c.KopfformID = "Zylinderkopf")
+        Assert.True(M13.MyConnectorList.ConnectorList(Sr).VM_Okay)
+        Dim V = M13.OutputObj.OutputVariablesM13(M13, Sr)
+        ' By hand, 8x200 through the upper 12 cm into the lower part, 8 cm deep: A_n = 288 - 8 · 0.8
+        ' = 281.6 cm², Iy_n = 13824 - (0.8 · 8³/12 + 8² · 6.4) = 13380.3 cm⁴ (hole centre 8 cm off the
+        ' axis); the upper part loses 12 · 0.8 = 9.6 cm² and 0.8 · 12³/12 = 115.2 cm⁴.
+        Assert.Equal({"288.0", "281.6", "13380.3"}, {V("A1"), V("An1"), V("Iyn1")})
+        Assert.Equal({"134.4", "1612.8"}, {V("An2"), V("Iyn2")})
+    End Sub
+
     <Fact>
     Public Sub M13_BiegespannungZuHoch_SchraubeUngeeignet()
         Initialisieren("Modul13")

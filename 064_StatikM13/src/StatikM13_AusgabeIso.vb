@@ -418,10 +418,10 @@ Public Class StatikM13_AusgabeIso
             .Add("b" & (CurIndex + 1), curTimberElement.Querschnittswerte.b.ToString("0.0"))
             .Add("h" & (CurIndex + 1), curTimberElement.Querschnittswerte.h.ToString("0.0"))
             .Add("A" & (CurIndex + 1), curTimberElement.Querschnittswerte.A.ToString("0.0"))
-            .Add("An" & (CurIndex + 1), curTimberElement.Querschnittswerte.ToString()("0.0"))
+            .Add("An" & (CurIndex + 1), curTimberElement.Querschnittswerte.A_n.ToString("0.0"))
             .Add("Wy" & (CurIndex + 1), curTimberElement.Querschnittswerte.Wy_o.ToString("0.0"))
             .Add("Iy" & (CurIndex + 1), curTimberElement.Querschnittswerte.Iy.ToString("0.0"))
-            .Add("Iyn" & (CurIndex + 1), curTimberElement.Querschnittswerte.ToString()("0.0"))
+            .Add("Iyn" & (CurIndex + 1), curTimberElement.Querschnittswerte.Iy_n.ToString("0.0"))
 
 
             .Add("Mat" & (CurIndex + 1), curTimberElement.MaterialProperties.MaterialName)
