@@ -81,6 +81,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenObenXY
         _kreisausschnitte = kreisausschnitte
         _brushAussen = GetMySolidBrush(brushColor, brushOpacity)
         _brushInnen = _brushAussen
+        _mainViewport = mainViewport
     End Sub
 
     Public Sub New( _
@@ -97,6 +98,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenObenXY
         _kreisausschnitte = kreisausschnitte
         _brushAussen = brushObj
         _brushInnen = brushObj
+        _mainViewport = mainViewport
     End Sub
 
     Public Sub New( _
@@ -114,6 +116,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenObenXY
         _kreisausschnitte = kreisausschnitte
         _brushAussen = brushAussen
         _brushInnen = brushInnen
+        _mainViewport = mainViewport
     End Sub
 
 #End Region
@@ -257,6 +260,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
         _kreisausschnitte = kreisausschnitte
         _brushAussen = GetMySolidBrush(brushColor, brushOpacity)
         _brushInnen = _brushAussen
+        _mainViewport = mainViewport
     End Sub
 
     Public Sub New( _
@@ -273,6 +277,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
         _kreisausschnitte = kreisausschnitte
         _brushAussen = brushObj
         _brushInnen = brushObj
+        _mainViewport = mainViewport
     End Sub
 
     Public Sub New( _
@@ -290,6 +295,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
         _kreisausschnitte = kreisausschnitte
         _brushAussen = brushAussen
         _brushInnen = brushInnen
+        _mainViewport = mainViewport
     End Sub
 
 #End Region
