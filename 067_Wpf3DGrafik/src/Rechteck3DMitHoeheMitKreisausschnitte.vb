@@ -137,17 +137,19 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenObenXY
         Dim point3 As Point3D
         Dim point4 As Point3D
 
-        ' The base uses the single-brush constructor, so its front and back both get BrushAussen.
-        Rechteck = New RechteckMitKreisAusschnitteXY(Laenge, Breite, Kreisausschnitte, BrushAussen, MainViewport)
+        ' The base's front side faces -z, out of the box, so it gets BrushAussen and its back BrushInnen.
+        Rechteck = New RechteckMitKreisAusschnitteXY(Laenge, Breite, Kreisausschnitte, BrushAussen, BrushInnen, MainViewport)
         Rechteck.KonfiguriereForm(segments1, segments2)
         Add(Rechteck.Model)
 
         ' This wall lies in the plane y = 0 and spans x from 0 to Laenge and z from 0 to Hoehe.
+        ' Viereck gives its first brush to the front side. That side faces into the box for every
+        ' wall but the one at x = 0, so the order of the brushes keeps BrushAussen outside.
         point1 = New Point3D(0, 0, 0)
         point2 = New Point3D(0, 0, Hoehe)
         point3 = New Point3D(Laenge, 0, Hoehe)
         point4 = New Point3D(Laenge, 0, 0)
-        V1 = New Viereck(point1, point2, point3, point4, BrushAussen, MainViewport)
+        V1 = New Viereck(point1, point2, point3, point4, BrushInnen, BrushAussen, MainViewport)
         V1.KonfiguriereForm(0, 0)
         Add(V1.Model)
 
@@ -156,7 +158,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenObenXY
         point2 = New Point3D(0, 0, Hoehe)
         point3 = New Point3D(0, Breite, Hoehe)
         point4 = New Point3D(0, Breite, 0)
-        V2 = New Viereck(point1, point2, point3, point4, BrushAussen, MainViewport)
+        V2 = New Viereck(point1, point2, point3, point4, BrushAussen, BrushInnen, MainViewport)
         V2.KonfiguriereForm(0, 0)
         Add(V2.Model)
 
@@ -166,7 +168,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenObenXY
         point2 = New Point3D(Laenge, 0, Hoehe)
         point3 = New Point3D(Laenge, Breite, Hoehe)
         point4 = New Point3D(Laenge, Breite, 0)
-        V3 = New Viereck(point1, point2, point3, point4, BrushAussen, MainViewport)
+        V3 = New Viereck(point1, point2, point3, point4, BrushInnen, BrushAussen, MainViewport)
         V3.KonfiguriereForm(0, 0)
         Add(V3.Model)
 
@@ -176,7 +178,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenObenXY
         point2 = New Point3D(Laenge, Breite, 0)
         point3 = New Point3D(Laenge, Breite, Hoehe)
         point4 = New Point3D(0, Breite, Hoehe)
-        V4 = New Viereck(point1, point2, point3, point4, BrushAussen, MainViewport)
+        V4 = New Viereck(point1, point2, point3, point4, BrushInnen, BrushAussen, MainViewport)
         V4.KonfiguriereForm(0, 0)
         Add(V4.Model)
 
@@ -317,8 +319,8 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
         Dim point4 As Point3D
         Dim Rechteck_model As Model3D
 
-        ' The base uses the single-brush constructor, so its front and back both get BrushAussen.
-        Rechteck = New RechteckMitKreisAusschnitteXY(Laenge, Breite, Kreisausschnitte, BrushAussen, MainViewport)
+        ' The base's front side faces -z, into the box below it, so it gets BrushInnen and its back BrushAussen.
+        Rechteck = New RechteckMitKreisAusschnitteXY(Laenge, Breite, Kreisausschnitte, BrushInnen, BrushAussen, MainViewport)
         Rechteck.KonfiguriereForm(segments1, segments2)
         ' Rechteck_model refers to the same object as Rechteck.Model. The transform applied
         ' through it is therefore part of what Add receives below.
@@ -329,11 +331,13 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
         Add(Rechteck.Model)
 
         ' This wall lies in the plane y = 0 and spans x from 0 to Laenge and z from 0 to Hoehe.
+        ' Viereck gives its first brush to the front side. That side faces into the box for every
+        ' wall but the one at x = 0, so the order of the brushes keeps BrushAussen outside.
         point1 = New Point3D(0, 0, 0)
         point2 = New Point3D(0, 0, Hoehe)
         point3 = New Point3D(Laenge, 0, Hoehe)
         point4 = New Point3D(Laenge, 0, 0)
-        V1 = New Viereck(point1, point2, point3, point4, BrushAussen, MainViewport)
+        V1 = New Viereck(point1, point2, point3, point4, BrushInnen, BrushAussen, MainViewport)
         V1.KonfiguriereForm(0, 0)
         Add(V1.Model)
 
@@ -342,7 +346,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
         point2 = New Point3D(0, 0, Hoehe)
         point3 = New Point3D(0, Breite, Hoehe)
         point4 = New Point3D(0, Breite, 0)
-        V2 = New Viereck(point1, point2, point3, point4, BrushAussen, MainViewport)
+        V2 = New Viereck(point1, point2, point3, point4, BrushAussen, BrushInnen, MainViewport)
         V2.KonfiguriereForm(0, 0)
         Add(V2.Model)
 
@@ -352,7 +356,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
         point2 = New Point3D(Laenge, 0, Hoehe)
         point3 = New Point3D(Laenge, Breite, Hoehe)
         point4 = New Point3D(Laenge, Breite, 0)
-        V3 = New Viereck(point1, point2, point3, point4, BrushAussen, MainViewport)
+        V3 = New Viereck(point1, point2, point3, point4, BrushInnen, BrushAussen, MainViewport)
         V3.KonfiguriereForm(0, 0)
         Add(V3.Model)
 
@@ -362,7 +366,7 @@ Public Class RechteckMitHoeheMitKreisAusschnitteKantenUntenXY
         point2 = New Point3D(Laenge, Breite, 0)
         point3 = New Point3D(Laenge, Breite, Hoehe)
         point4 = New Point3D(0, Breite, Hoehe)
-        V4 = New Viereck(point1, point2, point3, point4, BrushAussen, MainViewport)
+        V4 = New Viereck(point1, point2, point3, point4, BrushInnen, BrushAussen, MainViewport)
         V4.KonfiguriereForm(0, 0)
         Add(V4.Model)
 
