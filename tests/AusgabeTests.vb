@@ -39,4 +39,20 @@ Public Class AusgabeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BildMitHoeheInProzentDerSeite()
+        ' HEIGHT=50 on a page 200 high draws the picture 100 high, and ADD_DY moves on by as much.
+        Using seite As New Bitmap(400, 200), bild As New Bitmap(40, 20), g As Graphics = Graphics.FromImage(seite)
+            Using gb As Graphics = Graphics.FromImage(bild)
+                gb.Clear(Color.Red)
+            End Using
+            AusgabeTabulator.InitialisiereBITMAP(seite)
+            Dim pnt As New Point(0, 20)
+            Dim box As New AusgabeFormel.PrivatePropertiesOfBox With {.Top = 20, .Bottom = 20}
+            Call New AusgabeFormel().DirektausgabeFormel(g, "[PIC]NR=0,HEIGHT=50,ADD_DY[/PIC]", pnt, True, box, New Collections.ArrayList From {bild}, Nothing)
+            Assert.Equal(120, pnt.Y)
+            Assert.Equal(Color.Red.ToArgb(), seite.GetPixel(10, 100).ToArgb())
+        End Using
+    End Sub
+
 End Class

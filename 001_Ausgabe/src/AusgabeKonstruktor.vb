@@ -259,7 +259,8 @@ Public Class AusgabeKonstruktor
 			Else
 				EndPos = EndPos - 1
 			End If
-			MyFrameImageWidth = CSng(Mid(CurText, StartPos, EndPos - StartPos + 1)) / 100
+			' HEIGHT is a percentage of BruttoHeight, as SCALE is of BruttoWidth.
+			MyFrameImageWidth = CSng(Mid(CurText, StartPos, EndPos - StartPos + 1)) / 100 * AusgabeTabulator.PageProperties.BruttoHeight
 		End If
 
 		Source_Rectangle = New Rectangle(0, 0, MyFrameImage.Width, MyFrameImage.Height)
