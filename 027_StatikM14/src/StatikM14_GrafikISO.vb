@@ -542,7 +542,7 @@ Public Class StatikM14_GrafikIso
             Polygr(2).X = Polygr(1).X
             Polygr(2).Y = Polygr(1).Y + DispScale2 * M14.SteelElement.Querschnittswerte.t_Gurt
 
-            Polygr(3).X = Polygr(2).X + DispScale * (M14.SteelElement.Querschnittswerte.b - M14.SteelElement.Querschnittswerte.b)
+            Polygr(3).X = Polygr(2).X + DispScale * (M14.SteelElement.Querschnittswerte.b - M14.SteelElement.Querschnittswerte.t_Steg)
             Polygr(3).Y = Polygr(2).Y
             Polygr(4).X = Polygr(3).X
             Polygr(4).Y = Polygr(3).Y + DispScale2 * (M14.SteelElement.Querschnittswerte.h - (2 * M14.SteelElement.Querschnittswerte.t_Gurt))
