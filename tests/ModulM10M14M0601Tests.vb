@@ -193,4 +193,38 @@ Public Class ModulM10M14M0601Tests
         Assert.Equal(0, VM_TreeVerwaltenClass.SrListe(Schraube("VG", 1, 30)).VM_Node.ImageIndex)
     End Sub
 
+    ''' <summary>
+    ''' The SOLLAVO sketch of the beam between two IPE 200 (b = 10, h = 20, web 0.56, flanges 0.85 cm):
+    ''' each profile is drawn open, its web against the 16/24 cm beam and its flanges pointing away.
+    ''' </summary>
+    <Fact>
+    Public Sub M14Iso_Skizze_ProfilstahlMitSteg()
+        Initialisieren("")
+        Dim M14 As StatikM14_BerechnungIso
+        With NormEinstellungen.NormEinstellungenClass.CurrentNorm
+            M14 = New StatikM14_BerechnungIso("MELLENIA", "D", "D", "D", .NormKennung_TIMBER, .KennungNAD_EC5, .NormKennung_LOADS, .KennungNAD_EC1)
+        End With
+        M14.TimberElementOld.Querschnittswerte.b = 16 : M14.TimberElementOld.Querschnittswerte.h = 24
+        With M14.SteelElement.Querschnittswerte
+            .b = 10 : .h = 20 : .t_Steg = 0.56 : .t_Gurt = 0.85
+        End With
+        M14.nBauteile = 2 : M14.AngleFastenerGRAD = 90 : M14.LSys = 500
+        Using Bild As New Drawing.Bitmap(1200, 600), g As Drawing.Graphics = Drawing.Graphics.FromImage(Bild)
+            g.Clear(Drawing.Color.White)
+            AusgabeTabulator.InitialisiereBITMAP(Bild)
+            Call New StatikM14_GrafikIso("SOLLAVO").PaintGraphikM14(g, M14, "", False, False, 0, True)
+            ' Chains txt_h2 and txt_b2 run along the left profile's outer edges to the beam's left
+            ' face, txt_bv along the right profile from the beam's right face. A quarter down, half a
+            ' web from the beam is steel and the middle of each profile is open.
+            Dim K = GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.BemKetten
+            Dim Steg As Single = 0.28F * (K(3).BasePnt2.X - K(2).BasePnt2.X) / 10
+            Dim y As Integer = CInt(K(2).BasePnt2.Y + 0.25 * (K(2).BasePnt1.Y - K(2).BasePnt2.Y))
+            Dim Stahl As Integer = MyColorEinstellungen.ColorEinstellungen.MyColorSteel.ToArgb()
+            Assert.Equal(Stahl, Bild.GetPixel(CInt(K(3).BasePnt2.X - Steg), y).ToArgb())
+            Assert.Equal(Stahl, Bild.GetPixel(CInt(K(5).BasePnt1.X + Steg), y).ToArgb())
+            Assert.NotEqual(Stahl, Bild.GetPixel(CInt((K(2).BasePnt2.X + K(3).BasePnt2.X) / 2), y).ToArgb())
+            Assert.NotEqual(Stahl, Bild.GetPixel(CInt((K(5).BasePnt1.X + K(5).BasePnt2.X) / 2), y).ToArgb())
+        End Using
+    End Sub
+
 End Class

@@ -616,7 +616,7 @@ Public Class StatikM14_GrafikIso
                 Polygr(0).X = RightBorder + PicScale * 1.5 * 32 + DispScale * (bHA + b0)
                 Polygr(1).X = Polygr(0).X + DispScale * M14.SteelElement.Querschnittswerte.b
                 Polygr(2).X = Polygr(1).X
-                Polygr(3).X = Polygr(2).X - DispScale * (M14.SteelElement.Querschnittswerte.b - M14.SteelElement.Querschnittswerte.b)
+                Polygr(3).X = Polygr(2).X - DispScale * (M14.SteelElement.Querschnittswerte.b - M14.SteelElement.Querschnittswerte.t_Steg)
                 Polygr(4).X = Polygr(3).X
                 Polygr(5).X = Polygr(1).X
                 Polygr(6).X = Polygr(5).X
