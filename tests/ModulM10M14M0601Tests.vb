@@ -227,4 +227,17 @@ Public Class ModulM10M14M0601Tests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The load block of the M13 and M14 sketches: 160 long, Size 12, grey fill, black border.
+    ''' </summary>
+    <Fact>
+    Public Sub Streckenlast_BlockInFuellfarbe()
+        Using Bild As New Drawing.Bitmap(200, 100), g As Drawing.Graphics = Drawing.Graphics.FromImage(Bild)
+            g.Clear(Drawing.Color.White)
+            GrafikGrundeinstellungen.GrafikGrundelementeBauteileTeil4.draw_Streckenlast(g, New Drawing.PointF(20, 80), New Drawing.PointF(180, 80), "Q"c, 12, Drawing.Color.Gray, Drawing.Color.Black)
+            ' Between the first two arrows (x = 20 and 42.9), inside the block from y = 56 to 80.
+            Assert.Equal(Drawing.Color.Gray.ToArgb(), Bild.GetPixel(31, 68).ToArgb())
+        End Using
+    End Sub
+
 End Class

@@ -235,6 +235,7 @@ T_800_Text:
             ReturnArray(2).Y = ReturnArray(1).Y - HondenRise
             ReturnArray(3).X = ReturnArray(0).X
             ReturnArray(3).Y = ReturnArray(2).Y
+            .FillPolygon(FillBrush, ReturnArray)
             ' Arrows at IncMax + 1 equal steps including both ends. Example: length 100, Size 10:
             ' rise 20, IncMax 5, arrows every 20.
             IncMax = CInt(Math.Ceiling(HondenRun / HondenRise))
