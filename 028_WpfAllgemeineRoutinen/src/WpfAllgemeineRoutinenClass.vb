@@ -72,6 +72,9 @@ Public Class WpfAllgemeineRoutinenClass
         If addWireframes Then
             AddWireframe(p0, p1, p2, wireframeBrushColor, wireframeThickness, mainViewport)
         End If
+        If addKanten Then
+            AddWireframe(p0, p1, p2, kantenBrushColor, kantenBreite, mainViewport)
+        End If
         Return group
     End Function
 
