@@ -58,6 +58,26 @@ Public Class ModulM10M14M0601Tests
         Assert.Equal({"1.00", "0.50", "10.99"}, {V("k_g"), V("k_g2"), V("R_90d")})
     End Sub
 
+    <Fact>
+    Public Sub M10_EC5_SchraubenanzahlDecktN_ef()
+        Initialisieren("Modul10")
+        NormEinstellungen.NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "EC5"
+        Dim Ber As New StatikM10_Berechnung With {.DBCom = DBCom, .Sprache = Sprache, .FIRM = "MELLENIA", .Statik_DIN_AnhangF_Obj = AnhangF}
+        Dim M10 As StatikM10_Berechnung.Statik_M10
+        With M10.Eingabe
+            .b = 12 : .h = 30 : .n = 2 : .h_1 = 15 : .a_1 = 10 : .d_VM = 1.2F : .t_VM = 12
+            .MatGrpIndex = 3 : .MatIndex = 4 : .NKL = 1 : .LED = 3 : .F_90d = 6.6F
+        End With
+        Ber.Nachweis_M10_ForAllScrews(M10)
+        NormenLesen(DBCom)
+        ' ASSY VG 8x240 under approval 514: F_t90d = 3.3 kN over R_axd = 1.71 kN is 1.93, n_ef = 2;
+        ' 2^(1/0.9) = 2.16 is rounded up to 3 screws, two rows of two: 4^0.9 = 3.48. Two screws
+        ' would count only 2^0.9 = 1.87 < 1.93.
+        Dim Sr = VM_TreeVerwaltenClass.SrListe(Schraube("ASSY VG", 0.8, 24))
+        Assert.Equal(0, Sr.VM_Node.ImageIndex)
+        Assert.Equal(4, Sr.Anzahl)
+    End Sub
+
     ''' <summary>As ModulInitialisierenClass.StatikM14Initialisieren joins them; the form fills two load cases.</summary>
     Private Shared Function BerechnungM14() As StatikM14_Berechnung
         Dim LK As New LastfallKombination.LastfallKombinationClass With {.Statik_DIN_AnhangF_Obj = AnhangF}

@@ -375,9 +375,9 @@ Public Class StatikM10_Berechnung
                 Case "DIN1052:2008-12"
                     Anz1 = M10.SchraubenVerstaerkung.n_ef
                 Case Else
-                    ' Assigning to the Integer rounds the result: n_ef = 4 gives 4^(1/0.9) = 4.66,
-                    ' so Anz1 = 5.
-                    Anz1 = M10.SchraubenVerstaerkung.n_ef ^ (1 / 0.9)
+                    ' Rounded up, so that Anz1^0.9 reaches n_ef: n_ef = 2 gives 2^(1/0.9) = 2.16,
+                    ' so Anz1 = 3.
+                    Anz1 = Math.Ceiling(M10.SchraubenVerstaerkung.n_ef ^ (1 / 0.9))
             End Select
 
 
