@@ -43,7 +43,7 @@ INSERT INTO Tab_MessageBox VALUES
  (1029,1,'MSG-T-Frage',32,4,'MSG1029'),(1030,1,'MSG-T-Frage',32,4,'MSG1030'),(1031,1,'MSG-T-Hinweis',64,0,'MSG1031'),
  (1101,1,'MSG1101T',16,0,'MSG1101'),(1101,2,'MSG1101T',16,0,'MSG1101b'),
  (10101,1,'MSG-T-Hinweis',64,0,'MSG10101'),(10102,1,'MSG-T-Hinweis',64,0,'MSG10102'),
- (10103,1,'MSG-T-Hinweis',48,0,'MSG10103');
+ (10103,1,'MSG-T-Hinweis',48,0,'MSG10103'),(10104,1,'MSG-T-Hinweis',48,0,'MSG10104');
 INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('MSG-T-Frage','Frage','Question'),('MSG-T-Hinweis','Hinweis','Note'),('MSG-T-Update','Programm-Update','Program update'),
  ('MSG1000','Das Projekt existiert bereits. Soll es überschrieben werden?','The project already exists. Overwrite it?'),
@@ -70,6 +70,7 @@ INSERT INTO Tab_Language (TextIndex, D, GB) VALUES
  ('MSG10101','Es wurde keine Lösung mit der angegebenen Sparrenneigung gefunden.','No solution was found for the given rafter pitch.'),
  ('MSG10102','Die gewählte Variante passt nicht, es wird auf die andere Variante gewechselt.','The chosen variant does not fit; the other variant is used.'),
  ('MSG10103','Der Schubnachweis am Rand ist mit keinem Hebelarm erfüllbar.','The shear check at the edge cannot be met with any lever arm.'),
+ ('MSG10104','Keine Schraube der Liste passt in die Stützenhöhe.','No screw of the list fits the column height.'),
  ('Mxx-0012','Die Datei k_modDIN.xml wurde nicht gefunden. Es gelten die Sicherheitsbeiwerte der Datenbank.','The file k_modDIN.xml was not found. The safety factors of the database apply.');
 
 -- Error provider texts of the input boxes (032 TextBoxVerwaltung: 0 none, 1 type, 2 range, 3 missing).

@@ -63,9 +63,10 @@ Public Class ModulM01M03Tests
     <Fact>
     Public Sub M0303_StuetzeZuSchmal_KeineSchraubePasst()
         Initialisieren("")
-        ' (16 - 2.6)·sin 30° = 6.7 cm: no screw fits a 6 cm column, R_axd stays 0.
+        ' (16 - 2.6)·sin 30° = 6.7 cm: no screw fits a 6 cm column, R_axd stays 0; a message ends
+        ' the sizing.
         Dim M = EingabeM0303(6)
-        Assert.Throws(Of OverflowException)(Sub() BerechnungM0303().RahmenEckeDimensionieren(M))
+        Assert.Contains("Stütze", MitMeldung(Sub() BerechnungM0303().RahmenEckeDimensionieren(M)))
     End Sub
 
     ''' <summary>

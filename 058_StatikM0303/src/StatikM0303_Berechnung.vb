@@ -354,8 +354,7 @@ NeuBerechnung:
                 If M0303.Stuetze.GeoProp.h_Rand >= (VMListeStuetze(n0_ZD_Binder_Aussen).l_s - 2.6) * Sin(0.5235987755982988) Then
                     F_axRdStuetze = StatikTechnicalApprovals.GTA614.GTA614_get_Raxd(VMListeStuetze(n0_ZD_Binder_Aussen), M0303.LF(n0_ZD_ZD_Innen).k_mod_Stuetze, VMListeStuetze(n0_ZD_Binder_Aussen).l_s - 2.6, 30, M0303.Stuetze.MatProp.charWerte.ROH, M0303.Stuetze.MatProp.charWerte.GAMMA_M)
                     ' Keeps the largest resistance and gives it to both plates. If no screw
-                    ' qualifies, F_axRd stays 0 and converting the resulting quotient below to
-                    ' Integer throws an OverflowException.
+                    ' qualifies, F_axRd stays 0 and a message below ends the sizing.
                     If F_axRdStuetze > M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteAussen.F_axRd Then
                         M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteInnen.F_axRd = F_axRdStuetze
                         M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteAussen.F_axRd = F_axRdStuetze
@@ -363,6 +362,10 @@ NeuBerechnung:
                     End If
                 End If
             Next
+            If M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteAussen.F_axRd = 0 Then
+                MBox.ShowMyMessage(10104) 'Keine Schraube passt in die Stuetzenhoehe.
+                Exit For
+            End If
             ' The inner plate adds half the shear difference and the outer plate subtracts it.
             ' Both use the signed moment difference, unlike the shear checks.
             M0303.LF(n0_ZD_ZD_Innen).ZD_PlatteInnen.F_lEd = (M0303.LF(n0_ZD_ZD_Innen).M_Links - M0303.LF(n0_ZD_ZD_Innen).M_Rechts) / M0303.ParaM0303.erf_xM_eff + (M0303.LF(i).V_Rechts - M0303.LF(i).V_Links) / 2
