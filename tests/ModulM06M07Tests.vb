@@ -98,6 +98,26 @@ Public Class ModulM06M07Tests
         Assert.Equal(R_axd, VM_TreeVerwaltenClass.SrListe(Schraube("DoTec/MZS plus", 0.8, 20)).R_axd)
     End Sub
 
+    <Fact>
+    Public Sub M06_SchraubenpaareNachEC5_AusgabeMitGammaM()
+        Initialisieren("Modul06")
+        ' The UK annex to EC 5 sets γM = 1.25 for glulam.
+        NormenLesen(DBCom, "GB")
+        Dim M06 = EingabeM06(10)
+        M06.Eingabe.SrPaare = True
+        Dim Sr240 = Schraube("DoTec/MZS plus", 0.8, 24)
+        Dim Aus As New StatikM06_Ausgabe With {.StatikM_Berechnung_Obj = BerechnungM06(), .CurSachbearbeiter = Sachbearbeiter()}
+        Aus.set_OutputVariablesM06(M06, Sr240)
+        Dim V = AusgabeKonstruktor.OutputVariables
+        Assert.Equal("1.25", V("GAMMA_M_HT"))
+        ' The second screw of each pair is rated with the same γM as the first: f_1,d = 0.8/1.25 ·
+        ' 1.39 = 0.891 kN/cm² in the main beam (printed times 10), and the report's R_axd is the
+        ' calculation's.
+        Assert.Equal("8.91", V("f_1HTd2"))
+        Assert.Equal("7.63", V("f_1NTd2"))
+        Assert.Equal(VM_TreeVerwaltenClass.SrListe(Sr240).R_axd.ToString("0.00"), V("R_axd"))
+    End Sub
+
     ''' <summary>As frm_Modul07.get_EingabeParameter fills it: steel plate 10 mm on GL24h 24 cm, screws crossed at 45°.</summary>
     Private Shared Function EingabeM07(ByVal N_d As Single) As StatikM07_Berechnung.StatikM07
         Dim M07 As StatikM07_Berechnung.StatikM07

@@ -143,11 +143,10 @@ Public Class StatikM06_Ausgabe
 
         If CurVar.Eingabe.SrPaare Then
 
-            ' fkN2 and fkH2 use a fixed divisor of 1.3 rather than the stored g_M. In SrNtHt
-            ' the lower part SrU sits in the main beam, so fkN2 holds the main-beam value
-            ' despite its name and is printed as f_1HTd2.
-            fkN2 = (CurVar.SrNtHt.SrU.k_mod / 1.3) * CurVar.SrNtHt.SrU.f_1k
-            fkH2 = (CurVar.SrNtHt.SrO.k_mod / 1.3) * CurVar.SrNtHt.SrO.f_1k
+            ' In SrNtHt the lower part SrU sits in the main beam, so fkN2 holds the main-beam
+            ' value despite its name and is printed as f_1HTd2.
+            fkN2 = (CurVar.SrNtHt.SrU.k_mod / CurVar.SrNtHt.SrU.g_M) * CurVar.SrNtHt.SrU.f_1k
+            fkH2 = (CurVar.SrNtHt.SrO.k_mod / CurVar.SrNtHt.SrO.g_M) * CurVar.SrNtHt.SrO.f_1k
 
             RAXHT2 = fkN2 * CurVar.SrNtHt.SrU.ParaWT.kaxSH * Ls_Eff_St2_Ht * SrListe(SchraubenIndex).d_1
             RAXNT2 = CurVar.SrNtHt.HH_Faktor * fkH2 * CurVar.SrNtHt.SrO.ParaWT.kaxHH * (Ls_Eff_St2_Nt - SrListe(SchraubenIndex).k) * SrListe(SchraubenIndex).d_1
