@@ -58,8 +58,8 @@ Partial Public Class frm_DIN1055LZ
 
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
-        ' The shared string is turned into an Integer here. Any value other than 4 loads T5.
-        get_LZStructureIntoTree(Me.GlobalString01)
+        ' Any value other than 4, an empty string included, loads T5.
+        get_LZStructureIntoTree(If(Me.GlobalString01 = "4", 4, 5))
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
