@@ -42,6 +42,19 @@ Public Class FiniteElementeTests
         Assert.Equal(-5 * q * 4 ^ 4 / (384 * 1000 * 100), el(2).u(4), 6)
     End Sub
 
+    ' One element load on a simply supported beam L = 4 split at x = 1 into elements 1 and 3 long:
+    ' each element takes its own share, deflection there q*x*(L^3 - 2*L*x^2 + x^3)/(24*E*I).
+    <Fact>
+    Public Sub Einfeldtraeger_Gleichlast_ungleich_lange_Elemente()
+        Dim n As New List(Of Node) From {New Node(0, 0), New Node(1, 1), New Node(2, 4)}
+        Dim el As New List(Of Beam2d) From {New Beam2d(0, 100, 1000, 10, n(0), n(1)), New Beam2d(1, 100, 1000, 10, n(1), n(2))}
+        Dim ql As New ElementLoad(0, -10, 1)
+        el.ForEach(Sub(e) ql.registerElement(e))
+        Dim sys As New FiniteElementeMethode.System(n, el, New List(Of Load) From {ql},
+                                                    New List(Of BC) From {New BC(0, 0, n(0)), New BC(1, 1, n(0)), New BC(2, 1, n(2))}, New List(Of Joint))
+        Assert.Equal(-10 * 57 / (24 * 1000 * 100), el(0).u(4), 6)
+    End Sub
+
     ' Cantilever L = 3, clamped at node 0, tip load P = -10: clamping moment P*L, tip deflection
     ' P*L^3/(3EI).
     <Fact>

@@ -2,7 +2,7 @@ Public Class ElementLoad
     Inherits Load
     Private _type As String
     Private elements As New List(Of Beam2d)
-    Private _loaddistributionbehaviour As LoadDistributionBehaviour
+    Private _loaddistributionbehaviour As New Dictionary(Of Beam2d, LoadDistributionBehaviour)
 
     Public Sub New(ByVal ind As Integer, ByVal mag As Single, ByVal dof As Integer)
         MyBase.New(ind, mag, dof)
@@ -10,14 +10,13 @@ Public Class ElementLoad
     End Sub
 
     ''' <summary>
-    ''' Only the first registered element creates the load distribution; later elements share it,
-    ''' with the first element's length and angle.
+    ''' Each registered element gets its own load distribution, with its own length and angle.
     ''' </summary>
     Public Sub registerElement(ByRef element As Beam2d)
         elements.Add(element)
 
-        If _loaddistributionbehaviour Is Nothing Then
-            setLoadDistribution(New ConstLoadBehaviour(mag, dof, elements(elements.Count - 1)))
+        If Not _loaddistributionbehaviour.ContainsKey(element) Then
+            setLoadDistribution(element, New ConstLoadBehaviour(mag, dof, elements(elements.Count - 1)))
         End If
     End Sub
 
@@ -28,13 +27,13 @@ Public Class ElementLoad
         Return elements
     End Function
 
-    Public ReadOnly Property loaddistributionbehaviour() As LoadDistributionBehaviour
+    Public ReadOnly Property loaddistributionbehaviour(ByVal element As Beam2d) As LoadDistributionBehaviour
         Get
-            Return _loaddistributionbehaviour
+            Return _loaddistributionbehaviour(element)
         End Get
     End Property
 
-    Private Sub setLoadDistribution(ByRef loaddistributionbehaviour As LoadDistributionBehaviour)
-        _loaddistributionbehaviour = loaddistributionbehaviour
+    Private Sub setLoadDistribution(ByVal element As Beam2d, ByRef loaddistributionbehaviour As LoadDistributionBehaviour)
+        _loaddistributionbehaviour(element) = loaddistributionbehaviour
     End Sub
 End Class

@@ -167,7 +167,7 @@ Public Class System
                 Dim ld As ElementLoad = CType(load, ElementLoad)
                 For Each elmnt As Beam2d In ld.getElements
                     Dim indices() As Integer = _elements(elmnt.ind).pos
-                    Dim vec() As Double = ld.loaddistributionbehaviour.getNodalForces()
+                    Dim vec() As Double = ld.loaddistributionbehaviour(elmnt).getNodalForces()
                     ' The first three equivalent nodal forces go to the first node's rows, the
                     ' last three to the second node's rows.
                     For i As Integer = 0 To 5 Step 1
