@@ -94,9 +94,9 @@ Public Class XMLInterface
             Else
                 ' A missing title or id attribute gives Nothing here, and the following .Value
                 ' throws.
-                Dim attr As XmlAttribute = aNode.Attributes.Item("title")
+                Dim attr As XmlAttribute = aNode.Attributes("title")
                 systemname = attr.Value
-                attr = aNode.Attributes.Item("id")
+                attr = aNode.Attributes("id")
                 systemid = attr.Value
             End If
             ' Evaluation starts at the root itself. "System" matches no case, so only its
