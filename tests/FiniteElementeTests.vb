@@ -70,6 +70,20 @@ Public Class FiniteElementeTests
         Assert.Equal(-10 * 27 / (3 * 1000 * 100), elements(0).u(4), 6)
     End Sub
 
+    ' The same cantilever read from XML in metres, I = 1E-4 below one: tip deflection P*L^3/(3EI).
+    <Fact>
+    Public Sub Kragarm_aus_XML_Flaechenmoment_unter_eins()
+        Dim xdoc As New Xml.XmlDocument
+        xdoc.LoadXml("<System title=""k"" id=""0""><Keypoint id=""0"" x=""0"" y=""0""><BC id=""0"" dof=""0""/><BC id=""1"" dof=""1""/><BC id=""2"" dof=""2""/></Keypoint>" &
+                     "<Keypoint id=""1"" x=""3"" y=""0""><Nodalload id=""0"" dof=""1"">-10</Nodalload></Keypoint>" &
+                     "<Struct id=""0""><KeypointID>0</KeypointID><KeypointID>1</KeypointID><type element=""beam2d"" I=""1E-4"" E=""1E7"" A=""1E-2"" div=""1""/></Struct></System>")
+        Dim x As New XMLInterface
+        x.systemFromXML(xdoc)
+        x.generateSystem()
+        Dim sys As New FiniteElementeMethode.System(x.getNodes, x.getElments, x.getLoads, x.getBC, x.getJoints)
+        Assert.Equal(-10 * 27 / (3 * 10000000.0 * 0.0001), x.getElments(0).u(4), 6)
+    End Sub
+
     ' Timber-concrete composite beam through HBV as the pre-dimensioning bending beam: L = 400,
     ' connectors at 40 and 360, unit load q = 0.01 (self-weight) on the struts from 20 to 380 every 5.
     <Fact>

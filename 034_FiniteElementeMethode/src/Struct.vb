@@ -86,26 +86,19 @@ Public Class Struct
             _type = value
         End Set
     End Property
-    ''' <summary>
-    ''' The property type is Integer while _I is Single. Reading converts with banker's rounding, so
-    ''' 2.5 reads as 2, and only whole numbers can be stored through the setter.
-    ''' </summary>
-    Public Property I() As Integer
+    Public Property I() As Single
         Get
             Return _I
         End Get
-        Set(ByVal value As Integer)
+        Set(ByVal value As Single)
             _I = value
         End Set
     End Property
-    ''' <summary>
-    ''' Same Integer conversion as I: a stored 210.5 reads as 210.
-    ''' </summary>
-    Public Property E() As Integer
+    Public Property E() As Single
         Get
             Return _E
         End Get
-        Set(ByVal value As Integer)
+        Set(ByVal value As Single)
             _E = value
         End Set
     End Property

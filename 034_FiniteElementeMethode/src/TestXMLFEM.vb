@@ -156,8 +156,8 @@ Public Class TestXMLFEM
                 structs(structid).addKp(kps(kp_id))
             Case "type"
                 structs(structid).type = attributes("element")
-                structs(structid).I = CInt(CSng(attributes("I")))
-                structs(structid).E = CInt(CSng(attributes("E")))
+                structs(structid).I = CSng(attributes("I"))
+                structs(structid).E = CSng(attributes("E"))
                 structs(structid).A = CSng(attributes("A"))
                 structs(structid).div = CInt(attributes("div"))
             ' Text nodes have no attributes. getAttributes returns an empty dictionary for them,

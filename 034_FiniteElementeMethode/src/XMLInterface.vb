@@ -177,8 +177,8 @@ Public Class XMLInterface
                 Me.structs(structid).addKp(Me.kps(kpid_2add))
             Case "type"
                 Me.structs(Me.structid).type = d.Item("element")
-                Me.structs(Me.structid).I() = CInt(CSng(d.Item("I")))
-                Me.structs(Me.structid).E() = CInt(CSng(d.Item("E")))
+                Me.structs(Me.structid).I() = CSng(d.Item("I"))
+                Me.structs(Me.structid).E() = CSng(d.Item("E"))
                 Me.structs(Me.structid).A() = d.Item("A")
                 Me.structs(Me.structid).div() = d.Item("div")
             ' Text nodes match here but do nothing. Inner text values are read by their parent
