@@ -38,6 +38,20 @@ Public Class NormenTests
         Assert.Equal(0.5 * 1.44548, EC1.get_Fs * 10000, 4)
     End Sub
 
+    ' Pitches below 5° or above 75°, the ends of the stored table, take the end values.
+    <Theory>
+    <InlineData(3.0F, 5.0F)>
+    <InlineData(80.0F, 75.0F)>
+    Public Sub EC1_Dachneigung_ausserhalb_der_Tabelle(DN As Single, DN_Tabelle As Single)
+        Dim EC1 As New Lastannahmen.EC1
+        Dim cp = Function(a As Single) As String()
+                     EC1.set_para("alpha1", a)
+                     EC1.update("alpha1")
+                     Return EC1.get_cp.Select(Function(k) String.Join(";", k.Key, k.Value(0, 1), k.Value(0, 2), k.Value(1, 1), k.Value(1, 2))).ToArray()
+                 End Function
+        Assert.Equal(cp(DN_Tabelle), cp(DN))
+    End Sub
+
     ''' <summary>C24 from the code database as the modules read it, as 004 and 035 set it up.</summary>
     Private Shared Function AnhangF() As Statik_DIN.Statik_DIN_AnhangF
         Dim DBCom = NeueDBCom(Ausgabe & "\", VM_DB:=Nothing)

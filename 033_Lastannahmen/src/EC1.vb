@@ -231,13 +231,15 @@ Public Class EC1
         If cp.Keys.Count > 0 Then
             cp.Clear()
         End If
+        ' A pitch outside the stored range takes the values of the nearest end pitch.
+        DN = Min(Max(DN, list_dn(0)), list_dn(list_dn.Count - 1))
         If list_dn.Contains(DN) Then
             Dim sql As String
             sql = "select * from EN1991_3 WHERE Dachform=" & DachFormID & " and Dachneigung = " & DN
             Call fillDictionary(sql, Me.cp)
         Else
-            ' DN must lie between the smallest and largest stored pitch; otherwise this loop or
-            ' the list_dn lookups below throw.
+            ' DN lies between the smallest and largest stored pitch, so this loop finds the
+            ' stored pitches on either side.
             For index = 0 To list_dn.Count
                 If list_dn(index) > DN Then
                     min_index = index - 1
