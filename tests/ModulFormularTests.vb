@@ -237,4 +237,23 @@ Public Class ModulFormularTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Under SIA 265 a module read from the module table takes its own print key, not that of the
+    ''' module read before it.
+    ''' </summary>
+    <Fact>
+    Public Sub ModulUnterSIA265_HatSeinenDruckschluessel()
+        Dim Haupt As frm_MainMDI = Starten()
+        Try
+            ModulInitialisierenClass.CurModul.PrintKey = "Modul03"
+            NormenLesen(Haupt.DBCom, "SIA")
+            Haupt.ModulInitialisierenObj.get_ModulProperties("Modul07", Haupt, Haupt.frmPosVerwaltung)
+            ModulInitialisierenClass.CurModul.CurForm.Dispose()
+            Assert.Equal("Modul07", ModulInitialisierenClass.CurModul.PrintKey)
+        Finally
+            NormenLesen(Haupt.DBCom)
+            Beenden(Haupt)
+        End Try
+    End Sub
+
 End Class

@@ -295,10 +295,11 @@ Public Class ModulInitialisierenClass
         'PrintKey richtig einlesen: NormenAbhängig, ob z.B. NHRWERTE oder nicht
         Select Case NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER
             ' Which print key column is read depends on the timber norm. DIN 1052:2008-12 reads
-            ' PrintKey, and every norm that falls to Case Else reads PrintKeyEC.
+            ' PrintKey, and SIA 265 and every norm that falls to Case Else read PrintKeyEC.
             Case "DIN1052:2008-12"
                 CurModul.PrintKey = IIf(IsDBNull(DT.Rows(0).Item("PrintKey")) = True, "", DT.Rows(0).Item("PrintKey"))
             Case "SIA265"
+                CurModul.PrintKey = IIf(IsDBNull(DT.Rows(0).Item("PrintKeyEC")) = True, "", DT.Rows(0).Item("PrintKeyEC"))
             Case Else
                 CurModul.PrintKey = IIf(IsDBNull(DT.Rows(0).Item("PrintKeyEC")) = True, "", DT.Rows(0).Item("PrintKeyEC"))
         End Select
