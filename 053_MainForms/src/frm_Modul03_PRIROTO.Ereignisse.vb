@@ -442,6 +442,7 @@ Partial Public Class frm_Modul03_PRIROTO
             CommandText = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M03-D-DIN1052-08';"
             picBox_ECStempel.Visible = False
         ElseIf NormEinstellungenClass.CurrentNorm.NormKennung_TIMBER = "SIA265" Then
+            CommandText = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M03-D-EC5';"
         Else
             CommandText = "SELECT TextCode FROM Tab_TextCodeForOutput WHERE TextKey='M03-D-EC5';"
             picBox_ECStempel.Visible = True
