@@ -566,6 +566,7 @@ Partial Public Class frm_Modul01_GALDETRA
                     If Not CalculationDone Then
                         Me.Cursor = Cursors.WaitCursor
                         NachweisM01.Eingabe = get_EingabeParameter()
+                        get_TextEingabeParameter()
                         ' The first list entry (index 0) means no preselection and is passed as an
                         ' empty string.
                         StatikM_Berechnung_Obj.Nachweis_M01_ForAllScrews(NachweisM01, ModulInitialisierenClass.CurCalModul.CurForm.Top, ModulInitialisierenClass.CurCalModul.CurForm.Left, IIf(dd_SelVM.SelectedIndex = 0, "", dd_SelVM.SelectedItem))
