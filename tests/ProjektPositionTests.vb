@@ -10,6 +10,8 @@ Public Class ProjektPositionTests
     ''' <summary>How the test answers the next modal dialog; the message boxes' texts.</summary>
     Private Antwort As Action(Of Form)
     Private ReadOnly Meldungen As New List(Of String)
+    ''' <summary>How many of the next questions are answered No.</summary>
+    Private Nein As Integer
     Private Haupt As frm_MainMDI
 
     Private Shared Function Element(ByVal Obj As Object, ByVal Name As String) As Object
@@ -79,12 +81,14 @@ Public Class ProjektPositionTests
         Uhr = New Timer With {.Interval = 100}
         AddHandler Uhr.Tick,
             Sub()
-                For Each F As Form In Application.OpenForms
+                ' The last opened first: a message box over an open dialog is answered before it.
+                For Each F As Form In Application.OpenForms.Cast(Of Form)().Reverse()
                     Dim Text = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     If Text IsNot Nothing Then
                         Meldungen.Add(Text.GetValue(F))
                         ' Mono's message box: the first button is OK or Yes.
-                        F.Controls.OfType(Of Button)().First().PerformClick()
+                        Dim Knoepfe = F.Controls.OfType(Of Button)()
+                        If Nein > 0 Then Nein -= 1 : Knoepfe.Single(Function(b) b.Text.Replace("&", "") = "No").PerformClick() Else Knoepfe.First().PerformClick()
                         Exit For
                     ElseIf F.Modal Then
                         If Antwort Is Nothing Then F.Close() Else Antwort(F)
@@ -152,10 +156,13 @@ Public Class ProjektPositionTests
         Assert.Equal("MELLENIA DoTec-Rechner (V2.00 - 14.09.2011) - Halle Nord.pp [---]", Haupt.Text)
         Assert.Equal("", Haupt.frmPosVerwaltung.txt_CurPosName.Text)
         Beenden()
-        ' Its file gone, the next start asks for a project again, and the name is in the list.
+        ' Its file gone, the next start asks for a project again, and the name is in the list: No
+        ' keeps the dialog open, and its OK asks again.
         IO.File.Delete(IO.Path.Combine(Ordner, "Halle Nord.pp"))
+        Nein = 1
         Starten(NeuesProjekt("Halle Nord", "Lagerhalle"))
         Assert.Equal("Das Projekt existiert bereits. Soll es überschrieben werden?", Meldungen.Last())
+        Assert.Equal(2, Meldungen.FindAll(Function(m) m = Meldungen.Last()).Count)
         Beenden()
         Starten()
         Assert.Equal("MELLENIA DoTec-Rechner (V2.00 - 14.09.2011) - Halle Nord(Halle Nord.pp)", Haupt.Text)

@@ -128,7 +128,7 @@ Partial Class frm_Dialog02
         Me.btn_OK.AccessibleName = resources.GetString("btn_OK.AccessibleName")
         Me.btn_OK.Anchor = CType(resources.GetObject("btn_OK.Anchor"), System.Windows.Forms.AnchorStyles)
         Me.btn_OK.BackgroundImage = CType(resources.GetObject("btn_OK.BackgroundImage"), System.Drawing.Image)
-        Me.btn_OK.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.btn_OK.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btn_OK.Dock = CType(resources.GetObject("btn_OK.Dock"), System.Windows.Forms.DockStyle)
         Me.btn_OK.Enabled = CType(resources.GetObject("btn_OK.Enabled"), Boolean)
         Me.btn_OK.FlatStyle = CType(resources.GetObject("btn_OK.FlatStyle"), System.Windows.Forms.FlatStyle)

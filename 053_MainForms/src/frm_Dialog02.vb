@@ -187,8 +187,8 @@ Public Class frm_Dialog02
 
         'Check ob Projekt existiert
         If ProjekteVerwaltenOberklasse.check_ExistProject(Me.txt_ProjektBezeichnung.Text, DBCom) = True Then
-            ' Only an explicit No stops here, before any project state is changed. btn_OK has
-            ' DialogResult OK, so the form still closes with OK after Exit Sub.
+            ' Only an explicit No stops here, before any project state is changed. btn_OK sets no
+            ' DialogResult, so the dialog stays open for another name.
             If Me.MBox.ShowMyMessage(1000) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
@@ -244,6 +244,8 @@ Public Class frm_Dialog02
         DBCom.ProjektFlagEntfernen()
         DBCom.ProjektFlagSetzen(ProjekteVerwaltenOberklasse.CurProject.ProjectName)
         Me.frmMainMDI.set_ProgramName()
+        ' Closes the dialog with OK only once the project is written.
+        Me.DialogResult = Windows.Forms.DialogResult.OK
 
     End Sub
 
