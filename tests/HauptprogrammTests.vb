@@ -56,10 +56,12 @@ Public Class HauptprogrammTests
         ' English output, a head diameter changed and saved (Yes to the question) lands in the screw's
         ' row, whose head form is stored by its German name, and in its entry of the screw list. The
         ' length then changed to that of another screw and saved updates that screw, in its row and
-        ' its entry, and leaves the selected screw's entry as it was.
+        ' its entry, and leaves the selected screw's entry as it was. A new screw, selected, deleted
+        ' and saved again, goes back under its diameter.
         Dim Typen As String() = Nothing
         Dim Schrauben As Integer
         Dim Eintraege As String() = Nothing
+        Dim Unter As Boolean
         Dim Offen As Form = Nothing
         Dim Editor As New Timer With {.Interval = 200}
         AddHandler Editor.Tick,
@@ -93,6 +95,13 @@ Public Class HauptprogrammTests
                                       F.Controls.Find("txt_dk", True).Single().Text = "17"
                                       Speichern.PerformClick()
                                       Eintraege = {Erster, Eintrag(Nr160), Eintrag(Nr240)}
+                                      F.Controls.Find("txt_ls", True).Single().Text = "280"
+                                      F.Controls.Find("txt_ArtNr", True).Single().Text = "DMZ08280"
+                                      Speichern.PerformClick()
+                                      VM.SelectedNode = Liste()(UBound(Liste())).VM_Node
+                                      CType(F.Controls.Find("btn_12", True).Single(), Button).PerformClick()
+                                      Speichern.PerformClick()
+                                      Unter = Liste()(UBound(Liste())).VM_Node.Parent Is Liste()(Nr160).VM_Node.Parent
                                       F.Close()
                                   End Sub)
                 Next
@@ -112,12 +121,15 @@ Public Class HauptprogrammTests
         Befehl.ExecuteNonQuery()
         Befehl.CommandText = "UPDATE Tab_Schrauben SET d_k=15 WHERE ArtNr IN ('DMZ08160', 'DMZ08240')"
         Befehl.ExecuteNonQuery()
+        Befehl.CommandText = "DELETE FROM Tab_Schrauben WHERE ArtNr='DMZ08280'"
+        Befehl.ExecuteNonQuery()
         Haupt.DBCom.ConVM_DB.Close()
         Uhr.Start()
         Assert.Equal({"ASSY VG", "Componelle", "DoTec MZS Duo", "DoTec/MZS plus", "VG", "WT-T"}, Typen)
         Assert.Equal(5, Schrauben)
         Assert.Equal({"Senkkopf 16"}, Zeilen)
         Assert.Equal({"DMZ08160 160 16", "DMZ08160 160 16", "DMZ08240 240 17"}, Eintraege)
+        Assert.True(Unter)
 
         ' Closed from the message loop, which ends as the program's does.
         Haupt.BeginInvoke(New Action(AddressOf Haupt.Close))

@@ -262,11 +262,19 @@ Public Class frm_EditVM_DB
 
             'Eintrag auch im Treeview hinzufügen
             '-----------------------------------------
-            Dim tmpNewTreeNode As TreeNode
+            Dim tmpNewTreeNode As TreeNode = Nothing
 
-            'neu mit Länge
-            tmpNewTreeNode = SelectedNode.Parent.Nodes.Add("L=" & txt_ls.Text & "mm")
-            tmpNewTreeNode.ImageIndex = 0
+            'neu mit Länge, unter dem Durchmesser zu Typ, Kopfform und d_1 der Textboxen
+            For Each TypNode As TreeNode In Tree_VM.Nodes
+                For Each FormNode As TreeNode In TypNode.Nodes
+                    For Each dNode As TreeNode In FormNode.Nodes
+                        If TypNode.Tag = txt_Type.Text AndAlso FormNode.Tag = txt_KopfForm.Text AndAlso Val(dNode.Tag) = Val(txt_d1.Text) Then
+                            tmpNewTreeNode = dNode.Nodes.Add("L=" & txt_ls.Text & "mm")
+                            tmpNewTreeNode.ImageIndex = 0
+                        End If
+                    Next
+                Next
+            Next
 
 
             ' Eintrag auch im globalen Array abspeichern
