@@ -321,20 +321,23 @@ Public Class frm_Modul12_SOLLAVO
                     Me.CalculationDone = True
                     Me.Cursor = Cursors.Default
                 End If
-                ' Needs a selected tree node. Its Tag is the key into NodeList.
-                Dim MySchraube_ID As Integer = Me.MyTreeViewManagement.NodeList(Me.Tree_VM.SelectedNode.Tag).FastenerListID
+                ' Needs a selected tree node. Its Tag is the key into NodeList. Without one nothing
+                ' is drawn.
+                If Me.Tree_VM.SelectedNode IsNot Nothing Then
+                    Dim MySchraube_ID As Integer = Me.MyTreeViewManagement.NodeList(Me.Tree_VM.SelectedNode.Tag).FastenerListID
 
 
-                GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(Me.PrintArea)
+                    GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(Me.PrintArea)
 
 
-                ' Panel 5 also redraws the sketch into CurSysBMP, which is the bitmap held in
-                ' BMPCollection for the output.
-                Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CType(Me.CurSysBMP, Bitmap))
-                Me.PrintArea.Clear(Color.White)
-                Me.M12_GrafikObj.PaintGraphikM12(Me.PrintArea, Me.M12_Object, Me.NameOfCurTBox, True, True, MySchraube_ID, True)
+                    ' Panel 5 also redraws the sketch into CurSysBMP, which is the bitmap held in
+                    ' BMPCollection for the output.
+                    Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CType(Me.CurSysBMP, Bitmap))
+                    Me.PrintArea.Clear(Color.White)
+                    Me.M12_GrafikObj.PaintGraphikM12(Me.PrintArea, Me.M12_Object, Me.NameOfCurTBox, True, True, MySchraube_ID, True)
 
-                Me.ShowSolutions()
+                    Me.ShowSolutions()
+                End If
             End If
 
             ' The two main menu entries are available only while the result panel is open.
