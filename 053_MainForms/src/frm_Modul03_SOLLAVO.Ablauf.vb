@@ -292,20 +292,23 @@ Partial Public Class frm_Modul03_SOLLAVO
                 Dim selFastenerRowID As Integer
                 ' This needs a node selected in Tree_VM. Its Tag indexes NodeList, and that
                 ' entry gives the fastener drawn in the graphic.
-                selFastenerRowID = MyTreeViewManagement.NodeList(Me.Tree_VM.SelectedNode.Tag).FastenerListID
+                ' Without a selected node nothing is drawn.
+                If Me.Tree_VM.SelectedNode IsNot Nothing Then
+                    selFastenerRowID = MyTreeViewManagement.NodeList(Me.Tree_VM.SelectedNode.Tag).FastenerListID
 
-                ' Zuweisen der Zeichnungsebene
+                    ' Zuweisen der Zeichnungsebene
 
-                GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
+                    GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
 
-                ' The printer picture is bound to CurSysBMP before PrintArea is cleared and
-                ' repainted. The drawing lands in the bitmap registered in BMPCollection.
-                Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CurSysBMP)
-                PrintArea.Clear(Color.White)
-                M03_GrafikObj.PaintGraphikM03(PrintArea, M03_Object, NameOfCurTBox, True, True, _
-                                              selFastenerRowID, True)
+                    ' The printer picture is bound to CurSysBMP before PrintArea is cleared and
+                    ' repainted. The drawing lands in the bitmap registered in BMPCollection.
+                    Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CurSysBMP)
+                    PrintArea.Clear(Color.White)
+                    M03_GrafikObj.PaintGraphikM03(PrintArea, M03_Object, NameOfCurTBox, True, True, _
+                                                  selFastenerRowID, True)
 
-                ShowSolutions()
+                    ShowSolutions()
+                End If
 
             End If
 

@@ -368,13 +368,16 @@ Partial Public Class frm_Modul06_SOLLAVO
                 ' Tree_VM must have a selected node here. Its Tag indexes NodeList, and
                 ' FastenerListID gives the position in the connector list that the drawing
                 ' uses.
-                conListIndex = MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
-                GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
-                AusgabeTabulator.InitialisierePrinterPicDisplay(CType(CurSysBMP, Bitmap))
-                PrintArea.Clear(Color.White)
+                ' Without a selected node nothing is drawn.
+                If Tree_VM.SelectedNode IsNot Nothing Then
+                    conListIndex = MyTreeViewManagement.NodeList(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
+                    GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
+                    AusgabeTabulator.InitialisierePrinterPicDisplay(CType(CurSysBMP, Bitmap))
+                    PrintArea.Clear(Color.White)
 
-                Call M06_GrafikObj.PaintGraphikM06(PrintArea, M06_Object, NameOfCurTBox, True, True, conListIndex, True)
-                ShowSolutions()
+                    Call M06_GrafikObj.PaintGraphikM06(PrintArea, M06_Object, NameOfCurTBox, True, True, conListIndex, True)
+                    ShowSolutions()
+                End If
             End If
 
             'contextuelles Menü einschalten für Bericht drucken und Script anzeigen + weitere berechnungen       

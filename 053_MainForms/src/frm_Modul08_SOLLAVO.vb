@@ -396,12 +396,15 @@ Public Class frm_Modul08_SOLLAVO
                     Me.Cursor = Cursors.Default
                 End If
                 ' This needs a selected tree node whose Tag indexes NodeList.
-                Dim CurNodeIndex As Integer = MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID
-                ' The system is drawn into CurSysBMP, the bitmap held in BMPCollection, before the
-                ' results are written.
-                PrintArea.Clear(Color.White)
-                M08_GrafikObj.PaintGraphikM08(PrintArea, Me.M08_Object, Me.NameOfCurTBox, True, True, CurNodeIndex, True)
-                ShowSolutions()
+                ' Without a selected node nothing is drawn.
+                If Me.Tree_VM.SelectedNode IsNot Nothing Then
+                    Dim CurNodeIndex As Integer = MyTreeViewManagement.NodeList(CInt(Me.Tree_VM.SelectedNode.Tag)).FastenerListID
+                    ' The system is drawn into CurSysBMP, the bitmap held in BMPCollection, before the
+                    ' results are written.
+                    PrintArea.Clear(Color.White)
+                    M08_GrafikObj.PaintGraphikM08(PrintArea, Me.M08_Object, Me.NameOfCurTBox, True, True, CurNodeIndex, True)
+                    ShowSolutions()
+                End If
             End If
 
             ' Menu items 0401 and 0402 are enabled only while the result panel is open.

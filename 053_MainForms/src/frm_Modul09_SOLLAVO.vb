@@ -349,14 +349,17 @@ Partial Public Class frm_Modul09_SOLLAVO
                     Dim CurFastenerIndex As Integer
                     ' Expects a node to be selected in Tree_VM. Its Tag indexes NodeList, and
                     ' FastenerListID picks the screw that is drawn.
-                    CurFastenerIndex = MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID
-                    PrintArea.Clear(Color.White)
-                    ModulGrafikInitialisieren(PrintArea)
-                    InitialisierePrinterPicDisplay(CurSysBMP)
-                    ' The print image always shows dimensions and the selected screw, unlike the
-                    ' on-screen paint.
-                    M09_GrafikObj.PaintGraphikM09(PrintArea, M09_Object, NameOfCurTBox, True, True, CurFastenerIndex, True)
-                    ShowSolutions()
+                    ' Without a selected node nothing is drawn.
+                    If Tree_VM.SelectedNode IsNot Nothing Then
+                        CurFastenerIndex = MyTreeViewManagement.NodeList(CType(Tree_VM.SelectedNode.Tag, Integer)).FastenerListID
+                        PrintArea.Clear(Color.White)
+                        ModulGrafikInitialisieren(PrintArea)
+                        InitialisierePrinterPicDisplay(CurSysBMP)
+                        ' The print image always shows dimensions and the selected screw, unlike the
+                        ' on-screen paint.
+                        M09_GrafikObj.PaintGraphikM09(PrintArea, M09_Object, NameOfCurTBox, True, True, CurFastenerIndex, True)
+                        ShowSolutions()
+                    End If
                 End If
 
                 ' The menu items 0401 and 0402 are available only while the result panel 5 is

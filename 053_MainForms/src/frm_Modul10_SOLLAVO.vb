@@ -353,22 +353,25 @@ Public Class frm_Modul10_SOLLAVO
 
                 ' Requires a selected tree node whose Tag holds the screw index. btn_P05 is
                 ' enabled only when group 4 is complete.
-                Dim CurSrIndex As Integer = CInt(Me.Tree_VM.SelectedNode.Tag)
+                ' Without a selected node nothing is drawn.
+                If Me.Tree_VM.SelectedNode IsNot Nothing Then
+                    Dim CurSrIndex As Integer = CInt(Me.Tree_VM.SelectedNode.Tag)
 
-                GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(Me.PrintArea)
+                    GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(Me.PrintArea)
 
-                'Durch die Zuweisung der globalen Variable GlobalPicDisplay
-                'wird die Größe und die Bildgröße der PictureBox initialsiert
+                    'Durch die Zuweisung der globalen Variable GlobalPicDisplay
+                    'wird die Größe und die Bildgröße der PictureBox initialsiert
 
-                InitialisierePrinterPicDisplay(CType(Me.CurSysBMP, Bitmap))
+                    InitialisierePrinterPicDisplay(CType(Me.CurSysBMP, Bitmap))
 
-                ' The sketch for the output is drawn on white, whereas the on-screen sketch uses
-                ' the control color.
-                Me.PrintArea.Clear(Color.White)
+                    ' The sketch for the output is drawn on white, whereas the on-screen sketch uses
+                    ' the control color.
+                    Me.PrintArea.Clear(Color.White)
 
-                Me.StatikM_Grafik_Obj.PaintGraphikM10(Me.PrintArea, NachweisM10.Eingabe, Me.NameOfCurTBox, True, True, CurSrIndex, True)
+                    Me.StatikM_Grafik_Obj.PaintGraphikM10(Me.PrintArea, NachweisM10.Eingabe, Me.NameOfCurTBox, True, True, CurSrIndex, True)
 
-                ShowSolutions()
+                    ShowSolutions()
+                End If
 
             End If
 

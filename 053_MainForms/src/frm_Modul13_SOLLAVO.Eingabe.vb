@@ -320,16 +320,19 @@ Partial Public Class frm_Modul13_SOLLAVO
                 End If
 
                 'Abhängig von der ausgewählten Schraube 
-                Dim ID As Integer = MyTreeViewManagement.NodeList(Tree_VM.SelectedNode.Tag).FastenerListID
+                ' Without a selected node nothing is drawn.
+                If Tree_VM.SelectedNode IsNot Nothing Then
+                    Dim ID As Integer = MyTreeViewManagement.NodeList(Tree_VM.SelectedNode.Tag).FastenerListID
 
-                ' The graphics settings and printer display are initialised before the bitmap
-                ' is cleared to white. Painting comes last, so the drawing is not wiped.
-                GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
+                    ' The graphics settings and printer display are initialised before the bitmap
+                    ' is cleared to white. Painting comes last, so the drawing is not wiped.
+                    GrafikGrundeinstellungen.GrafikGrundeinstellungenClass.ModulGrafikInitialisieren(PrintArea)
 
-                Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CurSysBMP)
-                PrintArea.Clear(Color.White)
-                M13_GrafikObj.PaintGraphikM13(PrintArea, M13_Object, NameOfCurTBox, True, True, ID, True, False)
-                ShowSolutions()
+                    Ausgabe.AusgabeTabulator.InitialisierePrinterPicDisplay(CurSysBMP)
+                    PrintArea.Clear(Color.White)
+                    M13_GrafikObj.PaintGraphikM13(PrintArea, M13_Object, NameOfCurTBox, True, True, ID, True, False)
+                    ShowSolutions()
+                End If
 
             End If
 
