@@ -492,18 +492,21 @@ Partial Public Class frm_Modul01_SOLLAVO
                     Me.M01_Object.SelectedVarId = Val(rbtn.Tag)
                 End If
 
-                ' This needs a selected tree node whose Tag is an index into NodeList.
-                VMList_FastenerListID = MyTreeViewManagement.NodeList.Item(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
+                ' This needs a selected tree node whose Tag is an index into NodeList. Without one nothing
+                ' is drawn.
+                If Tree_VM.SelectedNode IsNot Nothing Then
+                    VMList_FastenerListID = MyTreeViewManagement.NodeList.Item(CInt(Tree_VM.SelectedNode.Tag)).FastenerListID
 
-                Me.PrintArea.Clear(Color.White)             'Blatt löschen
-                ' Index 1 is the second entry of the collection, which Load filled with the saddle
-                ' picture. Here it is switched between the saddle and mono-pitch pictures.
-                If Me.opt24.Checked = True Then          'Sattelbild ein- oder ausschalten
-                    BMPCollection(1) = picbox_BereicheSattel.Image    'Sattel
-                Else
-                    BMPCollection(1) = picbox_BereichePult.Image      'Pult
+                    Me.PrintArea.Clear(Color.White)             'Blatt löschen
+                    ' Index 1 is the second entry of the collection, which Load filled with the saddle
+                    ' picture. Here it is switched between the saddle and mono-pitch pictures.
+                    If Me.opt24.Checked = True Then          'Sattelbild ein- oder ausschalten
+                        BMPCollection(1) = picbox_BereicheSattel.Image    'Sattel
+                    Else
+                        BMPCollection(1) = picbox_BereichePult.Image      'Pult
+                    End If
+                    Me.ShowSolutions()
                 End If
-                Me.ShowSolutions()
 
             End If
 
