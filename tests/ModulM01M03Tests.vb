@@ -156,6 +156,44 @@ Public Class ModulM01M03Tests
         Assert.Equal({1, 1, 1, 1, 0}, VM_TreeVerwaltenClass.SrListe.Select(Function(s) s.VM_Node.ImageIndex))
     End Sub
 
+    ''' <summary>
+    ''' As frm_Modul03_SOLLAVO.get_EingabeParameter fills it (the SOLLAVO databases are not shipped,
+    ''' so the MELLENIA ones are opened): GL24h 6 cm on GL24h 12 cm, a 0.5 cm plate of S235,
+    ''' V_Ed = 1 kN, NKL 1, LED 3, first timber-timber, then with the plate on the same object.
+    ''' </summary>
+    <Fact>
+    Public Sub M03Iso_Stahlblech_AxialwerteJeVerbindungstyp()
+        Initialisieren("Modul03")
+        Dim M03 As StatikM03_BerechnungIso
+        With NormEinstellungen.NormEinstellungenClass.CurrentNorm
+            M03 = New StatikM03_BerechnungIso("MELLENIA", "D", "D", "D", .NormKennung_TIMBER, .KennungNAD_EC5, .NormKennung_LOADS, .KennungNAD_EC1)
+        End With
+        With M03
+            .MatKeyTimberElement1 = "3" : .FKLKeyTimberElement1 = "4" : .MatKeyTimberElement2 = "3" : .FKLKeyTimberElement2 = "4"
+            .TimberElement1.Querschnittswerte.b = 6 : .TimberElement1.Querschnittswerte.t_Fastener = 6
+            .TimberElement2.Querschnittswerte.b = 12 : .TimberElement2.Querschnittswerte.t_Fastener = 12
+            .SteelPlate.Querschnittswerte.t_Fastener = 0.5 : .SteelPlate.f_yk = 23.5
+            .ShearConnection.von1zu2 = True : .ShearConnection.ShearPlaneMultiplicator = 1
+            .V_Ed = 1 : .My_NKL_ID = 1 : .My_KLED_ID = 3
+        End With
+        ' The screws are rated as the SOLLAVO type 472.
+        For Each C In M03.MyConnectorList.ConnectorList
+            C.VM_ID = 472
+        Next
+        Dim Sr = M03.MyConnectorList.ConnectorList(0)
+        ' Timber-timber gives axial values. With the plate between the parts the first screw fails
+        ' its length check, and with plates on both sides no axial value is counted: neither keeps
+        ' a value of the run before.
+        For Each Typ In {"HSH", "SHS"}
+            M03.ShearConnection.ConnectionTyp = "HH"
+            M03.Nachweis_M03_ForAllScrews()
+            Assert.NotEqual(0.0F, Sr.AxialLoadCapacity.R_ax_cd)
+            M03.ShearConnection.ConnectionTyp = Typ
+            M03.Nachweis_M03_ForAllScrews()
+            Assert.Equal({0.0F, 0.0F}, {Sr.AxialLoadCapacity.R_ax_td, Sr.AxialLoadCapacity.R_ax_cd})
+        Next
+    End Sub
+
     ''' <summary>The minimum thickness check takes glulam GL 24c and GL 28h as it takes GL 24h: 6 cm hold the 8 mm screw.</summary>
     <Fact>
     Public Sub M03_GL24cUndGL28h_SchraubeGeeignet()

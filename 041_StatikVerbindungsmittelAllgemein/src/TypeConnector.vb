@@ -785,14 +785,19 @@ Public Class TypeConnector
                     AxialLoadCapacity.R_ax_td = 2 * AxialLoadCapacityBody.R_ax_td / 2
                 End If
             Case "SHS"
+                ' Head and point sit in the steel plates, so no axial value is counted.
+                Me.AxialLoadCapacity.R_ax_td = 0
+                Me.AxialLoadCapacity.R_ax_cd = 0
             Case "HSH"
                 Me.Rax_Head = True
                 Me.set_Rax_Body(False)
                 Me.Rax_Point = True
                 If Me.LengthCheckError = "LEER" Then
                     Me.AxialLoadCapacity.R_ax_td = Math.Min(Me.AxialLoadCapacityHead.R_ax_td, Me.AxialLoadCapacityPoint.R_ax_td)
+                    Me.AxialLoadCapacity.R_ax_cd = Math.Min(Me.AxialLoadCapacityHead.R_ax_cd, Me.AxialLoadCapacityPoint.R_ax_cd)
                 Else
                     Me.AxialLoadCapacity.R_ax_td = 0
+                    Me.AxialLoadCapacity.R_ax_cd = 0
                 End If
             Case "HBV30"
                 ' The angle is written into PointElement itself and remains after this call.
